@@ -1,0 +1,1396 @@
+Partial Public Class frmDokumentbearbeitungED
+    Inherits System.Windows.Forms.Form
+
+#Region "Vom Windows Form Designer generierter Code"
+
+    'Hinweis: Die folgende Prozedur ist für den Windows Form-Designer erforderlich.
+    'Das Bearbeiten ist mit dem Windows Form-Designer möglich.  Das Bearbeiten mit dem Code-Editor ist nicht möglich.
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmDokumentbearbeitungED))
+        Dim Style1 As C1.Win.C1TrueDBGrid.Style = New C1.Win.C1TrueDBGrid.Style
+        Dim Style2 As C1.Win.C1TrueDBGrid.Style = New C1.Win.C1TrueDBGrid.Style
+        Dim Style3 As C1.Win.C1TrueDBGrid.Style = New C1.Win.C1TrueDBGrid.Style
+        Dim Style4 As C1.Win.C1TrueDBGrid.Style = New C1.Win.C1TrueDBGrid.Style
+        Dim Style5 As C1.Win.C1TrueDBGrid.Style = New C1.Win.C1TrueDBGrid.Style
+        Dim Style6 As C1.Win.C1TrueDBGrid.Style = New C1.Win.C1TrueDBGrid.Style
+        Dim Style7 As C1.Win.C1TrueDBGrid.Style = New C1.Win.C1TrueDBGrid.Style
+        Dim Style8 As C1.Win.C1TrueDBGrid.Style = New C1.Win.C1TrueDBGrid.Style
+        Me.ContextMenu1 = New System.Windows.Forms.ContextMenu
+        Me.MnuNeueNotiz = New System.Windows.Forms.MenuItem
+        Me.MnuEditNotiz = New System.Windows.Forms.MenuItem
+        Me.MnuDeleteNotiz = New System.Windows.Forms.MenuItem
+        Me.btnWeiter = New System.Windows.Forms.Button
+        Me.btnCancel = New System.Windows.Forms.Button
+        Me.SqlDataAdapter1 = New System.Data.SqlClient.SqlDataAdapter
+        Me.SqlDeleteCommand1 = New System.Data.SqlClient.SqlCommand
+        Me.SqlConnection1 = New System.Data.SqlClient.SqlConnection
+        Me.SqlInsertCommand1 = New System.Data.SqlClient.SqlCommand
+        Me.SqlSelectCommand1 = New System.Data.SqlClient.SqlCommand
+        Me.SqlUpdateCommand1 = New System.Data.SqlClient.SqlCommand
+        Me.DataSet1 = New System.Data.DataSet
+        Me.SqlDataAdapter2 = New System.Data.SqlClient.SqlDataAdapter
+        Me.SqlDeleteCommand2 = New System.Data.SqlClient.SqlCommand
+        Me.SqlInsertCommand2 = New System.Data.SqlClient.SqlCommand
+        Me.SqlSelectCommand2 = New System.Data.SqlClient.SqlCommand
+        Me.SqlUpdateCommand2 = New System.Data.SqlClient.SqlCommand
+        Me.DataSet2 = New System.Data.DataSet
+        Me.SqlDataAdapter3 = New System.Data.SqlClient.SqlDataAdapter
+        Me.SqlDeleteCommand3 = New System.Data.SqlClient.SqlCommand
+        Me.SqlInsertCommand3 = New System.Data.SqlClient.SqlCommand
+        Me.SqlSelectCommand3 = New System.Data.SqlClient.SqlCommand
+        Me.SqlUpdateCommand3 = New System.Data.SqlClient.SqlCommand
+        Me.DataSet3 = New System.Data.DataSet
+        Me.DataSet4 = New System.Data.DataSet
+        Me.TabControl2 = New System.Windows.Forms.TabControl
+        Me.TabPage3 = New System.Windows.Forms.TabPage
+        Me.GroupBox11 = New System.Windows.Forms.GroupBox
+        Me.Button2 = New System.Windows.Forms.Button
+        Me.Label13 = New System.Windows.Forms.Label
+        Me.txtAnredeZusteller = New System.Windows.Forms.TextBox
+        Me.txtZustelladresse = New System.Windows.Forms.TextBox
+        Me.GroupBox12 = New System.Windows.Forms.GroupBox
+        Me.cbteam = New System.Windows.Forms.ComboBox
+        Me.GroupBox10 = New System.Windows.Forms.GroupBox
+        Me.DokWertList = New C1.Win.C1TrueDBGrid.C1TrueDBGrid
+        Me.ContextMenu2 = New System.Windows.Forms.ContextMenu
+        Me.MnuValueSelect = New System.Windows.Forms.MenuItem
+        Me.GroupBox3 = New System.Windows.Forms.GroupBox
+        Me.cbUnterschriftrechts = New System.Windows.Forms.ComboBox
+        Me.cbUnterschriftlinks = New System.Windows.Forms.ComboBox
+        Me.Label8 = New System.Windows.Forms.Label
+        Me.Label7 = New System.Windows.Forms.Label
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.RBZustaendigZustaendiger = New System.Windows.Forms.RadioButton
+        Me.rbZustaendigKube = New System.Windows.Forms.RadioButton
+        Me.cbzust = New System.Windows.Forms.ComboBox
+        Me.cbKube = New System.Windows.Forms.ComboBox
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox
+        Me.DateTimePicker1 = New System.Windows.Forms.DateTimePicker
+        Me.cbPostzustellung = New System.Windows.Forms.ComboBox
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.ContextMenu4 = New System.Windows.Forms.ContextMenu
+        Me.mnuInfoEmpfaengerAdd = New System.Windows.Forms.MenuItem
+        Me.mnuInfoEmpfaengerDelete = New System.Windows.Forms.MenuItem
+        Me.ContextMenu3 = New System.Windows.Forms.ContextMenu
+        Me.MnuDokZuordnungAdd = New System.Windows.Forms.MenuItem
+        Me.MnuDokzuordnungDelete = New System.Windows.Forms.MenuItem
+        Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.MnuShowDoc = New System.Windows.Forms.MenuItem
+        Me.ContextMenu7 = New System.Windows.Forms.ContextMenu
+        Me.MenuItem5 = New System.Windows.Forms.MenuItem
+        Me.MenuItem6 = New System.Windows.Forms.MenuItem
+        Me.DateTimePicker2 = New C1.Win.C1Input.C1DateEdit
+        Me.Label20 = New System.Windows.Forms.Label
+        Me.txtBemerkung = New System.Windows.Forms.TextBox
+        Me.DateTimePicker3 = New System.Windows.Forms.DateTimePicker
+        Me.Label10 = New System.Windows.Forms.Label
+        Me.Label6 = New System.Windows.Forms.Label
+        Me.ContextMenu6 = New System.Windows.Forms.ContextMenu
+        Me.MenuItem3 = New System.Windows.Forms.MenuItem
+        Me.MenuItem4 = New System.Windows.Forms.MenuItem
+        Me.cbVerantwortlich = New System.Windows.Forms.ComboBox
+        Me.ContextMenu5 = New System.Windows.Forms.ContextMenu
+        Me.MenuItem2 = New System.Windows.Forms.MenuItem
+        Me.Label17 = New System.Windows.Forms.Label
+        Me.Label16 = New System.Windows.Forms.Label
+        Me.cbdokumentstatus = New System.Windows.Forms.ComboBox
+        Me.txtPartnerInhaberNr = New System.Windows.Forms.TextBox
+        Me.txtBezeichnung = New System.Windows.Forms.TextBox
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.btnPartnerInhaber = New System.Windows.Forms.Button
+        Me.txtPartnerZusteller = New System.Windows.Forms.TextBox
+        Me.txtPartnerInhaber = New System.Windows.Forms.TextBox
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.cdokumentwerteanzeigen = New System.Windows.Forms.CheckBox
+        Me.Button1 = New System.Windows.Forms.Button
+        Me.ContextMenu8 = New System.Windows.Forms.ContextMenu
+        Me.Button4 = New System.Windows.Forms.Button
+        Me.cbsave = New System.Windows.Forms.ComboBox
+        Me.cbmoeglicheStati = New System.Windows.Forms.ComboBox
+        Me.Panel1 = New System.Windows.Forms.Panel
+        Me.Label11 = New System.Windows.Forms.Label
+        Me.txtstatus = New System.Windows.Forms.Label
+        Me.btntxtBemerkung = New System.Windows.Forms.Button
+        Me.LabelVIBeachten = New System.Windows.Forms.Label
+        Me.PicVIBeachten = New System.Windows.Forms.PictureBox
+        Me.GroupBox7 = New System.Windows.Forms.GroupBox
+        Me.InfoMeldungList = New C1.Win.C1TrueDBGrid.C1TrueDBGrid
+        Me.GroupBox6 = New System.Windows.Forms.GroupBox
+        Me.ZuordnungList = New C1.Win.C1TrueDBGrid.C1TrueDBGrid
+        Me.GroupBox5 = New System.Windows.Forms.GroupBox
+        Me.ColdList = New C1.Win.C1TrueDBGrid.C1TrueDBGrid
+        Me.GroupBox4 = New System.Windows.Forms.GroupBox
+        Me.C1DateEdit1 = New C1.Win.C1Input.C1DateEdit
+        Me.Label12 = New System.Windows.Forms.Label
+        Me.TextBox1 = New System.Windows.Forms.TextBox
+        Me.DateTimePicker4 = New System.Windows.Forms.DateTimePicker
+        Me.Label14 = New System.Windows.Forms.Label
+        Me.Label15 = New System.Windows.Forms.Label
+        Me.pnlBerechtigungen = New System.Windows.Forms.GroupBox
+        Me.DokumentFunktionenList = New C1.Win.C1TrueDBGrid.C1TrueDBGrid
+        Me.GroupBox9 = New System.Windows.Forms.GroupBox
+        Me.Button3 = New System.Windows.Forms.Button
+        Me.cvertraulich = New System.Windows.Forms.CheckBox
+        Me.Label18 = New System.Windows.Forms.Label
+        Me.cGesperrt = New System.Windows.Forms.CheckBox
+        Me.Label9 = New System.Windows.Forms.Label
+        Me.GroupBox8 = New System.Windows.Forms.GroupBox
+        Me.drpMiatarbeiter = New C1.Win.C1TrueDBGrid.C1TrueDBDropdown
+        Me.Notizlist = New C1.Win.C1TrueDBGrid.C1TrueDBGrid
+        Me.pnlAddrMessage = New System.Windows.Forms.Panel
+        Me.lblAddrmessage = New System.Windows.Forms.TextBox
+        Me.PBoxQuestion = New System.Windows.Forms.PictureBox
+        Me.GroupBox21 = New System.Windows.Forms.GroupBox
+        Me.txtZusteller = New System.Windows.Forms.RichTextBox
+        Me.GroupBox20 = New System.Windows.Forms.GroupBox
+        Me.txtInhaber = New System.Windows.Forms.RichTextBox
+        CType(Me.DataSet1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.DataSet2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.DataSet3, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.DataSet4, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.TabControl2.SuspendLayout()
+        Me.TabPage3.SuspendLayout()
+        Me.GroupBox11.SuspendLayout()
+        Me.GroupBox12.SuspendLayout()
+        Me.GroupBox10.SuspendLayout()
+        CType(Me.DokWertList, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox3.SuspendLayout()
+        Me.GroupBox1.SuspendLayout()
+        Me.GroupBox2.SuspendLayout()
+        CType(Me.DateTimePicker2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PicVIBeachten, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox7.SuspendLayout()
+        CType(Me.InfoMeldungList, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox6.SuspendLayout()
+        CType(Me.ZuordnungList, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox5.SuspendLayout()
+        CType(Me.ColdList, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox4.SuspendLayout()
+        CType(Me.C1DateEdit1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.pnlBerechtigungen.SuspendLayout()
+        CType(Me.DokumentFunktionenList, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox9.SuspendLayout()
+        Me.GroupBox8.SuspendLayout()
+        CType(Me.drpMiatarbeiter, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Notizlist, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.pnlAddrMessage.SuspendLayout()
+        CType(Me.PBoxQuestion, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox21.SuspendLayout()
+        Me.GroupBox20.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'ContextMenu1
+        '
+        Me.ContextMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MnuNeueNotiz, Me.MnuEditNotiz, Me.MnuDeleteNotiz})
+        '
+        'MnuNeueNotiz
+        '
+        Me.MnuNeueNotiz.Index = 0
+        Me.MnuNeueNotiz.Text = "&Neue Notiz"
+        '
+        'MnuEditNotiz
+        '
+        Me.MnuEditNotiz.Index = 1
+        Me.MnuEditNotiz.Text = "&Notiz bearbeiten"
+        '
+        'MnuDeleteNotiz
+        '
+        Me.MnuDeleteNotiz.Index = 2
+        Me.MnuDeleteNotiz.Text = "Notiz &löschen"
+        '
+        'btnWeiter
+        '
+        Me.btnWeiter.Location = New System.Drawing.Point(697, 505)
+        Me.btnWeiter.Name = "btnWeiter"
+        Me.btnWeiter.Size = New System.Drawing.Size(104, 23)
+        Me.btnWeiter.TabIndex = 13
+        Me.btnWeiter.Text = "&Weiter>>"
+        '
+        'btnCancel
+        '
+        Me.btnCancel.Location = New System.Drawing.Point(9, 505)
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.Size = New System.Drawing.Size(104, 23)
+        Me.btnCancel.TabIndex = 14
+        Me.btnCancel.Text = "&Abbruch"
+        '
+        'SqlDataAdapter1
+        '
+        Me.SqlDataAdapter1.DeleteCommand = Me.SqlDeleteCommand1
+        Me.SqlDataAdapter1.InsertCommand = Me.SqlInsertCommand1
+        Me.SqlDataAdapter1.SelectCommand = Me.SqlSelectCommand1
+        Me.SqlDataAdapter1.TableMappings.AddRange(New System.Data.Common.DataTableMapping() {New System.Data.Common.DataTableMapping("Table", "SP_Dokumentbearbeitung_Dokumentwerte", New System.Data.Common.DataColumnMapping() {New System.Data.Common.DataColumnMapping("bezeichnung", "bezeichnung"), New System.Data.Common.DataColumnMapping("vorlagenfeldnr", "vorlagenfeldnr"), New System.Data.Common.DataColumnMapping("vorlagenfeldregelnr", "vorlagenfeldregelnr"), New System.Data.Common.DataColumnMapping("feldtyp", "feldtyp"), New System.Data.Common.DataColumnMapping("datenherkunft", "datenherkunft"), New System.Data.Common.DataColumnMapping("Feldwert", "Feldwert")})})
+        Me.SqlDataAdapter1.UpdateCommand = Me.SqlUpdateCommand1
+        '
+        'SqlDeleteCommand1
+        '
+        Me.SqlDeleteCommand1.CommandText = "[NewDeleteCommand]"
+        Me.SqlDeleteCommand1.CommandType = System.Data.CommandType.StoredProcedure
+        Me.SqlDeleteCommand1.Connection = Me.SqlConnection1
+        Me.SqlDeleteCommand1.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@RETURN_VALUE", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.ReturnValue, False, CType(10, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@Original_funktionsgruppenr", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.Input, False, CType(10, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Original, Nothing), New System.Data.SqlClient.SqlParameter("@Original_aktiv", System.Data.SqlDbType.Bit, 1, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Original, Nothing), New System.Data.SqlClient.SqlParameter("@Original_beschreibung", System.Data.SqlDbType.VarChar, 50, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Original, Nothing), New System.Data.SqlClient.SqlParameter("@Original_bezeichnung", System.Data.SqlDbType.VarChar, 50, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Original, Nothing), New System.Data.SqlClient.SqlParameter("@Original_erstellt_am", System.Data.SqlDbType.DateTime, 8, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Original, Nothing), New System.Data.SqlClient.SqlParameter("@Original_mandantnr", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.Input, False, CType(10, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Original, Nothing), New System.Data.SqlClient.SqlParameter("@Original_mutierer", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.Input, False, CType(10, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Original, Nothing), New System.Data.SqlClient.SqlParameter("@Original_mutiert_am", System.Data.SqlDbType.DateTime, 8, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Original, Nothing)})
+        '
+        'SqlConnection1
+        '
+        Me.SqlConnection1.ConnectionString = "data source=dbserver.example;initial catalog=edoka;persist security info=False;user id=sa;work" & _
+            "station id=WS01;packet size=4096"
+        Me.SqlConnection1.FireInfoMessageEventOnUserErrors = False
+        '
+        'SqlInsertCommand1
+        '
+        Me.SqlInsertCommand1.CommandText = "[NewInsertCommand]"
+        Me.SqlInsertCommand1.CommandType = System.Data.CommandType.StoredProcedure
+        Me.SqlInsertCommand1.Connection = Me.SqlConnection1
+        Me.SqlInsertCommand1.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@RETURN_VALUE", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.ReturnValue, False, CType(10, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@funktionsgruppenr", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.Input, False, CType(10, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@bezeichnung", System.Data.SqlDbType.VarChar, 50, "bezeichnung"), New System.Data.SqlClient.SqlParameter("@beschreibung", System.Data.SqlDbType.VarChar, 50), New System.Data.SqlClient.SqlParameter("@mandantnr", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.Input, False, CType(10, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@aktiv", System.Data.SqlDbType.Bit, 1), New System.Data.SqlClient.SqlParameter("@erstellt_am", System.Data.SqlDbType.DateTime, 8), New System.Data.SqlClient.SqlParameter("@mutiert_am", System.Data.SqlDbType.DateTime, 8), New System.Data.SqlClient.SqlParameter("@mutierer", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.Input, False, CType(10, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing)})
+        '
+        'SqlSelectCommand1
+        '
+        Me.SqlSelectCommand1.CommandText = "[SP_Dokumentbearbeitung_Dokumentwerte]"
+        Me.SqlSelectCommand1.CommandType = System.Data.CommandType.StoredProcedure
+        Me.SqlSelectCommand1.Connection = Me.SqlConnection1
+        Me.SqlSelectCommand1.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@RETURN_VALUE", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.ReturnValue, False, CType(10, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@Dokumentid", System.Data.SqlDbType.VarChar, 20), New System.Data.SqlClient.SqlParameter("@Dokumenttypnr", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.Input, False, CType(10, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@CreateNew", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.Input, False, CType(10, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing)})
+        '
+        'SqlUpdateCommand1
+        '
+        Me.SqlUpdateCommand1.CommandText = "[NewUpdateCommand]"
+        Me.SqlUpdateCommand1.CommandType = System.Data.CommandType.StoredProcedure
+        Me.SqlUpdateCommand1.Connection = Me.SqlConnection1
+        Me.SqlUpdateCommand1.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@RETURN_VALUE", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.ReturnValue, False, CType(10, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@funktionsgruppenr", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.Input, False, CType(10, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@bezeichnung", System.Data.SqlDbType.VarChar, 50, "bezeichnung"), New System.Data.SqlClient.SqlParameter("@beschreibung", System.Data.SqlDbType.VarChar, 50), New System.Data.SqlClient.SqlParameter("@Param1", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.Input, False, CType(10, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@aktiv", System.Data.SqlDbType.Bit, 1), New System.Data.SqlClient.SqlParameter("@erstellt_am", System.Data.SqlDbType.DateTime, 8), New System.Data.SqlClient.SqlParameter("@mutiert_am", System.Data.SqlDbType.DateTime, 8), New System.Data.SqlClient.SqlParameter("@mutierer", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.Input, False, CType(10, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@Original_funktionsgruppenr", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.Input, False, CType(10, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@Original_aktiv", System.Data.SqlDbType.Bit, 1), New System.Data.SqlClient.SqlParameter("@Original_beschreibung", System.Data.SqlDbType.VarChar, 50), New System.Data.SqlClient.SqlParameter("@Original_bezeichnung", System.Data.SqlDbType.VarChar, 50), New System.Data.SqlClient.SqlParameter("@Original_erstellt_am", System.Data.SqlDbType.DateTime, 8), New System.Data.SqlClient.SqlParameter("@Original_mandantnr", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.Input, False, CType(10, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@Original_mutierer", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.Input, False, CType(10, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@Original_mutiert_am", System.Data.SqlDbType.DateTime, 8)})
+        '
+        'DataSet1
+        '
+        Me.DataSet1.DataSetName = "NewDataSet"
+        '
+        'SqlDataAdapter2
+        '
+        Me.SqlDataAdapter2.DeleteCommand = Me.SqlDeleteCommand2
+        Me.SqlDataAdapter2.InsertCommand = Me.SqlInsertCommand2
+        Me.SqlDataAdapter2.SelectCommand = Me.SqlSelectCommand2
+        Me.SqlDataAdapter2.TableMappings.AddRange(New System.Data.Common.DataTableMapping() {New System.Data.Common.DataTableMapping("Table", "Postzustellung", New System.Data.Common.DataColumnMapping() {New System.Data.Common.DataColumnMapping("nreintrag", "nreintrag"), New System.Data.Common.DataColumnMapping("sprache", "sprache"), New System.Data.Common.DataColumnMapping("bezeichnung", "bezeichnung"), New System.Data.Common.DataColumnMapping("mandantnr", "mandantnr"), New System.Data.Common.DataColumnMapping("aktiv", "aktiv"), New System.Data.Common.DataColumnMapping("erstellt_am", "erstellt_am"), New System.Data.Common.DataColumnMapping("mutiert_am", "mutiert_am"), New System.Data.Common.DataColumnMapping("mutierer", "mutierer")})})
+        Me.SqlDataAdapter2.UpdateCommand = Me.SqlUpdateCommand2
+        '
+        'SqlDeleteCommand2
+        '
+        Me.SqlDeleteCommand2.CommandText = "[pv_postzustellung_delete]"
+        Me.SqlDeleteCommand2.CommandType = System.Data.CommandType.StoredProcedure
+        Me.SqlDeleteCommand2.Connection = Me.SqlConnection1
+        Me.SqlDeleteCommand2.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@RETURN_VALUE", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@Original_nreintrag", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "nreintrag", System.Data.DataRowVersion.Original, Nothing), New System.Data.SqlClient.SqlParameter("@Original_aktiv", System.Data.SqlDbType.Bit, 1, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "aktiv", System.Data.DataRowVersion.Original, Nothing), New System.Data.SqlClient.SqlParameter("@Original_bezeichnung", System.Data.SqlDbType.VarChar, 50, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "bezeichnung", System.Data.DataRowVersion.Original, Nothing), New System.Data.SqlClient.SqlParameter("@Original_erstellt_am", System.Data.SqlDbType.DateTime, 8, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "erstellt_am", System.Data.DataRowVersion.Original, Nothing), New System.Data.SqlClient.SqlParameter("@Original_mandantnr", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "mandantnr", System.Data.DataRowVersion.Original, Nothing), New System.Data.SqlClient.SqlParameter("@Original_mutierer", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "mutierer", System.Data.DataRowVersion.Original, Nothing), New System.Data.SqlClient.SqlParameter("@Original_mutiert_am", System.Data.SqlDbType.DateTime, 8, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "mutiert_am", System.Data.DataRowVersion.Original, Nothing), New System.Data.SqlClient.SqlParameter("@Original_sprache", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "sprache", System.Data.DataRowVersion.Original, Nothing)})
+        '
+        'SqlInsertCommand2
+        '
+        Me.SqlInsertCommand2.CommandText = "[pv_postzustellung_insert]"
+        Me.SqlInsertCommand2.CommandType = System.Data.CommandType.StoredProcedure
+        Me.SqlInsertCommand2.Connection = Me.SqlConnection1
+        Me.SqlInsertCommand2.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@RETURN_VALUE", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@sprache", System.Data.SqlDbType.Int, 4, "sprache"), New System.Data.SqlClient.SqlParameter("@bezeichnung", System.Data.SqlDbType.VarChar, 50, "bezeichnung"), New System.Data.SqlClient.SqlParameter("@mandantnr", System.Data.SqlDbType.Int, 4, "mandantnr"), New System.Data.SqlClient.SqlParameter("@aktiv", System.Data.SqlDbType.Bit, 1, "aktiv"), New System.Data.SqlClient.SqlParameter("@erstellt_am", System.Data.SqlDbType.DateTime, 8, "erstellt_am"), New System.Data.SqlClient.SqlParameter("@mutiert_am", System.Data.SqlDbType.DateTime, 8, "mutiert_am"), New System.Data.SqlClient.SqlParameter("@mutierer", System.Data.SqlDbType.Int, 4, "mutierer")})
+        '
+        'SqlSelectCommand2
+        '
+        Me.SqlSelectCommand2.CommandText = "[pv_postzustellung_select]"
+        Me.SqlSelectCommand2.CommandType = System.Data.CommandType.StoredProcedure
+        Me.SqlSelectCommand2.Connection = Me.SqlConnection1
+        Me.SqlSelectCommand2.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@RETURN_VALUE", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@mandantnr", System.Data.SqlDbType.Int, 4, "mandantnr"), New System.Data.SqlClient.SqlParameter("@sprache", System.Data.SqlDbType.Int, 4, "sprache")})
+        '
+        'SqlUpdateCommand2
+        '
+        Me.SqlUpdateCommand2.CommandText = "[pv_postzustellung_update]"
+        Me.SqlUpdateCommand2.CommandType = System.Data.CommandType.StoredProcedure
+        Me.SqlUpdateCommand2.Connection = Me.SqlConnection1
+        Me.SqlUpdateCommand2.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@RETURN_VALUE", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@Param1", System.Data.SqlDbType.Int, 4, "sprache"), New System.Data.SqlClient.SqlParameter("@bezeichnung", System.Data.SqlDbType.VarChar, 50, "bezeichnung"), New System.Data.SqlClient.SqlParameter("@Param2", System.Data.SqlDbType.Int, 4, "mandantnr"), New System.Data.SqlClient.SqlParameter("@aktiv", System.Data.SqlDbType.Bit, 1, "aktiv"), New System.Data.SqlClient.SqlParameter("@erstellt_am", System.Data.SqlDbType.DateTime, 8, "erstellt_am"), New System.Data.SqlClient.SqlParameter("@mutiert_am", System.Data.SqlDbType.DateTime, 8, "mutiert_am"), New System.Data.SqlClient.SqlParameter("@mutierer", System.Data.SqlDbType.Int, 4, "mutierer"), New System.Data.SqlClient.SqlParameter("@Original_nreintrag", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "nreintrag", System.Data.DataRowVersion.Original, Nothing), New System.Data.SqlClient.SqlParameter("@Original_aktiv", System.Data.SqlDbType.Bit, 1, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "aktiv", System.Data.DataRowVersion.Original, Nothing), New System.Data.SqlClient.SqlParameter("@Original_bezeichnung", System.Data.SqlDbType.VarChar, 50, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "bezeichnung", System.Data.DataRowVersion.Original, Nothing), New System.Data.SqlClient.SqlParameter("@Original_erstellt_am", System.Data.SqlDbType.DateTime, 8, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "erstellt_am", System.Data.DataRowVersion.Original, Nothing), New System.Data.SqlClient.SqlParameter("@Original_mandantnr", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "mandantnr", System.Data.DataRowVersion.Original, Nothing), New System.Data.SqlClient.SqlParameter("@Original_mutierer", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "mutierer", System.Data.DataRowVersion.Original, Nothing), New System.Data.SqlClient.SqlParameter("@Original_mutiert_am", System.Data.SqlDbType.DateTime, 8, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "mutiert_am", System.Data.DataRowVersion.Original, Nothing), New System.Data.SqlClient.SqlParameter("@Original_sprache", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "sprache", System.Data.DataRowVersion.Original, Nothing), New System.Data.SqlClient.SqlParameter("@nreintrag", System.Data.SqlDbType.Int, 4, "nreintrag")})
+        '
+        'DataSet2
+        '
+        Me.DataSet2.DataSetName = "NewDataSet"
+        '
+        'SqlDataAdapter3
+        '
+        Me.SqlDataAdapter3.DeleteCommand = Me.SqlDeleteCommand3
+        Me.SqlDataAdapter3.InsertCommand = Me.SqlInsertCommand3
+        Me.SqlDataAdapter3.SelectCommand = Me.SqlSelectCommand3
+        Me.SqlDataAdapter3.TableMappings.AddRange(New System.Data.Common.DataTableMapping() {New System.Data.Common.DataTableMapping("Table", "funktionsgruppe", New System.Data.Common.DataColumnMapping() {New System.Data.Common.DataColumnMapping("funktionsgruppenr", "funktionsgruppenr"), New System.Data.Common.DataColumnMapping("bezeichnung", "bezeichnung")})})
+        Me.SqlDataAdapter3.UpdateCommand = Me.SqlUpdateCommand3
+        '
+        'SqlDeleteCommand3
+        '
+        Me.SqlDeleteCommand3.CommandText = "[pv_funktionsgruppe_aktiv_delete]"
+        Me.SqlDeleteCommand3.CommandType = System.Data.CommandType.StoredProcedure
+        Me.SqlDeleteCommand3.Connection = Me.SqlConnection1
+        Me.SqlDeleteCommand3.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@RETURN_VALUE", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@Original_funktionsgruppenr", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "funktionsgruppenr", System.Data.DataRowVersion.Original, Nothing), New System.Data.SqlClient.SqlParameter("@Original_bezeichnung", System.Data.SqlDbType.VarChar, 50, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "bezeichnung", System.Data.DataRowVersion.Original, Nothing)})
+        '
+        'SqlInsertCommand3
+        '
+        Me.SqlInsertCommand3.CommandText = "[pv_funktionsgruppe_aktiv_insert]"
+        Me.SqlInsertCommand3.CommandType = System.Data.CommandType.StoredProcedure
+        Me.SqlInsertCommand3.Connection = Me.SqlConnection1
+        Me.SqlInsertCommand3.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@RETURN_VALUE", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@funktionsgruppenr", System.Data.SqlDbType.Int, 4, "funktionsgruppenr"), New System.Data.SqlClient.SqlParameter("@bezeichnung", System.Data.SqlDbType.VarChar, 50, "bezeichnung")})
+        '
+        'SqlSelectCommand3
+        '
+        Me.SqlSelectCommand3.CommandText = "[pv_funktionsgruppe_aktiv_select]"
+        Me.SqlSelectCommand3.CommandType = System.Data.CommandType.StoredProcedure
+        Me.SqlSelectCommand3.Connection = Me.SqlConnection1
+        Me.SqlSelectCommand3.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@RETURN_VALUE", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@mandantnr", System.Data.SqlDbType.Int, 4, "mandantnr")})
+        '
+        'SqlUpdateCommand3
+        '
+        Me.SqlUpdateCommand3.CommandText = "[pv_funktionsgruppe_aktiv_update]"
+        Me.SqlUpdateCommand3.CommandType = System.Data.CommandType.StoredProcedure
+        Me.SqlUpdateCommand3.Connection = Me.SqlConnection1
+        Me.SqlUpdateCommand3.Parameters.AddRange(New System.Data.SqlClient.SqlParameter() {New System.Data.SqlClient.SqlParameter("@RETURN_VALUE", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.ReturnValue, False, CType(0, Byte), CType(0, Byte), "", System.Data.DataRowVersion.Current, Nothing), New System.Data.SqlClient.SqlParameter("@funktionsgruppenr", System.Data.SqlDbType.Int, 4, "funktionsgruppenr"), New System.Data.SqlClient.SqlParameter("@bezeichnung", System.Data.SqlDbType.VarChar, 50, "bezeichnung"), New System.Data.SqlClient.SqlParameter("@Original_funktionsgruppenr", System.Data.SqlDbType.Int, 4, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "funktionsgruppenr", System.Data.DataRowVersion.Original, Nothing), New System.Data.SqlClient.SqlParameter("@Original_bezeichnung", System.Data.SqlDbType.VarChar, 50, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "bezeichnung", System.Data.DataRowVersion.Original, Nothing)})
+        '
+        'DataSet3
+        '
+        Me.DataSet3.DataSetName = "NewDataSet"
+        '
+        'DataSet4
+        '
+        Me.DataSet4.DataSetName = "NewDataSet"
+        '
+        'TabControl2
+        '
+        Me.TabControl2.Controls.Add(Me.TabPage3)
+        Me.TabControl2.Enabled = False
+        Me.TabControl2.Location = New System.Drawing.Point(8, 139)
+        Me.TabControl2.Name = "TabControl2"
+        Me.TabControl2.SelectedIndex = 0
+        Me.TabControl2.Size = New System.Drawing.Size(800, 360)
+        Me.TabControl2.TabIndex = 11
+        '
+        'TabPage3
+        '
+        Me.TabPage3.Controls.Add(Me.GroupBox11)
+        Me.TabPage3.Controls.Add(Me.GroupBox12)
+        Me.TabPage3.Controls.Add(Me.GroupBox10)
+        Me.TabPage3.Controls.Add(Me.GroupBox3)
+        Me.TabPage3.Controls.Add(Me.GroupBox1)
+        Me.TabPage3.Controls.Add(Me.GroupBox2)
+        Me.TabPage3.Location = New System.Drawing.Point(4, 22)
+        Me.TabPage3.Name = "TabPage3"
+        Me.TabPage3.Size = New System.Drawing.Size(792, 334)
+        Me.TabPage3.TabIndex = 0
+        Me.TabPage3.Text = "Dokumentinhalt"
+        '
+        'GroupBox11
+        '
+        Me.GroupBox11.Controls.Add(Me.Button2)
+        Me.GroupBox11.Controls.Add(Me.Label13)
+        Me.GroupBox11.Controls.Add(Me.txtAnredeZusteller)
+        Me.GroupBox11.Controls.Add(Me.txtZustelladresse)
+        Me.GroupBox11.Location = New System.Drawing.Point(384, 128)
+        Me.GroupBox11.Name = "GroupBox11"
+        Me.GroupBox11.Size = New System.Drawing.Size(400, 192)
+        Me.GroupBox11.TabIndex = 5
+        Me.GroupBox11.TabStop = False
+        Me.GroupBox11.Text = "Zustelladresse"
+        '
+        'Button2
+        '
+        Me.Button2.Image = CType(resources.GetObject("Button2.Image"), System.Drawing.Image)
+        Me.Button2.Location = New System.Drawing.Point(296, 16)
+        Me.Button2.Name = "Button2"
+        Me.Button2.Size = New System.Drawing.Size(24, 23)
+        Me.Button2.TabIndex = 41
+        '
+        'Label13
+        '
+        Me.Label13.Location = New System.Drawing.Point(8, 150)
+        Me.Label13.Name = "Label13"
+        Me.Label13.Size = New System.Drawing.Size(192, 16)
+        Me.Label13.TabIndex = 2
+        Me.Label13.Text = "Anrede (z.B.: Herr Muster)"
+        '
+        'txtAnredeZusteller
+        '
+        Me.txtAnredeZusteller.Location = New System.Drawing.Point(8, 168)
+        Me.txtAnredeZusteller.Name = "txtAnredeZusteller"
+        Me.txtAnredeZusteller.Size = New System.Drawing.Size(280, 22)
+        Me.txtAnredeZusteller.TabIndex = 1
+        '
+        'txtZustelladresse
+        '
+        Me.txtZustelladresse.Location = New System.Drawing.Point(8, 16)
+        Me.txtZustelladresse.Multiline = True
+        Me.txtZustelladresse.Name = "txtZustelladresse"
+        Me.txtZustelladresse.Size = New System.Drawing.Size(280, 128)
+        Me.txtZustelladresse.TabIndex = 0
+        Me.txtZustelladresse.Text = "TextBox1"
+        '
+        'GroupBox12
+        '
+        Me.GroupBox12.Controls.Add(Me.cbteam)
+        Me.GroupBox12.Location = New System.Drawing.Point(8, 272)
+        Me.GroupBox12.Name = "GroupBox12"
+        Me.GroupBox12.Size = New System.Drawing.Size(368, 48)
+        Me.GroupBox12.TabIndex = 3
+        Me.GroupBox12.TabStop = False
+        Me.GroupBox12.Text = "Team"
+        '
+        'cbteam
+        '
+        Me.cbteam.Location = New System.Drawing.Point(128, 16)
+        Me.cbteam.Name = "cbteam"
+        Me.cbteam.Size = New System.Drawing.Size(232, 21)
+        Me.cbteam.TabIndex = 0
+        '
+        'GroupBox10
+        '
+        Me.GroupBox10.Controls.Add(Me.DokWertList)
+        Me.GroupBox10.Location = New System.Drawing.Point(384, 8)
+        Me.GroupBox10.Name = "GroupBox10"
+        Me.GroupBox10.Size = New System.Drawing.Size(400, 112)
+        Me.GroupBox10.TabIndex = 4
+        Me.GroupBox10.TabStop = False
+        Me.GroupBox10.Text = "Dokumentspezifisch"
+        '
+        'DokWertList
+        '
+        Me.DokWertList.AllowFilter = False
+        Me.DokWertList.AllowSort = False
+        Me.DokWertList.AlternatingRows = True
+        Me.DokWertList.ContextMenu = Me.ContextMenu2
+        Me.DokWertList.GroupByCaption = "Drag a column header here to group by that column"
+        Me.DokWertList.Images.Add(CType(resources.GetObject("DokWertList.Images"), System.Drawing.Image))
+        Me.DokWertList.Location = New System.Drawing.Point(8, 16)
+        Me.DokWertList.Name = "DokWertList"
+        Me.DokWertList.PreviewInfo.Location = New System.Drawing.Point(0, 0)
+        Me.DokWertList.PreviewInfo.Size = New System.Drawing.Size(0, 0)
+        Me.DokWertList.PreviewInfo.ZoomFactor = 75
+        Me.DokWertList.PrintInfo.PageSettings = CType(resources.GetObject("DokWertList.PrintInfo.PageSettings"), System.Drawing.Printing.PageSettings)
+        Me.DokWertList.Size = New System.Drawing.Size(384, 88)
+        Me.DokWertList.TabIndex = 0
+        Me.DokWertList.Text = "C1TrueDBGrid1"
+        Me.DokWertList.PropBag = resources.GetString("DokWertList.PropBag")
+        '
+        'ContextMenu2
+        '
+        Me.ContextMenu2.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MnuValueSelect})
+        '
+        'MnuValueSelect
+        '
+        Me.MnuValueSelect.Index = 0
+        Me.MnuValueSelect.Text = "&Wert auswählen"
+        '
+        'GroupBox3
+        '
+        Me.GroupBox3.Controls.Add(Me.cbUnterschriftrechts)
+        Me.GroupBox3.Controls.Add(Me.cbUnterschriftlinks)
+        Me.GroupBox3.Controls.Add(Me.Label8)
+        Me.GroupBox3.Controls.Add(Me.Label7)
+        Me.GroupBox3.Location = New System.Drawing.Point(8, 184)
+        Me.GroupBox3.Name = "GroupBox3"
+        Me.GroupBox3.Size = New System.Drawing.Size(368, 80)
+        Me.GroupBox3.TabIndex = 2
+        Me.GroupBox3.TabStop = False
+        Me.GroupBox3.Text = "Unterschrift"
+        '
+        'cbUnterschriftrechts
+        '
+        Me.cbUnterschriftrechts.Location = New System.Drawing.Point(128, 43)
+        Me.cbUnterschriftrechts.Name = "cbUnterschriftrechts"
+        Me.cbUnterschriftrechts.Size = New System.Drawing.Size(232, 21)
+        Me.cbUnterschriftrechts.TabIndex = 1
+        '
+        'cbUnterschriftlinks
+        '
+        Me.cbUnterschriftlinks.Location = New System.Drawing.Point(128, 19)
+        Me.cbUnterschriftlinks.Name = "cbUnterschriftlinks"
+        Me.cbUnterschriftlinks.Size = New System.Drawing.Size(232, 21)
+        Me.cbUnterschriftlinks.TabIndex = 0
+        '
+        'Label8
+        '
+        Me.Label8.Location = New System.Drawing.Point(8, 48)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(96, 23)
+        Me.Label8.TabIndex = 14
+        Me.Label8.Text = "Unterschrift rechts"
+        '
+        'Label7
+        '
+        Me.Label7.Location = New System.Drawing.Point(8, 24)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(96, 23)
+        Me.Label7.TabIndex = 13
+        Me.Label7.Text = "Unterschrift links"
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Controls.Add(Me.RBZustaendigZustaendiger)
+        Me.GroupBox1.Controls.Add(Me.rbZustaendigKube)
+        Me.GroupBox1.Controls.Add(Me.cbzust)
+        Me.GroupBox1.Controls.Add(Me.cbKube)
+        Me.GroupBox1.Location = New System.Drawing.Point(8, 96)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(368, 80)
+        Me.GroupBox1.TabIndex = 1
+        Me.GroupBox1.TabStop = False
+        Me.GroupBox1.Text = "Zuständigkeit"
+        '
+        'RBZustaendigZustaendiger
+        '
+        Me.RBZustaendigZustaendiger.Location = New System.Drawing.Point(8, 24)
+        Me.RBZustaendigZustaendiger.Name = "RBZustaendigZustaendiger"
+        Me.RBZustaendigZustaendiger.Size = New System.Drawing.Size(98, 24)
+        Me.RBZustaendigZustaendiger.TabIndex = 0
+        Me.RBZustaendigZustaendiger.Text = "Zuständiger"
+        '
+        'rbZustaendigKube
+        '
+        Me.rbZustaendigKube.Location = New System.Drawing.Point(14, 18)
+        Me.rbZustaendigKube.Name = "rbZustaendigKube"
+        Me.rbZustaendigKube.Size = New System.Drawing.Size(106, 24)
+        Me.rbZustaendigKube.TabIndex = 8
+        Me.rbZustaendigKube.Text = "Kundenberater"
+        Me.rbZustaendigKube.Visible = False
+        '
+        'cbzust
+        '
+        Me.cbzust.Location = New System.Drawing.Point(128, 32)
+        Me.cbzust.Name = "cbzust"
+        Me.cbzust.Size = New System.Drawing.Size(232, 21)
+        Me.cbzust.TabIndex = 2
+        '
+        'cbKube
+        '
+        Me.cbKube.Location = New System.Drawing.Point(128, 21)
+        Me.cbKube.Name = "cbKube"
+        Me.cbKube.Size = New System.Drawing.Size(232, 21)
+        Me.cbKube.TabIndex = 1
+        Me.cbKube.Visible = False
+        '
+        'GroupBox2
+        '
+        Me.GroupBox2.Controls.Add(Me.DateTimePicker1)
+        Me.GroupBox2.Controls.Add(Me.cbPostzustellung)
+        Me.GroupBox2.Controls.Add(Me.Label5)
+        Me.GroupBox2.Controls.Add(Me.Label3)
+        Me.GroupBox2.Location = New System.Drawing.Point(8, 8)
+        Me.GroupBox2.Name = "GroupBox2"
+        Me.GroupBox2.Size = New System.Drawing.Size(368, 80)
+        Me.GroupBox2.TabIndex = 0
+        Me.GroupBox2.TabStop = False
+        Me.GroupBox2.Text = "Allgemein"
+        '
+        'DateTimePicker1
+        '
+        Me.DateTimePicker1.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.DateTimePicker1.Location = New System.Drawing.Point(128, 48)
+        Me.DateTimePicker1.Name = "DateTimePicker1"
+        Me.DateTimePicker1.Size = New System.Drawing.Size(104, 22)
+        Me.DateTimePicker1.TabIndex = 1
+        '
+        'cbPostzustellung
+        '
+        Me.cbPostzustellung.Location = New System.Drawing.Point(128, 24)
+        Me.cbPostzustellung.Name = "cbPostzustellung"
+        Me.cbPostzustellung.Size = New System.Drawing.Size(232, 21)
+        Me.cbPostzustellung.TabIndex = 0
+        '
+        'Label5
+        '
+        Me.Label5.Location = New System.Drawing.Point(16, 48)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(100, 23)
+        Me.Label5.TabIndex = 11
+        Me.Label5.Text = "Dokument-Datum"
+        '
+        'Label3
+        '
+        Me.Label3.Location = New System.Drawing.Point(16, 24)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(100, 23)
+        Me.Label3.TabIndex = 10
+        Me.Label3.Text = "Post-Zustellung"
+        '
+        'ContextMenu4
+        '
+        Me.ContextMenu4.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuInfoEmpfaengerAdd, Me.mnuInfoEmpfaengerDelete})
+        '
+        'mnuInfoEmpfaengerAdd
+        '
+        Me.mnuInfoEmpfaengerAdd.Index = 0
+        Me.mnuInfoEmpfaengerAdd.Text = "Neuer Info-Empfänger"
+        '
+        'mnuInfoEmpfaengerDelete
+        '
+        Me.mnuInfoEmpfaengerDelete.Index = 1
+        Me.mnuInfoEmpfaengerDelete.Text = "Info-Empfänger löschen"
+        '
+        'ContextMenu3
+        '
+        Me.ContextMenu3.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MnuDokZuordnungAdd, Me.MnuDokzuordnungDelete, Me.MenuItem1, Me.MnuShowDoc})
+        '
+        'MnuDokZuordnungAdd
+        '
+        Me.MnuDokZuordnungAdd.Index = 0
+        Me.MnuDokZuordnungAdd.Text = "Dokument hinzufügen"
+        '
+        'MnuDokzuordnungDelete
+        '
+        Me.MnuDokzuordnungDelete.Index = 1
+        Me.MnuDokzuordnungDelete.Text = "Dokument entfernen"
+        '
+        'MenuItem1
+        '
+        Me.MenuItem1.Index = 2
+        Me.MenuItem1.Text = "-"
+        '
+        'MnuShowDoc
+        '
+        Me.MnuShowDoc.Index = 3
+        Me.MnuShowDoc.Text = "Dokument anzeigen"
+        '
+        'ContextMenu7
+        '
+        Me.ContextMenu7.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem5, Me.MenuItem6})
+        '
+        'MenuItem5
+        '
+        Me.MenuItem5.Index = 0
+        Me.MenuItem5.Text = "&Dokument auswählen"
+        '
+        'MenuItem6
+        '
+        Me.MenuItem6.Index = 1
+        Me.MenuItem6.Text = "Dokument entfernen"
+        '
+        'DateTimePicker2
+        '
+        Me.DateTimePicker2.FormatType = C1.Win.C1Input.FormatTypeEnum.ShortDate
+        Me.DateTimePicker2.Location = New System.Drawing.Point(88, 48)
+        Me.DateTimePicker2.Name = "DateTimePicker2"
+        Me.DateTimePicker2.Size = New System.Drawing.Size(96, 22)
+        Me.DateTimePicker2.TabIndex = 36
+        Me.DateTimePicker2.Tag = Nothing
+        Me.DateTimePicker2.VisibleButtons = C1.Win.C1Input.DropDownControlButtonFlags.DropDown
+        '
+        'Label20
+        '
+        Me.Label20.Location = New System.Drawing.Point(8, 72)
+        Me.Label20.Name = "Label20"
+        Me.Label20.Size = New System.Drawing.Size(80, 23)
+        Me.Label20.TabIndex = 35
+        '
+        'txtBemerkung
+        '
+        Me.txtBemerkung.Location = New System.Drawing.Point(88, 72)
+        Me.txtBemerkung.Multiline = True
+        Me.txtBemerkung.Name = "txtBemerkung"
+        Me.txtBemerkung.Size = New System.Drawing.Size(272, 112)
+        Me.txtBemerkung.TabIndex = 20
+        '
+        'DateTimePicker3
+        '
+        Me.DateTimePicker3.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.DateTimePicker3.Location = New System.Drawing.Point(88, 24)
+        Me.DateTimePicker3.Name = "DateTimePicker3"
+        Me.DateTimePicker3.Size = New System.Drawing.Size(96, 22)
+        Me.DateTimePicker3.TabIndex = 18
+        '
+        'Label10
+        '
+        Me.Label10.Location = New System.Drawing.Point(8, 24)
+        Me.Label10.Name = "Label10"
+        Me.Label10.Size = New System.Drawing.Size(80, 23)
+        Me.Label10.TabIndex = 34
+        '
+        'Label6
+        '
+        Me.Label6.Location = New System.Drawing.Point(8, 48)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(80, 23)
+        Me.Label6.TabIndex = 30
+        '
+        'ContextMenu6
+        '
+        Me.ContextMenu6.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem3, Me.MenuItem4})
+        '
+        'MenuItem3
+        '
+        Me.MenuItem3.Index = 0
+        Me.MenuItem3.Text = "Berechtigungseinschränkung hinzufügen"
+        '
+        'MenuItem4
+        '
+        Me.MenuItem4.Index = 1
+        Me.MenuItem4.Text = "Berechtigungseinschränkung entfernen"
+        '
+        'cbVerantwortlich
+        '
+        Me.cbVerantwortlich.ContextMenu = Me.ContextMenu5
+        Me.cbVerantwortlich.ItemHeight = 13
+        Me.cbVerantwortlich.Location = New System.Drawing.Point(520, 64)
+        Me.cbVerantwortlich.Name = "cbVerantwortlich"
+        Me.cbVerantwortlich.Size = New System.Drawing.Size(224, 21)
+        Me.cbVerantwortlich.TabIndex = 8
+        Me.cbVerantwortlich.Visible = False
+        '
+        'ContextMenu5
+        '
+        Me.ContextMenu5.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem2})
+        '
+        'MenuItem2
+        '
+        Me.MenuItem2.Index = 0
+        Me.MenuItem2.Text = "&Berechtigte Mitarbeiter"
+        '
+        'Label17
+        '
+        Me.Label17.Location = New System.Drawing.Point(416, 64)
+        Me.Label17.Name = "Label17"
+        Me.Label17.Size = New System.Drawing.Size(88, 23)
+        Me.Label17.TabIndex = 44
+        Me.Label17.Text = "Verantwortlicher"
+        Me.Label17.Visible = False
+        '
+        'Label16
+        '
+        Me.Label16.Location = New System.Drawing.Point(416, 40)
+        Me.Label16.Name = "Label16"
+        Me.Label16.Size = New System.Drawing.Size(96, 23)
+        Me.Label16.TabIndex = 43
+        Me.Label16.Text = "Dokumentstatus"
+        Me.Label16.Visible = False
+        '
+        'cbdokumentstatus
+        '
+        Me.cbdokumentstatus.ItemHeight = 13
+        Me.cbdokumentstatus.Location = New System.Drawing.Point(520, 40)
+        Me.cbdokumentstatus.Name = "cbdokumentstatus"
+        Me.cbdokumentstatus.Size = New System.Drawing.Size(264, 21)
+        Me.cbdokumentstatus.TabIndex = 7
+        Me.cbdokumentstatus.Visible = False
+        '
+        'txtPartnerInhaberNr
+        '
+        Me.txtPartnerInhaberNr.Location = New System.Drawing.Point(344, 72)
+        Me.txtPartnerInhaberNr.Name = "txtPartnerInhaberNr"
+        Me.txtPartnerInhaberNr.ReadOnly = True
+        Me.txtPartnerInhaberNr.Size = New System.Drawing.Size(56, 22)
+        Me.txtPartnerInhaberNr.TabIndex = 5
+        Me.txtPartnerInhaberNr.Visible = False
+        '
+        'txtBezeichnung
+        '
+        Me.txtBezeichnung.Location = New System.Drawing.Point(520, 16)
+        Me.txtBezeichnung.Name = "txtBezeichnung"
+        Me.txtBezeichnung.ReadOnly = True
+        Me.txtBezeichnung.Size = New System.Drawing.Size(264, 22)
+        Me.txtBezeichnung.TabIndex = 6
+        '
+        'Label4
+        '
+        Me.Label4.Location = New System.Drawing.Point(416, 16)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(100, 23)
+        Me.Label4.TabIndex = 38
+        Me.Label4.Text = "Bezeichnung"
+        '
+        'btnPartnerInhaber
+        '
+        Me.btnPartnerInhaber.Image = CType(resources.GetObject("btnPartnerInhaber.Image"), System.Drawing.Image)
+        Me.btnPartnerInhaber.Location = New System.Drawing.Point(352, 16)
+        Me.btnPartnerInhaber.Name = "btnPartnerInhaber"
+        Me.btnPartnerInhaber.Size = New System.Drawing.Size(24, 24)
+        Me.btnPartnerInhaber.TabIndex = 2
+        '
+        'txtPartnerZusteller
+        '
+        Me.txtPartnerZusteller.Location = New System.Drawing.Point(112, 40)
+        Me.txtPartnerZusteller.Name = "txtPartnerZusteller"
+        Me.txtPartnerZusteller.ReadOnly = True
+        Me.txtPartnerZusteller.Size = New System.Drawing.Size(240, 22)
+        Me.txtPartnerZusteller.TabIndex = 1
+        Me.txtPartnerZusteller.Visible = False
+        '
+        'txtPartnerInhaber
+        '
+        Me.txtPartnerInhaber.Location = New System.Drawing.Point(112, 16)
+        Me.txtPartnerInhaber.Name = "txtPartnerInhaber"
+        Me.txtPartnerInhaber.ReadOnly = True
+        Me.txtPartnerInhaber.Size = New System.Drawing.Size(240, 22)
+        Me.txtPartnerInhaber.TabIndex = 0
+        '
+        'Label2
+        '
+        Me.Label2.Location = New System.Drawing.Point(8, 40)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(100, 23)
+        Me.Label2.TabIndex = 34
+        Me.Label2.Text = "Partner-Zusteller"
+        Me.Label2.Visible = False
+        '
+        'Label1
+        '
+        Me.Label1.Location = New System.Drawing.Point(8, 16)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(100, 23)
+        Me.Label1.TabIndex = 33
+        Me.Label1.Text = "Partner-Inhaber"
+        '
+        'cdokumentwerteanzeigen
+        '
+        Me.cdokumentwerteanzeigen.Location = New System.Drawing.Point(537, 500)
+        Me.cdokumentwerteanzeigen.Name = "cdokumentwerteanzeigen"
+        Me.cdokumentwerteanzeigen.Size = New System.Drawing.Size(160, 32)
+        Me.cdokumentwerteanzeigen.TabIndex = 12
+        Me.cdokumentwerteanzeigen.Text = "Dokumentinhalte anzeigen"
+        '
+        'Button1
+        '
+        Me.Button1.Image = CType(resources.GetObject("Button1.Image"), System.Drawing.Image)
+        Me.Button1.Location = New System.Drawing.Point(376, 16)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(24, 24)
+        Me.Button1.TabIndex = 3
+        '
+        'Button4
+        '
+        Me.Button4.Image = CType(resources.GetObject("Button4.Image"), System.Drawing.Image)
+        Me.Button4.Location = New System.Drawing.Point(296, 64)
+        Me.Button4.Name = "Button4"
+        Me.Button4.Size = New System.Drawing.Size(24, 24)
+        Me.Button4.TabIndex = 4
+        Me.Button4.Visible = False
+        '
+        'cbsave
+        '
+        Me.cbsave.Items.AddRange(New Object() {"abc", "def", "gagas d sd", "sdf sdf sfd "})
+        Me.cbsave.Location = New System.Drawing.Point(744, 64)
+        Me.cbsave.Name = "cbsave"
+        Me.cbsave.Size = New System.Drawing.Size(21, 21)
+        Me.cbsave.TabIndex = 49
+        Me.cbsave.Text = "ComboBox1"
+        Me.cbsave.Visible = False
+        '
+        'cbmoeglicheStati
+        '
+        Me.cbmoeglicheStati.Items.AddRange(New Object() {"abc", "def", "gagas d sd", "sdf sdf sfd "})
+        Me.cbmoeglicheStati.Location = New System.Drawing.Point(743, 64)
+        Me.cbmoeglicheStati.Name = "cbmoeglicheStati"
+        Me.cbmoeglicheStati.Size = New System.Drawing.Size(21, 21)
+        Me.cbmoeglicheStati.TabIndex = 9
+        Me.cbmoeglicheStati.Text = "ComboBox1"
+        Me.cbmoeglicheStati.Visible = False
+        '
+        'Panel1
+        '
+        Me.Panel1.Location = New System.Drawing.Point(784, 16)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(24, 100)
+        Me.Panel1.TabIndex = 50
+        Me.Panel1.Visible = False
+        '
+        'Label11
+        '
+        Me.Label11.Location = New System.Drawing.Point(416, 80)
+        Me.Label11.Name = "Label11"
+        Me.Label11.Size = New System.Drawing.Size(96, 32)
+        Me.Label11.TabIndex = 52
+        Me.Label11.Text = "Berechtigt für Folgestatus"
+        Me.Label11.Visible = False
+        '
+        'txtstatus
+        '
+        Me.txtstatus.Location = New System.Drawing.Point(520, 88)
+        Me.txtstatus.Name = "txtstatus"
+        Me.txtstatus.Size = New System.Drawing.Size(224, 16)
+        Me.txtstatus.TabIndex = 51
+        Me.txtstatus.Text = "Label3"
+        Me.txtstatus.Visible = False
+        '
+        'btntxtBemerkung
+        '
+        Me.btntxtBemerkung.Image = CType(resources.GetObject("btntxtBemerkung.Image"), System.Drawing.Image)
+        Me.btntxtBemerkung.Location = New System.Drawing.Point(764, 64)
+        Me.btntxtBemerkung.Name = "btntxtBemerkung"
+        Me.btntxtBemerkung.Size = New System.Drawing.Size(21, 21)
+        Me.btntxtBemerkung.TabIndex = 10
+        Me.btntxtBemerkung.Visible = False
+        '
+        'LabelVIBeachten
+        '
+        Me.LabelVIBeachten.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LabelVIBeachten.ForeColor = System.Drawing.Color.Red
+        Me.LabelVIBeachten.Location = New System.Drawing.Point(48, 72)
+        Me.LabelVIBeachten.Name = "LabelVIBeachten"
+        Me.LabelVIBeachten.Size = New System.Drawing.Size(240, 21)
+        Me.LabelVIBeachten.TabIndex = 54
+        Me.LabelVIBeachten.Text = "VI beachten"
+        Me.LabelVIBeachten.Visible = False
+        '
+        'PicVIBeachten
+        '
+        Me.PicVIBeachten.Image = CType(resources.GetObject("PicVIBeachten.Image"), System.Drawing.Image)
+        Me.PicVIBeachten.Location = New System.Drawing.Point(3, 58)
+        Me.PicVIBeachten.Name = "PicVIBeachten"
+        Me.PicVIBeachten.Size = New System.Drawing.Size(45, 46)
+        Me.PicVIBeachten.TabIndex = 55
+        Me.PicVIBeachten.TabStop = False
+        Me.PicVIBeachten.Visible = False
+        '
+        'GroupBox7
+        '
+        Me.GroupBox7.BackColor = System.Drawing.SystemColors.Control
+        Me.GroupBox7.Controls.Add(Me.InfoMeldungList)
+        Me.GroupBox7.Location = New System.Drawing.Point(488, 200)
+        Me.GroupBox7.Name = "GroupBox7"
+        Me.GroupBox7.Size = New System.Drawing.Size(32, 96)
+        Me.GroupBox7.TabIndex = 59
+        Me.GroupBox7.TabStop = False
+        Me.GroupBox7.Text = "Informationsmeldungen"
+        Me.GroupBox7.Visible = False
+        '
+        'InfoMeldungList
+        '
+        Me.InfoMeldungList.AllowUpdate = False
+        Me.InfoMeldungList.AlternatingRows = True
+        Me.InfoMeldungList.ContextMenu = Me.ContextMenu4
+        Me.InfoMeldungList.GroupByCaption = "Drag a column header here to group by that column"
+        Me.InfoMeldungList.Images.Add(CType(resources.GetObject("InfoMeldungList.Images"), System.Drawing.Image))
+        Me.InfoMeldungList.Location = New System.Drawing.Point(8, 16)
+        Me.InfoMeldungList.Name = "InfoMeldungList"
+        Me.InfoMeldungList.PreviewInfo.Location = New System.Drawing.Point(0, 0)
+        Me.InfoMeldungList.PreviewInfo.Size = New System.Drawing.Size(0, 0)
+        Me.InfoMeldungList.PreviewInfo.ZoomFactor = 75
+        Me.InfoMeldungList.PrintInfo.PageSettings = CType(resources.GetObject("InfoMeldungList.PrintInfo.PageSettings"), System.Drawing.Printing.PageSettings)
+        Me.InfoMeldungList.Size = New System.Drawing.Size(760, 72)
+        Me.InfoMeldungList.TabIndex = 0
+        Me.InfoMeldungList.Text = "C1TrueDBGrid1"
+        Me.InfoMeldungList.PropBag = resources.GetString("InfoMeldungList.PropBag")
+        '
+        'GroupBox6
+        '
+        Me.GroupBox6.Controls.Add(Me.ZuordnungList)
+        Me.GroupBox6.Location = New System.Drawing.Point(568, 200)
+        Me.GroupBox6.Name = "GroupBox6"
+        Me.GroupBox6.Size = New System.Drawing.Size(24, 88)
+        Me.GroupBox6.TabIndex = 58
+        Me.GroupBox6.TabStop = False
+        Me.GroupBox6.Text = "Dokument-Zuordnung"
+        Me.GroupBox6.Visible = False
+        '
+        'ZuordnungList
+        '
+        Me.ZuordnungList.AlternatingRows = True
+        Me.ZuordnungList.ContextMenu = Me.ContextMenu3
+        Me.ZuordnungList.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ZuordnungList.GroupByCaption = "Drag a column header here to group by that column"
+        Me.ZuordnungList.Images.Add(CType(resources.GetObject("ZuordnungList.Images"), System.Drawing.Image))
+        Me.ZuordnungList.Location = New System.Drawing.Point(3, 18)
+        Me.ZuordnungList.Name = "ZuordnungList"
+        Me.ZuordnungList.PreviewInfo.Location = New System.Drawing.Point(0, 0)
+        Me.ZuordnungList.PreviewInfo.Size = New System.Drawing.Size(0, 0)
+        Me.ZuordnungList.PreviewInfo.ZoomFactor = 75
+        Me.ZuordnungList.PrintInfo.PageSettings = CType(resources.GetObject("ZuordnungList.PrintInfo.PageSettings"), System.Drawing.Printing.PageSettings)
+        Me.ZuordnungList.Size = New System.Drawing.Size(18, 67)
+        Me.ZuordnungList.TabIndex = 1
+        Me.ZuordnungList.Text = "C1TrueDBGrid1"
+        Me.ZuordnungList.PropBag = resources.GetString("ZuordnungList.PropBag")
+        '
+        'GroupBox5
+        '
+        Me.GroupBox5.Controls.Add(Me.ColdList)
+        Me.GroupBox5.Location = New System.Drawing.Point(600, 192)
+        Me.GroupBox5.Name = "GroupBox5"
+        Me.GroupBox5.Size = New System.Drawing.Size(16, 96)
+        Me.GroupBox5.TabIndex = 57
+        Me.GroupBox5.TabStop = False
+        Me.GroupBox5.Text = "Dokumente ersetzen"
+        Me.GroupBox5.Visible = False
+        '
+        'ColdList
+        '
+        Me.ColdList.AllowUpdate = False
+        Me.ColdList.AlternatingRows = True
+        Me.ColdList.ContextMenu = Me.ContextMenu7
+        Me.ColdList.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ColdList.GroupByCaption = "Drag a column header here to group by that column"
+        Me.ColdList.Images.Add(CType(resources.GetObject("ColdList.Images"), System.Drawing.Image))
+        Me.ColdList.Location = New System.Drawing.Point(3, 18)
+        Me.ColdList.Name = "ColdList"
+        Me.ColdList.PreviewInfo.Location = New System.Drawing.Point(0, 0)
+        Me.ColdList.PreviewInfo.Size = New System.Drawing.Size(0, 0)
+        Me.ColdList.PreviewInfo.ZoomFactor = 75
+        Me.ColdList.PrintInfo.PageSettings = CType(resources.GetObject("ColdList.PrintInfo.PageSettings"), System.Drawing.Printing.PageSettings)
+        Me.ColdList.Size = New System.Drawing.Size(10, 75)
+        Me.ColdList.TabIndex = 0
+        Me.ColdList.Text = "C1TrueDBGrid1"
+        Me.ColdList.PropBag = resources.GetString("ColdList.PropBag")
+        '
+        'GroupBox4
+        '
+        Me.GroupBox4.Controls.Add(Me.C1DateEdit1)
+        Me.GroupBox4.Controls.Add(Me.Label12)
+        Me.GroupBox4.Controls.Add(Me.TextBox1)
+        Me.GroupBox4.Controls.Add(Me.DateTimePicker4)
+        Me.GroupBox4.Controls.Add(Me.Label14)
+        Me.GroupBox4.Controls.Add(Me.Label15)
+        Me.GroupBox4.Location = New System.Drawing.Point(528, 184)
+        Me.GroupBox4.Name = "GroupBox4"
+        Me.GroupBox4.Size = New System.Drawing.Size(24, 192)
+        Me.GroupBox4.TabIndex = 56
+        Me.GroupBox4.TabStop = False
+        Me.GroupBox4.Text = "Allgemein"
+        Me.GroupBox4.Visible = False
+        '
+        'C1DateEdit1
+        '
+        Me.C1DateEdit1.FormatType = C1.Win.C1Input.FormatTypeEnum.ShortDate
+        Me.C1DateEdit1.Location = New System.Drawing.Point(88, 48)
+        Me.C1DateEdit1.Name = "C1DateEdit1"
+        Me.C1DateEdit1.Size = New System.Drawing.Size(96, 22)
+        Me.C1DateEdit1.TabIndex = 1
+        Me.C1DateEdit1.Tag = Nothing
+        Me.C1DateEdit1.VisibleButtons = C1.Win.C1Input.DropDownControlButtonFlags.DropDown
+        '
+        'Label12
+        '
+        Me.Label12.Location = New System.Drawing.Point(8, 72)
+        Me.Label12.Name = "Label12"
+        Me.Label12.Size = New System.Drawing.Size(80, 23)
+        Me.Label12.TabIndex = 35
+        Me.Label12.Text = "Bemerkung"
+        '
+        'TextBox1
+        '
+        Me.TextBox1.Location = New System.Drawing.Point(88, 72)
+        Me.TextBox1.Multiline = True
+        Me.TextBox1.Name = "TextBox1"
+        Me.TextBox1.Size = New System.Drawing.Size(272, 112)
+        Me.TextBox1.TabIndex = 2
+        '
+        'DateTimePicker4
+        '
+        Me.DateTimePicker4.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.DateTimePicker4.Location = New System.Drawing.Point(88, 24)
+        Me.DateTimePicker4.Name = "DateTimePicker4"
+        Me.DateTimePicker4.Size = New System.Drawing.Size(96, 22)
+        Me.DateTimePicker4.TabIndex = 0
+        '
+        'Label14
+        '
+        Me.Label14.Location = New System.Drawing.Point(8, 24)
+        Me.Label14.Name = "Label14"
+        Me.Label14.Size = New System.Drawing.Size(80, 23)
+        Me.Label14.TabIndex = 34
+        Me.Label14.Text = "Archiv-Datum"
+        '
+        'Label15
+        '
+        Me.Label15.Location = New System.Drawing.Point(8, 48)
+        Me.Label15.Name = "Label15"
+        Me.Label15.Size = New System.Drawing.Size(80, 23)
+        Me.Label15.TabIndex = 30
+        Me.Label15.Text = "Termin"
+        '
+        'pnlBerechtigungen
+        '
+        Me.pnlBerechtigungen.Controls.Add(Me.DokumentFunktionenList)
+        Me.pnlBerechtigungen.Location = New System.Drawing.Point(648, 200)
+        Me.pnlBerechtigungen.Name = "pnlBerechtigungen"
+        Me.pnlBerechtigungen.Size = New System.Drawing.Size(16, 152)
+        Me.pnlBerechtigungen.TabIndex = 62
+        Me.pnlBerechtigungen.TabStop = False
+        Me.pnlBerechtigungen.Text = "Berechtigungseinschränkung"
+        Me.pnlBerechtigungen.Visible = False
+        '
+        'DokumentFunktionenList
+        '
+        Me.DokumentFunktionenList.AlternatingRows = True
+        Me.DokumentFunktionenList.ContextMenu = Me.ContextMenu6
+        Me.DokumentFunktionenList.GroupByCaption = "Drag a column header here to group by that column"
+        Me.DokumentFunktionenList.Images.Add(CType(resources.GetObject("DokumentFunktionenList.Images"), System.Drawing.Image))
+        Me.DokumentFunktionenList.Location = New System.Drawing.Point(8, 16)
+        Me.DokumentFunktionenList.Name = "DokumentFunktionenList"
+        Me.DokumentFunktionenList.PreviewInfo.Location = New System.Drawing.Point(0, 0)
+        Me.DokumentFunktionenList.PreviewInfo.Size = New System.Drawing.Size(0, 0)
+        Me.DokumentFunktionenList.PreviewInfo.ZoomFactor = 75
+        Me.DokumentFunktionenList.PrintInfo.PageSettings = CType(resources.GetObject("DokumentFunktionenList.PrintInfo.PageSettings"), System.Drawing.Printing.PageSettings)
+        Me.DokumentFunktionenList.Size = New System.Drawing.Size(600, 128)
+        Me.DokumentFunktionenList.TabIndex = 1
+        Me.DokumentFunktionenList.Text = "C1TrueDBGrid1"
+        Me.DokumentFunktionenList.PropBag = resources.GetString("DokumentFunktionenList.PropBag")
+        '
+        'GroupBox9
+        '
+        Me.GroupBox9.Controls.Add(Me.Button3)
+        Me.GroupBox9.Controls.Add(Me.cvertraulich)
+        Me.GroupBox9.Controls.Add(Me.Label18)
+        Me.GroupBox9.Controls.Add(Me.cGesperrt)
+        Me.GroupBox9.Controls.Add(Me.Label9)
+        Me.GroupBox9.Location = New System.Drawing.Point(744, 200)
+        Me.GroupBox9.Name = "GroupBox9"
+        Me.GroupBox9.Size = New System.Drawing.Size(32, 152)
+        Me.GroupBox9.TabIndex = 61
+        Me.GroupBox9.TabStop = False
+        Me.GroupBox9.Text = "Schutz"
+        Me.GroupBox9.Visible = False
+        '
+        'Button3
+        '
+        Me.Button3.Location = New System.Drawing.Point(16, 96)
+        Me.Button3.Name = "Button3"
+        Me.Button3.Size = New System.Drawing.Size(120, 48)
+        Me.Button3.TabIndex = 2
+        Me.Button3.Text = "Liste der berechtigten Mitarbeiter"
+        '
+        'cvertraulich
+        '
+        Me.cvertraulich.Location = New System.Drawing.Point(80, 46)
+        Me.cvertraulich.Name = "cvertraulich"
+        Me.cvertraulich.Size = New System.Drawing.Size(48, 24)
+        Me.cvertraulich.TabIndex = 18
+        '
+        'Label18
+        '
+        Me.Label18.Location = New System.Drawing.Point(16, 48)
+        Me.Label18.Name = "Label18"
+        Me.Label18.Size = New System.Drawing.Size(64, 23)
+        Me.Label18.TabIndex = 1
+        Me.Label18.Text = "Vertraulich"
+        '
+        'cGesperrt
+        '
+        Me.cGesperrt.Enabled = False
+        Me.cGesperrt.Location = New System.Drawing.Point(80, 24)
+        Me.cGesperrt.Name = "cGesperrt"
+        Me.cGesperrt.Size = New System.Drawing.Size(48, 24)
+        Me.cGesperrt.TabIndex = 16
+        '
+        'Label9
+        '
+        Me.Label9.Location = New System.Drawing.Point(16, 24)
+        Me.Label9.Name = "Label9"
+        Me.Label9.Size = New System.Drawing.Size(64, 23)
+        Me.Label9.TabIndex = 0
+        Me.Label9.Text = "Gesperrt"
+        '
+        'GroupBox8
+        '
+        Me.GroupBox8.Controls.Add(Me.drpMiatarbeiter)
+        Me.GroupBox8.Controls.Add(Me.Notizlist)
+        Me.GroupBox8.Location = New System.Drawing.Point(704, 112)
+        Me.GroupBox8.Name = "GroupBox8"
+        Me.GroupBox8.Size = New System.Drawing.Size(40, 152)
+        Me.GroupBox8.TabIndex = 60
+        Me.GroupBox8.TabStop = False
+        Me.GroupBox8.Text = "Notizen"
+        Me.GroupBox8.Visible = False
+        '
+        'drpMiatarbeiter
+        '
+        Me.drpMiatarbeiter.AllowColMove = True
+        Me.drpMiatarbeiter.AllowColSelect = True
+        Me.drpMiatarbeiter.AllowRowSizing = C1.Win.C1TrueDBGrid.RowSizingEnum.AllRows
+        Me.drpMiatarbeiter.AlternatingRows = True
+        Me.drpMiatarbeiter.CaptionStyle = Style1
+        Me.drpMiatarbeiter.ColumnCaptionHeight = 17
+        Me.drpMiatarbeiter.ColumnFooterHeight = 17
+        Me.drpMiatarbeiter.EvenRowStyle = Style2
+        Me.drpMiatarbeiter.FetchRowStyles = False
+        Me.drpMiatarbeiter.FooterStyle = Style3
+        Me.drpMiatarbeiter.HeadingStyle = Style4
+        Me.drpMiatarbeiter.HighLightRowStyle = Style5
+        Me.drpMiatarbeiter.Images.Add(CType(resources.GetObject("drpMiatarbeiter.Images"), System.Drawing.Image))
+        Me.drpMiatarbeiter.Location = New System.Drawing.Point(12, 36)
+        Me.drpMiatarbeiter.Name = "drpMiatarbeiter"
+        Me.drpMiatarbeiter.OddRowStyle = Style6
+        Me.drpMiatarbeiter.RecordSelectorStyle = Style7
+        Me.drpMiatarbeiter.RowDivider.Color = System.Drawing.Color.DarkGray
+        Me.drpMiatarbeiter.RowDivider.Style = C1.Win.C1TrueDBGrid.LineStyleEnum.[Single]
+        Me.drpMiatarbeiter.RowSubDividerColor = System.Drawing.Color.DarkGray
+        Me.drpMiatarbeiter.ScrollTips = False
+        Me.drpMiatarbeiter.Size = New System.Drawing.Size(40, 80)
+        Me.drpMiatarbeiter.Style = Style8
+        Me.drpMiatarbeiter.TabIndex = 4
+        Me.drpMiatarbeiter.Text = "C1TrueDBDropdown1"
+        Me.drpMiatarbeiter.Visible = False
+        Me.drpMiatarbeiter.PropBag = resources.GetString("drpMiatarbeiter.PropBag")
+        '
+        'Notizlist
+        '
+        Me.Notizlist.AlternatingRows = True
+        Me.Notizlist.ContextMenu = Me.ContextMenu1
+        Me.Notizlist.GroupByCaption = "Drag a column header here to group by that column"
+        Me.Notizlist.Images.Add(CType(resources.GetObject("Notizlist.Images"), System.Drawing.Image))
+        Me.Notizlist.Location = New System.Drawing.Point(8, 16)
+        Me.Notizlist.Name = "Notizlist"
+        Me.Notizlist.PreviewInfo.Location = New System.Drawing.Point(0, 0)
+        Me.Notizlist.PreviewInfo.Size = New System.Drawing.Size(0, 0)
+        Me.Notizlist.PreviewInfo.ZoomFactor = 75
+        Me.Notizlist.PrintInfo.PageSettings = CType(resources.GetObject("Notizlist.PrintInfo.PageSettings"), System.Drawing.Printing.PageSettings)
+        Me.Notizlist.Size = New System.Drawing.Size(760, 128)
+        Me.Notizlist.TabIndex = 1
+        Me.Notizlist.Text = "C1TrueDBGrid1"
+        Me.Notizlist.PropBag = resources.GetString("Notizlist.PropBag")
+        '
+        'pnlAddrMessage
+        '
+        Me.pnlAddrMessage.BackColor = System.Drawing.Color.LightGoldenrodYellow
+        Me.pnlAddrMessage.Controls.Add(Me.lblAddrmessage)
+        Me.pnlAddrMessage.Controls.Add(Me.PBoxQuestion)
+        Me.pnlAddrMessage.Location = New System.Drawing.Point(520, 107)
+        Me.pnlAddrMessage.Name = "pnlAddrMessage"
+        Me.pnlAddrMessage.Size = New System.Drawing.Size(277, 48)
+        Me.pnlAddrMessage.TabIndex = 63
+        Me.pnlAddrMessage.Visible = False
+        '
+        'lblAddrmessage
+        '
+        Me.lblAddrmessage.BackColor = System.Drawing.Color.LightGoldenrodYellow
+        Me.lblAddrmessage.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.lblAddrmessage.Location = New System.Drawing.Point(4, 5)
+        Me.lblAddrmessage.Multiline = True
+        Me.lblAddrmessage.Name = "lblAddrmessage"
+        Me.lblAddrmessage.ReadOnly = True
+        Me.lblAddrmessage.Size = New System.Drawing.Size(225, 40)
+        Me.lblAddrmessage.TabIndex = 62
+        '
+        'PBoxQuestion
+        '
+        Me.PBoxQuestion.BackgroundImage = CType(resources.GetObject("PBoxQuestion.BackgroundImage"), System.Drawing.Image)
+        Me.PBoxQuestion.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.PBoxQuestion.Location = New System.Drawing.Point(235, 4)
+        Me.PBoxQuestion.Name = "PBoxQuestion"
+        Me.PBoxQuestion.Size = New System.Drawing.Size(39, 41)
+        Me.PBoxQuestion.TabIndex = 61
+        Me.PBoxQuestion.TabStop = False
+        '
+        'GroupBox21
+        '
+        Me.GroupBox21.Controls.Add(Me.txtZusteller)
+        Me.GroupBox21.Location = New System.Drawing.Point(212, 42)
+        Me.GroupBox21.Name = "GroupBox21"
+        Me.GroupBox21.Size = New System.Drawing.Size(188, 87)
+        Me.GroupBox21.TabIndex = 65
+        Me.GroupBox21.TabStop = False
+        Me.GroupBox21.Text = "Zustelladresse"
+        '
+        'txtZusteller
+        '
+        Me.txtZusteller.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.txtZusteller.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.txtZusteller.Location = New System.Drawing.Point(3, 18)
+        Me.txtZusteller.Name = "txtZusteller"
+        Me.txtZusteller.ReadOnly = True
+        Me.txtZusteller.ScrollBars = System.Windows.Forms.RichTextBoxScrollBars.Vertical
+        Me.txtZusteller.Size = New System.Drawing.Size(182, 66)
+        Me.txtZusteller.TabIndex = 1
+        Me.txtZusteller.Text = ""
+        '
+        'GroupBox20
+        '
+        Me.GroupBox20.Controls.Add(Me.txtInhaber)
+        Me.GroupBox20.Location = New System.Drawing.Point(8, 42)
+        Me.GroupBox20.Name = "GroupBox20"
+        Me.GroupBox20.Size = New System.Drawing.Size(188, 87)
+        Me.GroupBox20.TabIndex = 64
+        Me.GroupBox20.TabStop = False
+        Me.GroupBox20.Text = "Inhaber-Adresse"
+        '
+        'txtInhaber
+        '
+        Me.txtInhaber.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.txtInhaber.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.txtInhaber.Location = New System.Drawing.Point(3, 18)
+        Me.txtInhaber.Name = "txtInhaber"
+        Me.txtInhaber.ReadOnly = True
+        Me.txtInhaber.ScrollBars = System.Windows.Forms.RichTextBoxScrollBars.Vertical
+        Me.txtInhaber.Size = New System.Drawing.Size(182, 66)
+        Me.txtInhaber.TabIndex = 2
+        Me.txtInhaber.Text = ""
+        '
+        'frmDokumentbearbeitungED
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(6, 15)
+        Me.ClientSize = New System.Drawing.Size(802, 533)
+        Me.ControlBox = False
+        Me.Controls.Add(Me.GroupBox21)
+        Me.Controls.Add(Me.GroupBox20)
+        Me.Controls.Add(Me.pnlAddrMessage)
+        Me.Controls.Add(Me.LabelVIBeachten)
+        Me.Controls.Add(Me.pnlBerechtigungen)
+        Me.Controls.Add(Me.GroupBox9)
+        Me.Controls.Add(Me.GroupBox8)
+        Me.Controls.Add(Me.GroupBox7)
+        Me.Controls.Add(Me.GroupBox6)
+        Me.Controls.Add(Me.GroupBox5)
+        Me.Controls.Add(Me.GroupBox4)
+        Me.Controls.Add(Me.txtPartnerZusteller)
+        Me.Controls.Add(Me.PicVIBeachten)
+        Me.Controls.Add(Me.btntxtBemerkung)
+        Me.Controls.Add(Me.Label11)
+        Me.Controls.Add(Me.txtstatus)
+        Me.Controls.Add(Me.Panel1)
+        Me.Controls.Add(Me.cbmoeglicheStati)
+        Me.Controls.Add(Me.Button4)
+        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.cdokumentwerteanzeigen)
+        Me.Controls.Add(Me.cbVerantwortlich)
+        Me.Controls.Add(Me.Label17)
+        Me.Controls.Add(Me.Label16)
+        Me.Controls.Add(Me.cbdokumentstatus)
+        Me.Controls.Add(Me.txtPartnerInhaberNr)
+        Me.Controls.Add(Me.txtBezeichnung)
+        Me.Controls.Add(Me.Label4)
+        Me.Controls.Add(Me.btnPartnerInhaber)
+        Me.Controls.Add(Me.txtPartnerInhaber)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.TabControl2)
+        Me.Controls.Add(Me.btnCancel)
+        Me.Controls.Add(Me.btnWeiter)
+        Me.Controls.Add(Me.cbsave)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmDokumentbearbeitungED"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Dokumentbearbeitung Einzeldokument"
+        CType(Me.DataSet1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.DataSet2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.DataSet3, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.DataSet4, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.TabControl2.ResumeLayout(False)
+        Me.TabPage3.ResumeLayout(False)
+        Me.GroupBox11.ResumeLayout(False)
+        Me.GroupBox11.PerformLayout()
+        Me.GroupBox12.ResumeLayout(False)
+        Me.GroupBox10.ResumeLayout(False)
+        CType(Me.DokWertList, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox3.ResumeLayout(False)
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox2.ResumeLayout(False)
+        CType(Me.DateTimePicker2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PicVIBeachten, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox7.ResumeLayout(False)
+        CType(Me.InfoMeldungList, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox6.ResumeLayout(False)
+        CType(Me.ZuordnungList, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox5.ResumeLayout(False)
+        CType(Me.ColdList, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox4.ResumeLayout(False)
+        Me.GroupBox4.PerformLayout()
+        CType(Me.C1DateEdit1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.pnlBerechtigungen.ResumeLayout(False)
+        CType(Me.DokumentFunktionenList, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox9.ResumeLayout(False)
+        Me.GroupBox8.ResumeLayout(False)
+        CType(Me.drpMiatarbeiter, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Notizlist, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.pnlAddrMessage.ResumeLayout(False)
+        Me.pnlAddrMessage.PerformLayout()
+        CType(Me.PBoxQuestion, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox21.ResumeLayout(False)
+        Me.GroupBox20.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+#End Region
+
+End Class

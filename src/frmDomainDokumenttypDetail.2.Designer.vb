@@ -1,0 +1,54 @@
+Partial Class frmDomainDokumenttypDetail
+	Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents Button7 As System.Windows.Forms.Button
+    Friend WithEvents Button8 As System.Windows.Forms.Button
+    Friend WithEvents Aufhebungliste As C1.Win.C1TrueDBGrid.C1TrueDBGrid
+    Friend WithEvents indexmutationliste As C1.Win.C1TrueDBGrid.C1TrueDBGrid
+    Friend WithEvents SqlDataAdapter5 As System.Data.SqlClient.SqlDataAdapter
+    Friend WithEvents SqlDataAdapter6 As System.Data.SqlClient.SqlDataAdapter
+    Friend WithEvents DataSet5 As System.Data.DataSet
+    Friend WithEvents DataSet6 As System.Data.DataSet
+    Friend WithEvents SqlSelectCommand6 As System.Data.SqlClient.SqlCommand
+    Friend WithEvents SqlInsertCommand5 As System.Data.SqlClient.SqlCommand
+    Friend WithEvents SqlUpdateCommand5 As System.Data.SqlClient.SqlCommand
+    Friend WithEvents SqlDeleteCommand5 As System.Data.SqlClient.SqlCommand
+    Friend WithEvents SqlSelectCommand5 As System.Data.SqlClient.SqlCommand
+    Friend WithEvents SqlInsertCommand4 As System.Data.SqlClient.SqlCommand
+    Friend WithEvents SqlUpdateCommand4 As System.Data.SqlClient.SqlCommand
+    Friend WithEvents SqlDeleteCommand4 As System.Data.SqlClient.SqlCommand
+    Friend WithEvents ToolBarButton7 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton8 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents cbedingtretournierbar As System.Windows.Forms.CheckBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents cbbedingteretournierung As System.Windows.Forms.ComboBox
+    Friend WithEvents cbtagebedr As System.Windows.Forms.ComboBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents Button9 As System.Windows.Forms.Button
+    Friend WithEvents BtnHelp As System.Windows.Forms.Button
+    Friend WithEvents cbKDE As System.Windows.Forms.CheckBox
+    Friend WithEvents cbAnzeige As System.Windows.Forms.CheckBox
+    Friend WithEvents TbSerienbrief As System.Windows.Forms.TabPage
+    Friend WithEvents cbsb As System.Windows.Forms.CheckBox
+    Friend WithEvents cbsbnur As System.Windows.Forms.CheckBox
+    Friend WithEvents cbsbedituser As System.Windows.Forms.CheckBox
+    Friend WithEvents cbsbimport As System.Windows.Forms.CheckBox
+    Friend WithEvents cintern As System.Windows.Forms.CheckBox
+    Friend WithEvents celdokimport As System.Windows.Forms.CheckBox
+    Friend WithEvents txtFachverantwortung As System.Windows.Forms.TextBox
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents cbFachverantwortung As System.Windows.Forms.ComboBox
+    Friend WithEvents SqlInsertCommand As System.Data.SqlClient.SqlCommand
+    Friend WithEvents SqlUpdateCommand As System.Data.SqlClient.SqlCommand
+    Friend WithEvents ESS_Field_Class_List As C1.Win.C1TrueDBGrid.C1TrueDBDropdown
+    Friend WithEvents cbezmut As System.Windows.Forms.CheckBox
+End Class

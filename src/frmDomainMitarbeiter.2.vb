@@ -1,0 +1,10 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.Data.SqlClient
+
+Partial Public Class frmDomainMitarbeiter
+	Inherits System.Windows.Forms.Form
+	
+	
+End Class

@@ -1,0 +1,21 @@
+Option Explicit On
+Option Strict On
+Imports ElneVex.Globals
+Imports System.XML
+Public Class frmOpenPlugin
+    Public PluginName As String
+    ''' <summary>
+    ''' PluginName must be set before the form loads. Each load starts a new host process.
+    ''' </summary>
+    Private Sub frmOpenPlugin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        'Gegeben: pluginname = als parameter mitgegeben, muss 100% übereinstimmen
+
+        Dim p As System.Diagnostics.Process = New System.Diagnostics.Process()
+        p.StartInfo.FileName = "E:\Software-Projekte\EDOKA\client\EDOKA_Erweiterungen\bin\Debug\EDOKA_Erweiterungen.exe"
+        ' The host receives the module name and the employee number as /Plugin= and /MA= switches.
+        p.StartInfo.Arguments = "/Plugin=" & PluginName & " " & "/MA=" & MitarbeiterNr.ToString
+        p.StartInfo.WindowStyle = ProcessWindowStyle.Minimized
+        p.Start()
+        Dim HandleOffice1 As IntPtr
+    End Sub
+End Class

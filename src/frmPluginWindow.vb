@@ -1,0 +1,36 @@
+Imports System
+Imports System.Windows.Forms
+Imports System.Resources
+Imports System.Data.SqlClient
+Imports ElneVex.Globals
+Imports EDOKALib.BusinessLogic
+Partial Public Class frmPluginWindow
+    Private Sub frmPluginWindow_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    End Sub
+    Public Sub Get_Plugins()
+        Dim p As System.Diagnostics.Process = New System.Diagnostics.Process()
+        p.StartInfo.FileName = "E:\Software-Projekte\EDOKA\client\EDOKA_Erweiterungen\bin\Debug\EDOKA_Erweiterungen.exe"
+        ' Gives the host the handle of the parent form as its argument.
+        p.StartInfo.Arguments = Me.ParentForm.Handle
+        p.StartInfo.WindowStyle = ProcessWindowStyle.Minimized
+        p.Start()
+        Dim HandleOffice1 As IntPtr
+        HandleOffice1 = Win32API.FindWindow(vbNullString, "EDOKA_Erweiterungen.exe")
+        Dim AktuelleZeit As DateTime = Now
+
+        ' Keeps the window responsive for one second while the host starts.
+        While Now < AktuelleZeit.AddSeconds(1)
+            System.Windows.Forms.Application.DoEvents()
+        End While
+        ' MainWindowHandle is only valid once the host is idle, so it can only then be moved into
+        ' this form.
+        p.WaitForInputIdle()
+        Win32API.SetParent(p.MainWindowHandle, Me.Handle)
+        p.WaitForInputIdle()
+        'Maximieren
+        Win32API.ShowWindow(CInt(p.MainWindowHandle), 3)
+    End Sub
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    End Sub
+
+End Class

@@ -1,0 +1,62 @@
+Partial Class frmTrefferliste
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuItem28 As System.Windows.Forms.MenuItem
+    Friend WithEvents cmitprofil As System.Windows.Forms.CheckBox
+    Friend WithEvents MenuItem29 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem30 As System.Windows.Forms.MenuItem
+    Friend WithEvents ToolBarButton3 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton4 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents TextBox18 As System.Windows.Forms.TextBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents txtbcknr As System.Windows.Forms.TextBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents MenuItem31 As System.Windows.Forms.MenuItem
+    Friend WithEvents ContextMenu9 As System.Windows.Forms.ContextMenu
+    Friend WithEvents MenuItem32 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem33 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem34 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem35 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem36 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem37 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem38 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem39 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem40 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem41 As System.Windows.Forms.MenuItem
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents ErsetzteDokumenteList As C1.Win.C1TrueDBGrid.C1TrueDBGrid
+    Friend WithEvents ContextMenu10 As System.Windows.Forms.ContextMenu
+    Friend WithEvents MenuItem27 As System.Windows.Forms.MenuItem
+    Friend WithEvents pnlzensur1 As System.Windows.Forms.Panel
+    Friend WithEvents pnlzensur3 As System.Windows.Forms.Panel
+    Friend WithEvents pnlzensur4 As System.Windows.Forms.Panel
+    Friend WithEvents pnlzensur5 As System.Windows.Forms.Panel
+    Friend WithEvents pnlzensur6 As System.Windows.Forms.Panel
+    Friend WithEvents lblzensur6 As System.Windows.Forms.Label
+    Friend WithEvents lblzensur1 As System.Windows.Forms.Label
+    Friend WithEvents lblzensur2 As System.Windows.Forms.Label
+    Friend WithEvents lblzensur3 As System.Windows.Forms.Label
+    Friend WithEvents lblzensur4 As System.Windows.Forms.Label
+    Friend WithEvents lblzensur5 As System.Windows.Forms.Label
+    Friend WithEvents MenuItem42 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem43 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem44 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem46 As System.Windows.Forms.MenuItem
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents tvstruktur As System.Windows.Forms.TreeView
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents Button7 As System.Windows.Forms.Button
+    Friend WithEvents Button8 As System.Windows.Forms.Button
+    Friend WithEvents LblSearch As System.Windows.Forms.Label
+    Friend WithEvents btnPartnersuche As System.Windows.Forms.Button
+    Friend WithEvents MnuSearch As System.Windows.Forms.ContextMenu
+    Friend WithEvents MenuItemPartnersuche As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItemVVSuche As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItemValorSuche As System.Windows.Forms.MenuItem
+
+End Class
