@@ -37,7 +37,7 @@ Public Class frmAuswertungsgruppeReports
         ' fails, so the edits stay on screen. No closes and discards them. Cancel keeps the form
         ' open.
         If DataSet3.HasChanges = True Then
-            Dim retval As MsgBoxResult = EDOKA.Globals.MyMsg.Show_MessageYesNoCancel(2)
+            Dim retval As MsgBoxResult = Globals.MyMsg.Show_MessageYesNoCancel(2)
             If retval = MsgBoxResult.No Then
                 e.Cancel = False
 
@@ -66,7 +66,7 @@ Public Class frmAuswertungsgruppeReports
         ' Offers only Yes/No. The save result is ignored, so the grid is reloaded even after a
         ' failed save.
         If DataSet3.HasChanges = True Then
-            Dim retval As MsgBoxResult = EDOKA.Globals.MyMsg.Show_MessageYesNo(2)
+            Dim retval As MsgBoxResult = Globals.MyMsg.Show_MessageYesNo(2)
             If retval = MsgBoxResult.Yes Then
                 Save_Data()
             End If
@@ -106,14 +106,14 @@ Public Class frmAuswertungsgruppeReports
         ' The designer's parameters are replaced, so only @mandantnr is sent and both grids show
         ' the current mandant's rows only.
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
-        SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", EDOKA.Globals.MandantNr)
+        SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
 
         SqlDataAdapter1.Fill(DataSet1)
         TBLeft.DataSource = DataSet1
         TBLeft.DataMember = TableNameLeft
 
         SqlDataAdapter2.SelectCommand.Parameters.Clear()
-        SqlDataAdapter2.SelectCommand.Parameters.AddWithValue("@mandantnr", EDOKA.Globals.MandantNr)
+        SqlDataAdapter2.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
 
         SqlDataAdapter2.Fill(DataSet2)
         TBRight.DataSource = DataSet2
@@ -195,7 +195,7 @@ Public Class frmAuswertungsgruppeReports
                 TBBottom.Columns(i).Value = Now
             End If
             If TBBottom.Columns(i).DataField = "mutierer" Then
-                TBBottom.Columns(i).Value = EDOKA.Globals.MitarbeiterNr
+                TBBottom.Columns(i).Value = Globals.MitarbeiterNr
             End If
         Next
     End Sub
@@ -224,7 +224,7 @@ Public Class frmAuswertungsgruppeReports
 
         '-- only one record may be selected -----
         If (FokusLeft.Checked And n > 1) Or (FokusRight.Checked And s > 1) Then
-            Call EDOKA.Globals.MyMsg.show_standardmessage(4, MsgBoxStyle.Exclamation)
+            Call Globals.MyMsg.show_standardmessage(4, MsgBoxStyle.Exclamation)
             Exit Sub
         End If
 
@@ -255,8 +255,8 @@ Public Class frmAuswertungsgruppeReports
             e.bAktiv = True
             e.daErstellt_am = Now
             e.daMutiert_am = Now
-            e.iMandantnr = EDOKA.Globals.MandantNr
-            e.iMutierer = EDOKA.Globals.MitarbeiterNr
+            e.iMandantnr = Globals.MandantNr
+            e.iMutierer = Globals.MitarbeiterNr
 
             If FokusLeft.Checked Then
                 e.iReport_gruppenr = TBLeft.Columns(0).Value
@@ -281,7 +281,7 @@ Public Class frmAuswertungsgruppeReports
             '
             'call keygenerator-function
             '
-            k.cpMainConnectionProvider = EDOKA.Globals.conn
+            k.cpMainConnectionProvider = Globals.conn
 
             Dim xKey As Long
             ' Each inserted row draws its own key from the key generator.
@@ -290,14 +290,14 @@ Public Class frmAuswertungsgruppeReports
             e.iReport_reportgruppenr = xKey
 
 
-            e.cpMainConnectionProvider = EDOKA.Globals.conn
+            e.cpMainConnectionProvider = Globals.conn
 
-            EDOKA.Globals.conn.OpenConnection()
+            Globals.conn.OpenConnection()
             '
             'insert database
             '
             e.Insert()
-            EDOKA.Globals.conn.CloseConnection(True)
+            Globals.conn.CloseConnection(True)
 
         Next s
         e.Dispose()
@@ -331,7 +331,7 @@ Public Class frmAuswertungsgruppeReports
             End If
 
         Catch ex As Exception
-            MsgBox(EDOKA.Globals.MyMsg.Get_Meldungstext(MSGDB_FEHLER_UPDATE))
+            MsgBox(Globals.MyMsg.Get_Meldungstext(MSGDB_FEHLER_UPDATE))
             bSaveOK = False
         End Try
         Save_Data = bSaveOK
@@ -349,7 +349,7 @@ Public Class frmAuswertungsgruppeReports
             Case 1  ' speichern
                 Save_Data()
             Case Else
-                Throw New Exception(EDOKA.Globals.MyMsg.Get_Meldungstext(901))
+                Throw New Exception(Globals.MyMsg.Get_Meldungstext(901))
         End Select
 
     End Sub

@@ -648,7 +648,6 @@ Partial Public Class frmDokumentbearbeitungBC
 		End Try
 
 	End Function
-	Dim avqwerte As avaloq.AvaloqDokumentWerte
 	Private Function DokumentwertListe_laden() As DataTable
 		Dim sprocCommand As New SqlClient.SqlCommand
 		Dim dt As New DataTable
@@ -657,7 +656,7 @@ Partial Public Class frmDokumentbearbeitungBC
 		sprocCommand.CommandText = "dbo.SP_Dokumentbearbeitung_Dokumentwerte"
 		sprocCommand.CommandType = CommandType.StoredProcedure
 		sprocCommand.Connection = conn.scoDBConnection
-		Dim avd As avaloq.AvaloqDokumentWert
+		Dim avd As AvaloqDokumentWert
 
 		Try
 

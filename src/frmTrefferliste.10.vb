@@ -105,7 +105,7 @@ Partial Public Class frmTrefferliste
 
 
             'spaltentitel anpassen
-            Me.Globals.DivFnkt.SpaltenTitel_Aktualisieren(Me.ColdList, dt_work, "coldlist")
+            Globals.DivFnkt.SpaltenTitel_Aktualisieren(Me.ColdList, dt_work, "coldlist")
 
             ' These fields come from the current DokList row, not from the archived version.
             Me.TextBox15.Text = Me.DokList.Columns("dokunterschriftlinks").Text
@@ -135,7 +135,7 @@ Partial Public Class frmTrefferliste
         End If
 
         'SysadminStatus?
-        If Me.Globals.DivFnkt.MA_Is_Sysadmin(Me.Globals.MitarbeiterNr) Then
+        If Globals.DivFnkt.MA_Is_Sysadmin(Globals.MitarbeiterNr) Then
             ' Items 38, 50 and 51 are shown only to sysadmins. For everyone else they are hidden,
             ' and 38 is also disabled.
             Me.MenuItem38.Visible = True
@@ -158,7 +158,7 @@ Partial Public Class frmTrefferliste
 
     Private Sub MenuItem28_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem28.Click
         'coldansichten
-        Me.Globals.DivFnkt.ShowColdDoc(Me.DokList.Columns("dokumentid").Text, Me.ParentForm, m_sTempColdDokID)
+        Globals.DivFnkt.ShowColdDoc(Me.DokList.Columns("dokumentid").Text, Me.ParentForm, m_sTempColdDokID)
     End Sub
 
     ''' <summary>
@@ -278,7 +278,7 @@ Partial Public Class frmTrefferliste
             End Try
 
             ' Only sysadmins see MenuItem46.
-            If Me.Globals.DivFnkt.MA_Is_Sysadmin(Me.Globals.MitarbeiterNr) Then
+            If Globals.DivFnkt.MA_Is_Sysadmin(Globals.MitarbeiterNr) Then
                 Me.MenuItem46.Visible = True
             Else
                 Me.MenuItem46.Visible = False
@@ -310,13 +310,13 @@ Partial Public Class frmTrefferliste
 
                 If str_Dkart.Count = 1 Then
                     'erst Tab auf mainlevel, man darf neu anlegen
-                    If Me.Globals.DivFnkt.Dokart_Folder_Berechtigt(0) = True Then
+                    If Globals.DivFnkt.Dokart_Folder_Berechtigt(0) = True Then
                         Me.MnuEigenerDokumentordner.Visible = True
                         Me.MnuEigenerDokumentordner.Text = "Eigener Ordner erstellen"
 
                     End If
                 Else 'tabs darunter
-                    If Me.Globals.DivFnkt.Dokart_Folder_Berechtigt(CInt(str_Dkart(1))) = True Then
+                    If Globals.DivFnkt.Dokart_Folder_Berechtigt(CInt(str_Dkart(1))) = True Then
 
                         ' The string is compared numerically. Numbers above 10000 get the
                         ' "bearbeiten" text, all others "erstellen".
@@ -511,12 +511,12 @@ Partial Public Class frmTrefferliste
                     If SearchBcKnr.Parameters("@OldDokumentFound").Value = 0 Then
                         txtnrpar00.Text = SearchBcKnr.Parameters("@nrpar00").Value
                     Else
-                        Me.Globals.MyMsg.show_standardmessage(502, vbInformation) ' Meldungstexte aus MyMsg lesen!
+                        Globals.MyMsg.show_standardmessage(502, vbInformation) ' Meldungstexte aus MyMsg lesen!
                         txtnrpar00.Text = SearchBcKnr.Parameters("@nrpar00").Value
                     End If
                     DoKeyenter()
                 Else
-                    Me.Globals.MyMsg.show_standardmessage(85, vbInformation) ' Meldungstexte aus MyMsg lesen!
+                    Globals.MyMsg.show_standardmessage(85, vbInformation) ' Meldungstexte aus MyMsg lesen!
                 End If
             Catch ex As System.Exception
                 Globals.MyMsg.show_standardmessage(85, vbInformation) ' Meldungstexte aus MyMsg lesen!
@@ -597,7 +597,7 @@ Partial Public Class frmTrefferliste
 
     Private Sub ContextMenu9_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu9.Popup
         'status ändern gelb check
-        If Not (Me.Globals.DivFnkt.MA_Is_Sysadmin(Me.Globals.MitarbeiterNr)) Then
+        If Not (Globals.DivFnkt.MA_Is_Sysadmin(Globals.MitarbeiterNr)) Then
             ' Setting the status is allowed only for sysadmins.
             Me.MenuItem32.Enabled = False
         Else
@@ -797,7 +797,7 @@ Partial Public Class frmTrefferliste
 
     Private Sub MenuItem27_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem27.Click
         'Dokumentenansicht im ErsetztePopup
-        Me.Globals.DivFnkt.ShowDoc(Me.ErsetzteDokumenteList.Columns("dokumentid").Text, Me.ParentForm)
+        Globals.DivFnkt.ShowDoc(Me.ErsetzteDokumenteList.Columns("dokumentid").Text, Me.ParentForm)
         Me.Cursor = Cursors.Default
 
     End Sub

@@ -9,10 +9,6 @@ Imports TKBLib.Errorhandling.v1
 Partial Public Class frmTrefferliste
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Win32 call used by Remove_Scrollbar to set the tree's scroll position directly.
-    ''' </summary>
-    Public Declare Function SetScrollPos Lib "user32.dll" (ByVal hWnd As System.IntPtr, ByVal nBar As Integer, ByVal nPos As Integer, ByVal bRedraw As Boolean) As Integer
 
     'neu: Drag & Drop
 
@@ -45,8 +41,6 @@ Partial Public Class frmTrefferliste
 
 #Region "Deklarationen"
 
-    Public Property Profilnr() As Long
-    Public Property Partnernr() As String
 
 #End Region
 

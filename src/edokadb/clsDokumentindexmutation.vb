@@ -11,7 +11,7 @@ Namespace edokadb
 ''' The base class supplies the connection, the connection provider and the error code field.
 ''' </summary>
 Public Class clsDokumentindexmutation
-    Inherits EDOKALib.common.DBTools.clsDBInteractionBase
+    Inherits clsDBInteractionBase
 
     Private m_bAktiv As SqlTypes.SqlBoolean
     Private m_daErstellt_am As SqlTypes.SqlDateTime

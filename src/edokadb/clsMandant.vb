@@ -11,7 +11,7 @@ Namespace edokadb
     ''' The connection and any pending transaction come from clsDBInteractionBase.
     ''' </summary>
     Public Class clsMandant
-        Inherits EDOKALib.BusinessFacade.clsDBInteractionBase
+        Inherits clsDBInteractionBase
 
 #Region "Member Fields"
         '** member columns

@@ -18,7 +18,7 @@ Namespace edokadb
 ''' failure is never signalled by a False return.
 ''' </summary>
 Public Class clsRolleberechtigung
-    Inherits EDOKALib.Common.clsDBInteractionBase
+    Inherits clsDBInteractionBase
 
     Private m_bAktiv As SqlBoolean
     Private m_daErstellt_am As SqlDateTime

@@ -1,0 +1,3 @@
+Public Class FrmDokMail
+
+End Class

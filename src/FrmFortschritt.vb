@@ -1,0 +1,3 @@
+Public Class FrmFortschritt
+
+End Class

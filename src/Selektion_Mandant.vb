@@ -1,0 +1,3 @@
+Public Class Selektion_Mandant
+
+End Class

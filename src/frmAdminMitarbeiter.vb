@@ -1,0 +1,3 @@
+Public Class frmAdminMitarbeiter
+
+End Class

@@ -1,0 +1,3 @@
+Public Class frmApplication
+
+End Class

@@ -1,0 +1,3 @@
+Public Class frmDoaminStellvertretung
+
+End Class

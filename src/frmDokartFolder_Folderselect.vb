@@ -1,0 +1,3 @@
+Public Class frmDokartFolder_Folderselect
+
+End Class

@@ -1,0 +1,3 @@
+Public Class frmDokumentInBearbeitung
+
+End Class

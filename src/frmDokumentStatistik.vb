@@ -1,0 +1,3 @@
+Public Class frmDokumentStatistik
+
+End Class

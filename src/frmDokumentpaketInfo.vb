@@ -1,0 +1,6 @@
+Public Class frmDokumentpaketInfo
+
+    Public Key As Integer
+    Public Titel As String = ""
+
+End Class

@@ -1,0 +1,5 @@
+Public Class frmDokumenttypInfo
+
+    Public Key As Integer
+
+End Class

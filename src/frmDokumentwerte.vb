@@ -1,0 +1,6 @@
+Public Class frmDokumentwerte
+
+    Public WordData As DataTable
+    Public isOk As Integer = -1
+
+End Class

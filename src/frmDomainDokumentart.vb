@@ -1,0 +1,3 @@
+Public Class frmDomainDokumentart
+
+End Class

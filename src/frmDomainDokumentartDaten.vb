@@ -1,0 +1,3 @@
+Public Class frmDomainDokumentartDaten
+
+End Class

@@ -1,0 +1,3 @@
+Public Class frmDomainFADokumenttyp
+
+End Class

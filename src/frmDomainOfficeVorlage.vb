@@ -1,0 +1,3 @@
+Public Class frmDomainOfficeVorlage
+
+End Class

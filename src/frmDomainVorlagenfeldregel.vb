@@ -1,0 +1,5 @@
+Public Class frmDomainVorlagenfeldregel
+
+    Public cTransferkey As New Collection
+
+End Class

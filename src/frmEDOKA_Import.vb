@@ -1,0 +1,3 @@
+Public Class frmEDOKA_Import
+
+End Class

@@ -1,0 +1,5 @@
+Public Class frmFavoritenZuordnung
+
+    Public Dokumenttypnr As Integer
+
+End Class

@@ -1,0 +1,3 @@
+Public Class frmLog
+
+End Class

@@ -1,0 +1,5 @@
+Public Class frmMitarbeiterSelektion
+
+    Public Mitarbeiternr As Integer
+
+End Class

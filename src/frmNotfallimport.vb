@@ -1,0 +1,3 @@
+Public Class frmNotfallimport
+
+End Class

@@ -1,0 +1,3 @@
+Public Class frmPDFPrintDialog
+
+End Class

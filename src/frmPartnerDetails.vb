@@ -1,0 +1,5 @@
+Public Class frmPartnerDetails
+
+    Public Partnernr As Integer
+
+End Class

@@ -1,0 +1,3 @@
+Public Class frmPartnerHost
+
+End Class

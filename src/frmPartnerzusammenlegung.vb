@@ -1,0 +1,3 @@
+Public Class frmPartnerzusammenlegung
+
+End Class

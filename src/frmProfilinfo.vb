@@ -1,0 +1,5 @@
+Public Class frmProfilinfo
+
+    Public ProfilNr As Integer
+
+End Class

@@ -1,0 +1,3 @@
+Public Class frmReaktivierungsgrund
+
+End Class

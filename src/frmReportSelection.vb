@@ -1,0 +1,3 @@
+Public Class frmReportSelection
+
+End Class

@@ -1,0 +1,3 @@
+Public Class frmRestorJournal
+
+End Class

@@ -1,0 +1,3 @@
+Public Class frmRolleDokumentHierarchie
+
+End Class

@@ -1,0 +1,6 @@
+Public Class frmSearchDoc
+
+    Public Sub Show_Doc()
+    End Sub
+
+End Class

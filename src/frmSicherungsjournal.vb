@@ -1,0 +1,3 @@
+Public Class frmSicherungsjournal
+
+End Class

@@ -1,0 +1,3 @@
+Public Class frmStatusSetzen
+
+End Class

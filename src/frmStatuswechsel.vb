@@ -1,0 +1,7 @@
+Public Class frmStatuswechsel
+
+    Public currentstatus As String = ""
+    Public Dokumentid As String = ""
+    Public Mitarbeiternr As Integer
+
+End Class

@@ -1,0 +1,3 @@
+Public Class frmWaitforClosing
+
+End Class

@@ -1,0 +1,3 @@
+Public Class frmedokaUpdate
+
+End Class

@@ -1,0 +1,3 @@
+Public Class frmpartnermavip
+
+End Class

@@ -1,0 +1,3 @@
+Public Class frmtxtBemerkung
+
+End Class
