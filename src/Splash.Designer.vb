@@ -16,10 +16,12 @@ Partial Class Splash
 
     Private components As System.ComponentModel.IContainer
     Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.Label1 = New System.Windows.Forms.Label
+        Me.Label2 = New System.Windows.Forms.Label
         Me.SuspendLayout()
         '
         'Label1
@@ -30,10 +32,18 @@ Partial Class Splash
         Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 24.0!, System.Drawing.FontStyle.Bold)
         Me.Label1.Name = "Label1"
         '
+        'Label2
+        '
+        Me.Label2.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.Label2.Size = New System.Drawing.Size(400, 60)
+        Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.Label2.Name = "Label2"
+        '
         'Splash
         '
-        Me.ClientSize = New System.Drawing.Size(400, 300)
-        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label1})
+        Me.ClientSize = New System.Drawing.Size(400, 200)
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label1, Me.Label2})
+        Me.BackColor = System.Drawing.Color.White
         Me.Name = "Splash"
         Me.Text = "EDOKA"
         Me.ResumeLayout(False)

@@ -26,9 +26,9 @@ Partial Public Class frmDokumentbearbeitung
                 Me.Notizen_Sichern()
                 Me.Dokumentzuordnungen_Sichern()
                 Me.Dokumentinfomeldungen_Sichern()
-                DivFnkt.Status_Dokumentbearbeitung(2, DokumentID)
+                DivFnkt.Status_Dokumentbearbeitung(2, DokumentID, False, "")
                 If BedingteRetournierung Then
-                    DivFnkt.Status_Dokumentbearbeitung(2, DokumentIDBR)
+                    DivFnkt.Status_Dokumentbearbeitung(2, DokumentIDBR, False, "")
                 End If
                 Me.Close()
                 In_Bearbeitung = False
@@ -71,7 +71,7 @@ Partial Public Class frmDokumentbearbeitung
             If CreateDocument Then
                 'Neue Dokumentppid
                 doc.sDokumentid = NewDokumentID
-                DivFnkt.Status_Dokumentbearbeitung(1, doc.sDokumentid.Value, True)
+                DivFnkt.Status_Dokumentbearbeitung(1, doc.sDokumentid.Value, True, "")
                 NeueDokumentid = NewDokumentID
             Else
                 ' Bestehende Dokumentid verwenden
@@ -277,14 +277,14 @@ Partial Public Class frmDokumentbearbeitung
                         For Each avq_inputvalues_row As DataRow In avqwerte.Avq_extl_ref_dt.Rows
 
                             If avq_inputvalues_row(0) = Dokumenttypnr.ToString Then
-                                DivFnkt.Insert_Update_AVQ_ExtlRef(NewDokumentID, avq_inputvalues_row(2), 1)
+                                DivFnkt.Insert_Update_AVQ_ExtlRef(NewDokumentID, avq_inputvalues_row(2), 1, "")
                                 wert_uebernommen = True
                             End If
                         Next
                         If Not wert_uebernommen Then
                             For Each avq_inputvalues_row As DataRow In avqwerte.Avq_extl_ref_dt.Rows
                                 If avq_inputvalues_row(0) = "" Then
-                                    DivFnkt.Insert_Update_AVQ_ExtlRef(NewDokumentID, avq_inputvalues_row(2), 1)
+                                    DivFnkt.Insert_Update_AVQ_ExtlRef(NewDokumentID, avq_inputvalues_row(2), 1, "")
                                     wert_uebernommen = True
                                 End If
 
@@ -345,7 +345,7 @@ Partial Public Class frmDokumentbearbeitung
                     w.SaveBLDossier = True
                 End If
                 doc.Update()
-                DivFnkt.Journal_Dokumentzugriff(DokumentID, "Bearbeiten")
+                DivFnkt.Journal_Dokumentzugriff(DokumentID, "Bearbeiten", 0, 0, "", "")
                 conn.CloseConnection(True)
                 If BedingteRetournierung = True Then
                     Insert_Update_Bedingte_Retournierung(False)
@@ -424,9 +424,9 @@ Partial Public Class frmDokumentbearbeitung
                         w.Restore(1)
                         Me.Cursor = Cursors.Default
                         btnWeiter.Enabled = True
-                        DivFnkt.Status_Dokumentbearbeitung(2, DokumentID)
+                        DivFnkt.Status_Dokumentbearbeitung(2, DokumentID, False, "")
                         If BedingteRetournierung Then
-                            DivFnkt.Status_Dokumentbearbeitung(2, DokumentIDBR)
+                            DivFnkt.Status_Dokumentbearbeitung(2, DokumentIDBR, False, "")
                         End If
                         Exit Sub
                     End If
@@ -489,9 +489,9 @@ Partial Public Class frmDokumentbearbeitung
                     Else
                         w.Restore(2)
                     End If
-                    DivFnkt.Status_Dokumentbearbeitung(2, DokumentID)
+                    DivFnkt.Status_Dokumentbearbeitung(2, DokumentID, False, "")
                     If BedingteRetournierung Then
-                        DivFnkt.Status_Dokumentbearbeitung(2, DokumentIDBR)
+                        DivFnkt.Status_Dokumentbearbeitung(2, DokumentIDBR, False, "")
                     End If
 
                     Dim myapp As New Word.Application
@@ -537,9 +537,9 @@ Partial Public Class frmDokumentbearbeitung
                     Else
                         w.Restore(2)
                     End If
-                    DivFnkt.Status_Dokumentbearbeitung(2, DokumentID)
+                    DivFnkt.Status_Dokumentbearbeitung(2, DokumentID, False, "")
                     If BedingteRetournierung Then
-                        DivFnkt.Status_Dokumentbearbeitung(2, DokumentIDBR)
+                        DivFnkt.Status_Dokumentbearbeitung(2, DokumentIDBR, False, "")
                     End If
 
                     ' The next Weiter run does not take the creation branch again.
@@ -583,9 +583,9 @@ Partial Public Class frmDokumentbearbeitung
                     If Not Dokumentinfobearbeiten Then
                         Me.Update_Bclabel(1)
                     End If
-                    DivFnkt.Status_Dokumentbearbeitung(2, DokumentID)
+                    DivFnkt.Status_Dokumentbearbeitung(2, DokumentID, False, "")
                     If BedingteRetournierung Then
-                        DivFnkt.Status_Dokumentbearbeitung(2, DokumentIDBR)
+                        DivFnkt.Status_Dokumentbearbeitung(2, DokumentIDBR, False, "")
                     End If
                 End If
             End If
@@ -606,10 +606,10 @@ Partial Public Class frmDokumentbearbeitung
             ' one.
             If w.IsPDF Then
                 If w.IsPDFForm Then
-                    MyMsg.Show_HinweisMessage((Profilnr), 7, 91006)
+                    MyMsg.Show_HinweisMessage((Profilnr), 7, 91006, 0)
                 Else
                     IsPdf = True
-                    MyMsg.Show_HinweisMessage((Profilnr), 8, 91005)
+                    MyMsg.Show_HinweisMessage((Profilnr), 8, 91005, 0)
                 End If
 
             End If
@@ -636,9 +636,9 @@ Partial Public Class frmDokumentbearbeitung
             Else
                 w.Restore(2)
             End If
-            DivFnkt.Status_Dokumentbearbeitung(2, DokumentID)
+            DivFnkt.Status_Dokumentbearbeitung(2, DokumentID, False, "")
             If BedingteRetournierung Then
-                DivFnkt.Status_Dokumentbearbeitung(2, DokumentIDBR)
+                DivFnkt.Status_Dokumentbearbeitung(2, DokumentIDBR, False, "")
             End If
             Try
                 w.Try_Show_Office_Object()

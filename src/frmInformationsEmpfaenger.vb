@@ -1,3 +1,7 @@
+''' <summary>
+''' Wählt den Empfänger einer Informationsmeldung zum Dokument bzw. Dokumenttyp: Mitarbeiter, Meldungstext, Status,
+''' bei dem gemeldet wird, und eine Bemerkung. DialogResult OK übernimmt die Angaben.
+''' </summary>
 Public Class frmInformationsEmpfaenger
 
     Public Dokumenttypnr As Integer
@@ -11,5 +15,54 @@ Public Class frmInformationsEmpfaenger
     Public Bemerkung As String = ""
     Public Statusnr As Integer
     Public Statustext As String = ""
+
+    Private Sub frmInformationsEmpfaenger_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        cbEmpfaenger.DataSource = Liste("dbo.SP_Dokumentbearbeitung_Mitarbeiter")
+        cbEmpfaenger.DisplayMember = "name"
+        cbEmpfaenger.ValueMember = "mitarbeiternr"
+        cbMeldung.DataSource = Liste("dbo.sp_infomeldung_meldungen", "@sprache", Sprache)
+        cbMeldung.DisplayMember = "inhalt"
+        cbMeldung.ValueMember = "meldungstextnr"
+        If fromDokumenttyp Then dokumentid = ""
+        cbStatus.DataSource = Liste("dbo.sp_infomeldung_status", "@dokumenttypnr", Dokumenttypnr, "@statustyp", Statustyp, "@dokumentid", dokumentid)
+        cbStatus.DisplayMember = "bezeichnung"
+        cbStatus.ValueMember = "statusnr"
+        txtBemerkung.Text = Bemerkung
+    End Sub
+
+    Private Function Liste(ByVal procname As String, ByVal ParamArray namenwerte() As Object) As DataTable
+        Dim cmd As New SqlClient.SqlCommand(procname, conn.scoDBConnection)
+        cmd.CommandType = CommandType.StoredProcedure
+        For i As Integer = 0 To namenwerte.Length - 2 Step 2
+            cmd.Parameters.AddWithValue(CStr(namenwerte(i)), namenwerte(i + 1))
+        Next
+        Dim da As New SqlClient.SqlDataAdapter(cmd)
+        Dim dt As New DataTable
+        Try
+            da.Fill(dt)
+            Return dt
+        Catch ex As Exception
+            Throw New Exception("Informationsempfaenger::" & procname & "::Error occured." & ex.Message, ex)
+        Finally
+            cmd.Dispose()
+            da.Dispose()
+        End Try
+    End Function
+
+    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+        If cbEmpfaenger.SelectedIndex < 0 Or cbMeldung.SelectedIndex < 0 Or cbStatus.SelectedIndex < 0 Then
+            MyMsg.show_standardmessage(18, MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
+        Empfaenger = CInt(cbEmpfaenger.SelectedValue)
+        Empaengertext = cbEmpfaenger.Text
+        Meldungsnr = CInt(cbMeldung.SelectedValue)
+        Meldung = cbMeldung.Text
+        Statusnr = CInt(cbStatus.SelectedValue)
+        Statustext = cbStatus.Text
+        Bemerkung = txtBemerkung.Text
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
 
 End Class

@@ -58,7 +58,7 @@ Partial Class frmLogin
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Name = "frmLogin"
-        Me.Text = "Anmeldung"
+        Me.Text = "EDOKA - Anmelden als"
         Me.ResumeLayout(False)
     End Sub
 

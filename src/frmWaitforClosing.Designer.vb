@@ -41,6 +41,9 @@ Partial Class frmWaitforClosing
         '
         Me.ClientSize = New System.Drawing.Size(400, 90)
         Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label1, Me.ProgressBar1})
+        Me.ControlBox = False
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Name = "frmWaitforClosing"
         Me.Text = "EDOKA wird beendet"
         Me.ResumeLayout(False)

@@ -376,16 +376,9 @@ Namespace C1.Win.C1TrueDBGrid
             If Quiet = 0 Then RaiseEvent RowColChange(Me, New RowColChangeEventArgs)
         End Sub
 
-        Protected Overrides Sub OnCellBeginEdit(e As DataGridViewCellCancelEventArgs)
-            If Quiet = 0 AndAlso e.RowIndex >= 0 AndAlso Rows(e.RowIndex).IsNewRow Then
-                Dim a As New CancelEventArgs
-                RaiseEvent BeforeInsert(Me, a)
-                e.Cancel = a.Cancel
-            End If
-            MyBase.OnCellBeginEdit(e)
-        End Sub
-
+        ''' <summary>The grid adds the new row when the user moves onto the add-new row.</summary>
         Protected Overrides Sub OnUserAddedRow(e As DataGridViewRowEventArgs)
+            RaiseEvent BeforeInsert(Me, New CancelEventArgs)
             MyBase.OnUserAddedRow(e)
             RaiseEvent AfterInsert(Me, EventArgs.Empty)
         End Sub
@@ -401,7 +394,7 @@ Namespace C1.Win.C1TrueDBGrid
         Protected Overrides Sub OnCellValidating(e As DataGridViewCellValidatingEventArgs)
             _dirty = False
             If Quiet = 0 Then
-                If IsCurrentCellDirty Then
+                If IsCurrentCellInEditMode AndAlso Not Equals(e.FormattedValue, CurrentCell.FormattedValue) Then
                     Dim a As New BeforeColUpdateEventArgs(e.ColumnIndex)
                     RaiseEvent BeforeColUpdate(Me, a)
                     If a.Cancel Then CancelEdit() Else _dirty = True
@@ -413,17 +406,12 @@ Namespace C1.Win.C1TrueDBGrid
             MyBase.OnCellValidating(e)
         End Sub
 
-        Protected Overrides Sub OnCellValidated(e As DataGridViewCellEventArgs)
-            MyBase.OnCellValidated(e)
-            If _dirty AndAlso Quiet = 0 Then
-                _dirty = False
-                RaiseEvent AfterColUpdate(Me, New ColEventArgs)
-            End If
-        End Sub
-
         Protected Overrides Sub OnCellEndEdit(e As DataGridViewCellEventArgs)
             MyBase.OnCellEndEdit(e)
-            If Quiet = 0 Then RaiseEvent AfterColEdit(Me, New ColEventArgs)
+            If Quiet > 0 Then Return
+            If _dirty Then RaiseEvent AfterColUpdate(Me, New ColEventArgs)
+            _dirty = False
+            RaiseEvent AfterColEdit(Me, New ColEventArgs)
         End Sub
 
         ''' <summary>A check box click is taken at once, as the user sees it.</summary>

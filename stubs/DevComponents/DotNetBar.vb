@@ -9,6 +9,7 @@ Namespace DevComponents.DotNetBar
 
         Public Sub New()
             DrawMode = DrawMode.OwnerDrawFixed
+            BackColor = SystemColors.Window
             ItemHeight = 20
             IntegralHeight = False
         End Sub

@@ -22,12 +22,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public ReadOnly Property ActiveSheet As Object
-            Get
-                Return If(Aktiv Is Nothing, Nothing, Aktiv.ActiveSheet)
-            End Get
-        End Property
-
         ''' <summary>A cell of the active sheet; setting it sets the cell's value.</summary>
         Public Property Cells(RowIndex As Object, ColumnIndex As Object) As Object
             Get
@@ -55,8 +49,6 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class Workbooks
-        Implements IEnumerable
-
         Private ReadOnly _app As Application
         Friend ReadOnly Liste As New List(Of Workbook)
         Private _neu As Integer
@@ -68,13 +60,6 @@ Namespace Microsoft.Office.Interop.Excel
         Public ReadOnly Property Count As Integer
             Get
                 Return Liste.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(Index As Object) As Workbook
-            Get
-                If TypeOf Index Is String Then Return Liste.First(Function(b) String.Equals(b.Name, Index, StringComparison.OrdinalIgnoreCase))
-                Return Liste(CInt(Index) - 1)
             End Get
         End Property
 
@@ -100,10 +85,6 @@ Namespace Microsoft.Office.Interop.Excel
             _app.Aktiv = b
             Return b
         End Function
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return Liste.GetEnumerator()
-        End Function
     End Class
 
     Public Class Workbook
@@ -126,12 +107,6 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         Public ReadOnly Property Sheets As Sheets
-
-        Public ReadOnly Property Worksheets As Sheets
-            Get
-                Return Sheets
-            End Get
-        End Property
 
         Public ReadOnly Property ActiveSheet As Object
             Get

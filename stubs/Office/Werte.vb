@@ -1,8 +1,8 @@
 ' Part of the stand-ins for Word and Excel (no Office type of its own): what the code sets on one document or
 ' workbook (bookmarks, document variables, cells, sheet names), kept in memory and in a sidecar file beside the
-' saved file (".<name>.werte.xml"), which a later Open reads again as long as the file is unchanged. Without a
-' sidecar, bookmarks, variables and sheet names are read from an Office Open XML file (.docx, .xlsx ...).
-Imports System.IO.Compression
+' saved file (".<name>.werte.xml"), which a later Open reads again as long as the file is unchanged. A saved .docx
+' also gets its bookmark texts and variables written into it. Without a sidecar, bookmarks, variables and sheet
+' names are read from an Office Open XML file (.docx, .xlsx ...).
 
 Namespace Microsoft.Office.Interop
 

@@ -75,13 +75,6 @@ Namespace Microsoft.Office.Interop.Word
             End Get
         End Property
 
-        Default Public ReadOnly Property Item(Index As Object) As Document
-            Get
-                If TypeOf Index Is String Then Return Liste.First(Function(d) String.Equals(d.Name, Index, StringComparison.OrdinalIgnoreCase))
-                Return Liste(CInt(Index) - 1)
-            End Get
-        End Property
-
         ''' <summary>Opens the file; a file that is already open gives its open document.</summary>
         Public Function Open(FileName As Object) As Document
             Dim pfad = Path.GetFullPath(CStr(FileName))
@@ -160,10 +153,6 @@ Namespace Microsoft.Office.Interop.Word
             If SaveChanges IsNot Nothing AndAlso CBool(SaveChanges) Then Save()
             _app.Documents.Liste.Remove(Me)
             If _app.Aktiv Is Me Then _app.Aktiv = _app.Documents.Liste.LastOrDefault()
-        End Sub
-
-        Public Sub Activate()
-            _app.Aktiv = Me
         End Sub
     End Class
 
@@ -295,10 +284,6 @@ Namespace Microsoft.Office.Interop.Word
                 _doc.Werte.Setzen("Variable", Name, value)
             End Set
         End Property
-
-        Public Sub Delete()
-            _doc.Werte.Entfernen("Variable", Name)
-        End Sub
     End Class
 
     ''' <summary>Where the user is in the active document: on a bookmark or variable field, or at its start.</summary>

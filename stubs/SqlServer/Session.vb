@@ -28,7 +28,7 @@ Class Session
                 Dim r = ReadMessage(ns, type, status)
                 If r Is Nothing Then Exit Do
                 Dim w As New PacketOut(ns)
-                If (status And &H18) <> 0 Then ResetSession()
+                If (status And 8) <> 0 Then ResetSession()
                 Select Case type
                     Case &H12 : PreLogin(w)
                     Case &H10 : If Not Login(r, w) Then Exit Do
@@ -232,7 +232,8 @@ Class Session
             End Using
             Return True
         Catch ex As Exception
-            Log("error: " & ex.Message)
+            If Not LogSql Then Console.WriteLine($"[{id}] {sql}")
+            Console.WriteLine($"[{id}] error: {ex.Message}")
             ErrorToken(w, If(TypeOf ex Is MySqlException, CType(ex, MySqlException).Number, 50000), 16, ex.Message, "")
             Return False
         End Try

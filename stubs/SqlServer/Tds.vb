@@ -4,7 +4,7 @@ Imports System.Numerics
 
 Module Tds
     Public ReadOnly Ansi As Encoding = GetAnsi()
-    Public ReadOnly ServerCollation As Byte() = {&H9, &H4, &HD0, &H0, &H34} ' Latin1_General_CI_AS, code page 1252
+    Public ReadOnly ServerCollation As Byte() = {&H9, &H4, &HD0, &H0, &H34} ' SQL_Latin1_General_CP1_CI_AS (code page 1252)
     Public Const DONE As Byte = &HFD, DONEPROC As Byte = &HFE, DONEINPROC As Byte = &HFF
     Public Const MORE As Integer = 1, ERR As Integer = 2, COUNT As Integer = &H10, ATTN As Integer = &H20
 

@@ -1,0 +1,649 @@
+Imports System.Data.SqlClient
+Imports C1.Win.C1TrueDBGrid
+
+Partial Public Class frmDokumentInfoEdit
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>Die Hilfsfunktionen des Programms (Globals.DivFnkt), wie der Formularcode sie über Me anspricht.</summary>
+    Private ReadOnly Property DivFnkt() As EDOKA.clsDivFnkt
+        Get
+            Return Globals.DivFnkt
+        End Get
+    End Property
+
+#Region "Funktionen"
+    Private Function get_partnerzusteller(ByVal nrpar00 As Integer) As String
+        Dim Partner As New edokadb.clsPartner
+        Dim Partner2 As New edokadb.clsPartner
+        Dim zustelladresse As String = ""
+        Partner.cpMainConnectionProvider = conn
+        Partner.iNRPAR00 = New SqlTypes.SqlInt32(nrpar00)
+        Partner.SelectOne()
+        If Not Partner.iNRPAR00.ToString = Partner.sNRPARAD.ToString Then
+            Try
+                Partner2.cpMainConnectionProvider = conn
+                Partner2.iNRPAR00 = New SqlTypes.SqlInt32(Partner.sNRPARAD.Value)
+                Partner2.SelectOne()
+                zustelladresse = Partner2.sNRPARAD.ToString + " " + Partner2.sBKPAR00.Value
+            Catch
+                zustelladresse = ""
+            End Try
+        End If
+        Partner.Dispose()
+        Partner2.Dispose()
+        Return zustelladresse
+    End Function
+
+    Private Sub Dokumentfunktionen_Aktivieren()
+        Dim dt As DataTable = Generic_Select(5)
+        If dt.Rows.Count > 0 Then
+            SqlConnection1.ConnectionString = sConnectionString
+            SqlDataAdapter3.SelectCommand.Parameters.Item("@mandantnr").Value = MandantNr
+            DataSet3.Clear()
+            SqlDataAdapter3.Fill(DataSet3)
+            DokumentFunktionen = Generic_Select(6)
+            w.Save_DokumentFunktionen = Generic_Select(6)
+            DataSet4.Tables.Add(DokumentFunktionen)
+            DokumentFunktionenList.DataSource = DataSet4
+            DokumentFunktionenList.DataMember = DataSet4.Tables(0).TableName
+            DokumentFunktionenList.Columns("aktiv").FilterText = True
+            DokumentFunktionenList.FilterBar = False
+            DivFnkt.SpaltenTitel_Aktualisieren(DokumentFunktionenList, DokumentFunktionen, "berechtigungseinschraenkung")
+        Else
+            pnlBerechtigungen.Visible = False
+        End If
+        dt.Dispose()
+    End Sub
+
+    Private Function FillMcbVerantwortlich()
+        Dim Table As New DataTable
+        Dim strFunktionen As String = ""
+        Try
+            For i = 0 To DokumentFunktionen.Rows.Count - 1
+                If DokumentFunktionen.Rows(i)("aktiv") = 1 Then
+                    If strFunktionen <> "" Then strFunktionen = strFunktionen & ";"
+                    strFunktionen = strFunktionen & LTrim(Str(DokumentFunktionen.Rows(i)("funktionsgruppenr")))
+                End If
+            Next
+        Catch
+        End Try
+        Try
+            Dim nr As Integer = mcbverantwortlich.SelectedValue
+            If nr = 0 Then nr = MitarbeiterNr
+            mcbverantwortlich.DataSource = Nothing
+            mcbverantwortlich.Items.Clear()
+            If cvertraulich.Checked Then
+                Table = DivFnkt.Berechtigte_Mitarbeiter(Dokumenttypnr, 0, Partnernr, "", 3, 0, 0, 1, strFunktionen)
+            Else
+                Table = DivFnkt.Berechtigte_Mitarbeiter(Dokumenttypnr, 0, Partnernr, "", 3, 0, 0, 0, strFunktionen)
+            End If
+            mcbverantwortlich.Fill_Data(Table, False)
+            mcbverantwortlich.SelectedValue = nr
+            If mcbverantwortlich.Items.Count = 0 Then
+                mcbverantwortlich.Text = ""
+                mcbverantwortlich.CheckNullValue = False
+            Else
+                mcbverantwortlich.CheckNullValue = True
+            End If
+        Catch
+        Finally
+            Table.Dispose()
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Füllt die Seite "COLD-Dokumentinformationen" mit dem Archiv-Index des Dokuments (Partner, VV-Nummer,
+    ''' Archiv-Datum, Geschäftsfall, Grundstück). Ohne Index oder ohne Recht zur Indexmutation für diesen
+    ''' Dokumenttyp bleibt die Seite weg.
+    ''' </summary>
+    Private Sub load_indexmutation()
+        Dim cmd As New SqlCommand
+        Dim dt As New DataTable
+        Dim da As New SqlDataAdapter(cmd)
+        cmd.CommandText = "dbo.sp_dokumentinfo_indexmutation"
+        cmd.CommandType = CommandType.StoredProcedure
+        cmd.Connection = conn.scoDBConnection
+        Try
+            cmd.Parameters.Add(New SqlParameter("@dokumentid", SqlDbType.VarChar, 22, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, Dokumentid))
+            cmd.Parameters.Add(New SqlParameter("@mitarbeiternr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, MitarbeiterNr))
+            da.Fill(dt)
+        Finally
+            cmd.Dispose()
+            da.Dispose()
+        End Try
+        If dt.Rows.Count = 0 Then
+            TabControl1.TabPages.Remove(TabPage6)
+            Exit Sub
+        End If
+        Dim r As DataRow = dt.Rows(0)
+        TextBox1.Text = r("NRPAR00").ToString
+        vvnr = r("NAVVG00").ToString
+        TextBox4.Text = vvnr
+        gf = r("BEGSF00").ToString
+        TextBox2.Text = gf
+        gu = r("BEBEZ00").ToString
+        TextBox3.Text = gu
+        If IsDate(r("BEDAT00").ToString) Then
+            datum = CDate(r("BEDAT00"))
+        Else
+            datum = Now
+        End If
+        DateTimePicker4.Value = datum
+        dt.Dispose()
+    End Sub
+#End Region
+
+#Region "Speichern"
+    ''' <summary>Speichert nur die Informationen des Dokuments (ohne Word) und gibt das Dokument wieder frei.</summary>
+    Private Sub btnWeiter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWeiter.Click
+        Me.Cursor = Cursors.WaitCursor
+        Try
+            If Not (Dokument_Ist_Abgeschlossen Or NurDokinfo) Then
+                Dim DT As DataTable = DataSet1.Tables(0)
+                For i = 0 To DT.Rows.Count - 1
+                    If DT.Rows(i).Item("zwingend") Is DBNull.Value Then Continue For
+                    If DT.Rows(i).Item("zwingend") = True Then
+                        If DT.Rows(i).Item("feldwert") Is DBNull.Value OrElse DT.Rows(i).Item("feldwert") = "" Then
+                            MyMsg.show_standardmessage(206, MsgBoxStyle.Critical)
+                            DokWertList.Focus()
+                            Exit Sub
+                        End If
+                    End If
+                Next
+                If mcbteam.SelectedValue = 0 Then
+                    MyMsg.show_standardmessage(207, MsgBoxStyle.Critical)
+                    mcbteam.Focus()
+                    Exit Sub
+                End If
+                Dokument_Sichern()
+                Dokumentwerte_Sichern()
+                Dokumentersetzen_Sichern()
+                Dokumentfunktionen_sichern()
+                Cold_Index_Bearbeiten(1)
+            End If
+            Notizen_Sichern()
+            Dokumentzuordnungen_Sichern()
+            Dokumentinfomeldungen_Sichern()
+            DivFnkt.Status_Dokumentbearbeitung(2, Dokumentid, False, "")
+            Me.Close()
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    Private Sub Dokument_Sichern()
+        Dim dok As New edokadb.clsDokument
+        dok.cpMainConnectionProvider = conn
+        dok.sDokumentid = New SqlTypes.SqlString(Dokumentid)
+        dok.SelectOne()
+        dok.iNrpar00 = New SqlTypes.SqlInt32(CInt(txtPartnerInhaberNr.Text))
+        dok.sBezeichnung = New SqlTypes.SqlString(txtBezeichnung.Text)
+        dok.sBemerkung = New SqlTypes.SqlString(txtBemerkung.Text)
+        dok.bGesperrt = New SqlTypes.SqlBoolean(cGesperrt.Checked)
+        dok.bVertraulich = New SqlTypes.SqlBoolean(cvertraulich.Checked)
+        dok.iVerantwortlich = New SqlTypes.SqlInt32(CInt(mcbverantwortlich.SelectedValue))
+        dok.bZustaendig_kube = New SqlTypes.SqlBoolean(rbZustaendigKube.Checked)
+        If rbZustaendigKube.Checked Then
+            dok.iZustaendiger = New SqlTypes.SqlInt32(CInt(mcbkube.SelectedValue))
+        Else
+            dok.iZustaendiger = New SqlTypes.SqlInt32(CInt(mcbzust.SelectedValue))
+        End If
+        dok.iPostzustellung = New SqlTypes.SqlInt32(CInt(mcbpostzustellung.SelectedValue))
+        dok.iUnterschriftlinks = New SqlTypes.SqlInt32(CInt(mcbunterschriftlinks.SelectedValue))
+        dok.iUnterschriftrechts = New SqlTypes.SqlInt32(CInt(mcbunterschriftrechts.SelectedValue))
+        dok.iMutierertieam = New SqlTypes.SqlInt32(CInt(mcbteam.SelectedValue))
+        dok.sZustelladresse = New SqlTypes.SqlString(txtZustelladresse.Text)
+        dok.sAnredezustelladresse = New SqlTypes.SqlString(txtAnredeZusteller.Text)
+        dok.daErstellungsdatum = New SqlTypes.SqlDateTime(DateTimePicker1.Value)
+        dok.daArchivierungsdatum = New SqlTypes.SqlDateTime(DateTimePicker3.Value)
+        If DateTimePicker2.Value Is DBNull.Value Then
+            dok.daTermin = New SqlTypes.SqlDateTime(CDate("01.01.1900"))
+        Else
+            dok.daTermin = New SqlTypes.SqlDateTime(CDate(DateTimePicker2.Value))
+        End If
+        If DateErinnerung.Value Is DBNull.Value Then
+            dok.daErinnerungam = New SqlTypes.SqlDateTime(CDate("01.01.1900"))
+        Else
+            dok.daErinnerungam = New SqlTypes.SqlDateTime(CDate(DateErinnerung.Value))
+        End If
+        If cGesperrt.Checked Then
+            dok.iGesperrt_durch = New SqlTypes.SqlInt32(MitarbeiterNr)
+            dok.daGesperrtam = New SqlTypes.SqlDateTime(Now)
+        Else
+            dok.iGesperrt_durch = New SqlTypes.SqlInt32(0)
+        End If
+        dok.iStatusnr = New SqlTypes.SqlInt32(CInt(mcbstatus.SelectedValue))
+        dok.iMutierer = New SqlTypes.SqlInt32(MitarbeiterNr)
+        dok.daMutiertam = New SqlTypes.SqlDateTime(Now)
+        conn.OpenConnection()
+        dok.Update()
+        conn.CloseConnection(True)
+        dok.Dispose()
+        If mcbstatus.SelectedValue <> savestatus Or mcbverantwortlich.SelectedValue <> saveverantwortlicher Then
+            Dim sHs As New Statushandling
+            sHs.insert_history_status(mcbstatus.SelectedValue, Dokumentid, mcbverantwortlich.SelectedValue)
+            sHs.Dispose()
+        End If
+    End Sub
+#End Region
+
+#Region "Indexmutation"
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
+        Dim cmd As New SqlCommand
+        cmd.CommandText = "dbo.sp_dokumentinfo_indexmutation_sichern"
+        cmd.CommandType = CommandType.StoredProcedure
+        cmd.Connection = conn.scoDBConnection
+        Try
+            cmd.Parameters.Add(New SqlParameter("@dokumentid", SqlDbType.VarChar, 22, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, Dokumentid))
+            cmd.Parameters.Add(New SqlParameter("@nrpar00", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, Val(TextBox1.Text)))
+            cmd.Parameters.Add(New SqlParameter("@vvnr", SqlDbType.VarChar, 255, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, TextBox4.Text))
+            cmd.Parameters.Add(New SqlParameter("@archivdatum", SqlDbType.DateTime, 8, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, DateTimePicker4.Value))
+            cmd.Parameters.Add(New SqlParameter("@geschaeftsfall", SqlDbType.VarChar, 255, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, TextBox2.Text))
+            cmd.Parameters.Add(New SqlParameter("@grundstueck", SqlDbType.VarChar, 255, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, TextBox3.Text))
+            cmd.Parameters.Add(New SqlParameter("@mitarbeiternr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, MitarbeiterNr))
+            cmd.Connection.Open()
+            cmd.ExecuteNonQuery()
+        Catch ex As Exception
+            Throw New Exception("Indexmutation::" & cmd.CommandText & "::Error occured." & ex.Message, ex)
+        Finally
+            cmd.Connection.Close()
+            cmd.Dispose()
+        End Try
+        vvnr = TextBox4.Text
+        gf = TextBox2.Text
+        gu = TextBox3.Text
+        datum = DateTimePicker4.Value
+        If Val(TextBox1.Text) <> Val(txtPartnerInhaberNr.Text) Then
+            txtPartnerInhaberNr.Text = TextBox1.Text
+            Partnernr = TextBox1.Text
+            txtPartnerInhaber.Text = Str(Val(TextBox1.Text)) & " " & Partnername(CInt(Val(TextBox1.Text)))
+        End If
+    End Sub
+
+    Private Function Partnername(ByVal nrpar00 As Integer) As String
+        Dim p As New edokadb.clsPartner
+        p.cpMainConnectionProvider = conn
+        p.iNRPAR00 = New SqlTypes.SqlInt32(nrpar00)
+        p.SelectOne()
+        Partnername = p.sBKPAR00.ToString
+        p.Dispose()
+    End Function
+
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
+        Dim ps As New FrmPartnersuche
+        ps.Dokumenttypnrnr = Dokumenttypnr
+        ps.profilnr = Profilnr
+        ps.NurAbfrage = False
+        ps.ShowDialog()
+        If ps.PartnerNr <> 0 Then
+            If DivFnkt.Ist_Berechtigt(Dokumenttypnr, MitarbeiterNr, ps.PartnerNr, "", 2, 0, 0, 0) Then
+                TextBox1.Text = ps.PartnerNr
+            Else
+                MyMsg.show_standardmessage(30, MsgBoxStyle.Critical)
+            End If
+        End If
+        ps.Dispose()
+    End Sub
+
+    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
+        Dim foresearch As New frmValueSelector
+        foresearch.Partnernr = TextBox1.Text
+        foresearch.Datenherkunft = "&PartnerVV&"
+        foresearch.Text += Label12.Text
+        foresearch.LoadData()
+        If foresearch.Datenvorhanden Then
+            foresearch.ShowDialog()
+            If foresearch.DialogResult = Windows.Forms.DialogResult.OK Then
+                TextBox4.Text = foresearch.SelWert
+            End If
+        End If
+        foresearch.Dispose()
+    End Sub
+
+    Private Sub btnLoeschen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLoeschen.Click
+        TextBox4.Text = ""
+    End Sub
+#End Region
+
+#Region "Buttons"
+    Private Sub BtnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnHelp.Click
+        HTMLHelp.ShowHelpToc("dokumentbearbeitungsdialog")
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Try
+            If DivFnkt.PartnerTyp(Val(txtPartnerInhaberNr.Text)) = EDOKA.clsDivFnkt.ENUM_Partnertyp.EDOKA_Interessent Then
+                Dim interessent As New frmInteressent
+                interessent.Partnernr = txtPartnerInhaberNr.Text
+                interessent.Display = True
+                interessent.ShowDialog()
+                interessent.Dispose()
+            Else
+                Dim frmpartnerdetails As New frmPartnerDetails
+                frmpartnerdetails.Partnernr = txtPartnerInhaberNr.Text
+                frmpartnerdetails.ShowDialog()
+                frmpartnerdetails.Dispose()
+            End If
+        Catch
+        End Try
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
+        Dim Partnersuche As New FrmPartnersuche
+        Partnersuche.Dokumenttypnrnr = Dokumenttypnr
+        Partnersuche.ShowDialog()
+        If Not Partnersuche.PartnerNr = 0 Then
+            txtZustelladresse.Text = Partnersuche.zustelladresse
+            txtAnredeZusteller.Text = Partnersuche.Anrede
+            txtZustelladresse.Focus()
+        End If
+        Partnersuche.Dispose()
+    End Sub
+
+    Private Sub txtZustelladresse_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtZustelladresse.Leave
+        txtZustelladresse.Text = Trim(txtZustelladresse.Text)
+    End Sub
+#End Region
+
+#Region "Notizen"
+    Private Sub Notizlist_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Notizlist.MouseDown
+        Notizlist.Bookmark = Notizlist.RowContaining(e.Y)
+    End Sub
+
+    Private Sub MnuNeueNotiz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuNeueNotiz.Click
+        Dim newnotizen As New frmNotizen
+        newnotizen.Mutierer = MitarbeiterNr.ToString
+        newnotizen.Notiz = ""
+        newnotizen.Betreff = ""
+        newnotizen.ShowDialog()
+        If newnotizen.DialogResult = Windows.Forms.DialogResult.OK Then
+            Dim dr As DataRow = Notizen.NewRow
+            dr("betreff") = newnotizen.Betreff
+            dr("notiz") = newnotizen.Notiz
+            dr("aktiv") = True
+            dr("erstellt_am") = Now
+            dr("mutiert_am") = Now
+            dr("mutierer") = MitarbeiterNr
+            dr("ersteller") = MitarbeiterNr
+            Notizen.Rows.Add(dr)
+            Notizlist.DataSource = Nothing
+            Notizlist.DataSource = Notizen
+            load_Mitarbeiter()
+            DivFnkt.SpaltenTitel_Aktualisieren(Notizlist, Notizen, "notizen")
+        End If
+        newnotizen.Dispose()
+    End Sub
+
+    Private Sub MnuEditNotiz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuEditNotiz.Click
+        If Notizen.Rows.Count = 0 Then Exit Sub
+        Dim editNotizen As New frmNotizen
+        editNotizen.Betreff = Notizlist.Columns("betreff").Value
+        editNotizen.Notiz = Notizlist.Columns("Notiz").Value
+        editNotizen.Mutierer = Notizlist.Columns("Mutierer").Text
+        editNotizen.MutiertAm = Notizlist.Columns("Mutiert_Am").Text
+        editNotizen.ShowDialog()
+        If editNotizen.DialogResult = Windows.Forms.DialogResult.OK Then
+            Notizlist.Columns("betreff").Value = editNotizen.Betreff
+            Notizlist.Columns("notiz").Value = editNotizen.Notiz
+            Notizlist.Columns("Mutierer").Value = MitarbeiterNr
+            Notizlist.Columns("Mutiert_Am").Value = Now
+        End If
+        editNotizen.Dispose()
+    End Sub
+#End Region
+
+#Region "Zuordnungen, Ersetzen, Empfänger, Berechtigungen"
+    Private Function Dokument_Waehlen() As frmTrefferliste
+        Globals.profilnr = Profilnr
+        Dim list As New frmTrefferliste
+        list.OnlySelect = True
+        list.txtnrpar00.Text = txtPartnerInhaberNr.Text
+        list.Partner_Eingegeben = True
+        list.ToolBar1.Visible = False
+        list.txtnrpar00.Visible = False
+        list.tvstruktur.ContextMenu = Nothing
+        list.Text = "Dokument für Dokumentzuordnung auswählen"
+        list.ImgCombo.Visible = False
+        list.btnPartnersuche.Visible = False
+        list.LblSearch.Visible = False
+        list.DokList.ContextMenu = list.ContextMenu3
+        list.SelectedDokumentid = ""
+        list.DoRefresh = True
+        list.ShowDialog()
+        Return list
+    End Function
+
+    Private Sub MnuDokZuordnungAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuDokZuordnungAdd.Click
+        Dim list As frmTrefferliste = Dokument_Waehlen()
+        If Not list.SelectedDokumentid = "" Then
+            Dim values(Dokumentzuorndungen.Columns.Count - 1) As Object
+            values(0) = 0
+            values(2) = 1
+            values(6) = 1
+            values(8) = list.SelectedDokumentid
+            values(10) = list.Dokumentbezeichnung
+            Dokumentzuorndungen.Rows.Add(values)
+            ZuordnungList.Refresh()
+        End If
+        list.Dispose()
+    End Sub
+
+    Private Sub MnuDokzuordnungDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuDokzuordnungDelete.Click
+        ZuordnungList.Columns("aktiv").Value = False
+        ZuordnungList.Refresh()
+    End Sub
+
+    Private Sub ZuordnungList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZuordnungList.Click
+    End Sub
+
+    Private Sub MnuShowDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuShowDoc.Click
+        Dim dokument As New edokadb.clsDokument
+        Dim docmgmt As New DocMgmt
+        dokument.cpMainConnectionProvider = conn
+        dokument.sDokumentid = New SqlTypes.SqlString(CStr(ZuordnungList.Columns("dokumentid2").Value))
+        dokument.SelectOne()
+        Dim dokumentdateiname As String = DivFnkt.Get_Filename(dokument.sDokumentname.Value, "")
+        docmgmt.Get_From_DB(dokument.sDokumentid.Value, dokumentdateiname, "")
+        dokument.Dispose()
+        Dim word As New WordLib
+        word.ShowDoc(dokumentdateiname)
+    End Sub
+
+    Private Sub ContextMenu3_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu3.Popup
+        MnuDokzuordnungDelete.Enabled = ZuordnungList.Splits(0).Rows.Count > 0
+        MnuShowDoc.Enabled = ZuordnungList.Splits(0).Rows.Count > 0
+    End Sub
+
+    Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
+        Dim list As frmTrefferliste = Dokument_Waehlen()
+        If Not list.SelectedDokumentid = "" Then
+            If Check_Dokumentersetzen(list.SelectedDokumentid) Then
+                Dim values(Dokumentersetzen.Columns.Count - 1) As Object
+                values(0) = DBNull.Value
+                values(1) = Dokumentid
+                values(2) = list.SelectedDokumentid
+                values(3) = True
+                values(8) = list.Dokumentbezeichnung
+                values(9) = list.dokumentdatum
+                Dokumentersetzen.Rows.Add(values)
+                ColdList.Refresh()
+            End If
+        End If
+        list.Dispose()
+    End Sub
+
+    Private Function Check_Dokumentersetzen(ByVal dokumentid As String) As Boolean
+        Dim mcommand As New SqlCommand
+        Dim mdatadapter As New SqlDataAdapter(mcommand)
+        mcommand.CommandText = "dbo.sp_dokumentbearbeitung_chcek_dokumentersetzen"
+        mcommand.CommandType = CommandType.StoredProcedure
+        mcommand.Connection = conn.scoDBConnection
+        Try
+            mcommand.Parameters.Add(New SqlParameter("@dokumenttypnr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, Dokumenttypnr))
+            mcommand.Parameters.Add(New SqlParameter("@dokumentid", SqlDbType.VarChar, 22, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, dokumentid))
+            mcommand.Parameters.Add(New SqlParameter("@errormessage", SqlDbType.VarChar, 255, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, ""))
+            mdatadapter.Fill(New DataTable)
+            Dim errormessage As String = mcommand.Parameters("@errormessage").Value.ToString
+            If errormessage <> "" Then
+                MyMsg.show_standardmessage(Val(errormessage), MsgBoxStyle.Critical)
+                Return False
+            End If
+            Return True
+        Finally
+            mcommand.Dispose()
+            mdatadapter.Dispose()
+        End Try
+    End Function
+
+    Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
+        ColdList.Columns("aktiv").Value = False
+    End Sub
+
+    Private Sub ContextMenu7_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu7.Popup
+        MenuItem5.Enabled = ColdList.Enabled
+        MenuItem6.Enabled = ColdList.Enabled And ColdList.Splits(0).Rows.Count > 0
+    End Sub
+
+    Private Sub mnuInfoEmpfaengerAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInfoEmpfaengerAdd.Click
+        Dim empfaenger As New frmInformationsEmpfaenger
+        empfaenger.Dokumenttypnr = Dokumenttypnr
+        empfaenger.fromDokumenttyp = False
+        empfaenger.dokumentid = Dokumentid
+        empfaenger.ShowDialog()
+        If empfaenger.DialogResult = Windows.Forms.DialogResult.OK Then
+            If Len(empfaenger.Bemerkung) > 0 Then
+                empfaenger.Bemerkung = empfaenger.Bemerkung & vbCrLf & "----------------------" & vbCrLf & vbCrLf
+            End If
+            DokumentInfoMeldungen.Rows.Add(New Object() {0, 0, empfaenger.Empfaenger, empfaenger.Empaengertext, empfaenger.Meldungsnr, empfaenger.Meldung,
+                empfaenger.Bemerkung, empfaenger.Statusnr, empfaenger.Statustext, 1})
+            InfoMeldungList.Refresh()
+        End If
+        empfaenger.Dispose()
+    End Sub
+
+    Private Sub mnuInfoEmpfaengerDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInfoEmpfaengerDelete.Click
+        InfoMeldungList.Columns("aktiv").Value = False
+        InfoMeldungList.Refresh()
+    End Sub
+
+    Private Sub ContextMenu4_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu4.Popup
+        Try
+            mnuInfoEmpfaengerDelete.Enabled = InfoMeldungList.Splits(0).Rows.Count > 0 AndAlso InfoMeldungList.Columns("typ").Value.ToString <> "1"
+        Catch
+        End Try
+    End Sub
+
+    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
+        Dim sFunktionen As String = ""
+        Try
+            For i = 0 To DokumentFunktionen.Rows.Count - 1
+                If DokumentFunktionen.Rows(i)("aktiv") = 1 Then
+                    If sFunktionen <> "" Then sFunktionen = sFunktionen & ";"
+                    sFunktionen = sFunktionen & LTrim(Str(DokumentFunktionen.Rows(i)("funktionsgruppenr")))
+                End If
+            Next
+        Catch
+        End Try
+        Dim berechtigungen As New frmBerechtigungen
+        If cvertraulich.Checked Then
+            berechtigungen.Fill_Berechtigungen(Dokumenttypnr, Partnernr, 1, sFunktionen)
+        Else
+            berechtigungen.Fill_Berechtigungen(Dokumenttypnr, Partnernr, 0, sFunktionen)
+        End If
+        berechtigungen.ShowDialog()
+        berechtigungen.Dispose()
+    End Sub
+
+    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
+        Dim frmBerechtigung As New frmDokumentberechtigung
+        frmBerechtigung.Dokumenttyp = Dokumenttypnr
+        frmBerechtigung.Partnernr = Val(Partnernr)
+        frmBerechtigung.Vertraulich = cvertraulich.Checked
+        frmBerechtigung.ShowDialog()
+        If frmBerechtigung.DialogResult = Windows.Forms.DialogResult.OK Then
+            Dim values(DokumentFunktionen.Columns.Count - 1) As Object
+            values(0) = DBNull.Value
+            values(1) = frmBerechtigung.Funktionsgruppebezeichnung
+            values(2) = frmBerechtigung.Funktionsgruppenr
+            values(3) = frmBerechtigung.Anzeigen
+            values(4) = frmBerechtigung.Bearbeiten
+            values(5) = frmBerechtigung.Loeschen
+            values(6) = frmBerechtigung.Abschliessen
+            values(7) = True
+            values(8) = Now
+            values(9) = MitarbeiterNr
+            DokumentFunktionen.Rows.Add(values)
+            DokumentFunktionenList.Refresh()
+            FillMcbVerantwortlich()
+        End If
+        frmBerechtigung.Dispose()
+    End Sub
+
+    Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
+        DokumentFunktionenList.Columns("aktiv").Value = False
+        DokumentFunktionenList.Refresh()
+        FillMcbVerantwortlich()
+    End Sub
+#End Region
+
+#Region "Zuständigkeit, Status"
+    Private Sub mcbkube_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles mcbkube.SelectedIndexChanged
+        If On_Load Then Exit Sub
+        Try
+            teamzustaendig = mcbkube.SelectedValue
+            refresh_team()
+        Catch
+        End Try
+    End Sub
+
+    Private Sub mcbzust_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles mcbzust.SelectedIndexChanged
+        If On_Load Then Exit Sub
+        Try
+            teamzustaendig = mcbzust.SelectedValue
+            refresh_team()
+        Catch
+        End Try
+    End Sub
+
+    Private Sub cbmoeglicheStati_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbmoeglicheStati.DropDown
+        cbmoeglicheStati.Width = 200
+        cbsave.Visible = True
+    End Sub
+
+    Private Sub cbmoeglicheStati_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbmoeglicheStati.Leave
+        cbsave.Visible = False
+        cbmoeglicheStati.Width = 21
+    End Sub
+
+    Private Sub cbmoeglicheStati_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbmoeglicheStati.SelectedValueChanged
+        cbsave.Visible = False
+        cbmoeglicheStati.Width = 21
+        txtstatus.Text = cbmoeglicheStati.Text
+        Label11.Visible = True
+        txtstatus.Visible = True
+        If txtstatus.Text = mcbstatus.Text Then
+            Label11.Visible = False
+            txtstatus.Visible = False
+            selectedstatus = 0
+        Else
+            For i = 0 To moeglichestati.Rows.Count - 1
+                If txtstatus.Text = moeglichestati.Rows(i)("bezeichnung") Then
+                    selectedstatus = moeglichestati.Rows(i)("nr")
+                End If
+            Next
+        End If
+        funktionsliste = ""
+        Dim table As DataTable = Generic_Select(16)
+        For i = 0 To table.Rows.Count - 1
+            If funktionsliste <> "" Then funktionsliste = funktionsliste & ";"
+            funktionsliste = funktionsliste & LTrim(table.Rows(i)("funktionnr").ToString)
+        Next
+        mcbverantwortlich.DataSource = Nothing
+        mcbverantwortlich.Items.Clear()
+        mcbverantwortlich.Fill_Data(DivFnkt.Berechtigte_Mitarbeiter(0, 0, 0, Dokumentid, 3, 0, 0, 0, funktionsliste), False)
+        mcbverantwortlich.SelectedValue = saveverantwortlicher
+        mcbverantwortlich.Focus()
+    End Sub
+#End Region
+
+End Class

@@ -1,0 +1,781 @@
+Imports System.Data.SqlClient
+Imports C1.Win.C1TrueDBGrid
+
+Partial Public Class frmDokumentbearbeitungBC
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Without values from Avaloq (avqwerte not set by the caller) the form works with an empty set, so that the
+    ''' look-ups of Load_Defaults and DokumentwertListe_laden find nothing instead of failing.
+    ''' </summary>
+    Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
+        If m_avqwerte Is Nothing Then m_avqwerte = New AvaloqDokumentWerte
+        MyBase.OnLoad(e)
+    End Sub
+
+#Region "Funktionen"
+    Private Function Generic_Select(ByVal typ As Int32) As DataTable
+        Dim cmd As New SqlCommand
+        Select Case typ
+            Case 2
+                cmd.CommandText = "SP_Dokumentbearbeitung_StatusSelektion"
+            Case 3
+                cmd.CommandText = "SP_Dokumentbearbeitung_Mitarbeiter"
+            Case 5
+                cmd.CommandText = "sp_funktion_zuweisung_gestattet"
+            Case 6
+                cmd.CommandText = "sp_dokumentfunktion_zugewiesen"
+            Case 7
+                cmd.CommandText = "sp_dokumentbearbeitung_team"
+            Case 8
+                cmd.CommandText = "sp_dokumentbearbeitung_kube"
+            Case 9
+                cmd.CommandText = "sp_dokumentbearbeitung_coldindex"
+            Case 10
+                cmd.CommandText = "sp_dokumentbearbeitung_dokumentwerte_select"
+            Case 11
+                cmd.CommandText = "sp_dokument_als_bcdokument"
+            Case 12
+                cmd.CommandText = "sp_dokumentbearbeitung_statushistory"
+            Case 13
+                cmd.CommandText = "sp_dokumentbearbeitung_ist_kundenberater"
+            Case 14
+                cmd.CommandText = "sp_archiv_getschema_doc"
+            Case 15
+                cmd.CommandText = "sp_dokumentbearbeitung_statuswechsel"
+            Case 16
+                cmd.CommandText = "sp_dokumentbearbeitung_statuswechsel_funktionen"
+            Case 17
+                cmd.CommandText = "dbo.SP_ValueSelect"
+            Case 20
+                cmd.CommandText = "sp_dokumentbearbeitung_notfallimport_status"
+        End Select
+        cmd.CommandType = CommandType.StoredProcedure
+        Dim ds As New DataTable
+        Dim sda As New SqlDataAdapter(cmd)
+        cmd.Connection = conn.scoDBConnection
+        If DokumentID = Nothing Then DokumentID = ""
+        Try
+            Select Case typ
+                Case 2
+                    cmd.Parameters.Add(New SqlParameter("@dokumenttypnr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, Dokumenttypnr))
+                    cmd.Parameters.Add(New SqlParameter("@dokumentid", SqlDbType.VarChar, 22, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, DokumentID))
+                    cmd.Parameters.Add(New SqlParameter("@fnkt", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, IIf(CreateDocument, 1, 2)))
+                    cmd.Parameters.Add(New SqlParameter("@mitarbeiternr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, MitarbeiterNr))
+                    cmd.Parameters.Add(New SqlParameter("@bck", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, IIf(bckdokument, 1, 0)))
+                Case 5
+                    cmd.Parameters.Add(New SqlParameter("@mitarbeiternr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, MitarbeiterNr))
+                Case 6
+                    cmd.Parameters.Add(New SqlParameter("@dokumentid", SqlDbType.VarChar, 22, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, NewDokumentID))
+                Case 7
+                    If teamzustaendig = MitarbeiterNr Then
+                        cmd.Parameters.Add(New SqlParameter("@profilnr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, Profilnr))
+                        cmd.Parameters.Add(New SqlParameter("@mitarbeiternr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, 0))
+                    Else
+                        cmd.Parameters.Add(New SqlParameter("@profilnr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, 0))
+                        cmd.Parameters.Add(New SqlParameter("@mitarbeiternr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, teamzustaendig))
+                    End If
+                Case 8
+                    cmd.Parameters.Add(New SqlParameter("@partnernr", SqlDbType.VarChar, 20, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, txtPartnerInhaberNr.Text))
+                Case 9, 10, 11, 12
+                    cmd.Parameters.Add(New SqlParameter("@dokumentid", SqlDbType.VarChar, 22, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, DokumentID))
+                Case 13
+                    cmd.Parameters.Add(New SqlParameter("@dokumentid", SqlDbType.VarChar, 22, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, ""))
+                    cmd.Parameters.Add(New SqlParameter("@nrpar00", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, txtPartnerInhaberNr.Text))
+                    cmd.Parameters.Add(New SqlParameter("@mitarbeiternr", SqlDbType.VarChar, 255, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, MitarbeiterNr))
+                Case 14
+                    cmd.Parameters.Add(New SqlParameter("@dokumenttypnr", SqlDbType.VarChar, 22, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, Dokumenttypnr))
+                Case 15
+                    cmd.Parameters.Add(New SqlParameter("@dokumentid", SqlDbType.VarChar, 22, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, DokumentID))
+                    cmd.Parameters.Add(New SqlParameter("@fnkt", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, 1))
+                    cmd.Parameters.Add(New SqlParameter("@currentstatus", SqlDbType.Int, 4, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, 0))
+                Case 16
+                    cmd.Parameters.Add(New SqlParameter("@dokumentid", SqlDbType.VarChar, 22, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, DokumentID))
+                    cmd.Parameters.Add(New SqlParameter("@fnkt", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, 0))
+                    cmd.Parameters.Add(New SqlParameter("@currentstatus", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, selectedstatus))
+                Case 17
+                    cmd.Parameters.Add(New SqlParameter("@Datenherkunft", SqlDbType.VarChar, 255, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, "&AlleMitarbeiter&"))
+                Case 20
+                    ' Notfall-Import: das Dokument erhält den Status, der ihm der Notfall-Index zuweist.
+                    cmd.Parameters.Add(New SqlParameter("@dokumentid", SqlDbType.VarChar, 22, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, NewDokumentID))
+                    cmd.Parameters.Add(New SqlParameter("@mitarbeiternr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, MitarbeiterNr))
+            End Select
+            sda.Fill(ds)
+            Return ds
+        Catch ex As Exception
+            Throw New Exception("Dokumenterstellung::Generic_Select::" & cmd.CommandText & "::Error occured." & ex.Message, ex)
+        Finally
+            cmd.Dispose()
+            sda.Dispose()
+        End Try
+    End Function
+
+    Private Function get_partnerzusteller(ByVal nrpar00 As Integer) As String
+        Dim Partner As New edokadb.clsPartner
+        Dim Partner2 As New edokadb.clsPartner
+        Dim zustelladresse As String = ""
+        Partner.cpMainConnectionProvider = conn
+        Partner.iNRPAR00 = New SqlTypes.SqlInt32(nrpar00)
+        Partner.SelectOne()
+        If Not Partner.iNRPAR00.ToString = Partner.sNRPARAD.ToString Then
+            Try
+                Partner2.cpMainConnectionProvider = conn
+                Partner2.iNRPAR00 = New SqlTypes.SqlInt32(Partner.sNRPARAD.Value)
+                Partner2.SelectOne()
+                zustelladresse = Partner2.sNRPARAD.ToString + " " + Partner2.sBKPAR00.Value
+            Catch
+                zustelladresse = ""
+            End Try
+        End If
+        Partner.Dispose()
+        Partner2.Dispose()
+        Return zustelladresse
+    End Function
+
+    Private Function check_banklagernd() As Integer
+        Dim cmd As New SqlCommand
+        Dim dsReturn As New DataTable
+        Dim sda As New SqlDataAdapter(cmd)
+        cmd.CommandText = "dbo.sp_check_banklagernd"
+        cmd.CommandType = CommandType.StoredProcedure
+        cmd.Connection = conn.scoDBConnection
+        Try
+            cmd.Parameters.Add(New SqlParameter("@nrpar00", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, Val(txtPartnerInhaberNr.Text)))
+            cmd.Parameters.Add(New SqlParameter("@banklagernd", SqlDbType.Int, 4, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, 0))
+            sda.Fill(dsReturn)
+            Return cmd.Parameters.Item("@banklagernd").Value
+        Catch ex As Exception
+            Throw New Exception("Dokument_Information_Wert::" & cmd.CommandText & "::Error occured." & ex.Message, ex)
+        Finally
+            cmd.Dispose()
+            sda.Dispose()
+        End Try
+    End Function
+
+    ''' <summary>Inhaber- und Zustelladresse des Partners (Zeilen d1-d7 bzw. h1-h7 aus Partner_Detail).</summary>
+    Private Function check_other_adresses(ByVal nrpar00 As String) As Boolean
+        If nrpar00 = "" Then Return False
+        Try
+            Dim mypart As New edokadb.clsMyPartner
+            Dim dt1 As DataTable = mypart.Partner_Detail(nrpar00)
+            Dim s As String = ""
+            For i = 1 To 7
+                s = s + dt1.Rows(0).Item("d" & i).ToString + vbCrLf
+            Next
+            txtInhaber.Text = s
+            Dim hpan As String = dt1.Rows(0).Item("h1").ToString + dt1.Rows(0).Item("h2").ToString + dt1.Rows(0).Item("h3").ToString + dt1.Rows(0).Item("h4").ToString
+            If hpan = "" Then
+                If txtZusteller.Text = "" Then txtZusteller.Text = txtInhaber.Text
+            Else
+                s = ""
+                For i = 1 To 7
+                    s = s + dt1.Rows(0).Item("h" & i).ToString + vbCrLf
+                Next
+                txtZusteller.Text = s
+            End If
+        Catch
+        End Try
+        Return True
+    End Function
+
+    Private Sub Dokumentfunktionen_Aktivieren()
+        Dim dt As DataTable = Generic_Select(5)
+        If dt.Rows.Count > 0 Then
+            SqlConnection1.ConnectionString = sConnectionString
+            SqlDataAdapter3.SelectCommand.Parameters.Item("@mandantnr").Value = MandantNr
+            DataSet3.Clear()
+            SqlDataAdapter3.Fill(DataSet3)
+            DokumentFunktionen = Generic_Select(6)
+            w.Save_DokumentFunktionen = Generic_Select(6)
+            DataSet4.Tables.Add(DokumentFunktionen)
+            DokumentFunktionenList.DataSource = DataSet4
+            DokumentFunktionenList.DataMember = DataSet4.Tables(0).TableName
+            DokumentFunktionenList.Columns("aktiv").FilterText = True
+            DokumentFunktionenList.FilterBar = False
+            DivFnkt.SpaltenTitel_Aktualisieren(DokumentFunktionenList, DokumentFunktionen, "berechtigungseinschraenkung")
+        Else
+            pnlBerechtigungen.Visible = False
+        End If
+        dt.Dispose()
+    End Sub
+
+    Private Function FillMcbVerantwortlich()
+        Dim Table As New DataTable
+        Dim strFunktionen As String = ""
+        Try
+            For i = 0 To DokumentFunktionen.Rows.Count - 1
+                If DokumentFunktionen.Rows(i)("aktiv") = 1 Then
+                    If strFunktionen <> "" Then strFunktionen = strFunktionen & ";"
+                    strFunktionen = strFunktionen & LTrim(Str(DokumentFunktionen.Rows(i)("funktionsgruppenr")))
+                End If
+            Next
+        Catch
+        End Try
+        Try
+            Dim nr As Integer = mcbverantwortlich.SelectedValue
+            If nr = 0 Then nr = MitarbeiterNr
+            mcbverantwortlich.DataSource = Nothing
+            mcbverantwortlich.Items.Clear()
+            If cvertraulich.Checked Then
+                Table = DivFnkt.Berechtigte_Mitarbeiter(Dokumenttypnr, 0, Partnernr, "", 3, 0, 0, 1, strFunktionen)
+            Else
+                Table = DivFnkt.Berechtigte_Mitarbeiter(Dokumenttypnr, 0, Partnernr, "", 3, 0, 0, 0, strFunktionen)
+            End If
+            mcbverantwortlich.Fill_Data(Table, False)
+            mcbverantwortlich.SelectedValue = nr
+            If mcbverantwortlich.Items.Count = 0 Then
+                mcbverantwortlich.Text = ""
+                mcbverantwortlich.CheckNullValue = False
+            Else
+                mcbverantwortlich.CheckNullValue = True
+            End If
+        Catch
+        Finally
+            Table.Dispose()
+        End Try
+    End Function
+
+    Private Function Check_Dokumentfunktionen() As Boolean
+        Dim statusbearbeiten As Boolean = False
+        Dim statusabschliessen As Boolean = False
+        Dim UsedFunctions As Integer = 0
+        Check_Dokumentfunktionen = True
+        If pnlBerechtigungen.Visible = False Or DokumentFunktionen Is Nothing Then Exit Function
+        For i = 0 To DokumentFunktionen.Rows.Count - 1
+            If DokumentFunktionen.Rows(i).Item("aktiv") = 1 Then
+                If DokumentFunktionen.Rows(i).Item("bearbeiten") = True Then statusbearbeiten = True
+                If DokumentFunktionen.Rows(i).Item("abschliessen") = True Then statusabschliessen = True
+                UsedFunctions += 1
+            End If
+        Next
+        If UsedFunctions = 0 Then Exit Function
+        If Not statusbearbeiten Then
+            MyMsg.show_standardmessage(34, MsgBoxStyle.Critical)
+            Check_Dokumentfunktionen = False
+        End If
+        If Not statusabschliessen Then
+            MyMsg.show_standardmessage(35, MsgBoxStyle.Critical)
+            Check_Dokumentfunktionen = False
+        End If
+    End Function
+
+    Private Sub load_Mitarbeiter()
+        Dim ds As DataTable = Generic_Select(17)
+        drpMiatarbeiter.DataSource = ds
+        drpMiatarbeiter.ListField = "FullName"
+        drpMiatarbeiter.DataField = "mitarbeiternr"
+        drpMiatarbeiter.ValueTranslate = True
+        Notizlist.Columns("mutierer").DropDown = drpMiatarbeiter
+    End Sub
+#End Region
+
+#Region "Buttons"
+    Private Sub btnWeiter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWeiter.Click
+        If DivFnkt.PartnerTyp(Val(txtPartnerInhaberNr.Text)) = EDOKA.clsDivFnkt.ENUM_Partnertyp.EDOKA_Interessent Then
+            If DivFnkt.EDOKA_Partner_Dokument(3, Dokumenttypnr) = False Then
+                MyMsg.show_standardmessage(110, MsgBoxStyle.Critical)
+                Exit Sub
+            End If
+        End If
+        Dim TN As Integer
+        Try
+            TN = DivFnkt.Erstellung_Erlaubt(txtPartnerInhaberNr.Text, Dokumenttypnr)
+        Catch
+            TN = 0
+        End Try
+        Select Case TN
+            Case 1
+                MyMsg.show_standardmessage(60000, MsgBoxStyle.Critical)
+                Exit Sub
+            Case 2
+                MyMsg.show_standardmessage(60001, MsgBoxStyle.Critical)
+                Exit Sub
+        End Select
+        Try
+            Dim partner As New edokadb.clsPartner
+            partner.cpMainConnectionProvider = conn
+            partner.iNRPAR00 = New SqlTypes.SqlInt32(CInt(Trim(txtPartnerInhaberNr.Text)))
+            partner.SelectOne()
+            If partner.bSaldiert.Value Then
+                Dim dokTyp As New edokadb.clsDokumenttyp
+                dokTyp.cpMainConnectionProvider = conn
+                dokTyp.iDokumenttypnr = New SqlTypes.SqlInt32(CInt(Dokumenttypnr))
+                dokTyp.SelectOne()
+                If dokTyp.bVertrag.Value Then
+                    MyMsg.show_standardmessage(234, MsgBoxStyle.Critical)
+                    dokTyp.Dispose()
+                    partner.Dispose()
+                    Exit Sub
+                End If
+                dokTyp.Dispose()
+            End If
+            partner.Dispose()
+        Catch
+        End Try
+        If txtPartnerInhaber.Text = "" Then
+            txtPartnerInhaber.Text = "9999999"
+            txtPartnerInhaberNr.Text = "9999999"
+        End If
+        If Not Check_Dokumentfunktionen() Then Exit Sub
+        Dim DT As DataTable = DataSet1.Tables(0)
+        For i = 0 To DT.Rows.Count - 1
+            If DT.Rows(i).Item("zwingend") Is DBNull.Value Then Continue For
+            If DT.Rows(i).Item("zwingend") = True Then
+                If DT.Rows(i).Item("feldwert") Is DBNull.Value OrElse DT.Rows(i).Item("feldwert") = "" Then
+                    MyMsg.show_standardmessage(206, MsgBoxStyle.Critical)
+                    DokWertList.Focus()
+                    Exit Sub
+                End If
+            End If
+        Next
+        If mcbteam.SelectedValue = 0 Then
+            MyMsg.show_standardmessage(207, MsgBoxStyle.Critical)
+            mcbteam.Focus()
+            Exit Sub
+        End If
+        btnWeiter.Enabled = False
+        Dokument_Bearbeiten(CreateDocument)
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Try
+            If DivFnkt.PartnerTyp(Val(txtPartnerInhaberNr.Text)) = EDOKA.clsDivFnkt.ENUM_Partnertyp.EDOKA_Interessent Then
+                Dim interessent As New frmInteressent
+                interessent.Partnernr = txtPartnerInhaberNr.Text
+                interessent.Display = True
+                interessent.ShowDialog()
+                interessent.Dispose()
+            Else
+                Dim frmpartnerdetails As New frmPartnerDetails
+                frmpartnerdetails.Partnernr = txtPartnerInhaberNr.Text
+                frmpartnerdetails.ShowDialog()
+                frmpartnerdetails.Dispose()
+            End If
+        Catch
+        End Try
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
+        Dim Partnersuche As New FrmPartnersuche
+        Partnersuche.Dokumenttypnrnr = Dokumenttypnr
+        Partnersuche.ShowDialog()
+        If Not Partnersuche.PartnerNr = 0 Then
+            txtZustelladresse.Text = Partnersuche.zustelladresse
+            txtAnredeZusteller.Text = Partnersuche.Anrede
+            txtZustelladresse.Focus()
+        End If
+        Partnersuche.Dispose()
+    End Sub
+
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        MenuItem2_Click(sender, e)
+    End Sub
+#End Region
+
+#Region "Notizen"
+    Private Sub Notizlist_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Notizlist.MouseDown
+        Notizlist.Bookmark = Notizlist.RowContaining(e.Y)
+    End Sub
+
+    Private Sub Notizlist_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Notizlist.MouseUp
+        MnuEditNotiz.Enabled = Notizen.Rows.Count > 0
+        MnuDeleteNotiz.Enabled = Notizen.Rows.Count > 0
+    End Sub
+
+    Private Sub ContextMenu1_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu1.Popup
+        ContextMenu1.MenuItems(1).Enabled = Notizen.Rows.Count > 0
+        ContextMenu1.MenuItems(2).Enabled = Notizen.Rows.Count > 0
+    End Sub
+
+    Private Sub MnuNeueNotiz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuNeueNotiz.Click
+        Dim newnotizen As New frmNotizen
+        newnotizen.Mutierer = MitarbeiterNr.ToString
+        newnotizen.Notiz = ""
+        newnotizen.Betreff = ""
+        newnotizen.ShowDialog()
+        If newnotizen.DialogResult = Windows.Forms.DialogResult.OK Then
+            Dim dr As DataRow = Notizen.NewRow
+            dr("betreff") = newnotizen.Betreff
+            dr("notiz") = newnotizen.Notiz
+            dr("aktiv") = True
+            dr("erstellt_am") = Now
+            dr("mutiert_am") = Now
+            dr("mutierer") = MitarbeiterNr
+            dr("ersteller") = MitarbeiterNr
+            Notizen.Rows.Add(dr)
+            Notizlist.DataSource = Nothing
+            Notizlist.DataSource = Notizen
+            load_Mitarbeiter()
+            DivFnkt.SpaltenTitel_Aktualisieren(Notizlist, Notizen, "notizen")
+        End If
+        newnotizen.Dispose()
+    End Sub
+
+    Private Sub MnuDeleteNotiz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuDeleteNotiz.Click
+        Try
+            Notizlist.Columns("aktiv").Value = False
+            Notizlist.Refresh()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    Private Sub MnuEditNotiz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuEditNotiz.Click, Notizlist.DoubleClick
+        If Notizen.Rows.Count = 0 Then Exit Sub
+        Dim editNotizen As New frmNotizen
+        editNotizen.Betreff = Notizlist.Columns("betreff").Value
+        editNotizen.Notiz = Notizlist.Columns("Notiz").Value
+        editNotizen.Mutierer = Notizlist.Columns("Mutierer").Text
+        editNotizen.MutiertAm = Notizlist.Columns("Mutiert_Am").Text
+        editNotizen.ShowDialog()
+        If editNotizen.DialogResult = Windows.Forms.DialogResult.OK Then
+            Notizlist.Columns("betreff").Value = editNotizen.Betreff
+            Notizlist.Columns("notiz").Value = editNotizen.Notiz
+            Notizlist.Columns("Mutierer").Value = MitarbeiterNr
+            Notizlist.Columns("Mutiert_Am").Value = Now
+        End If
+        editNotizen.Dispose()
+    End Sub
+#End Region
+
+#Region "Dokumentwerte"
+    Private Sub MnuValueSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuValueSelect.Click, DokWertList.DoubleClick
+        Me.Cursor = Cursors.WaitCursor
+        Try
+            Select Case UCase(DokWertList.Columns("feldtyp").Value.ToString)
+                Case "DATUMSHORT", "DATUMMEDIUM", "DATUMLONG"
+                    Dim frmKalender As New frmCalendar
+                    frmKalender.ShowDialog()
+                    If frmKalender.DialogResult = Windows.Forms.DialogResult.OK Then
+                        Dim d As Date = frmKalender.MonthCalendar1.SelectionStart
+                        Select Case UCase(DokWertList.Columns("feldtyp").Value.ToString)
+                            Case "DATUMSHORT"
+                                DokWertList.Columns("feldwert").Value = d.ToShortDateString
+                            Case "DATUMMEDIUM"
+                                DokWertList.Columns("feldwert").Value = Format(d, "dd. MMMM yyyy")
+                            Case Else
+                                DokWertList.Columns("feldwert").Value = d.ToLongDateString
+                        End Select
+                    End If
+                    frmKalender.Dispose()
+                Case "TEXT"
+                    Dim herkunft As String = DokWertList.Columns("Datenherkunft").Value.ToString
+                    If Strings.Left(herkunft, 8) = "&Partner" Then
+                        Dim ftpsearch As New FrmPartnersuche
+                        ftpsearch.ShowDialog()
+                        If ftpsearch.PartnerNr <> 0 Then
+                            DokWertList.Columns("feldwert").Value = Str(ftpsearch.PartnerNr) & "-" & ftpsearch.PartnerKurzbezeichnnung
+                        End If
+                        ftpsearch.Dispose()
+                    ElseIf Strings.Left(herkunft, 1) = "&" Then
+                        Dim foresearch As New frmValueSelector()
+                        foresearch.Partnernr = txtPartnerInhaberNr.Text
+                        foresearch.Text += DokWertList.Columns(0).Value
+                        foresearch.Datenherkunft = herkunft
+                        foresearch.LoadData()
+                        If foresearch.Datenvorhanden = True Then
+                            foresearch.ShowDialog()
+                            If foresearch.DialogResult = Windows.Forms.DialogResult.OK Then
+                                DokWertList.Columns("feldwert").Value = foresearch.SelWert
+                            End If
+                        End If
+                        foresearch.Dispose()
+                    End If
+            End Select
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    Private Sub DokwertList_RowColChange(ByVal sender As Object, ByVal e As C1.Win.C1TrueDBGrid.RowColChangeEventArgs) Handles DokWertList.RowColChange
+        Try
+            DokWertList.Columns("feldwert").EditMask = DokWertList.Columns("eingabeformat").Value
+            DokWertList.Columns("feldwert").EditMaskUpdate = True
+        Catch
+        End Try
+    End Sub
+
+    Private Sub DokWertList_AfterColEdit(ByVal sender As Object, ByVal e As C1.Win.C1TrueDBGrid.ColEventArgs) Handles DokWertList.AfterColEdit
+        DokWertList.Update()
+    End Sub
+
+    Private Sub DokWertList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DokWertList.Click
+    End Sub
+
+    Private Sub ContextMenu2_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu2.Popup
+        MnuValueSelect.Enabled = DokWertList.Columns("datenherkunft").Value.ToString <> ""
+    End Sub
+#End Region
+
+#Region "Zuordnungen, Ersetzen, Empfänger, Berechtigungen"
+    Private Function Dokument_Waehlen() As frmTrefferliste
+        Globals.profilnr = Profilnr
+        Dim list As New frmTrefferliste
+        list.OnlySelect = True
+        list.txtnrpar00.Text = txtPartnerInhaberNr.Text
+        list.Partner_Eingegeben = True
+        list.ToolBar1.Visible = False
+        list.txtnrpar00.Visible = False
+        list.tvstruktur.ContextMenu = Nothing
+        list.Text = "Dokument für Dokumentzuordnung auswählen"
+        list.ImgCombo.Visible = False
+        list.btnPartnersuche.Visible = False
+        list.LblSearch.Visible = False
+        list.DokList.ContextMenu = list.ContextMenu3
+        list.SelectedDokumentid = ""
+        list.DoRefresh = True
+        list.ShowDialog()
+        Return list
+    End Function
+
+    Private Sub MnuDokZuordnungAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuDokZuordnungAdd.Click
+        Dim list As frmTrefferliste = Dokument_Waehlen()
+        If Not list.SelectedDokumentid = "" Then
+            Dim values(Dokumentzuorndungen.Columns.Count - 1) As Object
+            values(0) = 0
+            values(2) = 1
+            values(6) = 1
+            values(8) = list.SelectedDokumentid
+            values(10) = list.Dokumentbezeichnung
+            Dokumentzuorndungen.Rows.Add(values)
+            ZuordnungList.Refresh()
+        End If
+        list.Dispose()
+    End Sub
+
+    Private Sub MnuDokzuordnungDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuDokzuordnungDelete.Click
+        ZuordnungList.Columns("aktiv").Value = False
+        ZuordnungList.Refresh()
+    End Sub
+
+    Private Sub MnuShowDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuShowDoc.Click
+        Dim dokument As New edokadb.clsDokument
+        Dim docmgmt As New DocMgmt
+        dokument.cpMainConnectionProvider = conn
+        dokument.sDokumentid = New SqlTypes.SqlString(CStr(ZuordnungList.Columns("dokumentid2").Value))
+        dokument.SelectOne()
+        Dim dokumentdateiname As String = DivFnkt.Get_Filename(dokument.sDokumentname.Value, "")
+        docmgmt.Get_From_DB(dokument.sDokumentid.Value, dokumentdateiname, "")
+        dokument.Dispose()
+        Dim word As New WordLib
+        word.ShowDoc(dokumentdateiname)
+    End Sub
+
+    Private Sub ContextMenu3_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu3.Popup
+        MnuDokzuordnungDelete.Enabled = ZuordnungList.Splits(0).Rows.Count > 0
+        MnuShowDoc.Enabled = ZuordnungList.Splits(0).Rows.Count > 0
+    End Sub
+
+    Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
+        Dim list As frmTrefferliste = Dokument_Waehlen()
+        If Not list.SelectedDokumentid = "" Then
+            If Check_Dokumentersetzen(list.SelectedDokumentid) Then
+                Dim values(Dokumentersetzen.Columns.Count - 1) As Object
+                values(0) = DBNull.Value
+                If CreateDocument Then values(1) = "" Else values(1) = DokumentID
+                values(2) = list.SelectedDokumentid
+                values(3) = True
+                values(8) = list.Dokumentbezeichnung
+                values(9) = list.dokumentdatum
+                Dokumentersetzen.Rows.Add(values)
+                ColdList.Refresh()
+            End If
+        End If
+        list.Dispose()
+    End Sub
+
+    Private Function Check_Dokumentersetzen(ByVal dokumentid As String) As Boolean
+        Dim mcommand As New SqlCommand
+        Dim mdatadapter As New SqlDataAdapter(mcommand)
+        mcommand.CommandText = "dbo.sp_dokumentbearbeitung_chcek_dokumentersetzen"
+        mcommand.CommandType = CommandType.StoredProcedure
+        mcommand.Connection = conn.scoDBConnection
+        Try
+            mcommand.Parameters.Add(New SqlParameter("@dokumenttypnr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, Dokumenttypnr))
+            mcommand.Parameters.Add(New SqlParameter("@dokumentid", SqlDbType.VarChar, 22, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, dokumentid))
+            mcommand.Parameters.Add(New SqlParameter("@errormessage", SqlDbType.VarChar, 255, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, ""))
+            mdatadapter.Fill(New DataTable)
+            Dim errormessage As String = mcommand.Parameters("@errormessage").Value.ToString
+            If errormessage <> "" Then
+                MyMsg.show_standardmessage(Val(errormessage), MsgBoxStyle.Critical)
+                Return False
+            End If
+            Return True
+        Finally
+            mcommand.Dispose()
+            mdatadapter.Dispose()
+        End Try
+    End Function
+
+    Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
+        ColdList.Columns("aktiv").Value = False
+    End Sub
+
+    Private Sub ContextMenu7_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu7.Popup
+        MenuItem5.Enabled = ErsetzenMoeglich
+        MenuItem6.Enabled = ErsetzenMoeglich And ColdList.Splits(0).Rows.Count > 0
+    End Sub
+
+    Private Sub mnuInfoEmpfaengerAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInfoEmpfaengerAdd.Click
+        Dim empfaenger As New frmInformationsEmpfaenger
+        empfaenger.Dokumenttypnr = Dokumenttypnr
+        If CreateDocument Then
+            empfaenger.fromDokumenttyp = True
+        Else
+            empfaenger.fromDokumenttyp = False
+            empfaenger.dokumentid = DokumentID
+        End If
+        empfaenger.ShowDialog()
+        If empfaenger.DialogResult = Windows.Forms.DialogResult.OK Then
+            If Len(empfaenger.Bemerkung) > 0 Then
+                empfaenger.Bemerkung = empfaenger.Bemerkung & vbCrLf & "----------------------" & vbCrLf & vbCrLf
+            End If
+            DokumentInfoMeldungen.Rows.Add(New Object() {0, 0, empfaenger.Empfaenger, empfaenger.Empaengertext, empfaenger.Meldungsnr, empfaenger.Meldung,
+                empfaenger.Bemerkung, empfaenger.Statusnr, empfaenger.Statustext, 1})
+            InfoMeldungList.Refresh()
+        End If
+        empfaenger.Dispose()
+    End Sub
+
+    Private Sub mnuInfoEmpfaengerDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInfoEmpfaengerDelete.Click
+        InfoMeldungList.Columns("aktiv").Value = False
+        InfoMeldungList.Refresh()
+    End Sub
+
+    Private Sub ContextMenu4_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu4.Popup
+        Try
+            mnuInfoEmpfaengerDelete.Enabled = InfoMeldungList.Splits(0).Rows.Count > 0 AndAlso InfoMeldungList.Columns("typ").Value.ToString <> "1"
+        Catch
+        End Try
+    End Sub
+
+    Private Sub InfoMeldungList_FetchRowStyle(ByVal sender As Object, ByVal e As C1.Win.C1TrueDBGrid.FetchRowStyleEventArgs) Handles InfoMeldungList.FetchRowStyle
+        Try
+            If InfoMeldungList.Columns("typ").CellValue(e.Row) = 1 Then
+                e.CellStyle.BackColor = Color.CadetBlue
+            End If
+        Catch
+        End Try
+    End Sub
+
+    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
+        Dim sFunktionen As String = ""
+        Try
+            For i = 0 To DokumentFunktionen.Rows.Count - 1
+                If DokumentFunktionen.Rows(i)("aktiv") = 1 Then
+                    If sFunktionen <> "" Then sFunktionen = sFunktionen & ";"
+                    sFunktionen = sFunktionen & LTrim(Str(DokumentFunktionen.Rows(i)("funktionsgruppenr")))
+                End If
+            Next
+        Catch
+        End Try
+        Dim berechtigungen As New frmBerechtigungen
+        If cvertraulich.Checked Then
+            berechtigungen.Fill_Berechtigungen(Dokumenttypnr, Partnernr, 1, sFunktionen)
+        Else
+            berechtigungen.Fill_Berechtigungen(Dokumenttypnr, Partnernr, 0, sFunktionen)
+        End If
+        berechtigungen.ShowDialog()
+        berechtigungen.Dispose()
+    End Sub
+
+    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
+        Dim frmBerechtigung As New frmDokumentberechtigung
+        frmBerechtigung.Dokumenttyp = Dokumenttypnr
+        frmBerechtigung.Partnernr = Val(Partnernr)
+        frmBerechtigung.Vertraulich = cvertraulich.Checked
+        frmBerechtigung.ShowDialog()
+        If frmBerechtigung.DialogResult = Windows.Forms.DialogResult.OK Then
+            Dim values(DokumentFunktionen.Columns.Count - 1) As Object
+            values(0) = DBNull.Value
+            values(1) = frmBerechtigung.Funktionsgruppebezeichnung
+            values(2) = frmBerechtigung.Funktionsgruppenr
+            values(3) = frmBerechtigung.Anzeigen
+            values(4) = frmBerechtigung.Bearbeiten
+            values(5) = frmBerechtigung.Loeschen
+            values(6) = frmBerechtigung.Abschliessen
+            values(7) = True
+            values(8) = Now
+            values(9) = MitarbeiterNr
+            DokumentFunktionen.Rows.Add(values)
+            DokumentFunktionenList.Refresh()
+            FillMcbVerantwortlich()
+        End If
+        frmBerechtigung.Dispose()
+    End Sub
+
+    Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
+        DokumentFunktionenList.Columns("aktiv").Value = False
+        DokumentFunktionenList.Refresh()
+        FillMcbVerantwortlich()
+    End Sub
+
+    Private Sub cvertraulich_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cvertraulich.CheckedChanged
+        If On_Load Then Exit Sub
+        Try
+            FillMcbVerantwortlich()
+            mcbverantwortlich.Focus()
+        Catch
+        End Try
+    End Sub
+#End Region
+
+#Region "Zuständigkeit, Daten, Status"
+    Private Sub rbZustaendigKube_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbZustaendigKube.CheckedChanged
+        If Not rbZustaendigKube.Checked Then Exit Sub
+        mcbzust.Enabled = False
+        mcbkube.Enabled = True
+        If On_Load Then Exit Sub
+        mcbkube.DataSource = Nothing
+        mcbkube.Items.Clear()
+        mcbkube.Fill_Data(Generic_Select(8), False)
+        If mcbkube.Items.Count = 0 Then
+            mcbkube.Text = ""
+            RBZustaendigZustaendiger.Checked = True
+            MyMsg.show_standardmessage(24, MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        Try
+            mcbkube.SelectedIndex = 0
+            teamzustaendig = mcbkube.SelectedValue
+            refresh_team()
+        Catch
+        End Try
+    End Sub
+
+    Private Sub RBZustaendigZustaendiger_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RBZustaendigZustaendiger.CheckedChanged
+        If Not RBZustaendigZustaendiger.Checked Then Exit Sub
+        mcbkube.Enabled = False
+        mcbzust.Enabled = True
+        If On_Load Then Exit Sub
+        Try
+            teamzustaendig = mcbzust.SelectedValue
+            refresh_team()
+        Catch
+        End Try
+    End Sub
+
+    Private Sub DateTimePicker1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DateTimePicker1.ValueChanged
+        If On_Load Then Exit Sub
+        DateTimePicker3.Value = DateTimePicker1.Value
+    End Sub
+
+    Private Sub DateTimePicker2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DateTimePicker2.KeyDown
+        If e.KeyCode = Keys.Delete Then
+            DateTimePicker2.ResetText()
+            DateTimePicker2.Value = DBNull.Value
+        End If
+    End Sub
+
+    Private Sub cbmoeglicheStati_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbmoeglicheStati.DropDown
+        cbmoeglicheStati.Width = 200
+        cbsave.Visible = True
+    End Sub
+
+    Private Sub cbmoeglicheStati_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbmoeglicheStati.Leave
+        cbsave.Visible = False
+        cbmoeglicheStati.Width = 21
+    End Sub
+#End Region
+
+End Class
