@@ -94,11 +94,17 @@ BEGIN
   WHERE f.dokumenttypnr = dokumenttypnr AND COALESCE(f.aktiv, 1) = 1;
 END//
 
--- Undoes a creation: the document with its file, status history and COLD index.
+-- Undoes a creation: the document with its file and all that was recorded for it.
 CREATE PROCEDURE sp_wordlib_dokument_entfernen(IN dokumentid VARCHAR(22))
 BEGIN
   DELETE FROM statushistory WHERE statushistory.dokumentid = dokumentid;
   DELETE FROM dokumentcoldindexwert WHERE dokumentcoldindexwert.dokumentid = dokumentid;
+  DELETE FROM dokumentinfo_wert WHERE dokumentinfo_wert.dokumentid = dokumentid;
+  DELETE FROM notizen WHERE notizen.dokumentid = dokumentid;
+  DELETE FROM dokumentzuordnungen WHERE dokumentzuordnungen.dokumentid1 = dokumentid;
+  DELETE FROM dokumentinfomeldung WHERE dokumentinfomeldung.dokumentid = dokumentid;
+  DELETE FROM dokumentfunktionsgruppe WHERE dokumentfunktionsgruppe.dokumentid = dokumentid;
+  DELETE FROM dokumentersetzen WHERE dokumentersetzen.hauptdokumentid = dokumentid;
   DELETE FROM doks WHERE doks.DokumentID = dokumentid;
   DELETE FROM dokument WHERE dokument.dokumentid = dokumentid;
 END//

@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmApplication
-    Inherits System.Windows.Forms.Form
+    Inherits _frmDomainEditor
 
     Public Sub New()
         MyBase.New()
@@ -22,9 +22,8 @@ Partial Class frmApplication
         '
         'frmApplication
         '
-        Me.ClientSize = New System.Drawing.Size(400, 300)
         Me.Name = "frmApplication"
-        Me.Text = "Applikation"
+        Me.Text = "Applikationen"
         Me.ResumeLayout(False)
     End Sub
 

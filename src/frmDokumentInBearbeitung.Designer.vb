@@ -15,16 +15,78 @@ Partial Class frmDokumentInBearbeitung
     End Sub
 
     Private components As System.ComponentModel.IContainer
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents btnAktualisieren As System.Windows.Forms.Button
+    Friend WithEvents btnSchliessen As System.Windows.Forms.Button
+    Friend WithEvents btnFreigeben As System.Windows.Forms.Button
+    Friend WithEvents DokList As C1.Win.C1TrueDBGrid.C1TrueDBGrid
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.Panel1 = New System.Windows.Forms.Panel
+        Me.btnAktualisieren = New System.Windows.Forms.Button
+        Me.btnSchliessen = New System.Windows.Forms.Button
+        Me.btnFreigeben = New System.Windows.Forms.Button
+        Me.DokList = New C1.Win.C1TrueDBGrid.C1TrueDBGrid
+        CType(Me.DokList, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.Panel1.SuspendLayout()
         Me.SuspendLayout()
+        '
+        'Panel1
+        '
+        Me.Panel1.Controls.Add(Me.btnAktualisieren)
+        Me.Panel1.Controls.Add(Me.btnFreigeben)
+        Me.Panel1.Controls.Add(Me.btnSchliessen)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Panel1.Location = New System.Drawing.Point(0, 0)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(600, 36)
+        Me.Panel1.TabIndex = 0
+        '
+        'btnAktualisieren
+        '
+        Me.btnAktualisieren.Location = New System.Drawing.Point(8, 6)
+        Me.btnAktualisieren.Name = "btnAktualisieren"
+        Me.btnAktualisieren.Size = New System.Drawing.Size(96, 24)
+        Me.btnAktualisieren.TabIndex = 1
+        Me.btnAktualisieren.Text = "Aktualisieren"
+        '
+        'btnFreigeben
+        '
+        Me.btnFreigeben.Location = New System.Drawing.Point(112, 6)
+        Me.btnFreigeben.Name = "btnFreigeben"
+        Me.btnFreigeben.Size = New System.Drawing.Size(96, 24)
+        Me.btnFreigeben.TabIndex = 4
+        Me.btnFreigeben.Text = "Freigeben"
+        '
+        'btnSchliessen
+        '
+        Me.btnSchliessen.Location = New System.Drawing.Point(216, 6)
+        Me.btnSchliessen.Name = "btnSchliessen"
+        Me.btnSchliessen.Size = New System.Drawing.Size(96, 24)
+        Me.btnSchliessen.TabIndex = 2
+        Me.btnSchliessen.Text = "Schliessen"
+        '
+        'DokList
+        '
+        Me.DokList.AllowAddNew = False
+        Me.DokList.AllowDelete = False
+        Me.DokList.AllowUpdate = False
+        Me.DokList.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.DokList.Location = New System.Drawing.Point(0, 36)
+        Me.DokList.Name = "DokList"
+        Me.DokList.Size = New System.Drawing.Size(600, 364)
+        Me.DokList.TabIndex = 3
         '
         'frmDokumentInBearbeitung
         '
-        Me.ClientSize = New System.Drawing.Size(400, 300)
+        Me.ClientSize = New System.Drawing.Size(600, 400)
+        Me.Controls.Add(Me.DokList)
+        Me.Controls.Add(Me.Panel1)
         Me.Name = "frmDokumentInBearbeitung"
         Me.Text = "Dokumente in Bearbeitung"
+        CType(Me.DokList, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.Panel1.ResumeLayout(False)
         Me.ResumeLayout(False)
     End Sub
 

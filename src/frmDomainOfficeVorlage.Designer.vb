@@ -15,10 +15,25 @@ Partial Class frmDomainOfficeVorlage
     End Sub
 
     Private components As System.ComponentModel.IContainer
+    Friend WithEvents MenuItem4 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.MenuItem4 = New System.Windows.Forms.MenuItem
+        Me.MenuItem5 = New System.Windows.Forms.MenuItem
         Me.SuspendLayout()
+        '
+        'MenuItem4
+        '
+        Me.MenuItem4.Index = 2
+        Me.MenuItem4.Text = "Vorlagedatei &importieren..."
+        '
+        'MenuItem5
+        '
+        Me.MenuItem5.Index = 3
+        Me.MenuItem5.Text = "Vorlagedatei &exportieren..."
+        Me.MenuItem1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem4, Me.MenuItem5})
         '
         'frmDomainOfficeVorlage
         '

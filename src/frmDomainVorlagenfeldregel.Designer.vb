@@ -15,10 +15,18 @@ Partial Class frmDomainVorlagenfeldregel
     End Sub
 
     Private components As System.ComponentModel.IContainer
+    Friend WithEvents ToolBarButton3 As System.Windows.Forms.ToolBarButton
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.ToolBarButton3 = New System.Windows.Forms.ToolBarButton
         Me.SuspendLayout()
+        '
+        'ToolBarButton3
+        '
+        Me.ToolBarButton3.Text = "Übernehmen"
+        Me.ToolBarButton3.ToolTipText = "Ausgewählte Regeln übernehmen"
+        Me.ToolBar1.Buttons.Add(Me.ToolBarButton3)
         '
         'frmDomainVorlagenfeldregel
         '

@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmEDOKA_Import
-    Inherits System.Windows.Forms.Form
+    Inherits _frmDomainEditor
 
     Public Sub New()
         MyBase.New()
@@ -22,7 +22,6 @@ Partial Class frmEDOKA_Import
         '
         'frmEDOKA_Import
         '
-        Me.ClientSize = New System.Drawing.Size(400, 300)
         Me.Name = "frmEDOKA_Import"
         Me.Text = "EDOKA-Import - Journale"
         Me.ResumeLayout(False)

@@ -15,16 +15,78 @@ Partial Class frmReportSelection
     End Sub
 
     Private components As System.ComponentModel.IContainer
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents btnAktualisieren As System.Windows.Forms.Button
+    Friend WithEvents btnSchliessen As System.Windows.Forms.Button
+    Friend WithEvents btnAusfuehren As System.Windows.Forms.Button
+    Friend WithEvents ReportList As C1.Win.C1TrueDBGrid.C1TrueDBGrid
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.Panel1 = New System.Windows.Forms.Panel
+        Me.btnAktualisieren = New System.Windows.Forms.Button
+        Me.btnSchliessen = New System.Windows.Forms.Button
+        Me.btnAusfuehren = New System.Windows.Forms.Button
+        Me.ReportList = New C1.Win.C1TrueDBGrid.C1TrueDBGrid
+        CType(Me.ReportList, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.Panel1.SuspendLayout()
         Me.SuspendLayout()
+        '
+        'Panel1
+        '
+        Me.Panel1.Controls.Add(Me.btnAktualisieren)
+        Me.Panel1.Controls.Add(Me.btnAusfuehren)
+        Me.Panel1.Controls.Add(Me.btnSchliessen)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Panel1.Location = New System.Drawing.Point(0, 0)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(600, 36)
+        Me.Panel1.TabIndex = 0
+        '
+        'btnAktualisieren
+        '
+        Me.btnAktualisieren.Location = New System.Drawing.Point(8, 6)
+        Me.btnAktualisieren.Name = "btnAktualisieren"
+        Me.btnAktualisieren.Size = New System.Drawing.Size(96, 24)
+        Me.btnAktualisieren.TabIndex = 1
+        Me.btnAktualisieren.Text = "Aktualisieren"
+        '
+        'btnAusfuehren
+        '
+        Me.btnAusfuehren.Location = New System.Drawing.Point(112, 6)
+        Me.btnAusfuehren.Name = "btnAusfuehren"
+        Me.btnAusfuehren.Size = New System.Drawing.Size(96, 24)
+        Me.btnAusfuehren.TabIndex = 4
+        Me.btnAusfuehren.Text = "Ausführen"
+        '
+        'btnSchliessen
+        '
+        Me.btnSchliessen.Location = New System.Drawing.Point(216, 6)
+        Me.btnSchliessen.Name = "btnSchliessen"
+        Me.btnSchliessen.Size = New System.Drawing.Size(96, 24)
+        Me.btnSchliessen.TabIndex = 2
+        Me.btnSchliessen.Text = "Schliessen"
+        '
+        'ReportList
+        '
+        Me.ReportList.AllowAddNew = False
+        Me.ReportList.AllowDelete = False
+        Me.ReportList.AllowUpdate = False
+        Me.ReportList.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ReportList.Location = New System.Drawing.Point(0, 36)
+        Me.ReportList.Name = "ReportList"
+        Me.ReportList.Size = New System.Drawing.Size(600, 364)
+        Me.ReportList.TabIndex = 3
         '
         'frmReportSelection
         '
-        Me.ClientSize = New System.Drawing.Size(400, 300)
+        Me.ClientSize = New System.Drawing.Size(600, 400)
+        Me.Controls.Add(Me.ReportList)
+        Me.Controls.Add(Me.Panel1)
         Me.Name = "frmReportSelection"
         Me.Text = "Auswertungen"
+        CType(Me.ReportList, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.Panel1.ResumeLayout(False)
         Me.ResumeLayout(False)
     End Sub
 

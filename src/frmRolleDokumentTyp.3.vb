@@ -497,7 +497,7 @@ Partial Public Class frmRolleDokumentTyp
 	End Sub
 
 
-	Private Sub MnuGesamt_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub MnuGesamt_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuGesamt.Click
 		' Tables is emptied first because Tables.Add fails if a table with the same name from
 		' the previous pick is still there.
 		Try : DataSet2.Tables.Clear() : Catch : End Try
@@ -516,7 +516,7 @@ Partial Public Class frmRolleDokumentTyp
 
 	End Sub
 
-	Private Sub MnuKundendossier_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub MnuKundendossier_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuKundendossier.Click
 
 		Try : DataSet2.Tables.Clear() : Catch : End Try
 		Dim clsDart As edokaDB.clsMyDokumentart
@@ -531,7 +531,7 @@ Partial Public Class frmRolleDokumentTyp
 
 	End Sub
 
-	Private Sub MnuErstellung_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub MnuErstellung_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuErstellung.Click
 
 		Try : DataSet2.Tables.Clear() : Catch : End Try
 
@@ -548,7 +548,7 @@ Partial Public Class frmRolleDokumentTyp
 	End Sub
 
 
-	Private Sub MnuHost_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub MnuHost_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MnuHost.Click
 
 		Try : DataSet2.Tables.Clear() : Catch : End Try
 

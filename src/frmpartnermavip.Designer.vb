@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmpartnermavip
-    Inherits System.Windows.Forms.Form
+    Inherits _frmDomainEditor
 
     Public Sub New()
         MyBase.New()
@@ -22,7 +22,6 @@ Partial Class frmpartnermavip
         '
         'frmpartnermavip
         '
-        Me.ClientSize = New System.Drawing.Size(400, 300)
         Me.Name = "frmpartnermavip"
         Me.Text = "Partner als Mitarbeiter/VIP"
         Me.ResumeLayout(False)

@@ -497,6 +497,12 @@ Namespace C1.Win.C1TrueDBGrid
             End If
         End Sub
 
+        ''' <summary>Enter ends the cell edit and moves on (Mono's editing box keeps the key otherwise).</summary>
+        Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
+            If keyData = Keys.Enter AndAlso IsCurrentCellInEditMode Then Return ProcessEnterKey(keyData)
+            Return MyBase.ProcessCmdKey(msg, keyData)
+        End Function
+
         Protected Overrides Sub OnColumnHeaderMouseClick(e As DataGridViewCellMouseEventArgs)
             If _filterBar AndAlso e.Y > ColumnHeadersHeight \ 2 Then
                 ShowFilterEditor(e.ColumnIndex)
