@@ -12,98 +12,98 @@ CREATE TABLE anreden (
 );
 CREATE TABLE anwendung (
   anwendungnr INT NOT NULL,
-  aktiv TINYINT(1) NULL,
-  beschreibung VARCHAR(255) NULL,
   bezeichnung VARCHAR(255) NULL,
-  erstellt_am DATETIME(3) NULL,
+  beschreibung VARCHAR(255) NULL,
   mandantnr INT NULL,
-  mutierer INT NULL,
+  aktiv TINYINT(1) NULL,
+  erstellt_am DATETIME(3) NULL,
   mutiert_am DATETIME(3) NULL,
+  mutierer INT NULL,
   PRIMARY KEY (anwendungnr)
 );
 CREATE TABLE avq_doktype (
   eintrag INT NOT NULL,
-  aktiv TINYINT(1) NULL,
-  doktype VARCHAR(50) NULL,
-  erstellt_am DATETIME(3) NULL,
-  korrigiert_am DATETIME(3) NULL,
   mailingproduct VARCHAR(50) NULL,
-  mandantnr INT NULL,
-  mutierer INT NULL,
-  mutiert_am DATETIME(3) NULL,
   ordertype VARCHAR(50) NULL,
+  doktype VARCHAR(50) NULL,
+  mandantnr INT NULL,
+  aktiv TINYINT(1) NULL,
+  erstellt_am DATETIME(3) NULL,
+  mutiert_am DATETIME(3) NULL,
+  mutierer INT NULL,
+  korrigiert_am DATETIME(3) NULL,
   PRIMARY KEY (eintrag)
 );
 CREATE TABLE bankinformation (
   bankinformationnr INT NOT NULL,
+  bankname VARCHAR(255) NULL,
   adresszeile1 VARCHAR(255) NULL,
   adresszeile2 VARCHAR(255) NULL,
-  aktiv TINYINT(1) NULL,
-  bankname VARCHAR(255) NULL,
+  plz VARCHAR(255) NULL,
+  ort VARCHAR(255) NULL,
+  telefon VARCHAR(255) NULL,
+  telefax VARCHAR(255) NULL,
   email VARCHAR(255) NULL,
-  erstellt_am DATETIME(3) NULL,
   internet VARCHAR(255) NULL,
   mandantnr INT NULL,
-  mutierer INT NULL,
+  aktiv TINYINT(1) NULL,
+  erstellt_am DATETIME(3) NULL,
   mutiert_am DATETIME(3) NULL,
-  ort VARCHAR(255) NULL,
-  plz VARCHAR(255) NULL,
-  telefax VARCHAR(255) NULL,
-  telefon VARCHAR(255) NULL,
+  mutierer INT NULL,
   PRIMARY KEY (bankinformationnr)
 );
 CREATE TABLE berechtigung (
   berechtigungnr INT NOT NULL,
-  aktiv TINYINT(1) NULL,
-  beschreibung VARCHAR(255) NULL,
   bezeichnung VARCHAR(255) NULL,
-  erstellt_am DATETIME(3) NULL,
-  mandantnr INT NULL,
-  mutierer INT NULL,
-  mutiert_am DATETIME(3) NULL,
+  beschreibung VARCHAR(255) NULL,
   sysadminfunktion TINYINT(1) NULL,
+  mandantnr INT NULL,
+  aktiv TINYINT(1) NULL,
+  erstellt_am DATETIME(3) NULL,
+  mutiert_am DATETIME(3) NULL,
+  mutierer INT NULL,
   PRIMARY KEY (berechtigungnr)
 );
 CREATE TABLE blkunde (
   blkundenr INT NOT NULL,
   NRPAR00 INT NULL,
+  partnertyp INT NULL,
+  mandantnr INT NULL,
   aktiv TINYINT(1) NULL,
+  erstellt_am DATETIME(3) NULL,
+  mutiert_am DATETIME(3) NULL,
+  mutierer INT NULL,
   banklagernd_erklaerung TINYINT(1) NULL,
   banklagernd_erklaerung_vom DATETIME(3) NULL,
   bl_periodische_auslieferung TINYINT(1) NULL,
-  erstellt_am DATETIME(3) NULL,
-  mandantnr INT NULL,
-  mutierer INT NULL,
-  mutiert_am DATETIME(3) NULL,
-  partnertyp INT NULL,
   PRIMARY KEY (blkundenr)
 );
 CREATE TABLE blkundema (
   blkundenr INT NOT NULL,
   NRPAR00 INT NULL,
+  partnertyp INT NULL,
+  mandantnr INT NULL,
   aktiv TINYINT(1) NULL,
+  erstellt_am DATETIME(3) NULL,
+  mutiert_am DATETIME(3) NULL,
+  mutierer INT NULL,
   banklagernd_erklaerung TINYINT(1) NULL,
   banklagernd_erklaerung_vom DATETIME(3) NULL,
   bl_periodische_auslieferung TINYINT(1) NULL,
-  erstellt_am DATETIME(3) NULL,
-  mandantnr INT NULL,
-  mutierer INT NULL,
-  mutiert_am DATETIME(3) NULL,
-  partnertyp INT NULL,
   PRIMARY KEY (blkundenr)
 );
 CREATE TABLE blkundevip (
   blkundenr INT NOT NULL,
   NRPAR00 INT NULL,
+  partnertyp INT NULL,
+  mandantnr INT NULL,
   aktiv TINYINT(1) NULL,
+  erstellt_am DATETIME(3) NULL,
+  mutiert_am DATETIME(3) NULL,
+  mutierer INT NULL,
   banklagernd_erklaerung TINYINT(1) NULL,
   banklagernd_erklaerung_vom DATETIME(3) NULL,
   bl_periodische_auslieferung TINYINT(1) NULL,
-  erstellt_am DATETIME(3) NULL,
-  mandantnr INT NULL,
-  mutierer INT NULL,
-  mutiert_am DATETIME(3) NULL,
-  partnertyp INT NULL,
   PRIMARY KEY (blkundenr)
 );
 CREATE TABLE cold_folder (
@@ -120,15 +120,15 @@ CREATE TABLE cold_folder (
 );
 CREATE TABLE cold_indexfeld (
   indexfeldnr INT NOT NULL,
-  aktiv TINYINT(1) NULL,
-  beschreibung VARCHAR(255) NULL,
   bezeichnung VARCHAR(255) NULL,
-  durch_edoka_befuellt TINYINT(1) NULL,
-  erstellt_am DATETIME(3) NULL,
+  beschreibung VARCHAR(255) NULL,
   format VARCHAR(255) NULL,
+  durch_edoka_befuellt TINYINT(1) NULL,
   mandantnr INT NULL,
-  mutierer INT NULL,
+  aktiv TINYINT(1) NULL,
+  erstellt_am DATETIME(3) NULL,
   mutiert_am DATETIME(3) NULL,
+  mutierer INT NULL,
   PRIMARY KEY (indexfeldnr)
 );
 CREATE TABLE coldindex (
@@ -579,62 +579,62 @@ CREATE TABLE etparu (
   PRIMARY KEY (NRPAR00)
 );
 CREATE TABLE faappl (
-  ApplNr INT NOT NULL AUTO_INCREMENT,
   Bezeichnung VARCHAR(50) NULL,
-  DTO_Parameter VARCHAR(1024) NULL,
-  Reserve_1 VARCHAR(50) NULL,
   EDOKA_Mitarbeiter INT NULL,
   Log_erstellung INT NULL,
   Mail_Empfaneger VARCHAR(255) NULL,
   Mail_Periodizitaet INT NULL,
-  OutputFormat VARCHAR(50) NULL,
   Verarbeitungsart INT NULL,
-  aktiv TINYINT(1) NULL,
+  OutputFormat VARCHAR(50) NULL,
+  DTO_Parameter VARCHAR(1024) NULL,
+  Reserve_1 VARCHAR(50) NULL,
   erstellt_am DATETIME(3) NULL,
-  mandantnr INT NULL,
-  mutierer INT NULL,
   mutiert_am DATETIME(3) NULL,
+  mutierer INT NULL,
+  aktiv TINYINT(1) NULL,
+  mandantnr INT NULL,
+  ApplNr INT NOT NULL,
   PRIMARY KEY (ApplNr)
 );
 CREATE TABLE feldtyp (
   feldtypNr INT NOT NULL,
-  aktiv TINYINT(1) NULL,
-  beschreibung VARCHAR(50) NULL,
-  erstellt_am DATETIME(3) NULL,
   feldtyp VARCHAR(50) NULL,
   format VARCHAR(50) NULL,
+  beschreibung VARCHAR(50) NULL,
+  aktiv TINYINT(1) NULL,
   mandantnr INT NULL,
-  mutierer INT NULL,
   mutiert_am DATETIME(3) NULL,
+  erstellt_am DATETIME(3) NULL,
+  mutierer INT NULL,
   PRIMARY KEY (feldtypNr)
 );
 CREATE TABLE funktion (
   funktionnr INT NOT NULL,
-  aktiv TINYINT(1) NULL,
-  beschreibung VARCHAR(255) NULL,
   bezeichnung VARCHAR(255) NULL,
-  erstellt_am DATETIME(3) NULL,
+  beschreibung VARCHAR(255) NULL,
   mandantnr INT NULL,
-  mutierer INT NULL,
+  aktiv TINYINT(1) NULL,
+  erstellt_am DATETIME(3) NULL,
   mutiert_am DATETIME(3) NULL,
+  mutierer INT NULL,
   PRIMARY KEY (funktionnr)
 );
 CREATE TABLE funktionsgruppe (
   funktionsgruppenr INT NOT NULL,
   bezeichnung VARCHAR(50) NULL,
+  beschreibung VARCHAR(50) NULL,
+  zugehoerigkeit VARCHAR(255) NULL,
   mandantnr INT NULL,
-  BLV TINYINT(1) NULL,
+  aktiv TINYINT(1) NULL,
+  erstellt_am DATETIME(3) NULL,
+  mutiert_am DATETIME(3) NULL,
+  mutierer INT NULL,
+  funktionszuweisung TINYINT(1) NULL,
+  barcodeetiketten TINYINT(1) NULL,
+  edokapartner TINYINT(1) NULL,
   Dokumentreaktivierung TINYINT(1) NULL,
   Partnerzusammenlegung TINYINT(1) NULL,
-  aktiv TINYINT(1) NULL,
-  barcodeetiketten TINYINT(1) NULL,
-  beschreibung VARCHAR(50) NULL,
-  edokapartner TINYINT(1) NULL,
-  erstellt_am DATETIME(3) NULL,
-  funktionszuweisung TINYINT(1) NULL,
-  mutierer INT NULL,
-  mutiert_am DATETIME(3) NULL,
-  zugehoerigkeit VARCHAR(255) NULL,
+  BLV TINYINT(1) NULL,
   PRIMARY KEY (funktionsgruppenr)
 );
 CREATE TABLE funktionsgruppe_reportgruppe (
@@ -650,13 +650,13 @@ CREATE TABLE funktionsgruppe_reportgruppe (
 );
 CREATE TABLE grund (
   grundnr INT NOT NULL,
-  aktiv TINYINT(1) NULL,
-  erstellt_am DATETIME(3) NULL,
   grund VARCHAR(255) NULL,
   grundtyp INT NULL,
-  mandantnr INT NULL,
-  mutierer INT NULL,
+  erstellt_am DATETIME(3) NULL,
   mutiert_am DATETIME(3) NULL,
+  mutierer INT NULL,
+  aktiv TINYINT(1) NULL,
+  mandantnr INT NULL,
   PRIMARY KEY (grundnr)
 );
 CREATE TABLE idvmakro_office_vorlage (
@@ -675,14 +675,14 @@ CREATE TABLE idvmakro_office_vorlage (
 );
 CREATE TABLE idvmakros (
   idvmakronr INT NOT NULL,
-  aktiv TINYINT(1) NULL,
-  beschreibung VARCHAR(255) NULL,
-  erstellt_am DATETIME(3) NULL,
-  ist_in_dll TINYINT(1) NULL,
   makro VARCHAR(255) NULL,
+  beschreibung VARCHAR(255) NULL,
+  ist_in_dll TINYINT(1) NULL,
   mandantnr INT NULL,
-  mutierer INT NULL,
+  aktiv TINYINT(1) NULL,
+  erstellt_am DATETIME(3) NULL,
   mutiert_am DATETIME(3) NULL,
+  mutierer INT NULL,
   PRIMARY KEY (idvmakronr)
 );
 CREATE TABLE kostenstelle (
@@ -733,26 +733,26 @@ CREATE TABLE land (
 );
 CREATE TABLE loeschgrund (
   loeschgrundnr INT NOT NULL,
-  aktiv TINYINT(1) NULL,
-  beschreibung VARCHAR(255) NULL,
   bezeichnung VARCHAR(255) NULL,
-  erstellt_am DATETIME(3) NULL,
+  beschreibung VARCHAR(255) NULL,
   mandantnr INT NULL,
-  mutierer VARCHAR(10) NULL,
+  aktiv TINYINT(1) NULL,
+  erstellt_am DATETIME(3) NULL,
   mutiert_am DATETIME(3) NULL,
+  mutierer VARCHAR(10) NULL,
   PRIMARY KEY (loeschgrundnr)
 );
 CREATE TABLE mailtexte (
   mailtextnr INT NOT NULL,
-  aktiv TINYINT(1) NULL,
   beschreibung VARCHAR(50) NULL,
-  betreff VARCHAR(1024) NULL,
-  erstellt_am DATETIME(3) NULL,
-  inhalt VARCHAR(1024) NULL,
-  mandantnr INT NULL,
-  mutierer INT NULL,
-  mutiert_am DATETIME(3) NULL,
   sprache INT NULL,
+  betreff VARCHAR(1024) NULL,
+  inhalt VARCHAR(1024) NULL,
+  aktiv TINYINT(1) NULL,
+  erstellt_am DATETIME(3) NULL,
+  mutiert_am DATETIME(3) NULL,
+  mutierer INT NULL,
+  mandantnr INT NULL,
   PRIMARY KEY (mailtextnr)
 );
 CREATE TABLE mandant (
@@ -768,13 +768,13 @@ CREATE TABLE mandant (
 );
 CREATE TABLE marktbereich (
   marktbereichnr INT NOT NULL,
-  aktiv TINYINT(1) NULL,
-  beschreibung VARCHAR(255) NULL,
   bezeichnung VARCHAR(255) NULL,
-  erstellt_am DATETIME(3) NULL,
+  beschreibung VARCHAR(255) NULL,
   mandantnr INT NULL,
-  mutierer INT NULL,
+  aktiv TINYINT(1) NULL,
+  erstellt_am DATETIME(3) NULL,
   mutiert_am DATETIME(3) NULL,
+  mutierer INT NULL,
   PRIMARY KEY (marktbereichnr)
 );
 CREATE TABLE mitarbeiterrolle (
@@ -790,16 +790,16 @@ CREATE TABLE mitarbeiterrolle (
 );
 CREATE TABLE niederlassung (
   niederlassungnr INT NOT NULL,
-  aktiv TINYINT(1) NULL,
-  beschreibung VARCHAR(255) NULL,
   bezeichnung VARCHAR(255) NULL,
-  edoka_dokumenterstellung TINYINT(1) NULL,
-  erstellt_am DATETIME(3) NULL,
-  mandantnr INT NULL,
-  mutierer INT NULL,
-  mutiert_am DATETIME(3) NULL,
+  beschreibung VARCHAR(255) NULL,
   nlnummer INT NULL,
   nltyp VARCHAR(255) NULL,
+  edoka_dokumenterstellung TINYINT(1) NULL,
+  mandantnr INT NULL,
+  aktiv TINYINT(1) NULL,
+  erstellt_am DATETIME(3) NULL,
+  mutiert_am DATETIME(3) NULL,
+  mutierer INT NULL,
   PRIMARY KEY (niederlassungnr)
 );
 CREATE TABLE nldokumenttyp (
@@ -860,15 +860,15 @@ CREATE TABLE parametersetlist (
 );
 CREATE TABLE parametersetname (
   ParameterSetNameID INT NOT NULL,
-  aktiv TINYINT(1) NULL,
-  beschreibung VARCHAR(50) NULL,
   bezeichnung VARCHAR(50) NULL,
-  erstellt_am DATETIME(3) NULL,
-  mandantnr INT NULL,
+  beschreibung VARCHAR(50) NULL,
   mitarbeiternr INT NULL,
-  mutierer INT NULL,
-  mutiert_am DATETIME(3) NULL,
   reportNr INT NULL,
+  mandantnr INT NULL,
+  aktiv TINYINT(1) NULL,
+  erstellt_am DATETIME(3) NULL,
+  mutiert_am DATETIME(3) NULL,
+  mutierer INT NULL,
   PRIMARY KEY (ParameterSetNameID)
 );
 CREATE TABLE partner_hauptadresse (
@@ -951,14 +951,14 @@ CREATE TABLE physischesarchiv (
   PRIMARY KEY (physischesarchivnr)
 );
 CREATE TABLE postzustellung (
-  nreintrag INT NOT NULL AUTO_INCREMENT,
-  aktiv TINYINT(1) NULL,
-  bezeichnung VARCHAR(50) NULL,
-  erstellt_am DATETIME(3) NULL,
-  mandantnr INT NULL,
-  mutierer INT NULL,
-  mutiert_am DATETIME(3) NULL,
   sprache INT NULL,
+  bezeichnung VARCHAR(50) NULL,
+  mandantnr INT NULL,
+  aktiv TINYINT(1) NULL,
+  erstellt_am DATETIME(3) NULL,
+  mutiert_am DATETIME(3) NULL,
+  mutierer INT NULL,
+  nreintrag INT NOT NULL,
   PRIMARY KEY (nreintrag)
 );
 CREATE TABLE profil (
@@ -1162,18 +1162,18 @@ CREATE TABLE prozess (
 );
 CREATE TABLE report (
   reportNr INT NOT NULL,
-  aktiv TINYINT(1) NULL,
-  beschreibung VARCHAR(1024) NULL,
   bezeichnung VARCHAR(255) NULL,
+  beschreibung VARCHAR(1024) NULL,
   dateiname VARCHAR(50) NULL,
-  erstellt_am DATETIME(3) NULL,
+  aktiv TINYINT(1) NULL,
   mandantnr INT NULL,
-  mutierer INT NULL,
   mutiert_am DATETIME(3) NULL,
+  erstellt_am DATETIME(3) NULL,
+  mutierer INT NULL,
+  reportfile LONGBLOB NULL,
   odbc TINYINT(1) NULL,
   oledb TINYINT(1) NULL,
   sqlclient TINYINT(1) NULL,
-  reportfile LONGBLOB NULL,
   PRIMARY KEY (reportNr)
 );
 CREATE TABLE report_reportfeldregel (
@@ -1216,30 +1216,30 @@ CREATE TABLE reportfeld (
 );
 CREATE TABLE reportfeldregel (
   reportfeldregelNr INT NOT NULL,
-  aktiv TINYINT(1) NULL,
-  beschreibung VARCHAR(50) NULL,
   bezeichnung VARCHAR(50) NULL,
-  datenherkunft VARCHAR(2048) NULL,
-  erstellt_am DATETIME(3) NULL,
-  feldsteuerungNr INT NULL,
+  beschreibung VARCHAR(50) NULL,
   feldtypNr INT NULL,
+  feldsteuerungNr INT NULL,
+  datenherkunft VARCHAR(2048) NULL,
+  aktiv TINYINT(1) NULL,
   mandantnr INT NULL,
-  mutierer INT NULL,
   mutiert_am DATETIME(3) NULL,
-  darstellung VARCHAR(50) NULL,
+  erstellt_am DATETIME(3) NULL,
+  mutierer INT NULL,
   feldtyp VARCHAR(50) NULL,
+  darstellung VARCHAR(50) NULL,
   multiselect VARCHAR(1024) NULL,
   PRIMARY KEY (reportfeldregelNr)
 );
 CREATE TABLE reportgruppe (
   reportgruppeNr INT NOT NULL,
-  aktiv TINYINT(1) NULL,
-  beschreibung VARCHAR(255) NULL,
   bezeichnung VARCHAR(255) NULL,
-  erstellt_am DATETIME(3) NULL,
+  beschreibung VARCHAR(255) NULL,
+  aktiv TINYINT(1) NULL,
   mandantnr INT NULL,
-  mutierer INT NULL,
   mutiert_am DATETIME(3) NULL,
+  erstellt_am DATETIME(3) NULL,
+  mutierer INT NULL,
   PRIMARY KEY (reportgruppeNr)
 );
 CREATE TABLE reportgruppe_report (
@@ -1272,13 +1272,13 @@ CREATE TABLE reportingsortorderuser (
 );
 CREATE TABLE rolle (
   rollenr INT NOT NULL,
-  aktiv TINYINT(1) NULL,
-  beschreibung VARCHAR(255) NULL,
   bezeichnung VARCHAR(255) NULL,
-  erstellt_am DATETIME(3) NULL,
+  beschreibung VARCHAR(255) NULL,
   mandantnr INT NULL,
-  mutierer INT NULL,
+  aktiv TINYINT(1) NULL,
+  erstellt_am DATETIME(3) NULL,
   mutiert_am DATETIME(3) NULL,
+  mutierer INT NULL,
   rollelevel INT NULL,
   sysadminrolle TINYINT(1) NULL,
   PRIMARY KEY (rollenr)
@@ -1372,13 +1372,13 @@ CREATE TABLE services (
 );
 CREATE TABLE sqlqueries (
   querynr INT NOT NULL,
-  aktiv TINYINT(1) NULL,
-  beschreibung VARCHAR(255) NULL,
-  erstellt_am DATETIME(3) NULL,
-  mandantnr INT NULL,
-  mutierer INT NULL,
-  mutiert_am DATETIME(3) NULL,
   query VARCHAR(8000) NULL,
+  beschreibung VARCHAR(255) NULL,
+  aktiv TINYINT(1) NULL,
+  erstellt_am DATETIME(3) NULL,
+  mutiert_am DATETIME(3) NULL,
+  mutierer INT NULL,
+  mandantnr INT NULL,
   PRIMARY KEY (querynr)
 );
 CREATE TABLE status (
@@ -1401,13 +1401,13 @@ CREATE TABLE status (
 );
 CREATE TABLE status_bezeichnung (
   status_bezeichnungnr INT NOT NULL,
-  aktiv TINYINT(1) NULL,
-  beschreibung VARCHAR(255) NULL,
   bezeichnung VARCHAR(255) NULL,
-  erstellt_am DATETIME(3) NULL,
+  beschreibung VARCHAR(255) NULL,
   mandantnr INT NULL,
-  mutierer INT NULL,
+  aktiv TINYINT(1) NULL,
+  erstellt_am DATETIME(3) NULL,
   mutiert_am DATETIME(3) NULL,
+  mutierer INT NULL,
   PRIMARY KEY (status_bezeichnungnr)
 );
 CREATE TABLE statustyp (
@@ -1423,13 +1423,13 @@ CREATE TABLE statustyp (
 );
 CREATE TABLE steuerbefehl (
   feldsteuerungNr INT NOT NULL,
-  aktiv TINYINT(1) NULL,
-  bezeichnung VARCHAR(50) NULL,
-  erstellt_am DATETIME(3) NULL,
-  mandantnr INT NULL,
-  mutierer INT NULL,
-  mutiert_am DATETIME(3) NULL,
   steuerung VARCHAR(50) NULL,
+  bezeichnung VARCHAR(50) NULL,
+  aktiv TINYINT(1) NULL,
+  mandantnr INT NULL,
+  mutiert_am DATETIME(3) NULL,
+  erstellt_am DATETIME(3) NULL,
+  mutierer INT NULL,
   PRIMARY KEY (feldsteuerungNr)
 );
 CREATE TABLE suchdaten (
@@ -1549,15 +1549,15 @@ CREATE TABLE tempstatushistory (
   PRIMARY KEY (statushistorynr)
 );
 CREATE TABLE tiptexte (
-  sprache INT NULL,
   tiptextnr INT NOT NULL,
+  sprache INT NULL,
+  inhalt VARCHAR(1024) NULL,
+  forciert TINYINT(1) NULL,
   aktiv TINYINT(1) NULL,
   erstellt_am DATETIME(3) NULL,
-  forciert TINYINT(1) NULL,
-  inhalt VARCHAR(1024) NULL,
-  mandantnr INT NULL,
-  mutierer INT NULL,
   mutiert_am DATETIME(3) NULL,
+  mutierer INT NULL,
+  mandantnr INT NULL,
   PRIMARY KEY (tiptextnr)
 );
 CREATE TABLE vorlagenfeldbezeichnung (
@@ -1581,13 +1581,13 @@ CREATE TABLE windowpositions (
 );
 CREATE TABLE zuordnung (
   zuordnungnr INT NOT NULL,
-  aktiv TINYINT(1) NULL,
-  beschreibung VARCHAR(50) NULL,
   bezeichnung VARCHAR(50) NULL,
-  erstellt_am DATETIME(3) NULL,
+  beschreibung VARCHAR(50) NULL,
+  aktiv TINYINT(1) NULL,
   mandantnr INT NULL,
-  mutierer INT NULL,
+  erstellt_am DATETIME(3) NULL,
   mutiert_am DATETIME(3) NULL,
+  mutierer INT NULL,
   PRIMARY KEY (zuordnungnr)
 );
 
@@ -1752,10 +1752,10 @@ CREATE TABLE applikationsdaten (
   SpoolerDir VARCHAR(255) NULL,
   SpoolerTempDir VARCHAR(255) NULL,
   DeleteSpoolerFiles TINYINT(1) NULL,
-  XSD_File VARCHAR(255) NULL,
+  XSD_File LONGBLOB NULL,
   showlogin TINYINT(1) NULL,
   Zeitintervall_in_minuten INT NULL,
-  relNotes VARCHAR(1024) NULL,
+  relNotes LONGBLOB NULL,
   pfad_temporaer_dokumente VARCHAR(255) NULL,
   pfad_dokumente VARCHAR(255) NULL,
   pfad_reportdateien VARCHAR(255) NULL,

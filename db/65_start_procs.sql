@@ -1,16 +1,9 @@
--- The main window (EDOKAMain) and its start-up dialogs: the profile, saved-search and document-package menus, the
+-- The main window (EDOKAMain) and its start-up dialogs: the saved-search and document-package menus, the
 -- serial-letter permission, the tenant choice (Selektion_Mandant) and the login as another employee (frmLogin).
 -- Parameters are named like the client's SqlParameters without "@"; columns are always qualified.
 DELIMITER //
--- The employee's active hit-list profiles of the tenant, the standard profile first (EDOKAMain, frmTrefferliste).
-CREATE PROCEDURE pv_profil_select(IN mitarbeiternr INT, IN mandantnr INT)
-BEGIN
-  SELECT p.* FROM profil p
-  WHERE p.mitarbeiternr = mitarbeiternr AND p.mandantnr = mandantnr AND IFNULL(p.aktiv, 1) = 1
-  ORDER BY p.standard DESC, p.bezeichnung;
-END//
-
 -- The employee's saved document searches (EDOKAMain.MenuItem45).
+DROP PROCEDURE IF EXISTS sp_get_suchprofile//
 CREATE PROCEDURE sp_get_suchprofile(IN mitarbeiternr INT)
 BEGIN
   SELECT s.suchprofilnr, s.profilname FROM suchprofil s
@@ -19,6 +12,7 @@ END//
 
 -- The active document packages of the tenant: the employee's own individual ones first, then the common ones
 -- (EDOKAMain.MenuItem62, at most ten are shown).
+DROP PROCEDURE IF EXISTS sp_get_dokumentpakete_menu//
 CREATE PROCEDURE sp_get_dokumentpakete_menu(IN mitarbeiternr INT, IN mandantnr INT)
 BEGIN
   SELECT d.dokumentpaketnr, d.bezeichnung, IFNULL(d.individuelles_dp, 0) AS individuelles_dp FROM edex_dokumentpaket d
@@ -30,6 +24,7 @@ END//
 
 -- 1 when one of the employee's active roles holds the active permission "Serienbriefe" (serial letters and their
 -- partner lists, EDOKAMain.Check_show_sb).
+DROP PROCEDURE IF EXISTS sp_berechtigung_serienbriefe//
 CREATE PROCEDURE sp_berechtigung_serienbriefe(IN mitarbeiternr INT, INOUT berechtigt INT)
 BEGIN
   SET berechtigt = IF(EXISTS(
@@ -40,6 +35,7 @@ BEGIN
 END//
 
 -- The active tenants (Selektion_Mandant).
+DROP PROCEDURE IF EXISTS sp_mandant_SelectAll//
 CREATE PROCEDURE sp_mandant_SelectAll(INOUT iErrorCode INT)
 BEGIN
   SELECT m.* FROM mandant m WHERE IFNULL(m.aktiv, 1) = 1 ORDER BY m.bezeichnung;
@@ -47,6 +43,7 @@ BEGIN
 END//
 
 -- The active employees of a tenant (frmLogin).
+DROP PROCEDURE IF EXISTS sp_mandantmitarbeiter_Select//
 CREATE PROCEDURE sp_mandantmitarbeiter_Select(IN mandantnr INT, INOUT iErrorCode INT)
 BEGIN
   SELECT m.* FROM mitarbeiter m

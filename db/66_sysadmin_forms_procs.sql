@@ -1,5 +1,5 @@
 -- The sysadmin menu's own forms (issue 15): the tables they edit that the code names nowhere else, the task
--- procedures they call, the update package row and the column titles (spalten) of the tables they show.
+-- procedures they call (and sp_get_dbkey), the update package row and the column titles (spalten) of their tables.
 -- Parameters are named like the client's SqlParameters without "@"; columns are always qualified.
 
 -- Deputies: stellvertreter may act for mitarbeiternr (frmDoaminStellvertretung).
@@ -93,6 +93,31 @@ WHERE c.TABLE_SCHEMA = DATABASE()
   AND NOT EXISTS (SELECT 1 FROM spalten s WHERE s.tabelle = c.TABLE_NAME AND s.tabellenspalte = c.COLUMN_NAME);
 
 DELIMITER //
+-- The next key of a table (clsMyKey_Tabelle.get_dbkey: new document kinds, links of Sysadmin.DomainTable) from its
+-- row in key_tabelle (beschreibung = table name, created when missing); never below the table's highest first column.
+DROP PROCEDURE IF EXISTS sp_get_dbkey//
+CREATE PROCEDURE sp_get_dbkey(IN Tablename VARCHAR(255), INOUT dbkey INT, INOUT iErrorCode INT)
+BEGIN
+  DECLARE v_col VARCHAR(64);
+  SET @edoka_max = 0;
+  SELECT c.COLUMN_NAME INTO v_col FROM information_schema.COLUMNS c
+  WHERE c.TABLE_SCHEMA = DATABASE() AND c.TABLE_NAME = LOWER(Tablename) AND c.ORDINAL_POSITION = 1;
+  IF v_col IS NOT NULL THEN
+    SET @edoka_sql = CONCAT('SELECT COALESCE(MAX(`', v_col, '`), 0) INTO @edoka_max FROM `', LOWER(Tablename), '`');
+    PREPARE s FROM @edoka_sql;
+    EXECUTE s;
+    DEALLOCATE PREPARE s;
+  END IF;
+  IF NOT EXISTS (SELECT 1 FROM key_tabelle k WHERE k.beschreibung = Tablename) THEN
+    INSERT INTO key_tabelle (keynr, beschreibung, key_wert, aktiv, erstellt_am, mutiert_am)
+    SELECT COALESCE(MAX(k.keynr), 0) + 1, Tablename, 0, 1, NOW(3), NOW(3) FROM key_tabelle k;
+  END IF;
+  UPDATE key_tabelle k SET k.key_wert = GREATEST(COALESCE(k.key_wert, 0), @edoka_max) + 1, k.mutiert_am = NOW(3)
+  WHERE k.beschreibung = Tablename;
+  SELECT k.key_wert INTO dbkey FROM key_tabelle k WHERE k.beschreibung = Tablename;
+  SET iErrorCode = 0;
+END//
+
 -- fnkt 1: the employee starts editing the document (his earlier row for it is replaced); 2: the document is
 -- released; 3: the rows of other employees who edit it (any row blocks it); 4: all documents in editing with
 -- their editor (frmDokumentInBearbeitung).

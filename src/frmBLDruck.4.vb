@@ -81,19 +81,19 @@ Partial Public Class frmBLDruck
             doc.bUnvollstaendig = False
             doc.bZu_retournieren = Dokumenttyp.bZu_retournieren.Value
             doc.iColdstatus = 0
-            doc.iMutierertieam = Me.mcbteam.SelectedValue
+            doc.iMutierertieam = CInt(Me.mcbteam.SelectedValue)
 
 
             ' Creator fields and the retention and processing periods are taken from the document
             ' type only for a new document. An update keeps the loaded values.
             If neu Then
                 doc.iErsteller = MitarbeiterNr
-                doc.iErstellerteam = Me.mcbteam.SelectedValue
+                doc.iErstellerteam = CInt(Me.mcbteam.SelectedValue)
                 doc.daErstelltam = Now
 
 
                 doc.iMutierer = MitarbeiterNr
-                doc.iMutiererteam = Me.mcbteam.SelectedValue
+                doc.iMutiererteam = CInt(Me.mcbteam.SelectedValue)
                 doc.daMutiertam = Now
 
 
@@ -112,7 +112,7 @@ Partial Public Class frmBLDruck
             Else
                 'Update
                 doc.iMutierer = MitarbeiterNr
-                doc.iMutierertieam = Me.mcbteam.SelectedValue
+                doc.iMutierertieam = CInt(Me.mcbteam.SelectedValue)
                 doc.daMutiertam = Now
 
             End If
@@ -120,7 +120,7 @@ Partial Public Class frmBLDruck
             ' The right signature is only kept while the second-page checkbox is checked;
             ' otherwise it is reset to 0.
             If cbDel2Page.Checked = True Then
-                doc.iUnterschriftrechts = Me.mcbunterschriftrechts.SelectedValue
+                doc.iUnterschriftrechts = CInt(Me.mcbunterschriftrechts.SelectedValue)
             Else
                 doc.iUnterschriftrechts = 0
             End If
@@ -130,7 +130,7 @@ Partial Public Class frmBLDruck
             doc.bVertraulich = 0
             doc.sZustelladresse = Me.txtZustelladresse.Text
             doc.sAnredezustelladresse = Me.txtAnredeZusteller.Text
-            doc.iZustaendiger = Me.mcbzust.SelectedValue
+            doc.iZustaendiger = CInt(Me.mcbzust.SelectedValue)
             doc.iPostzustellung = 0
             doc.bZustaendig_kube = True
             doc.iGesperrt_durch = 0
@@ -143,7 +143,7 @@ Partial Public Class frmBLDruck
             ' On create the status is not taken from the combo box; it is read back after Insert
             ' via get_current_Status.
             If Me.CreateDocument = False Then
-                doc.iStatusnr = Me.mcbstatus.SelectedValue
+                doc.iStatusnr = CInt(Me.mcbstatus.SelectedValue)
             End If
             doc.daErstellungsdatum = Me.DateTimePicker1.Value
 
@@ -203,8 +203,8 @@ Partial Public Class frmBLDruck
                 dt1 = Generic_Select(14)
                 ' Cold folder and schema must be set before Insert, from columns 0 and 1 of the
                 ' first row.
-                doc.sColdfolder = dt1.Rows(0)(0)
-                doc.sColdschema = dt1.Rows(0)(1)
+                doc.sColdfolder = CStr(dt1.Rows(0)(0))
+                doc.sColdschema = CStr(dt1.Rows(0)(1))
                 doc.iAnzeigeStatus = 0
                 Try
 

@@ -59,8 +59,14 @@ Public Class frmDomainDokumentart
         Dim key As New edokadb.clsMyKey_Tabelle
         Dim row As DataRow = Tabelle.NewRow
         key.cpMainConnectionProvider = conn
-        row("dokumentartnr") = key.get_dbkey("dokumentart")
-        key.Dispose()
+        Try
+            row("dokumentartnr") = key.get_dbkey("dokumentart")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
+        Finally
+            key.Dispose()
+        End Try
         row("bezeichnung") = "Neue Dokumentart"
         row("imageindex") = 0
         row("imageindexopen") = 0

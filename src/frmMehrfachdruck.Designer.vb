@@ -15,16 +15,41 @@ Partial Class frmMehrfachdruck
     End Sub
 
     Private components As System.ComponentModel.IContainer
+    Friend WithEvents OnDemand As AxARSOLELib.AxArsOle
+    Friend WithEvents lstProtokoll As System.Windows.Forms.ListBox
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.OnDemand = New AxARSOLELib.AxArsOle
+        Me.lstProtokoll = New System.Windows.Forms.ListBox
+        CType(Me.OnDemand, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
+        '
+        'OnDemand
+        '
+        Me.OnDemand.ContainingControl = Me
+        Me.OnDemand.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.OnDemand.Enabled = True
+        Me.OnDemand.Name = "OnDemand"
+        Me.OnDemand.TabIndex = 0
+        '
+        'lstProtokoll
+        '
+        Me.lstProtokoll.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.lstProtokoll.IntegralHeight = False
+        Me.lstProtokoll.Name = "lstProtokoll"
+        Me.lstProtokoll.Size = New System.Drawing.Size(500, 120)
+        Me.lstProtokoll.TabIndex = 1
         '
         'frmMehrfachdruck
         '
-        Me.ClientSize = New System.Drawing.Size(400, 300)
+        Me.ClientSize = New System.Drawing.Size(500, 360)
+        Me.Controls.Add(Me.OnDemand)
+        Me.Controls.Add(Me.lstProtokoll)
         Me.Name = "frmMehrfachdruck"
+        Me.ShowInTaskbar = False
         Me.Text = "Mehrfachdruck"
+        CType(Me.OnDemand, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
     End Sub
 

@@ -32,7 +32,12 @@ Partial Class frmPDFPrintDialog
         'frmPDFPrintDialog
         '
         Me.ClientSize = New System.Drawing.Size(330, 55)
+        Me.ControlBox = False
         Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label1})
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.TopMost = True
         Me.Name = "frmPDFPrintDialog"
         Me.Text = "Drucken"
         Me.ResumeLayout(False)

@@ -411,7 +411,7 @@ Partial Public Class frmRolleDokumentTyp
         '
         'SqlSelectCommand5
         '
-        Me.SqlSelectCommand5.CommandText = "[pv_dokumenttyp_select]"
+        Me.SqlSelectCommand5.CommandText = "[sp_dokumenttyp_select]"
         Me.SqlSelectCommand5.CommandType = System.Data.CommandType.StoredProcedure
         Me.SqlSelectCommand5.Connection = Me.SqlConnection1
         '

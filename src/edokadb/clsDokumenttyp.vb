@@ -191,5 +191,10 @@ Namespace edokadb
             ExecProc("dokumenttyp", "Insert", Params())
             Return True
         End Function
+
+        Public Overrides Function Update() As Boolean
+            ExecProc("dokumenttyp", "Update", Params())
+            Return True
+        End Function
     End Class
 End Namespace

@@ -25,12 +25,13 @@ Namespace C1.Win.C1Input
     Public Class C1DateEdit
         Inherits C1TextBox
 
-        Private ReadOnly _btn As New Button With {.Text = "▾", .Dock = DockStyle.Right, .Width = 18, .TabStop = False, .FlatStyle = FlatStyle.Flat, .Cursor = Cursors.Default}
+        Private ReadOnly _btn As New Button With {.Dock = DockStyle.Right, .Width = 18, .TabStop = False, .FlatStyle = FlatStyle.Flat, .Cursor = Cursors.Default}
         Private _drop As ToolStripDropDown
 
         Public Sub New()
             Controls.Add(_btn)
             AddHandler _btn.Click, AddressOf ShowCalendar
+            AddHandler _btn.Paint, Sub(s, e) ControlPaint.DrawComboButton(e.Graphics, _btn.ClientRectangle, ButtonState.Normal)
         End Sub
 
         Public Property FormatType As FormatTypeEnum = FormatTypeEnum.ShortDate

@@ -145,33 +145,30 @@ Namespace C1.Win.C1TrueDBGrid
             Return v
         End Function
 
-        ''' <summary>Shows the column as a check box when ValueItems ask for it on a non-Boolean field.</summary>
-        Friend Sub ApplyValueItems()
-            If ValueItems.Presentation <> PresentationEnum.CheckBox OrElse DataType Is GetType(Boolean) Then Return
-            Dim cb = TryCast(Col, DataGridViewCheckBoxColumn)
-            If cb Is Nothing Then
-                cb = New DataGridViewCheckBoxColumn With {.Name = Col.Name, .HeaderText = Col.HeaderText, .DataPropertyName = Col.DataPropertyName,
-                    .Width = Col.Width, .Visible = Col.Visible, .SortMode = Col.SortMode}
-                If Col.ReadOnly AndAlso Not Grid.ReadOnly Then cb.ReadOnly = True
-                Dim i = Col.Index
-                Grid.Quiet += 1
-                Try
-                    Grid.BaseColumns.RemoveAt(i)
-                    Grid.BaseColumns.Insert(i, cb)
-                Finally
-                    Grid.Quiet -= 1
-                End Try
-                cb.Tag = Me : Col = cb
-            End If
-            cb.FalseValue = Conv(0) : cb.TrueValue = Conv(1)
+        ''' <summary>Shown as a check box that a click switches: Boolean fields and ValueItems.Presentation = CheckBox.</summary>
+        Friend Function IsCheck() As Boolean
+            Return ValueItems.Presentation = PresentationEnum.CheckBox OrElse DataType Is GetType(Boolean)
+        End Function
+
+        Friend Function CheckOf(v As Object) As CheckState
             For Each it In ValueItems.Values.Items
-                If TypeOf it.DisplayValue Is Boolean Then
-                    If CBool(it.DisplayValue) Then cb.TrueValue = Conv(it.Value) Else cb.FalseValue = Conv(it.Value)
-                ElseIf it.DisplayValue IsNot Nothing Then
-                    cb.ThreeState = True : cb.IndeterminateValue = Conv(it.Value)
+                If it.Value IsNot Nothing AndAlso Not IsDBNull(v) AndAlso CStr(it.Value) = CStr(v) Then
+                    If TypeOf it.DisplayValue Is Boolean Then Return If(CBool(it.DisplayValue), CheckState.Checked, CheckState.Unchecked)
+                    Return CheckState.Indeterminate
                 End If
             Next
-        End Sub
+            Return If(Not IsDBNull(v) AndAlso v IsNot Nothing AndAlso (CStr(v) = "1" OrElse CStr(v) = "True"), CheckState.Checked, CheckState.Unchecked)
+        End Function
+
+        ''' <summary>The value a click moves to: the next value item, else 1/0.</summary>
+        Friend Function NextCheckValue(v As Object) As Object
+            Dim l = ValueItems.Values.Items
+            For i = 0 To l.Count - 1
+                If l(i).Value IsNot Nothing AndAlso Not IsDBNull(v) AndAlso CStr(l(i).Value) = CStr(v) Then Return l((i + 1) Mod l.Count).Value
+            Next
+            If l.Count > 0 Then Return l(0).Value
+            Return If(CheckOf(v) = CheckState.Checked, 0, 1)
+        End Function
     End Class
 
     Public Class C1DataColumnCollection
@@ -403,7 +400,6 @@ Namespace C1.Win.C1TrueDBGrid
             End Set
         End Property
         Friend Sub Changed()
-            c.ApplyValueItems()
             c.Grid.InvalidateColumn(c.Col.Index)
         End Sub
     End Class
@@ -586,7 +582,7 @@ Namespace C1.Win.C1TrueDBGrid
                 End Sub
             Using dlg As New PrintPreviewDialog
                 dlg.Document = doc
-                If g.PreviewInfo.Size.Width > 0 Then dlg.Size = g.PreviewInfo.Size
+                dlg.Size = If(g.PreviewInfo.Size.Width > 0, g.PreviewInfo.Size, New Size(800, 600))
                 If g.PreviewInfo.ZoomFactor > 0 Then dlg.PrintPreviewControl.Zoom = g.PreviewInfo.ZoomFactor / 100
                 dlg.ShowDialog()
             End Using

@@ -28,6 +28,7 @@ Namespace C1.Win.C1TrueDBGrid
         Private _dirty As Boolean
         Private _filterBar, _allowSort As Boolean
         Private _tip As ToolTip, _ftb As TextBox, _fcol As Integer
+        Private _allowAdd, _newEdited As Boolean, _newRv As DataRowView
 
         Public Sub New()
             AllowUserToAddRows = False
@@ -56,7 +57,7 @@ Namespace C1.Win.C1TrueDBGrid
         Public Property AllowFilter As Boolean = True
         Public Property FilterActive As Boolean
         Public Property AllowDrag As Boolean
-        Public Property AllowArrows As Boolean = True
+        Public Property AllowArrows As Boolean
         Public Property CellTips As CellTipEnum
         Public Property MarqueeStyle As MarqueeEnum
         Public Property DataView As DataViewEnum
@@ -92,10 +93,7 @@ Namespace C1.Win.C1TrueDBGrid
 
         Friend Sub SetValue(row As Integer, c As C1DataColumn, value As Object)
             Dim rv = RowView(row)
-            If rv Is Nothing Then
-                If row >= 0 AndAlso row < Rows.Count Then Rows(row).Cells(c.Col.Index).Value = value
-                Return
-            End If
+            If rv Is Nothing Then Return
             rv(c.DataField) = c.Conv(value)
             InvalidateRow(row)
         End Sub
@@ -134,20 +132,11 @@ Namespace C1.Win.C1TrueDBGrid
             ElseIf TypeOf _src Is DataView Then
                 v = CType(_src, DataView)
             End If
-            If v Is Nothing AndAlso _src IsNot Nothing AndAlso Not TypeOf _src Is DataSet Then
-                Quiet += 1
-                Try
-                    _view = Nothing : MyBase.DataSource = _src
-                Finally
-                    Quiet -= 1
-                End Try
-                Return
-            End If
             If v Is _view AndAlso MyBase.DataSource Is v Then Return
             Quiet += 1
             Try
                 If BindingContext Is Nothing Then BindingContext = New BindingContext
-                _view = v
+                _view = v : _newRv = Nothing
                 MyBase.DataSource = v
             Finally
                 Quiet -= 1
@@ -201,7 +190,7 @@ Namespace C1.Win.C1TrueDBGrid
 
         Public Function RowContaining(y As Integer) As Integer
             Dim h = HitTest(RowHeadersWidth \ 2, y)
-            Return If(h.RowIndex >= 0 AndAlso h.RowIndex < Rows.Count AndAlso Not Rows(h.RowIndex).IsNewRow, h.RowIndex, -1)
+            Return h.RowIndex
         End Function
 
         Public Function CellContaining(x As Integer, y As Integer, ByRef rowAt As Integer, ByRef colAt As Integer) As Boolean
@@ -228,12 +217,13 @@ Namespace C1.Win.C1TrueDBGrid
             End Set
         End Property
 
+        ''' <summary>The user adds rows below the last one (Down or Enter on the last row, or a click on the marked row under it).</summary>
         Public Property AllowAddNew As Boolean
             Get
-                Return AllowUserToAddRows
+                Return _allowAdd
             End Get
             Set(value As Boolean)
-                AllowUserToAddRows = value
+                _allowAdd = value : Invalidate()
             End Set
         End Property
 
@@ -371,25 +361,75 @@ Namespace C1.Win.C1TrueDBGrid
         Protected Overrides Sub OnCurrentCellChanged(e As EventArgs)
             MyBase.OnCurrentCellChanged(e)
             Dim p = CurrentCellAddress
+            If _newRv IsNot Nothing AndAlso p.Y >= 0 AndAlso RowView(p.Y) IsNot _newRv Then
+                If IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf FinishNewRow)) Else FinishNewRow()
+            End If
             If p.X < 0 OrElse p = _last Then Return
             _last = p
             If Quiet = 0 Then RaiseEvent RowColChange(Me, New RowColChangeEventArgs)
         End Sub
 
-        ''' <summary>The grid adds the new row when the user moves onto the add-new row.</summary>
-        Protected Overrides Sub OnUserAddedRow(e As DataGridViewRowEventArgs)
-            RaiseEvent BeforeInsert(Me, New CancelEventArgs)
-            MyBase.OnUserAddedRow(e)
+#Region "Adding rows"
+        ' The add-new row is the grid's own: the DataGridView one fails on bound tables under Mono.
+        Private Sub AddNewRow()
+            If Not _allowAdd OrElse _view Is Nothing OrElse [ReadOnly] OrElse _newRv IsNot Nothing OrElse Not EndEdit() Then Return
+            Dim a As New CancelEventArgs
+            RaiseEvent BeforeInsert(Me, a)
+            If a.Cancel Then Return
+            Dim cm = BindingContext(_view)
+            cm.AddNew()
+            _newRv = TryCast(cm.Current, DataRowView) : _newEdited = False
+            If _newRv Is Nothing Then Return
+            For Each c As DataGridViewColumn In MyBase.Columns
+                Dim w = TryCast(c.Tag, C1DataColumn)
+                If w IsNot Nothing AndAlso w.DefaultValue IsNot Nothing AndAlso w.DataField <> "" Then _newRv(w.DataField) = w.Conv(w.DefaultValue)
+            Next
+            Bookmark = _view.Count - 1
             RaiseEvent AfterInsert(Me, EventArgs.Empty)
         End Sub
 
-        Protected Overrides Sub OnDefaultValuesNeeded(e As DataGridViewRowEventArgs)
-            MyBase.OnDefaultValuesNeeded(e)
-            For Each c As DataGridViewColumn In MyBase.Columns
-                Dim w = TryCast(c.Tag, C1DataColumn)
-                If w IsNot Nothing AndAlso w.DefaultValue IsNot Nothing Then e.Row.Cells(c.Index).Value = w.Conv(w.DefaultValue)
-            Next
+        ''' <summary>A new row the user typed into is kept, one left untouched is dropped.</summary>
+        Private Sub FinishNewRow()
+            Dim rv = _newRv
+            If rv Is Nothing Then Return
+            _newRv = Nothing
+            If _newEdited Then rv.EndEdit() Else rv.CancelEdit()
+            If Rows.Count <> _view.Count Then CType(BindingContext(_view), CurrencyManager).Refresh()
         End Sub
+
+        Private Function NewRowArea() As Rectangle
+            If Not _allowAdd OrElse _view Is Nothing OrElse _newRv IsNot Nothing Then Return Rectangle.Empty
+            Dim y = ColumnHeadersHeight + 1
+            If Rows.Count > 0 Then
+                Dim r = GetRowDisplayRectangle(Rows.Count - 1, False)
+                If r.Height = 0 Then Return Rectangle.Empty
+                y = r.Bottom
+            End If
+            Return New Rectangle(1, y, ClientSize.Width - 2, RowTemplate.Height)
+        End Function
+
+        Protected Overrides Sub OnPaint(e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            Dim r = NewRowArea()
+            If r.IsEmpty Then Return
+            e.Graphics.FillRectangle(SystemBrushes.Window, r)
+            e.Graphics.DrawRectangle(SystemPens.ControlDark, r.X, r.Y, r.Width - 1, r.Height - 1)
+            TextRenderer.DrawText(e.Graphics, "*", Font, New Rectangle(r.X, r.Y, RowHeadersWidth, r.Height), ForeColor)
+        End Sub
+
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            If NewRowArea().Contains(e.Location) Then AddNewRow()
+            MyBase.OnMouseDown(e)
+        End Sub
+
+        Protected Overrides Function ProcessDataGridViewKey(e As KeyEventArgs) As Boolean
+            If (e.KeyData = Keys.Down OrElse e.KeyData = Keys.Enter) AndAlso _allowAdd AndAlso Rows.Count > 0 AndAlso CurrentCellAddress.Y = Rows.Count - 1 AndAlso _newRv Is Nothing Then
+                AddNewRow()
+                Return True
+            End If
+            Return MyBase.ProcessDataGridViewKey(e)
+        End Function
+#End Region
 
         Protected Overrides Sub OnCellValidating(e As DataGridViewCellValidatingEventArgs)
             _dirty = False
@@ -399,32 +439,29 @@ Namespace C1.Win.C1TrueDBGrid
                     RaiseEvent BeforeColUpdate(Me, a)
                     If a.Cancel Then CancelEdit() Else _dirty = True
                 End If
-                Dim b As New CancelEventArgs
-                RaiseEvent BeforeRowColChange(Me, b)
-                e.Cancel = b.Cancel
             End If
             MyBase.OnCellValidating(e)
+        End Sub
+
+        Protected Overrides Sub OnCellLeave(e As DataGridViewCellEventArgs)
+            MyBase.OnCellLeave(e)
+            If Quiet = 0 Then RaiseEvent BeforeRowColChange(Me, New CancelEventArgs)
         End Sub
 
         Protected Overrides Sub OnCellEndEdit(e As DataGridViewCellEventArgs)
             MyBase.OnCellEndEdit(e)
             If Quiet > 0 Then Return
+            If _dirty AndAlso _newRv IsNot Nothing AndAlso RowView(e.RowIndex) Is _newRv Then _newEdited = True
             If _dirty Then RaiseEvent AfterColUpdate(Me, New ColEventArgs)
             _dirty = False
             RaiseEvent AfterColEdit(Me, New ColEventArgs)
-        End Sub
-
-        ''' <summary>A check box click is taken at once, as the user sees it.</summary>
-        Protected Overrides Sub OnCurrentCellDirtyStateChanged(e As EventArgs)
-            MyBase.OnCurrentCellDirtyStateChanged(e)
-            If IsCurrentCellDirty AndAlso TypeOf CurrentCell Is DataGridViewCheckBoxCell Then EndEdit()
         End Sub
 
         ''' <summary>Leaving the grid stores the current row's edits in the bound table.</summary>
         Protected Overrides Sub OnLeave(e As EventArgs)
             If AllowUpdateOnBlur AndAlso _view IsNot Nothing AndAlso BindingContext IsNot Nothing AndAlso (_ftb Is Nothing OrElse Not _ftb.Focused) Then
                 EndEdit()
-                BindingContext(_view).EndCurrentEdit()
+                If _newRv IsNot Nothing Then FinishNewRow() Else BindingContext(_view).EndCurrentEdit()
             End If
             MyBase.OnLeave(e)
         End Sub
@@ -436,7 +473,7 @@ Namespace C1.Win.C1TrueDBGrid
             Dim w = TryCast(MyBase.Columns(e.ColumnIndex).Tag, C1DataColumn)
             If w Is Nothing Then Return
             If w.Display.FetchStyle Then RaiseEvent FetchCellStyle(Me, New FetchCellStyleEventArgs(e.RowIndex, New Style(e.CellStyle)))
-            If TypeOf w.Col Is DataGridViewCheckBoxColumn Then Return
+            If w.IsCheck() Then Return
             Dim d = w.Translate(e.Value)
             If d IsNot Nothing Then
                 e.Value = If(TypeOf d Is Image, "", CStr(d))
@@ -489,19 +526,41 @@ Namespace C1.Win.C1TrueDBGrid
                 e.Handled = True
             ElseIf e.RowIndex >= 0 Then
                 Dim w = TryCast(MyBase.Columns(e.ColumnIndex).Tag, C1DataColumn)
-                Dim img = If(w Is Nothing, Nothing, TryCast(w.Translate(e.Value), Image))
+                If w Is Nothing Then Return
+                Dim b = e.CellBounds
+                If w.IsCheck() Then
+                    e.Paint(e.ClipBounds, DataGridViewPaintParts.All And Not DataGridViewPaintParts.ContentForeground)
+                    Dim st = w.CheckOf(e.Value)
+                    ControlPaint.DrawCheckBox(e.Graphics, New Rectangle(b.X + (b.Width - 13) \ 2, b.Y + (b.Height - 13) \ 2, 13, 13),
+                        If(st = CheckState.Unchecked, ButtonState.Normal, If(st = CheckState.Checked, ButtonState.Checked, ButtonState.Checked Or ButtonState.Inactive)))
+                    e.Handled = True
+                    Return
+                End If
+                Dim img = TryCast(w.Translate(e.Value), Image)
                 If img Is Nothing Then Return
-                e.PaintBackground(e.ClipBounds, (e.State And DataGridViewElementStates.Selected) <> 0)
-                e.Graphics.DrawImage(img, e.CellBounds.X + 2, e.CellBounds.Y + (e.CellBounds.Height - img.Height) \ 2, img.Width, img.Height)
+                e.Paint(e.ClipBounds, DataGridViewPaintParts.All And Not DataGridViewPaintParts.ContentForeground)
+                e.Graphics.DrawImage(img, b.X + 2, b.Y + (b.Height - img.Height) \ 2, img.Width, img.Height)
                 e.Handled = True
             End If
         End Sub
 
-        ''' <summary>Enter ends the cell edit and moves on (Mono's editing box keeps the key otherwise).</summary>
-        Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
-            If keyData = Keys.Enter AndAlso IsCurrentCellInEditMode Then Return ProcessEnterKey(keyData)
-            Return MyBase.ProcessCmdKey(msg, keyData)
-        End Function
+        Protected Overrides Sub OnCellBeginEdit(e As DataGridViewCellCancelEventArgs)
+            Dim w = TryCast(MyBase.Columns(e.ColumnIndex).Tag, C1DataColumn)
+            If w IsNot Nothing AndAlso w.IsCheck() Then e.Cancel = True
+            MyBase.OnCellBeginEdit(e)
+        End Sub
+
+        ''' <summary>A click on a value-item check box moves the field to the next value.</summary>
+        Protected Overrides Sub OnCellMouseClick(e As DataGridViewCellMouseEventArgs)
+            MyBase.OnCellMouseClick(e)
+            If e.Button <> MouseButtons.Left OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse RowView(e.RowIndex) Is Nothing Then Return
+            Dim w = TryCast(MyBase.Columns(e.ColumnIndex).Tag, C1DataColumn)
+            If w Is Nothing OrElse Not w.IsCheck() OrElse [ReadOnly] OrElse w.Col.ReadOnly Then Return
+            SetValue(e.RowIndex, w, w.NextCheckValue(w.CellValue(e.RowIndex)))
+            If _newRv IsNot Nothing AndAlso RowView(e.RowIndex) Is _newRv Then _newEdited = True
+            RaiseEvent AfterColUpdate(Me, New ColEventArgs)
+            RaiseEvent AfterColEdit(Me, New ColEventArgs)
+        End Sub
 
         Protected Overrides Sub OnColumnHeaderMouseClick(e As DataGridViewCellMouseEventArgs)
             If _filterBar AndAlso e.Y > ColumnHeadersHeight \ 2 Then
