@@ -593,7 +593,7 @@ CREATE TABLE faappl (
   mutierer INT NULL,
   aktiv TINYINT(1) NULL,
   mandantnr INT NULL,
-  ApplNr INT NOT NULL,
+  ApplNr INT NOT NULL AUTO_INCREMENT,
   PRIMARY KEY (ApplNr)
 );
 CREATE TABLE feldtyp (
@@ -958,7 +958,7 @@ CREATE TABLE postzustellung (
   erstellt_am DATETIME(3) NULL,
   mutiert_am DATETIME(3) NULL,
   mutierer INT NULL,
-  nreintrag INT NOT NULL,
+  nreintrag INT NOT NULL AUTO_INCREMENT,
   PRIMARY KEY (nreintrag)
 );
 CREATE TABLE profil (

@@ -98,6 +98,24 @@ BEGIN
   INSERT INTO dokumentindexmutation (`indexmutationnr`, `dokumenttypnr`, `funktionnr`, `erstellt_am`, `mutiert_am`, `mutierer`, `aktiv`) VALUES (`iindexmutationnr`, `idokumenttypnr`, `ifunktionnr`, `daerstellt_am`, `damutiert_am`, `imutierer`, `baktiv`);
 END$$
 
+DROP PROCEDURE IF EXISTS `pr_edex_bl_EDEX_BL_Auslieferung_Delete`$$
+CREATE PROCEDURE `pr_edex_bl_EDEX_BL_Auslieferung_Delete`(
+  IN `iauslieferungnr` INT,
+  INOUT `iErrorCode` INT)
+BEGIN
+  SET `iErrorCode` = 0;
+  DELETE t FROM edex_bl_auslieferung t WHERE t.`auslieferungnr` = `iauslieferungnr`;
+END$$
+
+DROP PROCEDURE IF EXISTS `pr_edex_bl_EDEX_BL_Auslieferung_SelectOne`$$
+CREATE PROCEDURE `pr_edex_bl_EDEX_BL_Auslieferung_SelectOne`(
+  IN `iauslieferungnr` INT,
+  INOUT `iErrorCode` INT)
+BEGIN
+  SET `iErrorCode` = 0;
+  SELECT t.* FROM edex_bl_auslieferung t WHERE t.`auslieferungnr` = `iauslieferungnr`;
+END$$
+
 DROP PROCEDURE IF EXISTS `edex_pr_EDEX_Favoriten_Insert`$$
 CREATE PROCEDURE `edex_pr_EDEX_Favoriten_Insert`(
   IN `sbezeichnung` VARCHAR(50),
@@ -3135,6 +3153,14 @@ CREATE PROCEDURE `pv_physischesarchiv_update`(
   IN `Original_mutiert_am` DATETIME(3))
 BEGIN
   UPDATE physischesarchiv t SET t.`bezeichnung` = `bezeichnung`, t.`beschreibung` = `beschreibung`, t.`sprache` = `sprache`, t.`mandantnr` = `mandantnr`, t.`aktiv` = `aktiv`, t.`erstellt_am` = `erstellt_am`, t.`mutiert_am` = `mutiert_am`, t.`mutierer` = `mutierer` WHERE t.`physischesarchivnr` = `Original_physischesarchivnr`;
+END$$
+
+DROP PROCEDURE IF EXISTS `pv_profil_select`$$
+CREATE PROCEDURE `pv_profil_select`(
+  IN `mitarbeiternr` INT,
+  IN `mandantnr` INT)
+BEGIN
+  SELECT t.* FROM profil t WHERE t.`mitarbeiternr` = `mitarbeiternr` AND t.`mandantnr` = `mandantnr`;
 END$$
 
 DROP PROCEDURE IF EXISTS `pv_prozess_delete`$$

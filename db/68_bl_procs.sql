@@ -5,9 +5,9 @@
 -- column of the same name.
 -- A BL customer is a partner in blkunde; a BL manager (BLV) an employee in a function group with BLV = 1.
 -- Delivery status (edex_bl_auslieferung.status, names in edex_bl_status): 0 print job stopped, 1 being prepared,
--- 2 ready to print, 3 printed (not confirmed), 4 handed over, 5 archived. A delivery's print job has one part per
--- 25 documents (edex_bl_druckjob rows, status 2 to print, 3 printed not confirmed, 4 printed, 0 stopped); the
--- delivery's status follows its parts.
+-- 2 ready to print, 3 printed (not confirmed), 4 printed (handed over), 5 archived. A delivery's print job has one
+-- part per 25 documents (edex_bl_druckjob rows, status 2 to print, 3 printed not confirmed, 4 printed, 0 stopped);
+-- the delivery's status follows its parts.
 
 -- Tables that db/10 and db/20 do not hold.
 CREATE TABLE IF NOT EXISTS edex_bl_auslieferungdokument (

@@ -5,7 +5,7 @@
 INSERT INTO edex_bl_status (BLStatusnr, Bezeichnung, mandantnr, aktiv, erstellt_am, mutiert_ma, mutierer)
 SELECT v.nr, v.bez, 1, 1, NOW(3), NOW(3), 0 FROM (
   SELECT 0 AS nr, 'Druckauftrag abgebrochen' AS bez UNION ALL SELECT 1, 'In Aufbereitung' UNION ALL SELECT 2, 'Bereit zum Druck'
-  UNION ALL SELECT 3, 'Gedruckt, nicht bestätigt' UNION ALL SELECT 4, 'Ausgehändigt' UNION ALL SELECT 5, 'Archiviert') v
+  UNION ALL SELECT 3, 'Gedruckt, nicht bestätigt' UNION ALL SELECT 4, 'Gedruckt' UNION ALL SELECT 5, 'Archiviert') v
 WHERE NOT EXISTS (SELECT 1 FROM edex_bl_status s WHERE s.BLStatusnr = v.nr);
 
 INSERT INTO edex_bl_periode (periodenr, Periode, monate)

@@ -523,6 +523,10 @@ Partial Public Class EDOKAMain
         MDI_Anzeigen(New frmSerienbriefe(False, 0))
     End Sub
 
+    Private Sub mnuPartnerlisten_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuPartnerlisten.Click
+        MDI_Anzeigen(New frmSBPartnerlisten)
+    End Sub
+
     Private Sub menuSpooler_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuSpooler.Click
         Spooler_Anzeigen()
     End Sub

@@ -28,8 +28,9 @@ Partial Class frmHinweismeldung1
         '
         'Label1
         '
+        Me.Label1.AutoSize = True
         Me.Label1.Location = New System.Drawing.Point(16, 16)
-        Me.Label1.Size = New System.Drawing.Size(360, 150)
+        Me.Label1.MaximumSize = New System.Drawing.Size(600, 0)
         Me.Label1.Name = "Label1"
         '
         'btnOK

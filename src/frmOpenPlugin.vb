@@ -11,7 +11,7 @@ Public Class frmOpenPlugin
         'Gegeben: pluginname = als parameter mitgegeben, muss 100% übereinstimmen
 
         Dim p As System.Diagnostics.Process = New System.Diagnostics.Process()
-        p.StartInfo.FileName = "E:\Software-Projekte\EDOKA\client\EDOKA_Erweiterungen\bin\Debug\EDOKA_Erweiterungen.exe"
+        p.StartInfo.FileName = New clsPlugin().get_path() & "\EDOKA_Erweiterungen.exe"
         ' The host receives the module name and the employee number as /Plugin= and /MA= switches.
         p.StartInfo.Arguments = "/Plugin=" & PluginName & " " & "/MA=" & MitarbeiterNr.ToString
         p.StartInfo.WindowStyle = ProcessWindowStyle.Minimized
