@@ -24,9 +24,12 @@ Public Class frmDokumentpaketuebersicht
     Private Sub Liste_Laden()
         grdPakete.DataSource = Statushandling.Prozedur("edex_sp_dokumentpakete_select", "@mitarbeiternr", m_mitarbeiternr, _
                                                        "@mandantnr", MandantNr, "@individuelles_dp", If(individuelles_dp, 1, 0))
-        grdPakete.Columns("dokumentpaketnr").Visible = False
         btnOeffnen.Enabled = grdPakete.Rows.Count > 0
         Vorlagen_Laden()
+    End Sub
+
+    Private Sub grdPakete_DataBindingComplete(ByVal sender As Object, ByVal e As DataGridViewBindingCompleteEventArgs) Handles grdPakete.DataBindingComplete
+        If grdPakete.Columns.Contains("dokumentpaketnr") Then grdPakete.Columns("dokumentpaketnr").Visible = False
     End Sub
 
     Private Function Aktuelles_Paket() As DataRowView

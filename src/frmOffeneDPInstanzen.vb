@@ -28,11 +28,15 @@ Public Class frmOffeneDPInstanzen
 
     Private Sub Liste_Laden()
         grdInstanzen.DataSource = Generic_Select(1)
-        For Each spalte As String In New String() {"nreintrag", "Dokumentpaketnr", "dokumentpaketnummern", "hacken", "Profilnr", "IndividuellesDP"}
-            grdInstanzen.Columns(spalte).Visible = False
-        Next
         btnFortsetzen.Enabled = grdInstanzen.Rows.Count > 0
         btnLoeschen.Enabled = grdInstanzen.Rows.Count > 0
+    End Sub
+
+    ''' <summary>The grid makes its columns again when the form changes parents: the key columns are hidden each time.</summary>
+    Private Sub grdInstanzen_DataBindingComplete(ByVal sender As Object, ByVal e As DataGridViewBindingCompleteEventArgs) Handles grdInstanzen.DataBindingComplete
+        For Each spalte As String In New String() {"nreintrag", "Dokumentpaketnr", "dokumentpaketnummern", "hacken", "Profilnr", "IndividuellesDP"}
+            If grdInstanzen.Columns.Contains(spalte) Then grdInstanzen.Columns(spalte).Visible = False
+        Next
     End Sub
 
     Private Function Aktuelle_Instanz() As DataRowView

@@ -11,8 +11,11 @@ Public Class frmPartnerzusammenlegung
     Private Sub Liste_Laden()
         Dim dt As DataTable = Statushandling.Prozedur("sp_partnerzusammenlegung_select")
         grdZusammenlegungen.DataSource = dt
-        grdZusammenlegungen.Columns("nreintrag").Visible = False
         btnZusammenlegen.Enabled = dt.Rows.Count > 0
+    End Sub
+
+    Private Sub grdZusammenlegungen_DataBindingComplete(ByVal sender As Object, ByVal e As DataGridViewBindingCompleteEventArgs) Handles grdZusammenlegungen.DataBindingComplete
+        If grdZusammenlegungen.Columns.Contains("nreintrag") Then grdZusammenlegungen.Columns("nreintrag").Visible = False
     End Sub
 
     Private Sub btnZusammenlegen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnZusammenlegen.Click

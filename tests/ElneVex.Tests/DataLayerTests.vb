@@ -8,29 +8,28 @@ Public Class DataLayerTests
 
     <Fact>
     Public Sub Dal_class_writes_reads_changes_and_deletes_its_row()
-        Dim a As New edokadb.clsAnreden
-        a.iNrard00 = New SqlInt32(9901) : a.sCaprs00 = New SqlString("Frau")
-        Assert.True(a.Insert())
-        Assert.Equal("Frau", CStr(a.SelectOne().Rows(0)("caprs00")))
-        a.sCaprs00 = New SqlString("Herr Dr.")
-        Assert.True(a.Update())
-        Assert.Equal("Herr Dr.", CStr(TestDb.Scalar("select caprs00 from anreden where nrard00 = @p0", 9901)))
-        Assert.True(a.Delete())
-        Assert.Equal(0, a.SelectOne().Rows.Count)
+        Dim f As New edokadb.clsEDEX_Favoriten
+        f.sBezeichnung = New SqlString("Briefe") : f.iParentid = New SqlInt32(0) : f.iMitarbeiternr = New SqlInt32(1)
+        f.bAktiv = New SqlBoolean(True)
+        Assert.True(f.Insert())
+        Dim nr As Integer = f.iNreintrag.Value
+        Assert.Equal("Briefe", CStr(f.SelectOne().Rows(0)("bezeichnung")))
+        f.sBezeichnung = New SqlString("Verträge")
+        Assert.True(f.Update())
+        Assert.Equal("Verträge", CStr(TestDb.Scalar("select bezeichnung from edex_favoriten where nreintrag = @p0", nr)))
+        Assert.True(f.Delete())
+        Assert.Equal(0, f.SelectOne().Rows.Count)
     End Sub
 
     <Fact>
     Public Sub Procedure_error_reaches_the_caller_as_the_dal_exception()
-        Dim a As New edokadb.clsAnreden
-        a.iNrard00 = New SqlInt32(9902) : a.sCaprs00 = New SqlString("x")
-        a.Insert()
-        Try
-            Dim ex = Assert.ThrowsAny(Of Exception)(Sub() a.Insert())
-            Assert.Equal("clsAnreden::Insert::Error occured.", ex.Message)
-            Assert.IsType(Of SqlException)(ex.InnerException)
-        Finally
-            a.Delete()
-        End Try
+        TestDb.Scalar("delete from edoka_adressen where nrpar00 = @p0", 990001)
+        Dim a As New edokadb.clsEdoka_adressen
+        a.iNrpar00 = New SqlInt32(990001) : a.sAdresszeile1 = New SqlString("Muster AG")
+        Assert.True(a.Insert())
+        Dim ex = Assert.ThrowsAny(Of Exception)(Sub() a.Insert())
+        Assert.Equal("clsEdoka_adressen::Insert::Error occured.", ex.Message)
+        Assert.Contains("Duplicate", Assert.IsType(Of SqlException)(ex.InnerException).Message)
     End Sub
 
     <Fact>
