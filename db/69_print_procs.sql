@@ -174,13 +174,12 @@ BEGIN
   SELECT p.eintragnr AS Eintragnr, p.beschreibung AS Beschreibung FROM pdfprint p WHERE IFNULL(p.aktiv, 1) = 1 ORDER BY p.eintragnr;
 END//
 
--- The document the spooler just had created: the employee's newest of the type (for the partner, unless 0) since seit.
+-- The document the spooler just had created: the employee's newest of the type since seit.
 DROP PROCEDURE IF EXISTS sp_avq_spooler_dokument//
-CREATE PROCEDURE sp_avq_spooler_dokument(IN mitarbeiternr INT, IN nrpar00 INT, IN dokumenttypnr INT, IN seit DATETIME(3))
+CREATE PROCEDURE sp_avq_spooler_dokument(IN mitarbeiternr INT, IN dokumenttypnr INT, IN seit DATETIME(3))
 BEGIN
   SELECT d.dokumentid FROM dokument d
-  WHERE d.ersteller = mitarbeiternr AND d.dokumenttypnr = dokumenttypnr AND (IFNULL(nrpar00, 0) = 0 OR d.nrpar00 = nrpar00)
-    AND d.erstelltam >= seit
+  WHERE d.ersteller = mitarbeiternr AND d.dokumenttypnr = dokumenttypnr AND d.erstelltam >= seit
   ORDER BY d.erstelltam DESC LIMIT 1;
 END//
 

@@ -1,9 +1,10 @@
 -- Serial letters (Serienbriefe): the procedures of frmSerienbriefe, frmSBPartnerlisten, frmtextmarken, clsEmpfaengerdata,
 -- frmDruckMessage and frmSBEdit, and the row procedures of clsEdex_sb_partnerliste. Parameters are named like the
 -- client's SqlParameters without "@"; columns are always qualified, since a parameter hides a column of the same name.
--- Letter status (edex_sb_serienbrief.status): 0 open, -1 generation triggered, 1 closed.
--- Recipient status (STATUS in the recipient list, edex_sb_empfaenger): 0 entered, 1 triggered, 2 created, 3 printed,
--- 4 confirmed, -1 failed.
+-- Letter status (edex_sb_serienbrief.status, as frmSBEdit lists them): 0 in progress, -1 generation triggered,
+-- 1 (and 2) closed; bldossier -1 not set, 0 documents not in the BL dossier, 1 in the BL dossier.
+-- Recipient status (STATUS in the recipient list, edex_sb_empfaenger), counted in the letter's inbearbeitung, ausgeloest,
+-- erstellt, gedruckt, bestaetigt and fehlerhaft: 0 in progress, 1 triggered, 2 created, 3 printed, 4 confirmed, -1 failed.
 -- Print job status (edex_sb_druckjob.status): 0 prepared and announced, 1 prepared (not announced), 2 printed, 3 deleted.
 
 DELIMITER //
@@ -93,9 +94,11 @@ DROP PROCEDURE IF EXISTS sp_edex_sb_get_serienbriefe//
 CREATE PROCEDURE sp_edex_sb_get_serienbriefe()
 BEGIN
   SELECT s.serienbriefnr AS Nr, s.bezeichnung AS Bezeichnung, t.bezeichnung AS Dokumenttyp,
-         CASE s.status WHEN 1 THEN 'abgeschlossen' WHEN -1 THEN 'ausgelöst' ELSE 'offen' END AS Status,
-         s.inbearbeitung AS Erfasst, s.ausgeloest AS Ausgelöst, s.erstellt AS Erstellt, s.gedruckt AS Gedruckt,
-         s.bestaetigt AS Bestätigt, s.fehlerhaft AS Fehlerhaft, s.bldossier AS BLDossier
+         CASE WHEN s.status IN (1, 2) THEN 'abgeschlossen' WHEN s.status = -1 THEN 'Generierung ausgelöst' ELSE 'in Bearbeitung' END
+           AS Status,
+         s.inbearbeitung AS `In Bearbeitung`, s.ausgeloest AS Ausgelöst, s.erstellt AS Erstellt, s.gedruckt AS Gedruckt,
+         s.bestaetigt AS Bestätigt, s.fehlerhaft AS Fehlerhaft,
+         CASE s.bldossier WHEN 1 THEN 'ja' WHEN 0 THEN 'nein' ELSE 'nicht festgelegt' END AS BLDossier
   FROM edex_sb_serienbrief s LEFT JOIN dokumenttyp t ON t.dokumenttypnr = s.dokumenttypnr
   ORDER BY s.serienbriefnr DESC;
 END//
@@ -125,7 +128,7 @@ BEGIN
     SET serienbriefnr = (SELECT COALESCE(MAX(s.serienbriefnr), 0) + 1 FROM edex_sb_serienbrief s);
     INSERT INTO edex_sb_serienbrief (serienbriefnr, bezeichnung, dokumenttypnr, status, ausgeloest, erstellt, gedruckt, fehlerhaft,
       inbearbeitung, bldossier, bestaetigt)
-    VALUES (serienbriefnr, bezeichnung, dokumenttypnr, 0, 0, 0, 0, 0, 0, 0, 0);
+    VALUES (serienbriefnr, bezeichnung, dokumenttypnr, 0, 0, 0, 0, 0, 0, -1, 0);
     INSERT INTO edex_sb_vorlage (serienbriefnr, vorlage, erweiterung)
     SELECT serienbriefnr, d.datei, IF(LOCATE('.', COALESCE(d.dateiname, '')) > 0, CONCAT('.', SUBSTRING_INDEX(d.dateiname, '.', -1)), '.docx')
     FROM office2010_vorlage_datei d WHERE d.eintragnr = v_eintrag;

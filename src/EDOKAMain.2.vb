@@ -35,7 +35,7 @@ Partial Public Class EDOKAMain
         spnr = New Integer(10) {}
         Edoka_Gestartet = False
         on_Create = False
-        frmpartnerzusammenlegung = New frmPartnerzusammenlegung
+        frmPartnerzusammenlegungForm = New frmPartnerzusammenlegung
         ' A VB Collection is 1-based, so the first item is mnucollection(1), not mnucollection(0).
         mnucollection = New Collection
 

@@ -251,7 +251,7 @@ Public Class frmAvaloqSpooler
             f.ShowDialog()
             f.Dispose()
         End If
-        Dim neu As DataTable = Statushandling.Prozedur("sp_avq_spooler_dokument", "@mitarbeiternr", CInt(MitarbeiterNr), "@nrpar00", CInt(Val(partner)), "@dokumenttypnr", typ, "@seit", seit)
+        Dim neu As DataTable = Statushandling.Prozedur("sp_avq_spooler_dokument", "@mitarbeiternr", CInt(MitarbeiterNr), "@dokumenttypnr", typ, "@seit", seit)
         If neu.Rows.Count = 0 Then Return ""
         Return CStr(neu.Rows(0)("dokumentid"))
     End Function

@@ -1,5 +1,10 @@
+''' <summary>The description of document type Key (sp_dokumenttyp_info); the caller sets the title.</summary>
 Public Class frmDokumenttypInfo
 
     Public Key As Integer
+
+    Private Sub frmDokumenttypInfo_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        grdDaten.DataSource = frmTrefferliste.Prozedur_Lesen("sp_dokumenttyp_info", "@dokumenttypnr", Key)
+    End Sub
 
 End Class

@@ -1,6 +1,13 @@
+''' <summary>The data of prospect (EDOKA Interessent) Partnernr; Display shows it read-only.</summary>
 Public Class frmInteressent
 
     Public Partnernr As Integer
     Public Display As Boolean
+
+    Private Sub frmInteressent_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        Text = Text & " " & Partnernr
+        grdDaten.ReadOnly = Display
+        grdDaten.DataSource = frmTrefferliste.Prozedur_Lesen("sp_partner_details", "@nrpar00", Partnernr)
+    End Sub
 
 End Class

@@ -182,26 +182,26 @@ Public Class frmMitarbeiterFunktionsgruppe
             mfg.iMutierer = MitarbeiterNr
 
             If FokusLeft.Checked Then
-                mfg.iMitarbeiternr = TBLeft.Columns(0).Value
+                mfg.iMitarbeiternr = CInt(TBLeft.Columns(0).Value)
                 ' Für den Fall, dass keine Rows selektiert waren und somit 
                 ' flags.selectCount auf 1 gesetzt wurde muss für das rechte Control 
                 ' die erste Row angesprochen werden
                 If bNewRelation Then
-                    mfg.iFunktionsgruppenr = TBRight.Columns(0).Value
+                    mfg.iFunktionsgruppenr = CInt(TBRight.Columns(0).Value)
                 Else
                     ' Reads the key from the selected row's index, not from the current row.
-                    mfg.iFunktionsgruppenr = TBRight.Columns(0).CellValue(mySelectedRows(i))
+                    mfg.iFunktionsgruppenr = CInt(TBRight.Columns(0).CellValue(mySelectedRows(i)))
                 End If
             Else
                 ' Für den Fall, dass keine Rows selektiert waren und somit 
                 ' flags.selectCount auf 1 gesetzt wurde muss für das linke Control 
                 ' die erste Row angesprochen werden
                 If bNewRelation Then
-                    mfg.iMitarbeiternr = TBLeft.Columns(0).Value
+                    mfg.iMitarbeiternr = CInt(TBLeft.Columns(0).Value)
                 Else
-                    mfg.iMitarbeiternr = TBLeft.Columns(0).CellValue(mySelectedRows(i))
+                    mfg.iMitarbeiternr = CInt(TBLeft.Columns(0).CellValue(mySelectedRows(i)))
                 End If
-                mfg.iFunktionsgruppenr = TBRight.Columns(0).Value
+                mfg.iFunktionsgruppenr = CInt(TBRight.Columns(0).Value)
             End If
 
             Dim newID As Long

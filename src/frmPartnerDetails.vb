@@ -1,5 +1,11 @@
+''' <summary>The master data of partner Partnernr (sp_partner_details).</summary>
 Public Class frmPartnerDetails
 
     Public Partnernr As Integer
+
+    Private Sub frmPartnerDetails_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        Text = Text & " " & Partnernr
+        grdDaten.DataSource = frmTrefferliste.Prozedur_Lesen("sp_partner_details", "@nrpar00", Partnernr)
+    End Sub
 
 End Class

@@ -15,17 +15,81 @@ Partial Class frmPartnerHost
     End Sub
 
     Private components As System.ComponentModel.IContainer
+    Friend WithEvents grdDaten As System.Windows.Forms.DataGridView
+    Friend WithEvents btnSchliessen As System.Windows.Forms.Button
+    Friend WithEvents lblPartner As System.Windows.Forms.Label
+    Friend WithEvents txtPartnernr As System.Windows.Forms.TextBox
+    Friend WithEvents btnAnzeigen As System.Windows.Forms.Button
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.grdDaten = New System.Windows.Forms.DataGridView
+        Me.btnSchliessen = New System.Windows.Forms.Button
+        Me.lblPartner = New System.Windows.Forms.Label
+        Me.txtPartnernr = New System.Windows.Forms.TextBox
+        Me.btnAnzeigen = New System.Windows.Forms.Button
+        CType(Me.grdDaten, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
+        '
+        'lblPartner
+        '
+        Me.lblPartner.Location = New System.Drawing.Point(12, 15)
+        Me.lblPartner.Name = "lblPartner"
+        Me.lblPartner.Size = New System.Drawing.Size(80, 20)
+        Me.lblPartner.Text = "Partner-Nr.:"
+        '
+        'txtPartnernr
+        '
+        Me.txtPartnernr.Location = New System.Drawing.Point(95, 12)
+        Me.txtPartnernr.Name = "txtPartnernr"
+        Me.txtPartnernr.Size = New System.Drawing.Size(150, 20)
+        Me.txtPartnernr.TabIndex = 0
+        '
+        'btnAnzeigen
+        '
+        Me.btnAnzeigen.Location = New System.Drawing.Point(255, 10)
+        Me.btnAnzeigen.Name = "btnAnzeigen"
+        Me.btnAnzeigen.Size = New System.Drawing.Size(100, 24)
+        Me.btnAnzeigen.TabIndex = 1
+        Me.btnAnzeigen.Text = "&Anzeigen"
+        '
+        'grdDaten
+        '
+        Me.grdDaten.AllowUserToAddRows = False
+        Me.grdDaten.AllowUserToDeleteRows = False
+        Me.grdDaten.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.grdDaten.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
+        Me.grdDaten.Location = New System.Drawing.Point(12, 44)
+        Me.grdDaten.Name = "grdDaten"
+        Me.grdDaten.ReadOnly = True
+        Me.grdDaten.RowHeadersVisible = False
+        Me.grdDaten.Size = New System.Drawing.Size(460, 312)
+        Me.grdDaten.TabIndex = 2
+        '
+        'btnSchliessen
+        '
+        Me.btnSchliessen.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnSchliessen.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnSchliessen.Location = New System.Drawing.Point(372, 366)
+        Me.btnSchliessen.Name = "btnSchliessen"
+        Me.btnSchliessen.Size = New System.Drawing.Size(100, 24)
+        Me.btnSchliessen.TabIndex = 3
+        Me.btnSchliessen.Text = "&Schliessen"
         '
         'frmPartnerHost
         '
-        Me.ClientSize = New System.Drawing.Size(400, 300)
+        Me.CancelButton = Me.btnSchliessen
+        Me.ClientSize = New System.Drawing.Size(484, 402)
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.lblPartner, Me.txtPartnernr, Me.btnAnzeigen, Me.grdDaten, Me.btnSchliessen})
+        Me.MinimizeBox = False
         Me.Name = "frmPartnerHost"
-        Me.Text = "Partner Host"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "Partner (Host)"
+        CType(Me.grdDaten, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
+        Me.PerformLayout()
     End Sub
 
 End Class

@@ -63,7 +63,7 @@ Partial Class frmSerienbriefe
         Me.SplitContainer1.Orientation = System.Windows.Forms.Orientation.Horizontal
         Me.SplitContainer1.Panel1.Controls.Add(Me.dgSerienbriefe)
         Me.SplitContainer1.Panel2.Controls.Add(Me.dgDruckjobs)
-        Me.SplitContainer1.Size = New System.Drawing.Size(1000, 470)
+        Me.SplitContainer1.Size = New System.Drawing.Size(940, 470)
         Me.SplitContainer1.SplitterDistance = 300
         '
         'dgSerienbriefe
@@ -94,7 +94,7 @@ Partial Class frmSerienbriefe
         '
         'frmSerienbriefe
         '
-        Me.ClientSize = New System.Drawing.Size(1000, 520)
+        Me.ClientSize = New System.Drawing.Size(940, 520)
         Me.Controls.Add(Me.SplitContainer1)
         Me.Controls.Add(Me.StatusStrip1)
         Me.Controls.Add(Me.ToolStrip1)

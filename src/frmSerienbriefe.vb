@@ -148,10 +148,8 @@ Public Class frmSerienbriefe
     ''' <summary>The letter's counters from its recipients' status (and its status, unless -99).</summary>
     Private Sub Zaehler_Aktualisieren(ByVal nr As Integer, ByVal t As DataTable, Optional ByVal status As Integer = -99)
         Dim anzahl(5) As Integer
-        Dim bl As Integer = 0
         For Each r As DataRow In t.Rows
-            anzahl(Status_von(r) + 1) += 1
-            If t.Columns.Contains("BLKunde") AndAlso r("BLKunde").ToString = "1" Then bl += 1
+            If Status_von(r) >= -1 AndAlso Status_von(r) <= 4 Then anzahl(Status_von(r) + 1) += 1
         Next
         Dim sb As clsEdex_sb_serienbrief = Serienbrief(nr)
         sb.iFehlerhaft = anzahl(0)
@@ -160,7 +158,6 @@ Public Class frmSerienbriefe
         sb.iErstellt = anzahl(3)
         sb.iGedruckt = anzahl(4)
         sb.iBestaetigt = anzahl(5)
-        sb.iBldossier = bl
         If status <> -99 Then sb.iStatus = status
         Try
             conn.OpenConnection()
@@ -185,13 +182,23 @@ Public Class frmSerienbriefe
             End If
         Next
         ds.Tables.Add(at)
+        Vorlage_Entfernen(nr)
         Dim tm As New frmtextmarken(nr, False, ds, Serienbrief(nr).iDokumenttypnr.Value)
         Dim felder As DataTable = tm.init_used_felder()
         tm.Dispose()
+        Vorlage_Entfernen(nr)
         felder.TableName = "UsedFelder"
         ds.Tables.Add(felder)
         Return ds
     End Function
+
+    ''' <summary>
+    ''' The working copy of the template that frmtextmarken left in the temporary folder: its next read writes the
+    ''' template over the file without shortening it, so a longer copy must go first.
+    ''' </summary>
+    Private Shared Sub Vorlage_Entfernen(ByVal nr As Integer)
+        If File.Exists(Tempdir() & nr.ToString & "_vorlage.docx") Then File.Delete(Tempdir() & nr.ToString & "_vorlage.docx")
+    End Sub
 
 #End Region
 
@@ -302,7 +309,7 @@ Public Class frmSerienbriefe
         Dim nr As Integer = Aktuell()
         If nr = 0 Then Exit Sub
         Dim sb As clsEdex_sb_serienbrief = Serienbrief(nr)
-        If sb.iStatus.Value = 1 Then
+        If sb.iStatus.Value = 1 OrElse sb.iStatus.Value = 2 Then
             MsgBox("Der Serienbrief ist abgeschlossen.", MsgBoxStyle.Information)
             Exit Sub
         End If

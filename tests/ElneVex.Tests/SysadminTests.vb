@@ -1,0 +1,90 @@
+Imports ElneVex
+
+''' <summary>The editors of the sysadmin menu, opened as _frmSysadminMenu opens them (New, Eintragnr, Eintrag, Show).</summary>
+Public Class SysadminTests
+    Public Sub New()
+        Ui.Login()
+    End Sub
+
+    Private Shared Function RowOf(ByVal grid As C1.Win.C1TrueDBGrid.C1TrueDBGrid, ByVal field As String, ByVal value As Object) As Integer
+        For i As Integer = 0 To grid.Splits(0).Rows.Count - 1
+            If CStr(grid.Columns(field).CellValue(i)) = CStr(value) Then Return i
+        Next
+        Return -1
+    End Function
+
+    <Fact>
+    Public Sub Domain_editor_grid_shows_its_rows_and_raises_RowColChange_when_the_user_moves()
+        TestDb.Scalar("delete from team where teamnr in (990101, 990102)")
+        TestDb.Scalar("insert into team (teamnr, bezeichnung, mandantnr, aktiv) values (990101, 'Testteam A', 1, 1), (990102, 'Testteam B', 1, 1)")
+        Dim f As New frmDomainTeam
+        Try
+            f.Eintragnr = 50 : f.Eintrag = "Team"
+            Ui.Open(f)
+            Assert.Equal("Team", f.Text)
+            Assert.Equal(CInt(TestDb.Scalar("select count(*) from team")), f.DomainList.Splits(0).Rows.Count)
+            f.DomainList.Row = RowOf(f.DomainList, "teamnr", 990101)
+            Dim moved As Integer
+            AddHandler f.DomainList.RowColChange, Sub() moved += 1
+            Ui.Key(f.DomainList, Keys.Down)
+            Assert.Equal(1, moved)
+            Assert.Equal("Testteam B", f.DomainList.Columns("bezeichnung").Text)
+        Finally
+            f.Close()
+            TestDb.Scalar("delete from team where teamnr in (990101, 990102)")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Domain_editor_saves_a_row_the_user_adds_and_shows_it_after_reopening()
+        TestDb.Scalar("delete from team where teamnr = 990103")
+        Dim f As New frmDomainTeam
+        Try
+            Ui.Open(f)
+            f.DomainList.Row = f.DomainList.Splits(0).Rows.Count - 1
+            Ui.Key(f.DomainList, Keys.Down)
+            Ui.Type(f.DomainList, "teamnr", "990103")
+            Ui.Type(f.DomainList, "bezeichnung", "Testteam C")
+            Ui.Type(f.DomainList, "mandantnr", "1")
+            Ui.Key(f.DomainList, Keys.Up)
+            Ui.Press(f.ToolBar1, 1)
+            Assert.Empty(Ui.Boxes)
+            Assert.Equal("Testteam C", TestDb.Scalar("select bezeichnung from team where teamnr = 990103"))
+            Assert.True(CBool(TestDb.Scalar("select aktiv from team where teamnr = 990103")))
+            f.Close()
+            f = Ui.Open(New frmDomainTeam)
+            Assert.True(RowOf(f.DomainList, "bezeichnung", "Testteam C") >= 0)
+        Finally
+            f.Close()
+            TestDb.Scalar("delete from team where teamnr = 990103")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Link_editor_connects_employee_and_function_and_shows_the_link_after_reopening()
+        TestDb.Scalar("delete from mitarbeiter_funktionsgruppe where funktionsgruppenr = 990201")
+        TestDb.Scalar("delete from funktionsgruppe where funktionsgruppenr = 990201")
+        TestDb.Scalar("insert into funktionsgruppe (funktionsgruppenr, bezeichnung, mandantnr, aktiv) values (990201, 'Testfunktion', 1, 1)")
+        Dim f As New frmMitarbeiterFunktionsgruppe
+        Try
+            f.Eintragnr = 48 : f.Eintrag = "Mitarbeiter-Funktionsgruppe"
+            Ui.Open(f)
+            f.TBLeft.Row = RowOf(f.TBLeft, "mitarbeiternr", Globals.MitarbeiterNr)
+            f.TBRight.Row = RowOf(f.TBRight, "funktionsgruppenr", 990201)
+            f.BtnConnect.PerformClick()
+            Ui.Pump()
+            Assert.Equal(1, CInt(TestDb.Scalar("select count(*) from mitarbeiter_funktionsgruppe where mitarbeiternr = @p0 and funktionsgruppenr = 990201 and aktiv = 1", Globals.MitarbeiterNr)))
+            f.Close()
+            f = New frmMitarbeiterFunktionsgruppe
+            Ui.Open(f)
+            f.FokusRight.Checked = True
+            f.TBRight.Row = RowOf(f.TBRight, "funktionsgruppenr", 990201)
+            Assert.Equal(1, f.TBBottom.Splits(0).Rows.Count)
+            Assert.Equal(CInt(Globals.MitarbeiterNr), CInt(f.TBBottom.Columns("mitarbeiternr").CellValue(0)))
+        Finally
+            f.Close()
+            TestDb.Scalar("delete from mitarbeiter_funktionsgruppe where funktionsgruppenr = 990201")
+            TestDb.Scalar("delete from funktionsgruppe where funktionsgruppenr = 990201")
+        End Try
+    End Sub
+End Class

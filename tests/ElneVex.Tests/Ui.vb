@@ -1,0 +1,79 @@
+Imports ElneVex
+
+''' <summary>
+''' Forms under Xvfb: the session state init_system sets up, the user's keys, typing and clicks, message pumping, and
+''' message boxes answered with Answer (their texts kept in Boxes) instead of blocking the test.
+''' </summary>
+Public Module Ui
+    Private s_LoggedIn As Boolean
+    Private WithEvents s_Timer As Timer
+    Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+    Public Boxes As New List(Of String)
+    Public Answer As DialogResult = DialogResult.No
+
+    ''' <summary>The user, tenant and application data, read as init_system reads them.</summary>
+    Public Sub Login()
+        TestDb.Init()
+        Boxes.Clear()
+        Answer = DialogResult.No
+        If s_LoggedIn Then Exit Sub
+        Assert.True(Globals.Mitarbeiter.Get_Mitarbeiter())
+        Globals.Applikationsdaten = Globals.DivFnkt.Get_Appldata(1, Globals.Version)
+        Globals.AppldataRow = 0
+        s_LoggedIn = True
+    End Sub
+
+    Public Sub Pump(Optional ByVal ms As Integer = 100)
+        If s_Timer Is Nothing Then
+            s_Timer = New Timer With {.Interval = 200}
+            s_Timer.Start()
+        End If
+        Dim t As Date = Now.AddMilliseconds(ms)
+        Do
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop While Now < t
+    End Sub
+
+    Public Function Open(Of T As Form)(ByVal f As T) As T
+        Pump(0)
+        f.Show()
+        Pump()
+        Return f
+    End Function
+
+    ''' <summary>A key the user presses in the grid.</summary>
+    Public Sub Key(ByVal grid As DataGridView, ByVal k As Keys)
+        GetType(DataGridView).GetMethod("ProcessDataGridViewKey", Flags).Invoke(grid, {New KeyEventArgs(k)})
+        Pump()
+    End Sub
+
+    ''' <summary>The user types text into the cell of column field in the grid's current row.</summary>
+    Public Sub Type(ByVal grid As DataGridView, ByVal field As String, ByVal text As String)
+        Dim col = grid.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.DataPropertyName = field)
+        grid.CurrentCell = grid.Item(col.Index, grid.CurrentCellAddress.Y)
+        grid.BeginEdit(True)
+        grid.EditingControl.Text = text
+        grid.EndEdit()
+        Pump()
+    End Sub
+
+    ''' <summary>A click on button i of the toolbar.</summary>
+    Public Sub Press(ByVal bar As ToolBar, ByVal i As Integer)
+        GetType(ToolBar).GetMethod("OnButtonClick", Flags).Invoke(bar, {New ToolBarButtonClickEventArgs(bar.Buttons(i))})
+        Pump()
+    End Sub
+
+    ' An open message box (Mono's MessageBoxForm) is answered: the button of Answer, else its first one.
+    Private Sub s_Timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles s_Timer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.GetType.Name <> "MessageBoxForm" OrElse Not f.Visible Then Continue For
+            Dim target As Button = Nothing
+            For Each b As Button In f.Controls.OfType(Of Button)()
+                If b.DialogResult = Answer OrElse target Is Nothing Then target = b
+            Next
+            Boxes.Add(CStr(f.GetType.GetField("msgbox_text", Flags).GetValue(f)))
+            If target IsNot Nothing Then target.PerformClick() Else f.Close()
+        Next
+    End Sub
+End Module
