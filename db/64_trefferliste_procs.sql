@@ -367,6 +367,91 @@ BEGIN
                     WHERE mr.mitarbeiternr = mitarbeiternr AND COALESCE(mr.aktiv, 1) = 1 AND COALESCE(r.sysadminrolle, 0) = 1)), 1, 0);
 END//
 
+-- The rights of employees on a document (dokumentid) or document type (dokumenttyp): anzeigen, erstellen, bearbeiten,
+-- loeschen. A system administrator has them all; else the employee's active roles give them for the document type
+-- (rolle_dokumenttyp, not excluded; a confidential document (vertraulichdok or the document's flag) only through a
+-- role that allows confidential ones, or to its creator and the employee responsible). A document with permission
+-- restrictions gives its rights through the employee's function groups only. mitarbeiternr 0 lists the employees
+-- (restricted to the function groups in funktionsliste when given) that have the right asked by berechtigung
+-- (0/1 anzeigen, 2 erstellen, 3 bearbeiten); otherwise the row of that employee, none when lacking it. stv: 0.
+CREATE PROCEDURE SP_Dokumentberechtigung(IN dokumenttyp INT, IN mitarbeiternr INT, IN partnernr INT, IN dokumentid VARCHAR(22),
+    IN berechtigung INT, IN mitarbeiterdok INT, IN vipdok INT, IN vertraulichdok INT, IN currentmitarbeiter INT, IN funktionen INT,
+    IN funktionsliste VARCHAR(255), INOUT stv INT)
+BEGIN
+  DECLARE v_typ INT;
+  DECLARE v_vertraulich INT DEFAULT 0;
+  DECLARE v_ersteller, v_verantwortlich INT;
+  DECLARE v_einschraenkung INT DEFAULT 0;
+  SET stv = 0;
+  SET funktionsliste = REPLACE(COALESCE(funktionsliste, ''), ' ', '');
+  SET v_typ = dokumenttyp;
+  IF COALESCE(dokumentid, '') <> '' THEN
+    SELECT d.dokumenttypnr, COALESCE(d.vertraulich, 0), d.ersteller, d.verantwortlich
+      INTO v_typ, v_vertraulich, v_ersteller, v_verantwortlich FROM dokument d WHERE d.dokumentid = dokumentid;
+    SET v_einschraenkung = IF(EXISTS (SELECT 1 FROM dokumentfunktionsgruppe f WHERE f.dokumentid = dokumentid AND COALESCE(f.aktiv, 1) = 1), 1, 0);
+  END IF;
+  IF COALESCE(vertraulichdok, 0) = 1 THEN SET v_vertraulich = 1; END IF;
+
+  DROP TEMPORARY TABLE IF EXISTS tl_recht;
+  CREATE TEMPORARY TABLE tl_recht AS
+  SELECT m.mitarbeiternr, CONCAT(m.name, ' ', m.vorname) AS mitarbeiter,
+         CASE WHEN EXISTS (SELECT 1 FROM mitarbeiterrolle mr JOIN rolle r ON r.rollenr = mr.rollenr
+                           WHERE mr.mitarbeiternr = m.mitarbeiternr AND COALESCE(mr.aktiv, 1) = 1 AND COALESCE(r.aktiv, 1) = 1
+                             AND COALESCE(r.sysadminrolle, 0) = 1) THEN 1 ELSE 0 END AS sysadmin,
+         CASE WHEN m.mitarbeiternr IN (v_ersteller, v_verantwortlich) THEN 1 ELSE 0 END AS eigen
+  FROM mitarbeiter m
+  WHERE COALESCE(m.aktiv, 1) = 1
+    AND (COALESCE(mitarbeiternr, 0) = 0 OR m.mitarbeiternr = mitarbeiternr)
+    AND (funktionsliste = '' OR EXISTS (SELECT 1 FROM mitarbeiter_funktionsgruppe mf WHERE mf.mitarbeiternr = m.mitarbeiternr
+                                         AND COALESCE(mf.aktiv, 1) = 1 AND FIND_IN_SET(mf.funktionsgruppenr, funktionsliste) > 0));
+
+  DROP TEMPORARY TABLE IF EXISTS tl_rechte;
+  CREATE TEMPORARY TABLE tl_rechte AS
+  SELECT x.mitarbeiter, x.mitarbeiternr,
+         CASE WHEN x.sysadmin = 1 THEN 1 WHEN v_einschraenkung = 1 THEN COALESCE(f.anzeigen, 0) ELSE COALESCE(t.anzeigen, 0) END AS anzeigen,
+         CASE WHEN x.sysadmin = 1 THEN 1 ELSE COALESCE(t.erstellen, 0) END AS erstellen,
+         CASE WHEN x.sysadmin = 1 THEN 1 WHEN v_einschraenkung = 1 THEN COALESCE(f.bearbeiten, 0) ELSE COALESCE(t.bearbeiten, 0) END AS bearbeiten,
+         CASE WHEN x.sysadmin = 1 THEN 1 WHEN v_einschraenkung = 1 THEN COALESCE(f.loeschen, 0) ELSE COALESCE(t.loeschen, 0) END AS loeschen
+  FROM tl_recht x
+  LEFT JOIN (SELECT mr.mitarbeiternr, MAX(COALESCE(rd.anzeigen, 0)) AS anzeigen, MAX(COALESCE(rd.erstellen, 0)) AS erstellen,
+                    MAX(COALESCE(rd.bearbeiten, 0)) AS bearbeiten, MAX(COALESCE(rd.loeschen, 0)) AS loeschen,
+                    MAX(COALESCE(rd.vertraulich_gestattet, 0)) AS vertraulich
+             FROM mitarbeiterrolle mr JOIN rolle_dokumenttyp rd ON rd.rollenr = mr.rollenr
+             WHERE rd.dokumenttypnr = v_typ AND COALESCE(mr.aktiv, 1) = 1 AND COALESCE(rd.aktiv, 1) = 1
+               AND COALESCE(rd.ausschluss, 0) = 0
+             GROUP BY mr.mitarbeiternr) t ON t.mitarbeiternr = x.mitarbeiternr AND (v_vertraulich = 0 OR t.vertraulich = 1 OR x.eigen = 1)
+  LEFT JOIN (SELECT mf.mitarbeiternr, MAX(COALESCE(g.anzeigen, 0)) AS anzeigen, MAX(COALESCE(g.bearbeiten, 0)) AS bearbeiten,
+                    MAX(COALESCE(g.loeschen, 0)) AS loeschen
+             FROM mitarbeiter_funktionsgruppe mf JOIN dokumentfunktionsgruppe g ON g.funktionsgruppenr = mf.funktionsgruppenr
+             WHERE g.dokumentid = dokumentid AND COALESCE(g.aktiv, 1) = 1 AND COALESCE(mf.aktiv, 1) = 1
+             GROUP BY mf.mitarbeiternr) f ON f.mitarbeiternr = x.mitarbeiternr;
+  DROP TEMPORARY TABLE tl_recht;
+
+  SELECT r.mitarbeiter, r.mitarbeiternr, r.anzeigen, r.erstellen, r.bearbeiten, r.loeschen FROM tl_rechte r
+  WHERE CASE WHEN berechtigung = 2 THEN r.erstellen WHEN berechtigung = 3 THEN r.bearbeiten ELSE r.anzeigen END = 1
+  ORDER BY r.mitarbeiter;
+  DROP TEMPORARY TABLE tl_rechte;
+END//
+
+-- Deletes a document: no longer active, with the reason and who deleted it.
+CREATE PROCEDURE SP_Dokument_delete(IN dokumentid VARCHAR(22), IN mitarbeiter INT, IN loeschgrund VARCHAR(255))
+BEGIN
+  UPDATE dokument d SET d.aktiv = 0, d.loeschgrund = loeschgrund, d.mutierer = mitarbeiter, d.mutiertam = NOW(3)
+  WHERE d.dokumentid = dokumentid;
+END//
+
+-- fnkt 1: result 1, a reason is asked for cancelling and kept as a note; fnkt 0: stores the note of the document.
+CREATE PROCEDURE sp_insert_notiz(IN fnkt INT, IN dokumentid VARCHAR(255), IN notiz VARCHAR(1024), IN mitarbeiternr INT, INOUT result INT)
+BEGIN
+  SET result = 1;
+  IF fnkt = 0 THEN
+    INSERT INTO notizen (notiznr, dokumentid, betreff, notiz, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer)
+    SELECT COALESCE(MAX(n.notiznr), 0) + 1, dokumentid, 'Aufhebung', notiz,
+           (SELECT m.mandantnr FROM mitarbeiter m WHERE m.mitarbeiternr = mitarbeiternr), 1, NOW(3), NOW(3), mitarbeiternr
+    FROM notizen n;
+  END IF;
+END//
+
 -- ---------------------------------------------------------------------------------------------------------------
 -- The forms the hit list opens
 -- ---------------------------------------------------------------------------------------------------------------
@@ -436,7 +521,7 @@ BEGIN
     VALUES (profilnr, mitarbeiternr, mandantnr, 1, NOW(3), 'Control', 'Control', 'Control', 'Control', 'Control', 'Control',
             'Control', 'Control', 1);
     SET @tl_sql = (SELECT CONCAT('UPDATE profil SET ', GROUP_CONCAT(CONCAT('`', c.COLUMN_NAME, '` = COALESCE(`', c.COLUMN_NAME, '`, ',
-                     CASE WHEN c.DATA_TYPE IN ('varchar', 'char', 'text') THEN  WHEN c.DATA_TYPE = 'datetime' THEN 'NOW(3)'
+                     CASE WHEN c.DATA_TYPE IN ('varchar', 'char', 'text') THEN QUOTE('') WHEN c.DATA_TYPE = 'datetime' THEN 'NOW(3)'
                           ELSE '0' END, ')')), ' WHERE profilnr = ?')
                    FROM information_schema.COLUMNS c WHERE c.TABLE_SCHEMA = DATABASE() AND c.TABLE_NAME = 'profil');
     SET @tl_nr = profilnr;

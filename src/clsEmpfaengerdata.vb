@@ -6,7 +6,7 @@ Public Class clsEmpfaengerdata
     Private reservedwords As Collection()
     Private Dokid As Integer
     Sub New(ByRef DsEmpfaenger As DataSet, ByVal Serienbriefnr As Integer)
-        dsempfaenger = DsEmpfaenger
+        Me.dsempfaenger = DsEmpfaenger
         Me.Serienbriefnr = Serienbriefnr
     End Sub
     Public Function Get_Empfaenger()

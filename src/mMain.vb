@@ -20,10 +20,20 @@ Public Module mMain
             Exit Sub
         End Try
         EDOKALib.Common.Action.Load(args)
+        AddHandler Application.ThreadException, AddressOf Fehler_Anzeigen
 
         Dim f As New EDOKAMain
         f.CmdArgsSimulated = args
         SingleInstance.Run(f)
+    End Sub
+
+    ''' <summary>
+    ''' An error no handler caught is shown and the program goes on, as the .NET error dialog's "Continue" does (Mono
+    ''' ends the program instead where it has no dialog, e.g. under Xvfb).
+    ''' </summary>
+    Private Sub Fehler_Anzeigen(ByVal sender As Object, ByVal e As Threading.ThreadExceptionEventArgs)
+        Console.WriteLine(e.Exception.ToString)
+        MsgBox(e.Exception.Message, MsgBoxStyle.Critical, "EDOKA")
     End Sub
 
     ''' <summary>

@@ -87,4 +87,66 @@ Public Class SysadminTests
             TestDb.Scalar("delete from funktionsgruppe where funktionsgruppenr = 990201")
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Employee_is_added_to_a_team_and_a_function_and_saved()
+        Dim loeschen As String = "delete from teammitarbeiter where teamnr = 990301; delete from mitarbeiter_funktionsgruppe where funktionsgruppenr = 990302; " &
+            "delete from mitarbeiter where tgnummer = 'TEST990'; delete from team where teamnr = 990301; delete from funktionsgruppe where funktionsgruppenr = 990302"
+        TestDb.Scalar(loeschen)
+        TestDb.Scalar("insert into team (teamnr, bezeichnung, mandantnr, aktiv) values (990301, 'Testteam M', 1, 1); " &
+                      "insert into funktionsgruppe (funktionsgruppenr, bezeichnung, mandantnr, aktiv) values (990302, 'Testfunktion M', 1, 1)")
+        Dim f As New frmDomainMitarbeiter
+        Try
+            f.Eintragnr = 49 : f.Eintrag = "Mitarbeiter"
+            Ui.Open(f)
+            Ui.Press(f.ToolBar1, 2)
+            Ui.Type(f.DomainList, "name", "Testmann")
+            Ui.Type(f.DomainList, "vorname", "Tim")
+            Ui.Type(f.DomainList, "tgnummer", "TEST990")
+            f.TBRight_Team.Row = RowOf(f.TBRight_Team, "teamnr", 990301)
+            f.BtnConnect.PerformClick()
+            f.TBRight_Funktion.Row = RowOf(f.TBRight_Funktion, "funktionsgruppenr", 990302)
+            f.BtnConnectFnk.PerformClick()
+            Ui.Press(f.ToolBar1, 1)
+            Assert.Empty(Ui.Boxes)
+            Dim nr As Object = TestDb.Scalar("select mitarbeiternr from mitarbeiter where tgnummer = 'TEST990' and name = 'Testmann'")
+            Assert.NotNull(nr)
+            Assert.Equal(1, CInt(TestDb.Scalar("select count(*) from teammitarbeiter where mitarbeiternr = @p0 and teamnr = 990301", nr)))
+            Assert.Equal(1, CInt(TestDb.Scalar("select count(*) from mitarbeiter_funktionsgruppe where mitarbeiternr = @p0 and funktionsgruppenr = 990302", nr)))
+        Finally
+            f.Close()
+            TestDb.Scalar(loeschen)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Document_type_is_created_changed_and_saved()
+        TestDb.Scalar("delete from dokumenttyp where bezeichnung = 'Testdokumenttyp 990'")
+        Dim f As New frmDomainDokumenttypDetail
+        Try
+            f.NeuerEintrag = True
+            Ui.Open(f)
+            f.TxTBezeichnung.Text = "Testdokumenttyp 990"
+            f.TxTBeschreibung.Text = "neu"
+            Ui.Press(f.ToolBar1, 1)
+            Assert.Empty(Ui.Boxes)
+            Dim nr As Object = TestDb.Scalar("select dokumenttypnr from dokumenttyp where bezeichnung = 'Testdokumenttyp 990'")
+            Assert.NotNull(nr)
+            Assert.Equal(CStr(nr), f.Dokumenttypnr.Text)
+            f.TxTBeschreibung.Text = "geändert"
+            f.cVertraulich.Checked = True
+            Ui.Press(f.ToolBar1, 1)
+            f.Close()
+            f = New frmDomainDokumenttypDetail
+            f.NeuerEintrag = False
+            f.DokumentTypkey = CLng(nr)
+            Ui.Open(f)
+            Assert.Equal("geändert", f.TxTBeschreibung.Text)
+            Assert.True(f.cVertraulich.Checked)
+            Assert.Equal(1, CInt(TestDb.Scalar("select count(*) from dokumenttyp where bezeichnung = 'Testdokumenttyp 990'")))
+        Finally
+            f.Close()
+            TestDb.Scalar("delete from dokumenttyp where bezeichnung = 'Testdokumenttyp 990'")
+        End Try
+    End Sub
 End Class
