@@ -3,7 +3,8 @@
 -- barcode number, the corrections, the partner search and details, the profiles. Parameters are named like the
 -- client's SqlParameters without "@"; columns are always qualified, since a parameter hides a column of the same name.
 -- Folders: the rows of dokumentart below a root (parentid 0); a document lies in the folder its type names in
--- dokumenttyp.dokumentart_kundendossier. Status names -2 (archiviert) and -3 (aufgehoben) mark a closed document.
+-- dokumenttyp.dokumentart_kundendossier (else dokumentart_neuerstellung). Status names -2 (archiviert) and -3
+-- (aufgehoben) mark a closed document.
 
 -- The person (number 100000000 and above) a business partner belongs to; its partners hang below it in the hit list.
 CREATE TABLE IF NOT EXISTS partnerperson (
@@ -47,7 +48,7 @@ BEGIN
 
   DROP TEMPORARY TABLE IF EXISTS tl_dok;
   CREATE TEMPORARY TABLE tl_dok AS
-  SELECT d.dokumentid, d.nrpar00, t.dokumentart_kundendossier AS dokumentartnr
+  SELECT d.dokumentid, d.nrpar00, COALESCE(t.dokumentart_kundendossier, t.dokumentart_neuerstellung) AS dokumentartnr
   FROM dokument d
   LEFT JOIN dokumenttyp t ON t.dokumenttypnr = d.dokumenttypnr
   LEFT JOIN status s ON s.statusnr = d.statusnr
@@ -546,7 +547,7 @@ END//
 -- The document with this id or barcode-label number: its partner and its folder (frmSearchDoc).
 CREATE PROCEDURE sp_searchdoc(IN suchnr VARCHAR(255))
 BEGIN
-  SELECT d.dokumentid, d.nrpar00, COALESCE(t.dokumentart_kundendossier, 0) AS dokumentart
+  SELECT d.dokumentid, d.nrpar00, COALESCE(t.dokumentart_kundendossier, t.dokumentart_neuerstellung, 0) AS dokumentart
   FROM dokument d LEFT JOIN dokumenttyp t ON t.dokumenttypnr = d.dokumenttypnr
   WHERE d.dokumentid = TRIM(suchnr) OR CAST(d.bck AS CHAR) = TRIM(suchnr) OR CAST(d.barcodenr AS CHAR) = TRIM(suchnr)
   ORDER BY d.dokumentid = TRIM(suchnr) DESC

@@ -268,7 +268,7 @@ Public Class frmAvaloqSpooler
                 ' NewFileCheck removed an entry meanwhile.
             End Try
         Next
-        DivFnkt.print_office(dokumentid, Me, True)
+        DivFnkt.print_office(dokumentid, Me, False)
     End Sub
 
     ''' <summary>The package instance: all its document types, the ones created ("Hacken") and the file's values.</summary>

@@ -485,6 +485,7 @@ Partial Public Class frmDokumentbearbeitung
         mcbzust.Fill_Data(Generic_Select(3), False)
         ii = MitarbeiterNr
         mcbzust.SelectedValue = ii
+        teamzustaendig = ii
         progress.Bar1a.Value = 60
         progress.Refresh()
 

@@ -1,8 +1,8 @@
 Partial Public Class frmMD
 
     ''' <summary>Prints an Office document of the list at once (Button2_Click), through clsDivFnkt.print_office.</summary>
-    Private Sub print_office(ByVal dokumentid As String, ByVal formx As Form, ByVal direkt As Boolean)
-        Globals.DivFnkt.print_office(dokumentid, formx, direkt)
+    Private Sub print_office(ByVal dokumentid As String, ByVal formx As Form, ByVal ShowMsg As Boolean)
+        Globals.DivFnkt.print_office(dokumentid, formx, ShowMsg)
     End Sub
 
 End Class

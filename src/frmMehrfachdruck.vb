@@ -114,7 +114,7 @@ Public Class frmMehrfachdruck
                     m_PDF.Print_ShowPDF(datei)
                 End If
             Else
-                Globals.DivFnkt.print_office(d.DokumentId, Me, True)
+                Globals.DivFnkt.print_office(d.DokumentId, Me, False)
             End If
             Protokoll(d.DokumentId & ": gedruckt")
             Return True

@@ -351,7 +351,7 @@ Partial Public Class frmTrefferliste
         tvhwnd = tvstruktur.Handle
 
         'Call the API to change the ScrollBar 
-        SetScrollPos(tvhwnd, 0, 1, False)
+        Try : SetScrollPos(tvhwnd, 0, 1, False) : Catch ex As Exception : End Try ' user32 is not there on Mono
     End Sub
 
     Private Sub mnuHostNotizenAnzeigen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHostNotizenAnzeigen.Click

@@ -345,7 +345,8 @@ Partial Public Class frmTrefferliste
 
     ''' <summary>True when the employee may see the current document (only a confidential one is checked).</summary>
     Private Function Darf_Anzeigen() As Boolean
-        If Not CBool(DokList.Columns("vertraulich").Value) Then Return True
+        Dim vertraulich As Object = DokList.Columns("vertraulich").Value
+        If IsDBNull(vertraulich) OrElse Not CBool(vertraulich) Then Return True
         Dim t As DataTable = DivFnkt.Berechtigte_Mitarbeiter(DokList.Columns("dokumenttypnr").Value, MitarbeiterNr, DokList.Columns("partnernr").Value,
                                                              DokList.Columns("dokumentid").Value, 0, 0, 0, 1, "")
         Return t.Rows.Count > 0 AndAlso t.Rows(0).Item("anzeigen") = 1

@@ -37,9 +37,9 @@ Public Module mMain
     End Sub
 
     ''' <summary>
-    ''' One EDOKA per user: the first instance listens on a local TCP port (its number in PortFile); a second start
-    ''' sends its command line there. The running window gets it as a WM_COPYDATA message through its WndProc, whose
-    ''' LParam points to the command line (Unicode, arguments separated by line feeds).
+    ''' One EDOKA per user and installation: the first instance listens on a local TCP port (its number in PortFile);
+    ''' a second start sends its command line there. The running window gets it as a WM_COPYDATA message through its
+    ''' WndProc, whose LParam points to the command line (Unicode, arguments separated by line feeds).
     ''' </summary>
     Public Class SingleInstance
 
@@ -56,8 +56,10 @@ Public Module mMain
         Private Shared s_Form As Form
         Private Shared s_Listener As Net.Sockets.TcpListener
 
+        ''' <summary>Per user and installation (program folder).</summary>
         Private Shared Function PortFile() As String
-            Return IO.Path.Combine(IO.Path.GetTempPath(), "ElneVex." & Environment.UserName & ".port")
+            Dim ort As Integer = LCase(Application.StartupPath).GetHashCode And &H7FFFFFFF
+            Return IO.Path.Combine(IO.Path.GetTempPath(), "ElneVex." & Environment.UserName & "." & ort & ".port")
         End Function
 
         ''' <summary>True when a running instance took the command line.</summary>

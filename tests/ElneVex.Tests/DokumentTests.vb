@@ -2,14 +2,14 @@ Imports ElneVex
 
 ''' <summary>
 ''' Documents of a partner, created and edited through the editing forms as the hit list opens them. The test
-''' partner 880001 and the document type "Serienbrief Kundeninformation" (a Word template whose bookmarks take the
-''' address fields) come from the seed; each test adds the user's profile and team and removes what it made.
+''' partner 880001, the user's team and the document type 9701 "Kundenbrief" (a Word template whose bookmarks take the
+''' partner's address lines) come from the seed; each test adds the user's profile and removes what it made.
 ''' </summary>
 Public Class DokumentTests
     Implements IDisposable
 
     Private ReadOnly m_Profile As New DataTable
-    Private ReadOnly m_Dokumenttypnr As Integer
+    Private Const Dokumenttypnr As Integer = 9701
     Private ReadOnly m_Vorher As New List(Of String)
     Private Shared ReadOnly s_Tabellen() As String = {"doks", "statushistory", "notizen", "dokumentinfo_wert", "dokumentzuordnungen",
         "dokumentinfomeldung", "dokumentfunktionsgruppe", "dokumentcoldindexwert", "dokument_in_bearbeitung", "journal_dokumentzugriff", "dokument"}
@@ -18,13 +18,10 @@ Public Class DokumentTests
         Ui.Login()
         Aufraeumen()
         m_Vorher.AddRange(Neue_Dokumente())
-        TestDb.Scalar("insert into profil (profilnr, mitarbeiternr, bezeichnung, mandantnr, aktiv, unterschriftlinks, unterschriftrechts) values (990401, @p0, 'Testprofil', 1, 1, @p0, @p0); " &
-                      "insert into team (teamnr, bezeichnung, mandantnr, aktiv) values (990402, 'Testteam D', 1, 1); " &
-                      "insert into teammitarbeiter (teammitarbeiternr, teamnr, mitarbeiternr, mandantnr, aktiv) values (990403, 990402, @p0, 1, 1)", Globals.MitarbeiterNr)
+        TestDb.Scalar("insert into profil (profilnr, mitarbeiternr, bezeichnung, mandantnr, aktiv, unterschriftlinks, unterschriftrechts) values (990401, @p0, 'Testprofil', 1, 1, @p0, @p0)", Globals.MitarbeiterNr)
         Using da As New SqlDataAdapter("select * from profil where profilnr = 990401", TestDb.ConnectionString)
             da.Fill(m_Profile)
         End Using
-        m_Dokumenttypnr = CInt(TestDb.Scalar("select dokumenttypnr from dokumenttyp where bezeichnung = 'Serienbrief Kundeninformation'"))
     End Sub
 
     ''' <summary>The documents of partner 880001 that were not there before the test.</summary>
@@ -46,36 +43,84 @@ Public Class DokumentTests
                 TestDb.Scalar("delete from " & t & " where dokumentid = @p0", id)
             Next
         Next
-        TestDb.Scalar("delete from teammitarbeiter where teammitarbeiternr = 990403; delete from team where teamnr = 990402; delete from profil where profilnr = 990401")
+        TestDb.Scalar("delete from profil where profilnr = 990401")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Aufraeumen()
     End Sub
 
-    ''' <summary>Waits until the finished document is stored (NewFileCheck finds Word closed and calls Finishing).</summary>
-    Private Shared Function Gespeichert(ByVal dokumentid As String) As Boolean
-        For i As Integer = 1 To 100
-            If CInt(TestDb.Scalar("select count(*) from doks where dokumentid = @p0", dokumentid)) > 0 Then Return True
-            Ui.Pump(100)
-        Next
-        Return False
-    End Function
-
-    <Fact>
-    Public Sub Document_is_created_from_the_template_with_the_partners_data_and_stored()
+    ''' <summary>
+    ''' A document of the type for the partner, created as the hit list's Create_Dokument creates it (frmDokumentbearbeitung,
+    ''' Weiter); once NewFileCheck finds Word closed, the file is stored. Returns the new document's id.
+    ''' </summary>
+    Private Function Erstellen() As String
         Dim f As New frmDokumentbearbeitung
         f.Profile = m_Profile
         f.Profilnr = 990401
         f.Partnernr = "880001"
-        f.Dokumenttypnr = m_Dokumenttypnr
+        f.Dokumenttypnr = Dokumenttypnr
         f.CreateDocument = True
         Ui.Open(f)
         f.btnWeiter.PerformClick()
         Ui.Pump()
         Assert.Empty(Ui.Boxes)
         Dim id As String = Assert.Single(Neue_Dokumente())
-        Assert.True(Gespeichert(id))
+        For i As Integer = 1 To 100
+            If CInt(TestDb.Scalar("select count(*) from doks where dokumentid = @p0", id)) > 0 Then Exit For
+            Ui.Pump(100)
+        Next
+        f.Dispose()
+        Return id
+    End Function
+
+    <Fact>
+    Public Sub Document_is_created_from_the_template_with_the_partners_data_and_stored()
+        Dim id As String = Erstellen()
+        Dim datei As String = IO.Path.Combine(IO.Path.GetTempPath(), id & ".docx")
+        Assert.True(New DocMgmt().Get_From_DB(id, datei))
+        Dim doc = New Microsoft.Office.Interop.Word.Application().Documents.Open(datei)
+        Assert.Equal("Herr", doc.Bookmarks("TGEDKBriefanrede").Range.Text)
+        Assert.Equal("Hans Muster", doc.Bookmarks("TGEDKZustelladresse").Range.Text)
+        doc.Close()
+        IO.File.Delete(datei)
+    End Sub
+
+    ''' <summary>A document of the partner as the hit list lists it, opened in frmDokumentInfoEdit as its MenuItem21 opens it.</summary>
+    Private Function InfoEdit(ByVal id As String) As frmDokumentInfoEdit
+        Dim f As New frmDokumentInfoEdit
+        f.Profilnr = 990401
+        f.Profile = m_Profile
+        f.EditDokumentid = id
+        f.Partnernr = "880001"
+        f.Dokumenttypnr = Dokumenttypnr
+        f.Dokument_Ist_Abgeschlossen = False
+        f.Dokumentinfobearbeiten = True
+        f.CreateDocument = False
+        Return Ui.Open(f)
+    End Function
+
+    <Fact>
+    Public Sub Document_information_and_a_new_note_are_saved_and_shown_again()
+        Dim id As String = Erstellen()
+        Dim f As frmDokumentInfoEdit = InfoEdit(id)
+        f.txtBemerkung.Text = "Kunde ruft zurück"
+        Ui.Dialog = Sub(d)
+                        Dim n = CType(d, frmNotizen)
+                        n.TextBox1.Text = "Rückruf"
+                        n.TextBox2.Text = "Am Montag anrufen"
+                        n.BtnOK.PerformClick()
+                    End Sub
+        f.MnuNeueNotiz.PerformClick()
+        f.btnWeiter.PerformClick()
+        Ui.Pump()
+        Assert.Empty(Ui.Boxes)
+        Assert.Equal("Kunde ruft zurück", TestDb.Scalar("select bemerkung from dokument where dokumentid = @p0", id))
+        Assert.Equal("Am Montag anrufen", TestDb.Scalar("select notiz from notizen where dokumentid = @p0 and betreff = 'Rückruf'", id))
+        f.Dispose()
+        f = InfoEdit(id)
+        Assert.Equal("Kunde ruft zurück", f.txtBemerkung.Text)
+        Assert.Equal("Rückruf", f.Notizlist.Columns("betreff").CellValue(0))
         f.Dispose()
     End Sub
 End Class

@@ -10,12 +10,14 @@ Public Module Ui
     Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
     Public Boxes As New List(Of String)
     Public Answer As DialogResult = DialogResult.No
+    Public Dialog As Action(Of Form)
 
     ''' <summary>The user, tenant and application data, read as init_system reads them.</summary>
     Public Sub Login()
         TestDb.Init()
         Boxes.Clear()
         Answer = DialogResult.No
+        Dialog = Nothing
         If s_LoggedIn Then Exit Sub
         Assert.True(Globals.Mitarbeiter.Get_Mitarbeiter())
         Globals.Applikationsdaten = Globals.DivFnkt.Get_Appldata(1, Globals.Version)
@@ -64,15 +66,28 @@ Public Module Ui
         Pump()
     End Sub
 
-    ' An open message box (Mono's MessageBoxForm) is answered: the button of Answer, else its first one.
+    ' An open message box (Mono's MessageBoxForm) is answered: the button of Answer, else its first one. Another modal
+    ' dialog is handed to Dialog (once), or closed and its name kept in Boxes.
     Private Sub s_Timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles s_Timer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If f.GetType.Name <> "MessageBoxForm" OrElse Not f.Visible Then Continue For
+            If Not f.Visible OrElse Not f.Modal Then Continue For
+            If f.GetType.Name <> "MessageBoxForm" Then
+                Dim d As Action(Of Form) = Dialog
+                Dialog = Nothing
+                If d Is Nothing Then
+                    Boxes.Add(f.Name)
+                    f.Close()
+                Else
+                    d(f)
+                End If
+                Continue For
+            End If
             Dim target As Button = Nothing
             For Each b As Button In f.Controls.OfType(Of Button)()
                 If b.DialogResult = Answer OrElse target Is Nothing Then target = b
             Next
             Boxes.Add(CStr(f.GetType.GetField("msgbox_text", Flags).GetValue(f)))
+            If Environment.GetEnvironmentVariable("UI_TRACE") <> "" Then Console.WriteLine(Environment.StackTrace)
             If target IsNot Nothing Then target.PerformClick() Else f.Close()
         Next
     End Sub
