@@ -139,17 +139,17 @@ Partial Public Class frmDokumentbearbeitungED
 
             doka.iColdstatus = 0
 
-            doka.iMutierertieam = mcbteam.SelectedValue
+            doka.iMutierertieam = CInt(mcbteam.SelectedValue)
 
 
             ' Only a new document gets a creator and the retention, processing and reminder
             ' periods copied from the document type. Edits keep the periods stored at creation.
             If neu Then
                 doka.iErsteller = MitarbeiterNr
-                doka.iErstellerteam = mcbteam.SelectedValue
+                doka.iErstellerteam = CInt(mcbteam.SelectedValue)
                 doka.daErstelltam = Now()
                 doka.iMutierer = MitarbeiterNr
-                doka.iMutiererteam = mcbteam.SelectedValue
+                doka.iMutiererteam = CInt(mcbteam.SelectedValue)
                 doka.daMutiertam = Now()
                 If bckdokument = True Then
                     doka.iBck = 1
@@ -163,23 +163,23 @@ Partial Public Class frmDokumentbearbeitungED
                 doka.iMonierung_in_tagen = doktyp.iAnzahl_tage.Value
             Else
                 doka.iMutierer = MitarbeiterNr
-                doka.iMutierertieam = mcbteam.SelectedValue
+                doka.iMutierertieam = CInt(mcbteam.SelectedValue)
                 doka.daMutiertam = Now()
             End If
 
-            doka.iUnterschriftlinks = mcbunterschriftlinks.SelectedValue
-            doka.iUnterschriftrechts = mcbunterschriftrechts.SelectedValue
-            doka.iVerantwortlich = mcbverantwortlich.SelectedValue
+            doka.iUnterschriftlinks = CInt(mcbunterschriftlinks.SelectedValue)
+            doka.iUnterschriftrechts = CInt(mcbunterschriftrechts.SelectedValue)
+            doka.iVerantwortlich = CInt(mcbverantwortlich.SelectedValue)
             doka.bVertraulich = cvertraulich.Checked
             doka.sZustelladresse = txtZustelladresse.Text
             doka.sAnredezustelladresse = txtAnredeZusteller.Text
             If rbZustaendigKube.Checked = True Then
-                doka.iZustaendiger = mcbkube.SelectedValue
+                doka.iZustaendiger = CInt(mcbkube.SelectedValue)
             Else
-                doka.iZustaendiger = mcbzust.SelectedValue
+                doka.iZustaendiger = CInt(mcbzust.SelectedValue)
             End If
 
-            doka.iPostzustellung = mcbpostzustellung.SelectedValue
+            doka.iPostzustellung = CInt(mcbpostzustellung.SelectedValue)
             doka.bZustaendig_kube = rbZustaendigKube.Checked
 
             If cGesperrt.Checked = True Then
@@ -199,7 +199,7 @@ Partial Public Class frmDokumentbearbeitungED
             ' A new document takes no status from the combobox here. It gets its status from
             ' Status_Erstellen after the insert.
             If CreateDocument = False Then
-                doka.iStatusnr = mcbstatus.SelectedValue
+                doka.iStatusnr = CInt(mcbstatus.SelectedValue)
             End If
 
             doka.daErstellungsdatum = DateTimePicker1.Value
@@ -272,8 +272,8 @@ Partial Public Class frmDokumentbearbeitungED
                 dt_cold_index = Generic_Select(14)
                 ' COLD folder and schema come from the first row of Generic_Select(14). An empty
                 ' result throws before anything is inserted.
-                doka.sColdfolder = dt_cold_index.Rows(0)(0)
-                doka.sColdschema = dt_cold_index.Rows(0)(1)
+                doka.sColdfolder = CStr(dt_cold_index.Rows(0)(0))
+                doka.sColdschema = CStr(dt_cold_index.Rows(0)(1))
                 doka.Insert()
 
                 dt_cold_index.Dispose()
