@@ -32,8 +32,10 @@ WHERE NOT EXISTS (SELECT 1 FROM dokumentart a WHERE a.dokumentartnr = v.nr);
 
 INSERT INTO dokumenttyp (dokumenttypnr, bezeichnung, beschreibung, zu_vercolden, zu_retournieren, vertrauliches_dokument,
   wird_nicht_geloescht, aufbewahrungsfrist_elektronisch, aufbewahrungsfrist_physisch, mandantnr, aktiv, erstellt_am, mutiert_am,
-  mutierer, dokumentart_kundendossier, dokumentstatus)
-SELECT v.nr, v.bez, v.bez, 0, v.ret, 0, 0, 10, 10, 1, 1, NOW(3), NOW(3), 0, v.art, 1 FROM (
+  mutierer, dokumentart_kundendossier, dokumentstatus, funktionen_zuweisen, unterschrift_links, unterschrift_rechts, cold_ersetzen,
+  bezeichnungmut, kundendokument, intern, vertrag, anzahl_tage, dbearbeitungszeit, tage_mutation, office_vorlagenr)
+SELECT v.nr, v.bez, v.bez, 0, v.ret, 0, 0, 10, 10, 1, 1, NOW(3), NOW(3), 0, v.art, 1, 0, 1, 1, 0, 1, 1, 0, v.ret, 0, 0, 0,
+  IF(v.nr = 9401, 9701, NULL) FROM (
   SELECT 9401 AS nr, 'Brief an Kunde' AS bez, 0 AS ret, 9401 AS art UNION ALL SELECT 9402, 'Kontovertrag', 1, 9402
   UNION ALL SELECT 9403, 'Hypothekarvertrag', 1, 9404) v
 WHERE NOT EXISTS (SELECT 1 FROM dokumenttyp t WHERE t.dokumenttypnr = v.nr);
@@ -64,8 +66,9 @@ SELECT v.nr, v.anrede, v.vorname, v.name, v.strasse, v.hausnr, v.plz, v.ort FROM
   UNION ALL SELECT 10000003, 3, '', 'Beispiel AG', 'Industriestrasse', '12', '8570', 'Weinfelden') v
 WHERE NOT EXISTS (SELECT 1 FROM partner_hauptadresse a WHERE a.NRPAR00 = v.nr);
 
-INSERT INTO edoka_adressen (nrpar00, adresszeile1, adresszeile2, adresszeile3)
-SELECT v.nr, v.z1, v.z2, v.z3 FROM (
+INSERT INTO edoka_adressen (nrpar00, adresszeile1, adresszeile2, adresszeile3, adresszeile4, adresszeile5, adresszeile6,
+  adresszeile7)
+SELECT v.nr, v.z1, v.z2, v.z3, '', '', '', '' FROM (
   SELECT 10000001 AS nr, 'Herr' AS z1, 'Hans Muster' AS z2, 'Bahnhofstrasse 1, 8500 Frauenfeld' AS z3
   UNION ALL SELECT 10000002, 'Herr', 'Hans Muster', 'Bahnhofstrasse 1, 8500 Frauenfeld'
   UNION ALL SELECT 10000003, 'Firma', 'Beispiel AG', 'Industriestrasse 12, 8570 Weinfelden') v

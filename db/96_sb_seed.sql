@@ -37,9 +37,10 @@ INSERT INTO dokumenttyp (dokumenttypnr, bezeichnung, beschreibung, zu_vercolden,
   wird_importiert, anzahl_tage, dbearbeitungszeit, tage_mutation, partnersaldierung_statusalt, wird_nicht_geloescht,
   vertrauliches_dokument, unterschrift_links, unterschrift_rechts, monate_bis_zur_archivierung, aufbewahrungsfrist_elektronisch,
   aufbewahrungsfrist_physisch, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer, office_vorlagenr, amsdokument, hostdokument,
-  Dokument_wird_erstellt, Dokument_wird_retourniert, nurnative)
+  Dokument_wird_erstellt, Dokument_wird_retourniert, nurnative, dokumentart_kundendossier, anzeigezurdokumenterstellung,
+  funktionen_zuweisen, cold_ersetzen, bezeichnungmut, intern, kundendokument, vertrag)
 SELECT s.dtnr, 'Serienbrief Kundeninformation', 'Serienbrief Kundeninformation', 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 10, 10, 1, 1,
-  NOW(3), NOW(3), 0, s.ovnr, 0, 0, 1, 0, 0 FROM sb_seed s;
+  NOW(3), NOW(3), 0, s.ovnr, 0, 0, 1, 0, 0, 9401, 1, 0, 0, 1, 0, 1, 0 FROM sb_seed s;
 INSERT INTO vorlagenfeld (vorlagenfeldnr, dokumenttypnr, vorlagenfeldregelnr, feldname, beginntextmarke, endetextmarke, ausstiegsmakro,
   einstiegsmakro, testdaten, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer)
 SELECT s.vfnr + v.i, s.dtnr, v.nr, v.bez, v.tm, '', 0, 0, '', 1, 1, NOW(3), NOW(3), 0 FROM sb_seed s JOIN (
@@ -51,8 +52,9 @@ DROP TEMPORARY TABLE sb_seed;
 INSERT INTO partner (NRPAR00, BKPAR00, saldiert)
 SELECT v.nr, v.bez, 0 FROM (SELECT 880001 AS nr, 'Muster Hans, Frauenfeld' AS bez UNION ALL SELECT 880002, 'Beispiel Anna, Weinfelden') v
 WHERE NOT EXISTS (SELECT 1 FROM partner p WHERE p.NRPAR00 = v.nr);
-INSERT INTO edoka_adressen (nrpar00, adresszeile1, adresszeile2, adresszeile3, adresszeile4)
-SELECT v.nr, v.a1, v.a2, v.a3, v.a4 FROM (
+INSERT INTO edoka_adressen (nrpar00, adresszeile1, adresszeile2, adresszeile3, adresszeile4, adresszeile5, adresszeile6,
+  adresszeile7)
+SELECT v.nr, v.a1, v.a2, v.a3, v.a4, '', '', '' FROM (
   SELECT 880001 AS nr, 'Herr' AS a1, 'Hans Muster' AS a2, 'Bahnhofstrasse 1' AS a3, '8500 Frauenfeld' AS a4
   UNION ALL SELECT 880002, 'Frau', 'Anna Beispiel', 'Marktgasse 5', '8570 Weinfelden') v
 WHERE NOT EXISTS (SELECT 1 FROM edoka_adressen a WHERE a.nrpar00 = v.nr);

@@ -31,12 +31,19 @@ INSERT INTO dokumenttyp (dokumenttypnr, bezeichnung, beschreibung, zu_vercolden,
   vertrauliches_dokument, unterschrift_links, unterschrift_rechts, monate_bis_zur_archivierung, aufbewahrungsfrist_elektronisch,
   aufbewahrungsfrist_physisch, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer, office_vorlagenr, amsdokument, hostdokument,
   Dokument_wird_erstellt, Dokument_wird_retourniert, nurnative, cold_ersetzen, email_versand, funktionen_zuweisen, vertrag,
-  bezeichnungmut, anzeigezurdokumenterstellung, eldokimport, intern, kundendokument, dokumentstatus)
+  bezeichnungmut, anzeigezurdokumenterstellung, eldokimport, intern, kundendokument, dokumentstatus, dokumentart_kundendossier)
 SELECT 9701, 'Kundenbrief', 'Brief an den Kunden', 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 1, 1, 0, 10, 10, 1, 1, NOW(3), NOW(3), 0, 9701, 0, 0,
-  1, 0, 0, 0, 0, 0, 0, 1, 1, 0, 0, 1, 1 FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM dokumenttyp t WHERE t.dokumenttypnr = 9701);
+  1, 0, 0, 0, 0, 0, 0, 1, 1, 0, 0, 1, 1, 9401 FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM dokumenttyp t WHERE t.dokumenttypnr = 9701);
 INSERT INTO vorlagenfeld (vorlagenfeldnr, dokumenttypnr, vorlagenfeldregelnr, feldname, beginntextmarke, endetextmarke, ausstiegsmakro,
   einstiegsmakro, testdaten, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer)
 SELECT v.nr, 9701, v.regel, v.feld, v.marke, '', 0, 0, '', 1, 1, NOW(3), NOW(3), 0 FROM (
   SELECT 9701 AS nr, 9701 AS regel, 'Anrede' AS feld, 'TGEDKBriefanrede' AS marke
   UNION ALL SELECT 9702, 9702, 'Adresszeile2', 'TGEDKZustelladresse') v
 WHERE NOT EXISTS (SELECT 1 FROM vorlagenfeld f WHERE f.vorlagenfeldnr = v.nr);
+
+-- Reasons offered when documents are deleted (grundtyp 2, frmLoeschgrund), cancelled (4) or deleted together (99, frmMultiDelete).
+INSERT INTO grund (grundnr, grund, grundtyp, erstellt_am, mutiert_am, mutierer, aktiv, mandantnr)
+SELECT v.nr, v.txt, v.typ, NOW(3), NOW(3), 0, 1, 1 FROM (
+  SELECT 9701 AS nr, 'Dokument fehlerhaft erstellt' AS txt, 2 AS typ UNION ALL SELECT 9702, 'Vertrag aufgelöst', 4
+  UNION ALL SELECT 9703, 'Dokument doppelt erfasst', 99) v
+WHERE NOT EXISTS (SELECT 1 FROM grund g WHERE g.grundnr = v.nr);

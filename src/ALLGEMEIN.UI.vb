@@ -24,7 +24,7 @@ Namespace Global.ALLGEMEIN.UI
                                    screen.Dispose()
                                End Sub
             screen.Show()
-            screen.Refresh()
+            System.Windows.Forms.Application.DoEvents()
             t.Start()
         End Sub
     End Class

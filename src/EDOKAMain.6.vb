@@ -12,6 +12,7 @@ Partial Public Class EDOKAMain
     Private Titel As String
     Private MeldungenText As String
     Private MeldungBlinkt As Boolean
+    Private Schliessend As Boolean
     Private Dokumentpakete As New DataTable
 
 #Region "Single instance"
@@ -54,6 +55,20 @@ Partial Public Class EDOKAMain
             End If
         Next
         If aktion Then Spooler_Anzeigen()
+    End Sub
+
+    ''' <summary>
+    ''' EDOKAMain_Closing ends with Application.Exit, which raises Closing of every form again (on Mono without end, each
+    ''' time asking whether to quit): while Closing runs, the inner call passes.
+    ''' </summary>
+    Protected Overrides Sub OnClosing(ByVal e As System.ComponentModel.CancelEventArgs)
+        If Schliessend Then Exit Sub
+        Schliessend = True
+        Try
+            MyBase.OnClosing(e)
+        Finally
+            Schliessend = False
+        End Try
     End Sub
 
 #End Region
@@ -568,6 +583,10 @@ Partial Public Class EDOKAMain
     End Sub
 
     Private Sub MenuItem37_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem37.Click
+        If IsDBNull(Applikationsdaten.Rows(AppldataRow).Item("relNotes")) Then
+            MsgBox("Es sind keine Release-Informationen vorhanden.", MsgBoxStyle.Information, "EDOKA")
+            Exit Sub
+        End If
         getRelNotes(Applikationsdaten.Rows(AppldataRow).Item("relNotes"))
         Dim oDocView As New frmWordViewer
         oDocView.addressBar.Text = Applikationsdaten.Rows(AppldataRow).Item("pfad_temporaer_dokumente") & "relNotes.docx"

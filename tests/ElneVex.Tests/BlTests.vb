@@ -22,7 +22,11 @@ Public Class BlTests
         Try
             dossier.NRPar00 = m_Partner
             Ui.Open(dossier)
-            Ui.Dialog = Sub(d) CType(d, frmBLDruck).btnWeiter.PerformClick()
+            Ui.Dialog = Sub(d)
+                            Dim druck = CType(d, frmBLDruck)
+                            druck.cbgrundlage1.Checked = True
+                            druck.btnWeiter.PerformClick()
+                        End Sub
             Ui.Press(dossier.ToolBar1, 1)
             Assert.Empty(Ui.Boxes)
             Dim alnr As Integer = CInt(TestDb.Scalar("select max(auslieferungnr) from edex_bl_auslieferung where nrpar00 = @p0", m_Partner))

@@ -7,6 +7,7 @@ Imports ElneVex
 Public Module Ui
     Private s_LoggedIn As Boolean
     Private WithEvents s_Timer As Timer
+    Private ReadOnly s_Dialoge As New HashSet(Of Form)
     Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
     Public Boxes As New List(Of String)
     Public Answer As DialogResult = DialogResult.No
@@ -67,18 +68,18 @@ Public Module Ui
     End Sub
 
     ' An open message box (Mono's MessageBoxForm) is answered: the button of Answer, else its first one. Another modal
-    ' dialog is handed to Dialog (once), or closed and its name kept in Boxes.
+    ' dialog is handed to Dialog (once, after the tick), or closed and its name kept in Boxes.
     Private Sub s_Timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles s_Timer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Visible OrElse Not f.Modal Then Continue For
             If f.GetType.Name <> "MessageBoxForm" Then
-                Dim d As Action(Of Form) = Dialog
-                Dialog = Nothing
-                If d Is Nothing Then
+                If Not s_Dialoge.Add(f) Then Continue For
+                If Dialog Is Nothing Then
                     Boxes.Add(f.Name)
                     f.Close()
                 Else
-                    d(f)
+                    f.BeginInvoke(Dialog, f)
+                    Dialog = Nothing
                 End If
                 Continue For
             End If
