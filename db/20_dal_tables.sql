@@ -162,7 +162,7 @@ CREATE TABLE applikation (
   PRIMARY KEY (applikationsnr)
 );
 CREATE TABLE key_tabelle (
-  keynr INT NOT NULL,
+  keynr INT NOT NULL AUTO_INCREMENT,
   beschreibung VARCHAR(255) NULL,
   key_wert INT NULL,
   mandantnr INT NULL,

@@ -67,6 +67,19 @@ Public Module Ui
         Pump()
     End Sub
 
+    ' The dialog must be closed once the test's action on it is done; if not, or if the action fails, that is noted.
+    Private Sub Bedienen(ByVal d As Action(Of Form), ByVal f As Form)
+        Try
+            d(f)
+        Catch ex As Exception
+            Boxes.Add(f.Name & ": " & ex.Message)
+        End Try
+        If f.Visible Then
+            Boxes.Add(f.Name & " bleibt offen")
+            f.Close()
+        End If
+    End Sub
+
     ' An open message box (Mono's MessageBoxForm) is answered: the button of Answer, else its first one. Another modal
     ' dialog is handed to Dialog (once, after the tick), or closed and its name kept in Boxes.
     Private Sub s_Timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles s_Timer.Tick
@@ -78,8 +91,9 @@ Public Module Ui
                     Boxes.Add(f.Name)
                     f.Close()
                 Else
-                    f.BeginInvoke(Dialog, f)
+                    Dim d As Action(Of Form) = Dialog
                     Dialog = Nothing
+                    f.BeginInvoke(New MethodInvoker(Sub() Bedienen(d, f)))
                 End If
                 Continue For
             End If
