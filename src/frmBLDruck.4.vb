@@ -349,7 +349,6 @@ Partial Public Class frmBLDruck
 
             Call DivFnkt.Status_Dokumentbearbeitung(2, Me.Dokumentid, False, "")
         Catch ex As Exception
-            Console.WriteLine("DBG X " & ex.ToString)
             'Löschen Auslieferung bei Fehler:
             Dim _msg As String
             ' The delivery record is removed only when this run created it. Restore uses mode 1

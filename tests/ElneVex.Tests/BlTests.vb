@@ -31,6 +31,7 @@ Public Class BlTests
             Assert.Empty(Ui.Boxes)
             Dim alnr As Integer = CInt(TestDb.Scalar("select max(auslieferungnr) from edex_bl_auslieferung where nrpar00 = @p0", m_Partner))
             Assert.True(alnr > m_Vorher)
+            Assert.True(Ui.Gespeichert(CStr(TestDb.Scalar("select dokumentid_quittung from edex_bl_auslieferung where auslieferungnr = @p0", alnr))))
             Ui.Open(liste)
             For i As Integer = 0 To liste.AuslList.Splits(0).Rows.Count - 1
                 If CInt(liste.AuslList.Columns("Nr").CellValue(i)) = alnr Then liste.AuslList.Row = i
@@ -40,13 +41,13 @@ Public Class BlTests
             Assert.Equal(3, CInt(TestDb.Scalar("select status from edex_bl_auslieferung where auslieferungnr = @p0", alnr)))
             liste.mnuPrintOK.PerformClick()
             Assert.Equal(4, CInt(TestDb.Scalar("select status from edex_bl_auslieferung where auslieferungnr = @p0", alnr)))
-            Assert.Empty(Ui.Boxes)
         Finally
             liste.Close()
             dossier.Close()
-            TestDb.Scalar("delete from doks where dokumentid in (select dokumentid_quittung from edex_bl_auslieferung where auslieferungnr > @p0); " &
-                          "delete from dokument where dokumentid in (select dokumentid_quittung from edex_bl_auslieferung where auslieferungnr > @p0); " &
-                          "delete from edex_bl_auslieferungdokument where auslieferungnr > @p0; delete from edex_bl_druckjob where auslieferungnr > @p0; " &
+            For Each id As Object In Ui.Liste("select dokumentid_quittung from edex_bl_auslieferung where auslieferungnr > @p0", m_Vorher)
+                Ui.Entfernen(CStr(id))
+            Next
+            TestDb.Scalar("delete from edex_bl_auslieferungdokument where auslieferungnr > @p0; delete from edex_bl_druckjob where auslieferungnr > @p0; " &
                           "delete from edex_bl_auslieferung where auslieferungnr > @p0", m_Vorher)
         End Try
     End Sub

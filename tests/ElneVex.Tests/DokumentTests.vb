@@ -2,7 +2,7 @@ Imports ElneVex
 
 ''' <summary>
 ''' Documents of a partner, created and edited through the editing forms as the hit list opens them. The test
-''' partner 880001, the user's team and the document type 9701 "Kundenbrief" (a Word template whose bookmarks take the
+''' partner 880002, the user's team and the document type 9701 "Kundenbrief" (a Word template whose bookmarks take the
 ''' partner's address lines) come from the seed; each test adds the user's profile and removes what it made.
 ''' </summary>
 Public Class DokumentTests
@@ -11,8 +11,6 @@ Public Class DokumentTests
     Private ReadOnly m_Profile As New DataTable
     Private Const Dokumenttypnr As Integer = 9701
     Private ReadOnly m_Vorher As New List(Of String)
-    Private Shared ReadOnly s_Tabellen() As String = {"doks", "statushistory", "notizen", "dokumentinfo_wert", "dokumentzuordnungen",
-        "dokumentinfomeldung", "dokumentfunktionsgruppe", "dokumentcoldindexwert", "dokument_in_bearbeitung", "journal_dokumentzugriff", "dokument"}
 
     Public Sub New()
         Ui.Login()
@@ -24,24 +22,14 @@ Public Class DokumentTests
         End Using
     End Sub
 
-    ''' <summary>The documents of partner 880001 that were not there before the test.</summary>
+    ''' <summary>The documents of partner 880002 that were not there before the test.</summary>
     Private Function Neue_Dokumente() As List(Of String)
-        Dim l As New List(Of String)
-        Using da As New SqlDataAdapter("select dokumentid from dokument where nrpar00 = 880001", TestDb.ConnectionString)
-            Dim t As New DataTable
-            da.Fill(t)
-            For Each r As DataRow In t.Rows
-                If Not m_Vorher.Contains(CStr(r(0))) Then l.Add(CStr(r(0)))
-            Next
-        End Using
-        Return l
+        Return Ui.Liste("select dokumentid from dokument where nrpar00 = 880002").Select(Function(o) CStr(o)).Where(Function(id) Not m_Vorher.Contains(id)).ToList()
     End Function
 
     Private Sub Aufraeumen()
         For Each id As String In Neue_Dokumente()
-            For Each t As String In s_Tabellen
-                TestDb.Scalar("delete from " & t & " where dokumentid = @p0", id)
-            Next
+            Ui.Entfernen(id)
         Next
         TestDb.Scalar("delete from profil where profilnr = 990401")
     End Sub
@@ -58,7 +46,7 @@ Public Class DokumentTests
         Dim f As New frmDokumentbearbeitung
         f.Profile = m_Profile
         f.Profilnr = 990401
-        f.Partnernr = "880001"
+        f.Partnernr = "880002"
         f.Dokumenttypnr = Dokumenttypnr
         f.CreateDocument = True
         Ui.Open(f)
@@ -66,10 +54,7 @@ Public Class DokumentTests
         Ui.Pump()
         Assert.Empty(Ui.Boxes)
         Dim id As String = Assert.Single(Neue_Dokumente())
-        For i As Integer = 1 To 100
-            If CInt(TestDb.Scalar("select count(*) from doks where dokumentid = @p0", id)) > 0 Then Exit For
-            Ui.Pump(100)
-        Next
+        Assert.True(Ui.Gespeichert(id))
         f.Dispose()
         Return id
     End Function
@@ -80,8 +65,8 @@ Public Class DokumentTests
         Dim datei As String = IO.Path.Combine(IO.Path.GetTempPath(), id & ".docx")
         Assert.True(New DocMgmt().Get_From_DB(id, datei))
         Dim doc = New Microsoft.Office.Interop.Word.Application().Documents.Open(datei)
-        Assert.Equal("Herr", doc.Bookmarks("TGEDKBriefanrede").Range.Text)
-        Assert.Equal("Hans Muster", doc.Bookmarks("TGEDKZustelladresse").Range.Text)
+        Assert.Equal("Frau", doc.Bookmarks("TGEDKBriefanrede").Range.Text)
+        Assert.Equal("Anna Beispiel", doc.Bookmarks("TGEDKZustelladresse").Range.Text)
         doc.Close()
         IO.File.Delete(datei)
     End Sub
@@ -92,7 +77,7 @@ Public Class DokumentTests
         f.Profilnr = 990401
         f.Profile = m_Profile
         f.EditDokumentid = id
-        f.Partnernr = "880001"
+        f.Partnernr = "880002"
         f.Dokumenttypnr = Dokumenttypnr
         f.Dokument_Ist_Abgeschlossen = False
         f.Dokumentinfobearbeiten = True

@@ -38,6 +38,35 @@ Public Module Ui
         Loop While Now < t
     End Sub
 
+    ' True once the document's file is in doks (NewFileCheck stores it when it finds Word closed); waits up to 10 s.
+    Public Function Gespeichert(ByVal dokumentid As String) As Boolean
+        For i As Integer = 1 To 100
+            If CInt(TestDb.Scalar("select count(*) from doks where dokumentid = @p0", dokumentid)) > 0 Then Return True
+            Pump(100)
+        Next
+        Return False
+    End Function
+
+    ' The first column of the rows a query gives.
+    Public Function Liste(ByVal sql As String, ParamArray values() As Object) As List(Of Object)
+        Dim t As New DataTable
+        Using da As New SqlDataAdapter(sql, TestDb.ConnectionString)
+            For i As Integer = 0 To values.Length - 1
+                da.SelectCommand.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            da.Fill(t)
+        End Using
+        Return t.Rows.Cast(Of DataRow).Select(Function(r) r(0)).ToList()
+    End Function
+
+    ' Removes a document that a test made, with what was recorded for it.
+    Public Sub Entfernen(ByVal dokumentid As String)
+        For Each t As String In {"doks", "statushistory", "notizen", "dokumentinfo_wert", "dokumentzuordnungen", "dokumentinfomeldung",
+                                 "dokumentfunktionsgruppe", "dokumentcoldindexwert", "dokument_in_bearbeitung", "journal_dokumentzugriff", "dokument"}
+            TestDb.Scalar("delete from " & t & " where dokumentid = @p0", dokumentid)
+        Next
+    End Sub
+
     Public Function Open(Of T As Form)(ByVal f As T) As T
         Pump(0)
         f.Show()
@@ -74,7 +103,7 @@ Public Module Ui
         Catch ex As Exception
             Boxes.Add(f.Name & ": " & ex.Message)
         End Try
-        If f.Visible Then
+        If f.Visible AndAlso f.DialogResult = DialogResult.None Then
             Boxes.Add(f.Name & " bleibt offen")
             f.Close()
         End If
@@ -85,10 +114,10 @@ Public Module Ui
     Private Sub s_Timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles s_Timer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Visible OrElse Not f.Modal Then Continue For
+            If Not s_Dialoge.Add(f) Then Continue For
             If f.GetType.Name <> "MessageBoxForm" Then
-                If Not s_Dialoge.Add(f) Then Continue For
                 If Dialog Is Nothing Then
-                    Boxes.Add(f.Name)
+                    Boxes.Add(f.GetType.Name)
                     f.Close()
                 Else
                     Dim d As Action(Of Form) = Dialog
