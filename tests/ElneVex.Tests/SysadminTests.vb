@@ -61,6 +61,33 @@ Public Class SysadminTests
     End Sub
 
     <Fact>
+    Public Sub Domain_editor_keeps_a_change_it_cannot_save_until_the_user_discards_it()
+        TestDb.Scalar("delete from team where teamnr = 990104")
+        TestDb.Scalar("insert into team (teamnr, bezeichnung, mandantnr, aktiv) values (990104, 'Testteam D', 1, 1)")
+        Dim f As New frmDomainTeam
+        Try
+            Ui.Open(f)
+            f.DomainList.Row = RowOf(f.DomainList, "teamnr", 990104)
+            Ui.Type(f.DomainList, "bezeichnung", "Geändert")
+            Ui.Key(f.DomainList, Keys.Up)
+            TestDb.Scalar("delete from team where teamnr = 990104")
+            Ui.Press(f.ToolBar1, 1)
+            Assert.Contains("Concurrency", Assert.Single(Ui.Boxes))
+            Ui.Answer = DialogResult.Yes
+            f.Close()
+            Assert.False(f.IsDisposed)
+            Assert.Equal(3, Ui.Boxes.Count)
+            Ui.Answer = DialogResult.No
+            f.Close()
+            Assert.True(f.IsDisposed)
+            Assert.Null(TestDb.Scalar("select bezeichnung from team where teamnr = 990104"))
+        Finally
+            f.Close()
+            TestDb.Scalar("delete from team where teamnr = 990104")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Link_editor_connects_employee_and_function_and_shows_the_link_after_reopening()
         TestDb.Scalar("delete from mitarbeiter_funktionsgruppe where funktionsgruppenr = 990201")
         TestDb.Scalar("delete from funktionsgruppe where funktionsgruppenr = 990201")
