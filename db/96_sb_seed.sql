@@ -49,8 +49,8 @@ SELECT s.vfnr + v.i, s.dtnr, v.nr, v.bez, v.tm, '', 0, 0, '', 1, 1, NOW(3), NOW(
   UNION ALL SELECT 5, 98, 'Strasse', 'TGEDKStrasse' UNION ALL SELECT 6, 96, 'PLZ', 'TGEDKPLZ' UNION ALL SELECT 7, 93, 'Ort', 'TGEDKOrt') v;
 DROP TEMPORARY TABLE sb_seed;
 
-INSERT INTO partner (NRPAR00, BKPAR00, saldiert)
-SELECT v.nr, v.bez, 0 FROM (SELECT 880001 AS nr, 'Muster Hans, Frauenfeld' AS bez UNION ALL SELECT 880002, 'Beispiel Anna, Weinfelden') v
+INSERT INTO partner (NRPAR00, BKPAR00, saldiert, CDVIG00, AZEPL00, CDVSA00)
+SELECT v.nr, v.bez, 0, 'N', 0, 0 FROM (SELECT 880001 AS nr, 'Muster Hans, Frauenfeld' AS bez UNION ALL SELECT 880002, 'Beispiel Anna, Weinfelden') v
 WHERE NOT EXISTS (SELECT 1 FROM partner p WHERE p.NRPAR00 = v.nr);
 INSERT INTO edoka_adressen (nrpar00, adresszeile1, adresszeile2, adresszeile3, adresszeile4, adresszeile5, adresszeile6,
   adresszeile7)

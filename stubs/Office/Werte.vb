@@ -77,7 +77,9 @@ Namespace Microsoft.Office.Interop
             Dim b = Beiname(datei)
             If File.Exists(b) Then
                 Dim t As New DataTable
-                t.ReadXml(b)
+                Using s = File.OpenRead(b)
+                    t.ReadXml(s)
+                End Using
                 w._t.Merge(t)
                 If w.Lesen("Datei", "Stempel") = Stempel(datei) Then Return w
                 w._t.Clear()

@@ -38,18 +38,20 @@ Public Class DokumentTests
         Aufraeumen()
     End Sub
 
-    ''' <summary>
-    ''' A document of the type for the partner, created as the hit list's Create_Dokument creates it (frmDokumentbearbeitung,
-    ''' Weiter); once NewFileCheck finds Word closed, the file is stored. Returns the new document's id.
-    ''' </summary>
-    Private Function Erstellen() As String
+    ''' <summary>The editing form for a new document of type typ for the partner, as the hit list's Create_Dokument opens it.</summary>
+    Private Function Neu(ByVal typ As Integer) As frmDokumentbearbeitung
         Dim f As New frmDokumentbearbeitung
         f.Profile = m_Profile
         f.Profilnr = 990401
         f.Partnernr = "880002"
-        f.Dokumenttypnr = Dokumenttypnr
+        f.Dokumenttypnr = typ
         f.CreateDocument = True
-        Ui.Open(f)
+        Return Ui.Open(f)
+    End Function
+
+    ''' <summary>A new document, made with Weiter; once NewFileCheck finds Word closed, its file is stored. Returns its id.</summary>
+    Private Function Erstellen() As String
+        Dim f As frmDokumentbearbeitung = Neu(Dokumenttypnr)
         f.btnWeiter.PerformClick()
         Ui.Pump()
         Assert.Empty(Ui.Boxes)
@@ -69,6 +71,33 @@ Public Class DokumentTests
         Assert.Equal("Anna Beispiel", doc.Bookmarks("TGEDKZustelladresse").Range.Text)
         doc.Close()
         IO.File.Delete(datei)
+    End Sub
+
+    <Fact>
+    Public Sub Document_opened_again_in_Word_is_saved_back_with_its_changed_remark()
+        Dim id As String = Erstellen()
+        Globals.DivFnkt.Status_Dokumentbearbeitung(1, id, False, "")
+        Dim f As New frmDokumentbearbeitung
+        f.Profilnr = 990401
+        f.EditDokumentid = id
+        f.EditDokumentidbr = ""
+        f.Profile = m_Profile
+        f.Dokumentinfobearbeiten = False
+        f.Partnerwechsel = True
+        f.CreateDocument = False
+        Ui.Open(f)
+        Assert.True(f.TabControl2.Enabled)
+        f.txtBemerkung.Text = "Zweite Fassung"
+        f.btnWeiter.PerformClick()
+        Ui.Pump()
+        Assert.Empty(Ui.Boxes)
+        Assert.Equal("Zweite Fassung", TestDb.Scalar("select bemerkung from dokument where dokumentid = @p0", id))
+        For i As Integer = 1 To 100
+            If Globals.NewFileWacher.FilesToWatch.Count = 0 Then Exit For
+            Ui.Pump(100)
+        Next
+        Assert.Equal(0, CInt(TestDb.Scalar("select count(*) from dokument_in_bearbeitung where dokumentid = @p0", id)))
+        f.Dispose()
     End Sub
 
     ''' <summary>A document of the partner as the hit list lists it, opened in frmDokumentInfoEdit as its MenuItem21 opens it.</summary>
@@ -107,5 +136,25 @@ Public Class DokumentTests
         Assert.Equal("Kunde ruft zurück", f.txtBemerkung.Text)
         Assert.Equal("Rückruf", f.Notizlist.Columns("betreff").CellValue(0))
         f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Creation_that_finds_no_template_leaves_no_document_behind()
+        TestDb.Scalar("create temporary table t as select * from dokumenttyp where dokumenttypnr = 9701; " &
+                      "update t set dokumenttypnr = 990501, office_vorlagenr = null, bezeichnung = 'Ohne Vorlage'; " &
+                      "delete from dokumenttyp where dokumenttypnr = 990501; insert into dokumenttyp select * from t; drop temporary table t")
+        Try
+            Dim f As frmDokumentbearbeitung = Neu(990501)
+            f.btnWeiter.PerformClick()
+            Ui.Pump()
+            Assert.True(f.Visible And f.btnWeiter.Enabled)
+            Assert.Empty(Neue_Dokumente())
+            For Each t As String In {"statushistory", "dokumentinfo_wert", "dokument_in_bearbeitung"}
+                Assert.Equal(0, CInt(TestDb.Scalar("select count(*) from " & t & " where dokumentid = @p0", f.NeueDokumentid)))
+            Next
+            f.Dispose()
+        Finally
+            TestDb.Scalar("delete from dokumenttyp where dokumenttypnr = 990501")
+        End Try
     End Sub
 End Class

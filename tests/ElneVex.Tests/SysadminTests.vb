@@ -79,6 +79,7 @@ Public Class SysadminTests
             Assert.Equal(3, Ui.Boxes.Count)
             Ui.Answer = DialogResult.No
             f.Close()
+            Ui.Pump()
             Assert.True(f.IsDisposed)
             Assert.Null(TestDb.Scalar("select bezeichnung from team where teamnr = 990104"))
         Finally
@@ -131,6 +132,7 @@ Public Class SysadminTests
             Ui.Type(f.DomainList, "vorname", "Tim")
             Ui.Type(f.DomainList, "tgnummer", "TEST990")
             f.TBRight_Team.Row = RowOf(f.TBRight_Team, "teamnr", 990301)
+            f.BtnConnect.PerformClick()
             f.BtnConnect.PerformClick()
             f.TBRight_Funktion.Row = RowOf(f.TBRight_Funktion, "funktionsgruppenr", 990302)
             f.BtnConnectFnk.PerformClick()

@@ -128,10 +128,9 @@ Public Module Ui
             End If
             Dim target As Button = Nothing
             For Each b As Button In f.Controls.OfType(Of Button)()
-                If b.DialogResult = Answer OrElse target Is Nothing Then target = b
+                If b.Text.Replace("&", "") = Answer.ToString OrElse target Is Nothing Then target = b
             Next
             Boxes.Add(CStr(f.GetType.GetField("msgbox_text", Flags).GetValue(f)))
-            If Environment.GetEnvironmentVariable("UI_TRACE") <> "" Then Console.WriteLine(Environment.StackTrace)
             If target IsNot Nothing Then target.PerformClick() Else f.Close()
         Next
     End Sub
