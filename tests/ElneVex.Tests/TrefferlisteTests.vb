@@ -1,0 +1,98 @@
+Imports ElneVex
+
+''' <summary>
+''' The hit list of the user's first profile, opened as EDOKAMain's profile menu opens it (Trefferliste_Oeffnen), with the
+''' seeded persons and partners: 10000002 found through the partner search, 10000001 by number, and the status of his
+''' contract OFFEDK0002020000009402 changed through "Status/Verantwortlicher wechseln".
+''' </summary>
+Public Class TrefferlisteTests
+    Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+    Private Const Dokument As String = "OFFEDK0002020000009402"
+    Private ReadOnly m_Liste As frmTrefferliste
+
+    Public Sub New()
+        Ui.Login()
+        Globals.profilnr = CInt(Ui.Liste("select profilnr from profil where mitarbeiternr = @p0 and aktiv = 1 order by profilnr", Globals.MitarbeiterNr)(0))
+        m_Liste = Ui.Open(New frmTrefferliste)
+    End Sub
+
+    ''' <summary>The user types a partner number into the hit list and presses Enter.</summary>
+    Private Sub Partner_Eingeben(ByVal nr As String)
+        m_Liste.txtnrpar00.Text = nr
+        GetType(Control).GetMethod("OnKeyDown", Flags).Invoke(m_Liste.txtnrpar00, {New KeyEventArgs(Keys.Enter)})
+        Ui.Pump()
+    End Sub
+
+    ''' <summary>The node whose tag (trimmed) is tag, anywhere in the tree.</summary>
+    Private Function Knoten(ByVal nodes As TreeNodeCollection, ByVal tag As String) As TreeNode
+        For Each n As TreeNode In nodes
+            If Trim(CStr(n.Tag)) = tag Then Return n
+            Dim k As TreeNode = Knoten(n.Nodes, tag)
+            If k IsNot Nothing Then Return k
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>The user clicks the folder of document type dokumentart under the partner.</summary>
+    Private Sub Ordner_Waehlen(ByVal partner As String, ByVal dokumentart As Integer)
+        m_Liste.tvstruktur.SelectedNode = Knoten(m_Liste.tvstruktur.Nodes, partner & "- " & dokumentart)
+        Ui.Pump()
+    End Sub
+
+    Private Function Zeile(ByVal dokumentid As String) As Integer
+        For i As Integer = 0 To m_Liste.DokList.Splits(0).Rows.Count - 1
+            If CStr(m_Liste.DokList.Columns("dokumentid").CellValue(i)) = dokumentid Then Return i
+        Next
+        Return -1
+    End Function
+
+    <Fact>
+    Public Sub Partner_is_found_his_documents_show_and_a_status_change_is_shown()
+        Dim vorher As Integer = CInt(TestDb.Scalar("select coalesce(max(statushistorynr), 0) from statushistory"))
+        Dim meldungen As Integer = CInt(TestDb.Scalar("select coalesce(max(messagenr), 0) from message"))
+        Try
+            Assert.NotNull(Knoten(m_Liste.tvstruktur.Nodes, "100000002"))
+            Ui.Dialog = Sub(d)
+                            Dim ps = CType(d, FrmPartnersuche)
+                            ps.txtSuche.Text = "Sparkonto"
+                            ps.btnSuchen.PerformClick()
+                            ps.btnOK.PerformClick()
+                        End Sub
+            m_Liste.btnPartnersuche.PerformClick()
+            Assert.Equal("10000002", m_Liste.txtnrpar00.Text)
+            Assert.Null(Knoten(m_Liste.tvstruktur.Nodes, "100000002"))
+            Ordner_Waehlen("10000002", 9402)
+            Assert.True(Zeile("OFFEDK0002020000009404") >= 0)
+
+            Partner_Eingeben("10.000.001")
+            Ordner_Waehlen("10000001", 9402)
+            Assert.Equal(-1, Zeile("OFFEDK0002020000009404"))
+            m_Liste.DokList.Row = Zeile(Dokument)
+            Ui.Pump()
+            Assert.Equal(Dokument, m_Liste.TextBox1.Text)
+            Assert.Equal("in Bearbeitung", m_Liste.TextBox11.Text)
+            Assert.Equal("Unterschrift", m_Liste.Notizlist.Columns("betreff").CellValue(0))
+
+            GetType(ContextMenu).GetMethod("OnPopup", Flags).Invoke(m_Liste.ContextMenu1, {EventArgs.Empty})
+            Assert.True(m_Liste.MenuItem6.Enabled)
+            Ui.Dialog = Sub(d)
+                            Dim sw = CType(d, frmStatuswechsel)
+                            Assert.Equal("in Bearbeitung", sw.lblStatus.Text)
+                            sw.cboStatus.SelectedValue = 3
+                            sw.btnOK.PerformClick()
+                        End Sub
+            m_Liste.MenuItem6.PerformClick()
+            Ui.Pump()
+            Assert.Empty(Ui.Boxes)
+            Assert.Equal(3, CInt(TestDb.Scalar("select statusnr from dokument where dokumentid = @p0", Dokument)))
+            Assert.Equal(Dokument, m_Liste.DokList.Columns("dokumentid").Text)
+            Assert.Equal("zur Kontrolle", m_Liste.DokList.Columns("Status").Text)
+            Assert.Equal("zur Kontrolle", m_Liste.TextBox11.Text)
+        Finally
+            m_Liste.Close()
+            TestDb.Scalar("delete from statushistory where dokumentid = @p0 and statushistorynr > @p1", Dokument, vorher)
+            TestDb.Scalar("update dokument set statusnr = 2 where dokumentid = @p0", Dokument)
+            TestDb.Scalar("delete from message where dokumentid = @p0 and messagenr > @p1", Dokument, meldungen)
+        End Try
+    End Sub
+End Class
