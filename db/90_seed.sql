@@ -35,7 +35,7 @@ INSERT INTO office_2010_params (nreintrag, param, binfile) VALUES
   (1, 'Office_2010.xml', CONCAT('<?xml version="1.0" encoding="utf-8"?>', CHAR(10), '<Configuration>',
     '<Word_1>WINWORD.EXE</Word_1><Word_2>WINWORD.EXE</Word_2><Word_3>WINWORD.EXE</Word_3><Word_4>WINWORD.EXE</Word_4>',
     '<Excel_1>EXCEL.EXE</Excel_1><Excel_2>EXCEL.EXE</Excel_2><Excel_3>EXCEL.EXE</Excel_3><Excel_4>EXCEL.EXE</Excel_4>',
-    '<QUAVARELMakroLib>', @edoka_dir, '/QUAVARELMakroLib.dotm</QUAVARELMakroLib>', '</Configuration>', CHAR(10))),
+    '<QUAVARELMakroLib></QUAVARELMakroLib>', '</Configuration>', CHAR(10))),
   (2, 'False', NULL), (3, 'False', NULL), (4, '0', NULL), (5, 'False', NULL), (6, 'False', NULL), (7, 'False', NULL);
 
 -- Texts of the start, exit and print messages (German, sprache 1).

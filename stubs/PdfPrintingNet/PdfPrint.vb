@@ -40,7 +40,7 @@ Namespace PdfPrintingNet
                 If Scale = ScaleTypes.Fit Then args.Add("-o fit-to-page")
                 args.Add("""" & fileName & """")
                 Dim psi As New ProcessStartInfo(lp, String.Join(" ", args)) With {
-                    .UseShellExecute = False, .RedirectStandardError = True, .CreateNoWindow = True}
+                    .UseShellExecute = False, .RedirectStandardError = True, .RedirectStandardOutput = True, .CreateNoWindow = True}
                 Using p = Process.Start(psi)
                     Dim fehler = p.StandardError.ReadToEnd()
                     p.WaitForExit()

@@ -134,4 +134,12 @@ Public Module Ui
             If target IsNot Nothing Then target.PerformClick() Else f.Close()
         Next
     End Sub
+
+    ''' <summary>The number of the default printer's last job (CUPS numbers them in order).</summary>
+    Public Function Letzter_Druckauftrag() As Integer
+        Dim p = Process.Start(New ProcessStartInfo("lpstat", "-W all -o") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim zeilen As String() = p.StandardOutput.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+        p.WaitForExit()
+        Return zeilen.Select(Function(z) CInt(z.Split(" "c)(0).Split("-"c).Last())).DefaultIfEmpty(0).Max()
+    End Function
 End Module

@@ -1,0 +1,124 @@
+Imports ElneVex
+
+''' <summary>
+''' Serial letters as EDOKAMain's mnuPartnerlisten and mnuserienbriefe open them: a partner list of the seed partners
+''' 880001 and 880002, a letter from the seed template "Serienbrief Kundeninformation" for it, triggered (its letters
+''' generated into a print job), announced by frmDruckMessage and printed from the notice (PDFPrintingNet, CUPS).
+''' </summary>
+Public Class SerienbriefTests
+    Implements IDisposable
+
+    Private Const Liste As String = "Testliste Serienbrief"
+    Private Const Brief As String = "Testbrief Kundeninformation"
+
+    Public Sub New()
+        Ui.Login()
+        Aufraeumen()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Aufraeumen()
+    End Sub
+
+    Private Sub Aufraeumen()
+        For Each nr As Object In Ui.Liste("select serienbriefnr from edex_sb_serienbrief where bezeichnung = @p0", Brief)
+            For Each t As String In {"edex_sb_druckjob", "edex_sb_empfaenger", "edex_sb_vorlage", "edex_sb_serienbrief"}
+                TestDb.Scalar("delete from " & t & " where serienbriefnr = @p0", nr)
+            Next
+            TestDb.Scalar("drop table if exists EDKB09_" & CInt(nr))
+        Next
+        TestDb.Scalar("delete from edex_sb_partnerliste where bezeichnung = @p0", Liste)
+    End Sub
+
+    ''' <summary>The modal dialogs to come, each handled by its step in turn.</summary>
+    Private Shared Sub Dialoge(ByVal ParamArray schritte() As Action(Of Form))
+        Dim i As Integer = 0
+        Dim naechster As Action(Of Form) = Nothing
+        naechster = Sub(d)
+                        Dim schritt As Action(Of Form) = schritte(i)
+                        i += 1
+                        If i < schritte.Length Then Ui.Dialog = naechster
+                        schritt(d)
+                    End Sub
+        Ui.Dialog = naechster
+    End Sub
+
+    Private Shared Function Knoten(ByVal nodes As TreeNodeCollection, ByVal tag As String) As TreeNode
+        For Each n As TreeNode In nodes
+            If CStr(n.Tag) = tag Then Return n
+            Dim k As TreeNode = Knoten(n.Nodes, tag)
+            If k IsNot Nothing Then Return k
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>An input box (InputBox) answered with text.</summary>
+    Private Shared Function Eingabe(ByVal text As String) As Action(Of Form)
+        Return Sub(d)
+                   d.Controls.OfType(Of TextBox)().First().Text = text
+                   d.AcceptButton.PerformClick()
+               End Sub
+    End Function
+
+
+    <Fact>
+    Public Sub Serial_letter_for_a_partner_list_is_generated_announced_and_printed()
+        Dim temp As String = CStr(Globals.Applikationsdaten.Rows(Globals.AppldataRow)("pfad_temporaer_dokumente"))
+        Call New DocMgmt().get_office_2010_XML_File(temp & "Office_2010.xml")
+        Dim pl As frmSBPartnerlisten = Ui.Open(New frmSBPartnerlisten)
+        pl.tsbNeu.PerformClick()
+        pl.txtBezeichnung.Text = Liste
+        For Each partner As String In {"880001", "880002"}
+            Dialoge(Eingabe(partner))
+            pl.tsbPartner.PerformClick()
+        Next
+        pl.tsbSpeichern.PerformClick()
+        pl.Close()
+        Dim listenr As Integer = CInt(TestDb.Scalar("select partnerlistenr from edex_sb_partnerliste where bezeichnung = @p0", Liste))
+        Dim typ As Integer = CInt(TestDb.Scalar("select dokumenttypnr from dokumenttyp where bezeichnung = 'Serienbrief Kundeninformation'"))
+
+        Dim sb As frmSerienbriefe = Ui.Open(New frmSerienbriefe(False, 0))
+        Dialoge(Sub(d)
+                    Dim va As frmVorlagenauswahl_Serienbriefe = CType(d, frmVorlagenauswahl_Serienbriefe)
+                    va.TVStruktur.SelectedNode = Knoten(va.TVStruktur.Nodes, "DT_" & typ)
+                    va.MnuDokumenterstellen.PerformClick()
+                End Sub,
+                Sub(d)
+                    Dim l As frmSBPartnerlisten = CType(d, frmSBPartnerlisten)
+                    l.dgListen.CurrentCell = l.dgListen.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("partnerlistenr").Value) = listenr).Cells("bezeichnung")
+                    l.tsbAuswahl.PerformClick()
+                End Sub,
+                Eingabe(Brief))
+        sb.tsbNeu.PerformClick()
+        Dim nr As Integer = CInt(TestDb.Scalar("select serienbriefnr from edex_sb_serienbrief where bezeichnung = @p0", Brief))
+
+        Ui.Answer = DialogResult.Yes
+        sb.tsbAusloesen.PerformClick()
+        Assert.Equal({"Serienbrief '" & Brief & "' für 2 Empfänger auslösen?"}, Ui.Boxes)
+        Assert.Equal(2, CInt(TestDb.Scalar("select anzahl_dokumente from edex_sb_druckjob where serienbriefnr = @p0", nr)))
+        Dim meldung As frmDruckMessage = Application.OpenForms.OfType(Of frmDruckMessage)().Single()
+        Assert.True(meldung.Visible)
+        meldung.ComboBox1.SelectedValue = nr
+        Assert.Equal(Brief, meldung.ComboBox1.Text)
+
+        Dialoge(Sub(d) CType(d, frmSBPDFPrinter).Button1.PerformClick(),
+                Sub(d)
+                    CType(d, frmDruckabschluss).rbgeneriertedokumentebestätigen.Checked = True
+                    CType(d, frmDruckabschluss).Button1.PerformClick()
+                End Sub)
+        Dim auftrag As Integer = Ui.Letzter_Druckauftrag()
+        meldung.Button2.PerformClick()
+        For i As Integer = 1 To 100
+            If CInt(TestDb.Scalar("select status from edex_sb_druckjob where serienbriefnr = @p0", nr)) = 2 Then Exit For
+            Ui.Pump(100)
+        Next
+        Ui.Pump()
+        Assert.Single(Ui.Boxes)
+        Assert.Equal(auftrag + 1, Ui.Letzter_Druckauftrag())
+        Assert.Equal(2, CInt(TestDb.Scalar("select status from edex_sb_druckjob where serienbriefnr = @p0", nr)))
+        Assert.Equal(2, CInt(TestDb.Scalar("select bestaetigt from edex_sb_serienbrief where serienbriefnr = @p0", nr)))
+        For Each f As frmSerienbriefe In Application.OpenForms.OfType(Of frmSerienbriefe)().ToList()
+            f.Close()
+        Next
+    End Sub
+End Class
