@@ -146,6 +146,37 @@ FROM (SELECT 1 AS nr, 'Dokumentid' AS feld, 'Dokument-ID' AS titel, 150 AS breit
       UNION ALL SELECT 9, 'Dokumentartnr', 'Dokumentart', 0) v
 WHERE NOT EXISTS (SELECT 1 FROM spalten s WHERE s.tabelle = 'UeberfaelligeDokumente' AND s.tabellenspalte = v.feld);
 
+-- Tables that only the generic table editor (frmAllgDomainEditor, sysadmin nodes 130-148) opens by name: mail notice of
+-- new documents, bank codes of the bank-retained mail, virtual folders and electronic dossiers of a function group or
+-- an employee, registry keys deleted at the start, ESS field classes.
+CREATE TABLE IF NOT EXISTS dokumentmeldung (
+  eintragnr INT NOT NULL AUTO_INCREMENT PRIMARY KEY, dokumenttypnr INT NULL, mitarbeiternr INT NULL, email VARCHAR(255) NULL,
+  aktiv TINYINT(1) NULL, erstellt_am DATETIME(3) NULL, mutiert_am DATETIME(3) NULL, mutierer INT NULL);
+CREATE TABLE IF NOT EXISTS edex_bl_blanhang (
+  eintragnr INT NOT NULL AUTO_INCREMENT PRIMARY KEY, bankleitzahl VARCHAR(20) NULL, bezeichnung VARCHAR(255) NULL,
+  aktiv TINYINT(1) NULL, erstellt_am DATETIME(3) NULL, mutiert_am DATETIME(3) NULL, mutierer INT NULL);
+CREATE TABLE IF NOT EXISTS funktion_virtueller_ordner (
+  eintragnr INT NOT NULL AUTO_INCREMENT PRIMARY KEY, funktionsgruppenr INT NULL, bezeichnung VARCHAR(255) NULL,
+  aktiv TINYINT(1) NULL, erstellt_am DATETIME(3) NULL, mutiert_am DATETIME(3) NULL, mutierer INT NULL);
+CREATE TABLE IF NOT EXISTS funktion_elektronisches_dossier (
+  eintragnr INT NOT NULL AUTO_INCREMENT PRIMARY KEY, funktionsgruppenr INT NULL, bezeichnung VARCHAR(255) NULL,
+  aktiv TINYINT(1) NULL, erstellt_am DATETIME(3) NULL, mutiert_am DATETIME(3) NULL, mutierer INT NULL);
+CREATE TABLE IF NOT EXISTS ma_virtueller_ordner (
+  eintragnr INT NOT NULL AUTO_INCREMENT PRIMARY KEY, mitarbeiternr INT NULL, bezeichnung VARCHAR(255) NULL,
+  aktiv TINYINT(1) NULL, erstellt_am DATETIME(3) NULL, mutiert_am DATETIME(3) NULL, mutierer INT NULL);
+CREATE TABLE IF NOT EXISTS ma_elektronisches_dossier (
+  eintragnr INT NOT NULL AUTO_INCREMENT PRIMARY KEY, mitarbeiternr INT NULL, bezeichnung VARCHAR(255) NULL,
+  aktiv TINYINT(1) NULL, erstellt_am DATETIME(3) NULL, mutiert_am DATETIME(3) NULL, mutierer INT NULL);
+CREATE TABLE IF NOT EXISTS registrydelete_mitarbeiter (
+  eintragnr INT NOT NULL AUTO_INCREMENT PRIMARY KEY, mitarbeiternr INT NULL,
+  aktiv TINYINT(1) NULL, erstellt_am DATETIME(3) NULL, mutiert_am DATETIME(3) NULL, mutierer INT NULL);
+CREATE TABLE IF NOT EXISTS registrydelete_keys (
+  eintragnr INT NOT NULL AUTO_INCREMENT PRIMARY KEY, schluessel VARCHAR(1024) NULL,
+  aktiv TINYINT(1) NULL, erstellt_am DATETIME(3) NULL, mutiert_am DATETIME(3) NULL, mutierer INT NULL);
+CREATE TABLE IF NOT EXISTS ess_field_class (
+  eintragnr INT NOT NULL AUTO_INCREMENT PRIMARY KEY, bezeichnung VARCHAR(255) NULL, beschreibung VARCHAR(255) NULL,
+  aktiv TINYINT(1) NULL, erstellt_am DATETIME(3) NULL, mutiert_am DATETIME(3) NULL, mutierer INT NULL);
+
 DELIMITER $$
 
 -- ---------------------------------------------------------------------------------------------------------------

@@ -259,20 +259,20 @@ Public Class frmAuswertungsgruppeReports
             e.iMutierer = Globals.MitarbeiterNr
 
             If FokusLeft.Checked Then
-                e.iReport_gruppenr = TBLeft.Columns(0).Value
+                e.iReport_gruppenr = CInt(TBLeft.Columns(0).Value)
                 If bOnlyOneRecord Then
-                    e.iReportnr = TBRight.Columns(0).Value
+                    e.iReportnr = CInt(TBRight.Columns(0).Value)
                 Else
-                    e.iReportnr = TBRight.Columns(0).CellValue(selCollBottom.Item(s))
+                    e.iReportnr = CInt(TBRight.Columns(0).CellValue(selCollBottom.Item(s)))
                 End If
             Else
                 If bOnlyOneRecord Then
-                    e.iReport_gruppenr = TBLeft.Columns(0).Value
+                    e.iReport_gruppenr = CInt(TBLeft.Columns(0).Value)
                 Else
-                    e.iReport_gruppenr = TBLeft.Columns(0).CellValue(selCollBottom.Item(s))
+                    e.iReport_gruppenr = CInt(TBLeft.Columns(0).CellValue(selCollBottom.Item(s)))
                 End If
 
-                e.iReportnr = TBRight.Columns(0).Value
+                e.iReportnr = CInt(TBRight.Columns(0).Value)
             End If
 
             e.sBeschreibung = ""

@@ -132,21 +132,21 @@ Public Class frmFunktionsgruppeRolle
             Mapping1.iMutierer = MitarbeiterNr
             If FokusLeft.Checked Then
                 ' Left Selected   Right xOne
-                Mapping1.iFunktionsgruppenr = TBLeft.Columns(0).Value
+                Mapping1.iFunktionsgruppenr = CInt(TBLeft.Columns(0).Value)
                 If FillxOnx Then
-                    Mapping1.iRollenr = TBRight.Columns(0).Value
+                    Mapping1.iRollenr = CInt(TBRight.Columns(0).Value)
                 Else
-                    Mapping1.iRollenr = TBRight.Columns(0).CellValue(SelectedColl(i))
+                    Mapping1.iRollenr = CInt(TBRight.Columns(0).CellValue(SelectedColl(i)))
                 End If
 
             Else
                 ' Left xOn                Right selected
                 If FillxOnx Then
-                    Mapping1.iFunktionsgruppenr = TBLeft.Columns(0).Value
+                    Mapping1.iFunktionsgruppenr = CInt(TBLeft.Columns(0).Value)
                 Else
-                    Mapping1.iFunktionsgruppenr = TBLeft.Columns(0).CellValue(SelectedColl(i))
+                    Mapping1.iFunktionsgruppenr = CInt(TBLeft.Columns(0).CellValue(SelectedColl(i)))
                 End If
-                Mapping1.iRollenr = TBRight.Columns(0).Value
+                Mapping1.iRollenr = CInt(TBRight.Columns(0).Value)
             End If
 
             MyKey.cpMainConnectionProvider = conn

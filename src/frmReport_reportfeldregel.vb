@@ -186,21 +186,21 @@ Partial Public Class frmReport_reportfeldregel
             obj_reportfeldregel.bEingabe_zwingend = False 'Immer false beim erstellen der Beziehung
             If FokusLeft.Checked Then
                 'links ist fix, rechts die Summe der selektierten Felder
-                obj_reportfeldregel.iReportNr = TBLeft.Columns(0).Value
+                obj_reportfeldregel.iReportNr = CInt(TBLeft.Columns(0).Value)
                 If blnOnlyEmptyRowOnGrid Then
-                    obj_reportfeldregel.iReportFeldRegelNr = TBRight.Columns(0).Value
+                    obj_reportfeldregel.iReportFeldRegelNr = CInt(TBRight.Columns(0).Value)
                 Else
-                    obj_reportfeldregel.iReportFeldRegelNr = TBRight.Columns(0).CellValue(rows(intZaehler))
+                    obj_reportfeldregel.iReportFeldRegelNr = CInt(TBRight.Columns(0).CellValue(rows(intZaehler)))
                 End If
             Else
                 'rechts ist fix, links die Summe der selektierten Felder. 
                 'Wenn in grid keine row vorhanden, ist 
                 If blnOnlyEmptyRowOnGrid Then
-                    obj_reportfeldregel.iReportNr = TBLeft.Columns(0).Value
+                    obj_reportfeldregel.iReportNr = CInt(TBLeft.Columns(0).Value)
                 Else
-                    obj_reportfeldregel.iReportNr = TBLeft.Columns(0).CellValue(rows(intZaehler))
+                    obj_reportfeldregel.iReportNr = CInt(TBLeft.Columns(0).CellValue(rows(intZaehler)))
                 End If
-                obj_reportfeldregel.iReportFeldRegelNr = TBRight.Columns(0).Value
+                obj_reportfeldregel.iReportFeldRegelNr = CInt(TBRight.Columns(0).Value)
             End If
             'Beide Grids haben nur eine Row bei diesem Fall
             obj_reportfeldregel.iReihenfolge = 1

@@ -180,22 +180,22 @@ Public Class frmRolleBerechtigung
             obj.iMandantnr = Globals.MandantNr
             obj.iMutierer = Globals.MitarbeiterNr
             If FokusLeft.Checked Then
-                obj.iRollenr = TBLeft.Columns(0).Value
+                obj.iRollenr = CInt(TBLeft.Columns(0).Value)
 
                 If leerSeite Then
-                    obj.iBerechtigungnr = TBRight.Columns(0).Value
+                    obj.iBerechtigungnr = CInt(TBRight.Columns(0).Value)
                 Else
-                    obj.iBerechtigungnr = TBRight.Columns(0).CellValue(rsc(ir))
+                    obj.iBerechtigungnr = CInt(TBRight.Columns(0).CellValue(rsc(ir)))
                 End If
 
             Else
                 If leerSeite Then
-                    obj.iRollenr = TBLeft.Columns(0).Value
+                    obj.iRollenr = CInt(TBLeft.Columns(0).Value)
                 Else
-                    obj.iRollenr = TBLeft.Columns(0).CellValue(rsc(ir))
+                    obj.iRollenr = CInt(TBLeft.Columns(0).CellValue(rsc(ir)))
 
                 End If
-                obj.iBerechtigungnr = TBRight.Columns(0).Value
+                obj.iBerechtigungnr = CInt(TBRight.Columns(0).Value)
 
             End If
 

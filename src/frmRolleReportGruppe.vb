@@ -154,20 +154,20 @@ Partial Public Class frmRolleReportGruppe
             obj_Rolle_Report.iMandantnr = Globals.MandantNr
             obj_Rolle_Report.iMutierer = Globals.MitarbeiterNr
             If FokusLeft.Checked = True Then
-                obj_Rolle_Report.iRollenr = TBLeft.Columns(0).Value
+                obj_Rolle_Report.iRollenr = CInt(TBLeft.Columns(0).Value)
                 If first_insert Then
-                    obj_Rolle_Report.iReport_gruppenr = TBRight.Columns(0).Value
+                    obj_Rolle_Report.iReport_gruppenr = CInt(TBRight.Columns(0).Value)
                 Else
-                    obj_Rolle_Report.iReport_gruppenr = TBRight.Columns(0).CellValue(hmm.Item(i))
+                    obj_Rolle_Report.iReport_gruppenr = CInt(TBRight.Columns(0).CellValue(hmm.Item(i)))
                 End If
             Else
                 If first_insert Then
-                    obj_Rolle_Report.iRollenr = TBLeft.Columns(0).Value
+                    obj_Rolle_Report.iRollenr = CInt(TBLeft.Columns(0).Value)
                 Else
-                    obj_Rolle_Report.iRollenr = TBLeft.Columns(0).CellValue(hmm.Item(i))
+                    obj_Rolle_Report.iRollenr = CInt(TBLeft.Columns(0).CellValue(hmm.Item(i)))
                 End If
 
-                obj_Rolle_Report.iReport_gruppenr = TBRight.Columns(0).Value
+                obj_Rolle_Report.iReport_gruppenr = CInt(TBRight.Columns(0).Value)
             End If
 
 

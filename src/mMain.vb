@@ -68,7 +68,7 @@ Public Module mMain
                 Dim port As Integer = CInt(IO.File.ReadAllText(PortFile()).Trim)
                 Using c As New Net.Sockets.TcpClient("127.0.0.1", port)
                     Dim s As Net.Sockets.NetworkStream = c.GetStream()
-                    Dim b() As Byte = Text.Encoding.UTF8.GetBytes(Join(args, vbLf))
+                    Dim b() As Byte = Text.Encoding.UTF8.GetBytes(String.Join(vbLf, args))
                     s.Write(b, 0, b.Length)
                     c.Client.Shutdown(Net.Sockets.SocketShutdown.Send)
                     Dim antwort(1) As Byte

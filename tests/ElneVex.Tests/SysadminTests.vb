@@ -178,4 +178,51 @@ Public Class SysadminTests
             TestDb.Scalar("delete from dokumenttyp where bezeichnung = 'Testdokumenttyp 990'")
         End Try
     End Sub
+
+    Private Shared Function Knoten(ByVal nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        Return nodes.Cast(Of TreeNode).SelectMany(Function(n) {n}.Concat(Knoten(n.Nodes)))
+    End Function
+
+    ''' <summary>
+    ''' From the program's start: every node of the menu is selected and double-clicked; a form must open without an
+    ''' error box (a modal one is closed when it shows), then it is closed.
+    ''' </summary>
+    <Fact>
+    Public Sub Every_node_of_the_sysadmin_tree_opens_its_form_without_an_error()
+        Dim main As New EDOKAMain
+        Dim mehrfachdruck As frmMehrfachdruck = Globals.fMehrfachdruck
+        Dim fehler As New List(Of String)
+        Try
+            Ui.Open(main)
+            main.MnuSystemadministration_Neu.PerformClick()
+            Ui.Pump()
+            Dim menu As _frmSysadminMenu = main.MdiChildren.OfType(Of _frmSysadminMenu).Single
+            ' 129 (frmBinData) reads the process's first argument as its settings file: here the test runner's.
+            For Each node As TreeNode In Knoten(menu.SysMenu.Nodes).Where(Function(n) CInt(n.Tag) <> 129).ToList()
+                Dim vorher As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList()
+                Dim modal As String = Nothing
+                Ui.Boxes.Clear()
+                Ui.Dialog = Sub(d)
+                                modal = d.GetType.Name
+                                d.Close()
+                            End Sub
+                menu.SysMenu.SelectedNode = node
+                GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(menu.SysMenu, {EventArgs.Empty})
+                Ui.Pump()
+                Dim neu As List(Of Form) = Application.OpenForms.Cast(Of Form).Except(vorher).ToList()
+                If node.Nodes.Count = 0 AndAlso neu.Count = 0 AndAlso modal Is Nothing Then Ui.Boxes.Add("kein Formular")
+                For Each f As Form In neu
+                    f.Close()
+                Next
+                Ui.Pump(0)
+                If Ui.Boxes.Count > 0 Then fehler.Add(node.Tag & " " & node.Text & ": " & Join(Ui.Boxes.ToArray, " | "))
+            Next
+            Assert.Empty(fehler)
+        Finally
+            Ui.Dialog = Nothing
+            main.Timer2.Stop() ' the spooler timer would run on after Dispose
+            main.Dispose()
+            Globals.fMehrfachdruck = mehrfachdruck
+        End Try
+    End Sub
 End Class
