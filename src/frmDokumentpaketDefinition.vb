@@ -512,7 +512,7 @@ Public Class frmDokumentpaketdefinition
         clsfavor.iMitarbeiternr = Globals.MitarbeiterNr
         clsfavor.iMutierer = Globals.MitarbeiterNr
         ' The new folder goes under the selected structure node, so a node must be selected.
-        clsfavor.iParentid = TreeStruktur.SelectedNode.Tag
+        clsfavor.iParentid = CInt(TreeStruktur.SelectedNode.Tag)
         clsfavor.iSort = 0
         clsfavor.iSprache = Sprache
         clsfavor.iImageindex = 60
@@ -552,7 +552,7 @@ Public Class frmDokumentpaketdefinition
         clsfavor.cpMainConnectionProvider = Globals.conn
         Globals.conn.OpenConnection()
 
-        clsfavor.iNreintrag = TreeStruktur.SelectedNode.Tag
+        clsfavor.iNreintrag = CInt(TreeStruktur.SelectedNode.Tag)
         clsfavor.SelectOne()
         clsfavor.daMutiert_am = Now
         clsfavor.iMutierer = Globals.MitarbeiterNr
@@ -605,11 +605,11 @@ Public Class frmDokumentpaketdefinition
         ' The formatted description is not kept in this field. Save_Beschreibung stores it as RTF
         ' bytes in column 5.
         DokumentpaketClass.sBeschreibung = ""
-        DokumentpaketClass.iOwner = mcbowner.SelectedValue
+        DokumentpaketClass.iOwner = CInt(mcbowner.SelectedValue)
         DokumentpaketClass.bIndividuelles_dp = Individuelles_DP
         ' The package is filed under the selected structure node, so a node must be selected.
         ' FormValidator checks StrukturNr and that node's Tag.
-        DokumentpaketClass.iDokumentartnr = TreeStruktur.SelectedNode.Tag
+        DokumentpaketClass.iDokumentartnr = CInt(TreeStruktur.SelectedNode.Tag)
 
         DokumentpaketClass.daMutiert_am = Now
         DokumentpaketClass.bAktiv = cbAktiv.Checked
@@ -1596,7 +1596,7 @@ Public Class frmDokumentpaketdefinition
         Dim clsfavor As New edokadb.clsEDEX_Favoriten
 
         clsfavor.cpMainConnectionProvider = Globals.conn
-        clsfavor.iNreintrag = tn.Tag
+        clsfavor.iNreintrag = CInt(tn.Tag)
         Globals.conn.OpenConnection()
         clsfavor.Delete()
         Globals.conn.CloseConnection(True)

@@ -295,7 +295,7 @@ Public Class frmParameterSetName
                     .iParameterSetListID = lKey
                     ' The set ID is read from the grid's current row, so that row must be the set
                     ' being saved.
-                    .iParameterSetNameID = DomainList.Columns("ParameterSetNameID").Value
+                    .iParameterSetNameID = CInt(DomainList.Columns("ParameterSetNameID").Value)
                     .iReportReportfeldregelNr = CInt(m_dsParameterDataset.Tables(0).Rows(Counter).Item("Reportreportfeldregelnr"))
                     ' DBNull values are not assigned to the object.
                     If Not m_dsParameterDataset.Tables(0).Rows(Counter).Item("ParameterDisplayValue") Is System.DBNull.Value Then

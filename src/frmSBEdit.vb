@@ -224,7 +224,7 @@ Public Class frmSBEdit
                 ma.cpMainConnectionProvider = conn
                 ' This runs one staff lookup per exported row, so that Ersteller holds the staff
                 ' member's Tgnummer rather than the number.
-                ma.iMitarbeiternr = dr("Ersteller")
+                ma.iMitarbeiternr = CInt(dr("Ersteller"))
                 ma.SelectOne()
                 datarow.Item("Ersteller") = ma.sTgnummer.Value.ToString
                 ma.Dispose()
