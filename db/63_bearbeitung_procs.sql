@@ -104,9 +104,10 @@ CREATE TABLE IF NOT EXISTS vorlagenfeldregel (
 ALTER TABLE notizen ADD COLUMN IF NOT EXISTS ersteller INT NULL;
 
 -- The hint shown when the partner has a delivery address of its own (SP_Check_Other_Addr) and the texts offered to
--- information recipients (Beschreibung "Infomeldung", sp_infomeldung_meldungen).
+-- information recipients (Beschreibung "Infomeldung", sp_infomeldung_meldungen); 88: where a barcode document's paper goes.
 INSERT IGNORE INTO meldungstexte (meldungstextnr, sprache, inhalt, Beschreibung, aktiv, erstellt_am, mutiert_am, mutierer, mandantnr)
-VALUES (612, 1, 'Der Partner hat eine abweichende Zustelladresse. Bitte die Zustelladresse prüfen.', 'Dokumentbearbeitung', 1, NOW(3), NOW(3), 0, 1),
+VALUES (88, 1, 'Das Dokument mit der Barcode-Etikette bitte im Archiv &Archiv& (&ArchivKZ&) ablegen.', 'Dokumentbearbeitung', 1, NOW(3), NOW(3), 0, 1),
+       (612, 1, 'Der Partner hat eine abweichende Zustelladresse. Bitte die Zustelladresse prüfen.', 'Dokumentbearbeitung', 1, NOW(3), NOW(3), 0, 1),
        (70001, 1, 'Zur Information: Das Dokument wurde erstellt.', 'Infomeldung', 1, NOW(3), NOW(3), 0, 1),
        (70002, 1, 'Zur Information: Das Dokument hat den Status gewechselt.', 'Infomeldung', 1, NOW(3), NOW(3), 0, 1);
 

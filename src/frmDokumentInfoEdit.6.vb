@@ -12,28 +12,6 @@ Partial Public Class frmDokumentInfoEdit
     End Property
 
 #Region "Funktionen"
-    Private Function get_partnerzusteller(ByVal nrpar00 As Integer) As String
-        Dim Partner As New edokadb.clsPartner
-        Dim Partner2 As New edokadb.clsPartner
-        Dim zustelladresse As String = ""
-        Partner.cpMainConnectionProvider = conn
-        Partner.iNRPAR00 = New SqlTypes.SqlInt32(nrpar00)
-        Partner.SelectOne()
-        If Not Partner.iNRPAR00.ToString = Partner.sNRPARAD.ToString Then
-            Try
-                Partner2.cpMainConnectionProvider = conn
-                Partner2.iNRPAR00 = New SqlTypes.SqlInt32(Partner.sNRPARAD.Value)
-                Partner2.SelectOne()
-                zustelladresse = Partner2.sNRPARAD.ToString + " " + Partner2.sBKPAR00.Value
-            Catch
-                zustelladresse = ""
-            End Try
-        End If
-        Partner.Dispose()
-        Partner2.Dispose()
-        Return zustelladresse
-    End Function
-
     Private Sub Dokumentfunktionen_Aktivieren()
         Dim dt As DataTable = Generic_Select(5)
         If dt.Rows.Count > 0 Then
@@ -311,21 +289,7 @@ Partial Public Class frmDokumentInfoEdit
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Try
-            If DivFnkt.PartnerTyp(Val(txtPartnerInhaberNr.Text)) = EDOKA.clsDivFnkt.ENUM_Partnertyp.EDOKA_Interessent Then
-                Dim interessent As New frmInteressent
-                interessent.Partnernr = txtPartnerInhaberNr.Text
-                interessent.Display = True
-                interessent.ShowDialog()
-                interessent.Dispose()
-            Else
-                Dim frmpartnerdetails As New frmPartnerDetails
-                frmpartnerdetails.Partnernr = txtPartnerInhaberNr.Text
-                frmpartnerdetails.ShowDialog()
-                frmpartnerdetails.Dispose()
-            End If
-        Catch
-        End Try
+        Partner_Anzeigen(txtPartnerInhaberNr.Text)
     End Sub
 
     Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
@@ -393,28 +357,8 @@ Partial Public Class frmDokumentInfoEdit
 #End Region
 
 #Region "Zuordnungen, Ersetzen, Empfänger, Berechtigungen"
-    Private Function Dokument_Waehlen() As frmTrefferliste
-        Globals.profilnr = Profilnr
-        Dim list As New frmTrefferliste
-        list.OnlySelect = True
-        list.txtnrpar00.Text = txtPartnerInhaberNr.Text
-        list.Partner_Eingegeben = True
-        list.ToolBar1.Visible = False
-        list.txtnrpar00.Visible = False
-        list.tvstruktur.ContextMenu = Nothing
-        list.Text = "Dokument für Dokumentzuordnung auswählen"
-        list.ImgCombo.Visible = False
-        list.btnPartnersuche.Visible = False
-        list.LblSearch.Visible = False
-        list.DokList.ContextMenu = list.ContextMenu3
-        list.SelectedDokumentid = ""
-        list.DoRefresh = True
-        list.ShowDialog()
-        Return list
-    End Function
-
     Private Sub MnuDokZuordnungAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuDokZuordnungAdd.Click
-        Dim list As frmTrefferliste = Dokument_Waehlen()
+        Dim list As frmTrefferliste = Dokument_Waehlen(Profilnr, txtPartnerInhaberNr.Text, "Dokument für Dokumentzuordnung auswählen")
         If Not list.SelectedDokumentid = "" Then
             Dim values(Dokumentzuorndungen.Columns.Count - 1) As Object
             values(0) = 0
@@ -437,16 +381,7 @@ Partial Public Class frmDokumentInfoEdit
     End Sub
 
     Private Sub MnuShowDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuShowDoc.Click
-        Dim dokument As New edokadb.clsDokument
-        Dim docmgmt As New DocMgmt
-        dokument.cpMainConnectionProvider = conn
-        dokument.sDokumentid = New SqlTypes.SqlString(CStr(ZuordnungList.Columns("dokumentid2").Value))
-        dokument.SelectOne()
-        Dim dokumentdateiname As String = DivFnkt.Get_Filename(dokument.sDokumentname.Value, "")
-        docmgmt.Get_From_DB(dokument.sDokumentid.Value, dokumentdateiname, "")
-        dokument.Dispose()
-        Dim word As New WordLib
-        word.ShowDoc(dokumentdateiname)
+        Dokument_Anzeigen(CStr(ZuordnungList.Columns("dokumentid2").Value))
     End Sub
 
     Private Sub ContextMenu3_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu3.Popup
@@ -455,9 +390,9 @@ Partial Public Class frmDokumentInfoEdit
     End Sub
 
     Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
-        Dim list As frmTrefferliste = Dokument_Waehlen()
+        Dim list As frmTrefferliste = Dokument_Waehlen(Profilnr, txtPartnerInhaberNr.Text, "Dokument für Dokumentzuordnung auswählen")
         If Not list.SelectedDokumentid = "" Then
-            If Check_Dokumentersetzen(list.SelectedDokumentid) Then
+            If Check_Dokumentersetzen(Dokumenttypnr, list.SelectedDokumentid) Then
                 Dim values(Dokumentersetzen.Columns.Count - 1) As Object
                 values(0) = DBNull.Value
                 values(1) = Dokumentid
@@ -471,29 +406,6 @@ Partial Public Class frmDokumentInfoEdit
         End If
         list.Dispose()
     End Sub
-
-    Private Function Check_Dokumentersetzen(ByVal dokumentid As String) As Boolean
-        Dim mcommand As New SqlCommand
-        Dim mdatadapter As New SqlDataAdapter(mcommand)
-        mcommand.CommandText = "dbo.sp_dokumentbearbeitung_chcek_dokumentersetzen"
-        mcommand.CommandType = CommandType.StoredProcedure
-        mcommand.Connection = conn.scoDBConnection
-        Try
-            mcommand.Parameters.Add(New SqlParameter("@dokumenttypnr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, Dokumenttypnr))
-            mcommand.Parameters.Add(New SqlParameter("@dokumentid", SqlDbType.VarChar, 22, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, dokumentid))
-            mcommand.Parameters.Add(New SqlParameter("@errormessage", SqlDbType.VarChar, 255, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, ""))
-            mdatadapter.Fill(New DataTable)
-            Dim errormessage As String = mcommand.Parameters("@errormessage").Value.ToString
-            If errormessage <> "" Then
-                MyMsg.show_standardmessage(Val(errormessage), MsgBoxStyle.Critical)
-                Return False
-            End If
-            Return True
-        Finally
-            mcommand.Dispose()
-            mdatadapter.Dispose()
-        End Try
-    End Function
 
     Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
         ColdList.Columns("aktiv").Value = False

@@ -722,28 +722,6 @@ Partial Public Class frmDokumentbearbeitung
         mcbverantwortlich.Fill_Data(DivFnkt.Berechtigte_Mitarbeiter(0, 0, 0, DokumentID, 3, 0, 0, 0, funktionsliste), False)
     End Sub
 
-    Private Function get_partnerzusteller(ByVal nrpar00 As Integer) As String
-        Dim Partner As New edokadb.clsPartner
-        Dim Partner2 As New edokadb.clsPartner
-        Dim zustelladresse As String = ""
-        Partner.cpMainConnectionProvider = conn
-        Partner.iNRPAR00 = New SqlTypes.SqlInt32(nrpar00)
-        Partner.SelectOne()
-        If Not Partner.iNRPAR00.ToString = Partner.sNRPARAD.ToString Then
-            Try
-                Partner2.cpMainConnectionProvider = conn
-                Partner2.iNRPAR00 = New SqlTypes.SqlInt32(Partner.sNRPARAD.Value)
-                Partner2.SelectOne()
-                zustelladresse = Partner2.sNRPARAD.ToString + " " + Partner2.sBKPAR00.Value
-            Catch
-                zustelladresse = ""
-            End Try
-        End If
-        Partner.Dispose()
-        Partner2.Dispose()
-        Return zustelladresse
-    End Function
-
     Private Function check_banklagernd() As Integer
         Dim cmd As New SqlCommand
         Dim dsReturn As New DataTable

@@ -139,21 +139,7 @@ Partial Public Class frmDokumentbearbeitung
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Try
-            If DivFnkt.PartnerTyp(Val(txtPartnerInhaberNr.Text)) = EDOKA.clsDivFnkt.ENUM_Partnertyp.EDOKA_Interessent Then
-                Dim interessent As New frmInteressent
-                interessent.Partnernr = txtPartnerInhaberNr.Text
-                interessent.Display = True
-                interessent.ShowDialog()
-                interessent.Dispose()
-            Else
-                Dim frmpartnerdetails As New frmPartnerDetails
-                frmpartnerdetails.Partnernr = txtPartnerInhaberNr.Text
-                frmpartnerdetails.ShowDialog()
-                frmpartnerdetails.Dispose()
-            End If
-        Catch
-        End Try
+        Partner_Anzeigen(txtPartnerInhaberNr.Text)
     End Sub
 
     Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
@@ -424,28 +410,8 @@ Partial Public Class frmDokumentbearbeitung
         MnuShowDoc.Enabled = ZuordnungList.Splits(0).Rows.Count > 0
     End Sub
 
-    Private Function Dokument_Waehlen(ByVal titel As String) As frmTrefferliste
-        Globals.profilnr = Profilnr
-        Dim list As New frmTrefferliste
-        list.OnlySelect = True
-        list.txtnrpar00.Text = txtPartnerInhaberNr.Text
-        list.Partner_Eingegeben = True
-        list.ToolBar1.Visible = False
-        list.txtnrpar00.Visible = False
-        list.tvstruktur.ContextMenu = Nothing
-        list.Text = titel
-        list.ImgCombo.Visible = False
-        list.btnPartnersuche.Visible = False
-        list.LblSearch.Visible = False
-        list.DokList.ContextMenu = list.ContextMenu3
-        list.SelectedDokumentid = ""
-        list.DoRefresh = True
-        list.ShowDialog()
-        Return list
-    End Function
-
     Private Sub Zuordnung_Hinzufuegen(ByVal grid As C1TrueDBGrid, ByVal tabelle As DataTable)
-        Dim list As frmTrefferliste = Dokument_Waehlen("Dokument für Dokumentzuordnung auswählen")
+        Dim list As frmTrefferliste = Dokument_Waehlen(Profilnr, txtPartnerInhaberNr.Text, "Dokument für Dokumentzuordnung auswählen")
         Try
             If Not list.SelectedDokumentid = "" Then
                 Dim values(tabelle.Columns.Count - 1) As Object
@@ -461,19 +427,6 @@ Partial Public Class frmDokumentbearbeitung
             MsgBox(ex.Message)
         End Try
         list.Dispose()
-    End Sub
-
-    Private Sub Dokument_Anzeigen(ByVal dokumentid As String)
-        Dim dokument As New edokadb.clsDokument
-        Dim docmgmt As New DocMgmt
-        dokument.cpMainConnectionProvider = conn
-        dokument.sDokumentid = New SqlTypes.SqlString(dokumentid)
-        dokument.SelectOne()
-        Dim dokumentdateiname As String = DivFnkt.Get_Filename(dokument.sDokumentname.Value, "")
-        docmgmt.Get_From_DB(dokument.sDokumentid.Value, dokumentdateiname, "")
-        dokument.Dispose()
-        Dim word As New WordLib
-        word.ShowDoc(dokumentdateiname)
     End Sub
 
     Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
@@ -493,7 +446,7 @@ Partial Public Class frmDokumentbearbeitung
     End Sub
 
     Private Sub Ersetzen_Hinzufuegen(ByVal grid As C1TrueDBGrid, ByVal tabelle As DataTable, ByVal typnr As Integer, ByVal hauptdokumentid As String)
-        Dim list As frmTrefferliste = Dokument_Waehlen("Zu ersetzendes Dokument auswählen")
+        Dim list As frmTrefferliste = Dokument_Waehlen(Profilnr, txtPartnerInhaberNr.Text, "Zu ersetzendes Dokument auswählen")
         Try
             If Not list.SelectedDokumentid = "" Then
                 If Check_Dokumentersetzen(typnr, list.SelectedDokumentid) Then
@@ -513,30 +466,6 @@ Partial Public Class frmDokumentbearbeitung
         End Try
         list.Dispose()
     End Sub
-
-    Private Function Check_Dokumentersetzen(ByVal typnr As Integer, ByVal dokumentid As String) As Boolean
-        Dim mcommand As New SqlCommand
-        Dim mtable As New DataTable
-        Dim mdatadapter As New SqlDataAdapter(mcommand)
-        mcommand.CommandText = "dbo.sp_dokumentbearbeitung_chcek_dokumentersetzen"
-        mcommand.CommandType = CommandType.StoredProcedure
-        mcommand.Connection = conn.scoDBConnection
-        Try
-            mcommand.Parameters.Add(New SqlParameter("@dokumenttypnr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, typnr))
-            mcommand.Parameters.Add(New SqlParameter("@dokumentid", SqlDbType.VarChar, 22, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, dokumentid))
-            mcommand.Parameters.Add(New SqlParameter("@errormessage", SqlDbType.VarChar, 255, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, ""))
-            mdatadapter.Fill(mtable)
-            Dim errormessage As String = mcommand.Parameters("@errormessage").Value.ToString
-            If errormessage <> "" Then
-                MyMsg.show_standardmessage(Val(errormessage), MsgBoxStyle.Critical)
-                Return False
-            End If
-            Return True
-        Finally
-            mcommand.Dispose()
-            mdatadapter.Dispose()
-        End Try
-    End Function
 
     Private Sub ContextMenu7_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu7.Popup
         MenuItem5.Enabled = ErsetzenMoeglich

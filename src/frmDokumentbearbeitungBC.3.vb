@@ -669,9 +669,9 @@ Partial Public Class frmDokumentbearbeitungBC
 
 			For i = 0 To dt.Rows.Count - 1
 				If dt.Rows(i).Item(0) IsNot DBNull.Value Then
-					' The lookup reads grid cells (columns 0 and 12), not dt. A row whose first
-					' column is null leaves avd as Nothing.
-					avd = avqwerte.getAvaloqDokumentWertByName(avqwerte.ADokumentwerte, DokWertList(i, 0), DokWertList(i, 12))
+					' The lookup takes the row's name and technical name (columns 0 and 12). A row whose
+					' first column is null leaves avd as Nothing.
+					avd = avqwerte.getAvaloqDokumentWertByName(avqwerte.ADokumentwerte, dt.Rows(i)(0).ToString, dt.Rows(i)(12).ToString)
 				End If
 				If avd IsNot Nothing Then
 					dt.Rows(i).Item(2) = avd.value

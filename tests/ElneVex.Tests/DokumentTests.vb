@@ -32,6 +32,7 @@ Public Class DokumentTests
             Ui.Entfernen(id)
         Next
         TestDb.Scalar("delete from profil where profilnr = 990401")
+        TestDb.Scalar("delete from vorlagenfeld where vorlagenfeldnr = 990601; delete from dokumenttyp where dokumenttypnr = 990601; delete from barcodeetikette where barcodenr = 990701")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -155,6 +156,132 @@ Public Class DokumentTests
             f.Dispose()
         Finally
             TestDb.Scalar("delete from dokumenttyp where dokumenttypnr = 990501")
+        End Try
+    End Sub
+
+    ''' <summary>Type 990601: a copy of 9701 whose one field, "Betreff" (into the salutation's bookmark), the user fills.</summary>
+    Private Sub Typ_Mit_Eingabefeld()
+        TestDb.Scalar("drop temporary table if exists t; create temporary table t as select * from dokumenttyp where dokumenttypnr = 9701; " &
+                      "update t set dokumenttypnr = 990601, bezeichnung = 'Einzelbrief'; insert into dokumenttyp select * from t; drop temporary table t; " &
+                      "insert into vorlagenfeld (vorlagenfeldnr, dokumenttypnr, feldname, beginntextmarke, endetextmarke, mandantnr, aktiv) " &
+                      "values (990601, 990601, 'Betreff', 'TGEDKBriefanrede', '', 1, 1)")
+    End Sub
+
+    <Fact>
+    Public Sub Single_document_is_created_then_its_value_note_remark_and_status_are_changed_and_read_back()
+        Typ_Mit_Eingabefeld()
+        ' As the hit list's Create_Dokument opens it for a template of kind "ED".
+        Dim f As New frmDokumentbearbeitungED
+        f.Profile = m_Profile
+        f.Profilnr = 990401
+        f.Partnernr = "880002"
+        f.Dokumenttypnr = 990601
+        f.CreateDocument = True
+        Ui.Open(f)
+        Ui.Type(f.DokWertList, "Feldwert", "Ihre Anfrage")
+        Ui.Dialog = Sub(d)
+                        Dim n = CType(d, frmNotizen)
+                        n.TextBox1.Text = "Anfrage"
+                        n.TextBox2.Text = "Per Post beantwortet"
+                        n.BtnOK.PerformClick()
+                    End Sub
+        f.MnuNeueNotiz.PerformClick()
+        f.btnWeiter.PerformClick()
+        Ui.Pump()
+        Assert.Empty(Ui.Boxes)
+        Dim id As String = Assert.Single(Neue_Dokumente())
+        Assert.True(Ui.Gespeichert(id))
+        f.Dispose()
+
+        Globals.DivFnkt.Status_Dokumentbearbeitung(1, id, False, "")
+        f = New frmDokumentbearbeitungED
+        f.Profile = m_Profile
+        f.Profilnr = 990401
+        f.EditDokumentid = id
+        f.CreateDocument = False
+        Ui.Open(f)
+        Assert.Equal("Ihre Anfrage", f.DokWertList.Columns("Feldwert").CellValue(0))
+        Assert.Equal("Anfrage", f.Notizlist.Columns("betreff").CellValue(0))
+        f.cbdokumentstatus.Text = "zur Kontrolle"
+        f.txtBemerkung.Text = "Beantwortet"
+        f.btnWeiter.PerformClick()
+        Ui.Pump()
+        Assert.Empty(Ui.Boxes)
+        Assert.Equal("Beantwortet", TestDb.Scalar("select bemerkung from dokument where dokumentid = @p0", id))
+        Assert.Equal(3, CInt(TestDb.Scalar("select statusnr from dokument where dokumentid = @p0", id)))
+        Assert.Equal("Ihre Anfrage", TestDb.Scalar("select inhalt from dokumentinfo_wert where dokumentid = @p0", id))
+        Assert.Equal("Per Post beantwortet", TestDb.Scalar("select notiz from notizen where dokumentid = @p0", id))
+        For i As Integer = 1 To 100
+            If Globals.NewFileWacher.FilesToWatch.Count = 0 Then Exit For
+            Ui.Pump(100)
+        Next
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Barcode_document_is_created_with_value_note_and_recipient_then_its_status_is_changed_and_read_back()
+        Typ_Mit_Eingabefeld()
+        ' The label the user stuck on the paper, reserved by frmBarcodeKleber.
+        TestDb.Scalar("insert into barcodeetikette (barcodenr, dokumentid) values (990701, 'res')")
+        Globals.bckdokument = True
+        Try
+            ' As the hit list's Create_Dokument opens it for a template of kind "BCK".
+            Dim f As New frmDokumentbearbeitungBC
+            f.Profile = m_Profile
+            f.Profilnr = 990401
+            f.Partnernr = "880002"
+            f.BarcodeID = "990701"
+            f.Dokumenttypnr = 990601
+            f.CreateDocument = True
+            Ui.Open(f)
+            Ui.Type(f.DokWertList, "Feldwert", "Vertrag unterschrieben")
+            Ui.Dialog = Sub(d)
+                            Dim n = CType(d, frmNotizen)
+                            n.TextBox1.Text = "Eingang"
+                            n.TextBox2.Text = "Original im Tresor"
+                            n.BtnOK.PerformClick()
+                        End Sub
+            f.MnuNeueNotiz.PerformClick()
+            Ui.Dialog = Sub(d)
+                            Dim r = CType(d, frmInformationsEmpfaenger)
+                            r.cbStatus.Text = "archiviert"
+                            r.txtBemerkung.Text = "Bitte prüfen"
+                            r.btnOK.PerformClick()
+                        End Sub
+            f.mnuInfoEmpfaengerAdd.PerformClick()
+            f.btnWeiter.PerformClick()
+            Ui.Pump()
+            Assert.StartsWith("Das Dokument mit der Barcode-Etikette", Assert.Single(Ui.Boxes))
+            Ui.Boxes.Clear()
+            Dim id As String = Assert.Single(Neue_Dokumente())
+            Assert.Equal(id, TestDb.Scalar("select dokumentid from barcodeetikette where barcodenr = 990701"))
+            f.Dispose()
+
+            ' As the hit list's document editing opens a barcode document.
+            Globals.DivFnkt.Status_Dokumentbearbeitung(1, id, False, "")
+            f = New frmDokumentbearbeitungBC
+            f.Profilnr = 990401
+            f.EditDokumentid = id
+            f.Profile = m_Profile
+            f.Dokumentinfobearbeiten = False
+            f.CreateDocument = False
+            Ui.Open(f)
+            Assert.Equal("Vertrag unterschrieben", f.DokWertList.Columns("Feldwert").CellValue(0))
+            Assert.Equal("Eingang", f.Notizlist.Columns("betreff").CellValue(0))
+            f.cbdokumentstatus.Text = "zur Kontrolle"
+            f.txtBemerkung.Text = "Geprüft"
+            f.btnWeiter.PerformClick()
+            Ui.Pump()
+            Assert.StartsWith("Das Dokument mit der Barcode-Etikette", Assert.Single(Ui.Boxes))
+            Assert.Equal(3, CInt(TestDb.Scalar("select statusnr from dokument where dokumentid = @p0", id)))
+            Assert.Equal("Geprüft", TestDb.Scalar("select bemerkung from dokument where dokumentid = @p0", id))
+            Assert.Equal("Vertrag unterschrieben", TestDb.Scalar("select inhalt from dokumentinfo_wert where dokumentid = @p0", id))
+            Assert.Equal("Original im Tresor", TestDb.Scalar("select notiz from notizen where dokumentid = @p0", id))
+            Assert.Equal(4, CInt(TestDb.Scalar("select beistatus from dokumentinfomeldung where dokumentid = @p0 and bemerkung like 'Bitte prüfen%'", id)))
+            Assert.Equal(0, CInt(TestDb.Scalar("select count(*) from dokument_in_bearbeitung where dokumentid = @p0", id)))
+            f.Dispose()
+        Finally
+            Globals.bckdokument = False
         End Try
     End Sub
 End Class
