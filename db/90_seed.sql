@@ -15,7 +15,8 @@ VALUES (1, 'Systemadministrator', 'Systemadministrator', 1, 1, NOW(3), NOW(3), 0
 INSERT INTO mitarbeiterrolle (mitarbeiterrollenr, mitarbeiternr, rollenr, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer)
 VALUES (1, 1, 1, 1, 1, NOW(3), NOW(3), 0);
 
--- Application data of application 1 (no C:\OS folder here), tenant 1, version 6.0. The folders are on this machine;
+-- Application data of application 1 (no C:\OS folder here), tenant 1, version 6.0. The folders are on this machine
+-- (coldstart: the archive client beside the program);
 -- pfad_temporaer_dokumente ends with "/" because the program appends file names to it. XSD_File is written to the
 -- spooler folder at the start (the program writes all bytes but the last, hence the closing newline).
 INSERT INTO applikationsdaten (applikationsnr, mandantnr, version, CutoverDate, SpoolerDir, SpoolerTempDir,
@@ -26,7 +27,7 @@ VALUES (1, 1, '6.0', '2000-01-01', CONCAT(@edoka_dir, '/spooler'), CONCAT(@edoka
   CONCAT('<?xml version="1.0" encoding="utf-8"?>', CHAR(10),
     '<xs:schema xmlns:xs="http://www.w3.org/2001/XMLSchema" elementFormDefault="qualified"/>', CHAR(10)),
   0, 5, NULL, CONCAT(@edoka_dir, '/temp/'), CONCAT(@edoka_dir, '/dokumente/'), CONCAT(@edoka_dir, '/reports/'),
-  '', '', 'localhost', 'edoka', 'edoka', 'EDOKA', 'startuppath', 1, '', '', '', '', 1);
+  '', '', 'localhost', 'edoka', 'edoka', 'EDOKA', CONCAT(@edoka_program, '/coldstrt.exe'), 1, '', '', '', '', 1);
 
 -- Office parameters read at the start: row 1 holds Office_2010.xml (written to the temporary folder, all bytes but
 -- the last), rows 2..7 the switches Standard_Dokumentviewer, Word_Autoexec, Word_Start_Delay (an integer),
@@ -104,7 +105,7 @@ INSERT INTO rolle_sysadminfunktion (rolle_sysadminfnktnr, aktiv, erstellt_am, mu
 SELECT s.sysadminfnktnr, 1, NOW(3), NOW(3), 0, s.sysadminfnktnr, 1, 1 FROM sysadminfunktion s;
 
 -- Extensions: their folder (pluginparameter 1), one extension and the user's permission for it.
-INSERT INTO pluginparameter (pluginparamnr, bezeichnung, beschreibung) VALUES (1, 'Pfad', '.');
+INSERT INTO pluginparameter (pluginparamnr, bezeichnung, beschreibung) VALUES (1, 'Pfad', @edoka_program);
 INSERT INTO plugin (pluginnr, bezeichnung, beschreibung, aktiv) VALUES (1, 'Erweiterungen', 'Erweiterungen', 1);
 INSERT INTO pluginberechtigung (pluginnr, mitarbeiternr, aktiv) VALUES (1, 1, 1);
 

@@ -1,7 +1,7 @@
 ' Stands in for coldstrt.exe, the program that asks the COLD archive (OnDemand) for a document and shows it in the
 ' archive's viewer; frmcoldview starts it with Shell: /e viewer /S server /U user /P password /f folder /d document id
 ' /t date [/b HOST|UVM|ZV /a order number /g document type]. No archive can be reached here: it writes the request
-' to coldstrt.log in the temp folder and shows it in a window. Values may contain blanks (the caller does not quote
+' to coldstrt.log in the temp folder with its process id and shows it in a window. Values may contain blanks (the caller does not quote
 ' them): everything up to the next switch belongs to the switch before it.
 Module ColdStart
 
@@ -27,7 +27,7 @@ Module ColdStart
             If werte.ContainsKey(Felder(i, 0)) Then zeilen.Add(Felder(i, 1) & ": " & werte(Felder(i, 0)))
         Next
         IO.File.AppendAllText(IO.Path.Combine(IO.Path.GetTempPath(), "coldstrt.log"),
-            Now.ToString("yyyy-MM-dd HH:mm:ss") & " " & String.Join(" | ", zeilen) & Environment.NewLine)
+            Now.ToString("yyyy-MM-dd HH:mm:ss") & " PID: " & Diagnostics.Process.GetCurrentProcess().Id & " | " & String.Join(" | ", zeilen) & Environment.NewLine)
 
         Application.EnableVisualStyles()
         Dim f As New Form With {.Text = "COLD-Archiv - Dokument " & If(werte.ContainsKey("d"), werte("d"), ""),

@@ -1,6 +1,6 @@
 ' Stands in for EDOKA_Erweiterungen.exe, the host that runs an EDOKA plug-in (an extension module) in its own window;
 ' frmOpenPlugin starts it with /Plugin=<the plug-in's name> /MA=<employee number>. The plug-ins themselves can't be
-' had: it writes the call to EDOKA_Erweiterungen.log in the temp folder and shows it in a window. The name may contain
+' had: it writes the call to EDOKA_Erweiterungen.log in the temp folder with its process id and shows it in a window. The name may contain
 ' blanks (the caller does not quote it): everything up to the next switch belongs to the switch before it.
 Module EdokaErweiterungen
 
@@ -20,7 +20,7 @@ Module EdokaErweiterungen
         Dim plugin As String = If(werte.ContainsKey("Plugin"), werte("Plugin"), "")
         Dim ma As String = If(werte.ContainsKey("MA"), werte("MA"), "")
         IO.File.AppendAllText(IO.Path.Combine(IO.Path.GetTempPath(), "EDOKA_Erweiterungen.log"),
-            Now.ToString("yyyy-MM-dd HH:mm:ss") & " Plugin=" & plugin & " | MA=" & ma & " | " & String.Join(" ", args) & Environment.NewLine)
+            Now.ToString("yyyy-MM-dd HH:mm:ss") & " PID: " & Diagnostics.Process.GetCurrentProcess().Id & " | Plugin=" & plugin & " | MA=" & ma & " | " & String.Join(" ", args) & Environment.NewLine)
 
         Application.EnableVisualStyles()
         Dim f As New Form With {.Text = "EDOKA-Erweiterungen - " & plugin, .Size = New Size(480, 240),

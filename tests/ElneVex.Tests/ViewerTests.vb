@@ -1,0 +1,109 @@
+Imports ElneVex
+
+''' <summary>
+''' Showing documents from the running program: an Office document in the viewer, an archived (COLD) one through the
+''' archive's client coldstrt.exe, a plug-in through its host EDOKA_Erweiterungen.exe, and About. The two programs are
+''' stand-ins (stubs/) that log what they were asked, with their process id, to a log in the temp folder.
+''' </summary>
+Public Class ViewerTests
+    Implements IDisposable
+
+    Private ReadOnly m_Main As New EDOKAMain
+    Private ReadOnly m_Journal As Integer
+    Private Const Partnerdokument As String = "OFFEDK0002020000009401"
+    Private Const Archivdokument As String = "OFFEDK0002020990009501"
+
+    Public Sub New()
+        Ui.Login()
+        Ui.Entfernen(Archivdokument)
+        m_Journal = CInt(TestDb.Scalar("select coalesce(max(journalnr), 0) from journal_dokumentzugriff"))
+        Ui.Open(m_Main)
+        Ui.Boxes.Clear() ' the start's own questions are StartTests' matter
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_Main.Dispose()
+        Ui.Entfernen(Archivdokument)
+        TestDb.Scalar("delete from journal_dokumentzugriff where journalnr > @p0 and dokumentid = @p1", m_Journal, Partnerdokument)
+    End Sub
+
+    ''' <summary>The line the stand-in wrote to its log since the test began (waits up to 10 s); its process is ended.</summary>
+    Private Shared Function Protokoll(ByVal log As String, ByVal ab As Long) As String
+        Dim datei As String = IO.Path.Combine(IO.Path.GetTempPath(), log)
+        For i As Integer = 1 To 100
+            If IO.File.Exists(datei) AndAlso New IO.FileInfo(datei).Length > ab Then Exit For
+            Ui.Pump(100)
+        Next
+        If Not IO.File.Exists(datei) OrElse New IO.FileInfo(datei).Length <= ab Then Return ""
+        Dim zeile As String
+        Using s As New IO.FileStream(datei, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
+            s.Seek(ab, IO.SeekOrigin.Begin)
+            zeile = New IO.StreamReader(s).ReadToEnd.Trim
+        End Using
+        Dim pid As Integer = CInt(Split(Split(zeile, "PID: ")(1), " ")(0))
+        Try
+            Process.GetProcessById(pid).Kill()
+        Catch
+        End Try
+        Return zeile
+    End Function
+
+    Private Shared Function Laenge(ByVal log As String) As Long
+        Dim datei As String = IO.Path.Combine(IO.Path.GetTempPath(), log)
+        Return If(IO.File.Exists(datei), New IO.FileInfo(datei).Length, 0)
+    End Function
+
+    Private Function Journal(ByVal dokumentid As String) As Object
+        Return TestDb.Scalar("select zugriffsart from journal_dokumentzugriff where journalnr > @p0 and dokumentid = @p1", m_Journal, dokumentid)
+    End Function
+
+    <Fact>
+    Public Sub Office_document_of_a_partner_is_shown_in_the_viewer()
+        Globals.DivFnkt.ShowDoc(Partnerdokument, m_Main)
+        Ui.Pump()
+        Dim v As frmWordViewer = Application.OpenForms.OfType(Of frmWordViewer).Single
+        Try
+            Assert.Empty(Ui.Boxes)
+            Assert.Contains("Sehr geehrte Damen und Herren", v.webOCWrapper.Controls(0).Text)
+            Assert.Equal("Office-Anzeige", Journal(Partnerdokument))
+        Finally
+            v.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Archived_document_is_asked_of_the_archive_and_shown()
+        TestDb.Scalar("create temporary table t as select * from dokument where dokumentid = 'OFFEDK0002020000009405'; " &
+                      "update t set dokumentid = @p0, ausgangsarchiviert = 1, colddokumentid = 'KB20220110080000', coldfolder = 'Kundenbriefe'; " &
+                      "insert into dokument select * from t; drop temporary table t", Archivdokument)
+        Dim ab As Long = Laenge("coldstrt.log")
+        Globals.DivFnkt.Erstellungsdatum = "10.01.2022"
+        Globals.DivFnkt.ShowDoc(Archivdokument, m_Main)
+        Dim zeile As String = Protokoll("coldstrt.log", ab)
+        Assert.Empty(Ui.Boxes)
+        Assert.Contains("Ordner: Kundenbriefe | Dokument-Id: KB20220110080000 | Datum: 10.01.2022", zeile)
+        Assert.Equal("COLD-Anzeige", Journal(Archivdokument))
+    End Sub
+
+    <Fact>
+    Public Sub Plugin_entry_starts_the_plugin_host_with_its_name_and_the_employee()
+        Dim ab As Long = Laenge("EDOKA_Erweiterungen.log")
+        Assert.True(m_Main.MnuItemPlugin1.Visible)
+        m_Main.MnuItemPlugin1.PerformClick()
+        Dim zeile As String = Protokoll("EDOKA_Erweiterungen.log", ab)
+        Assert.Empty(Ui.Boxes)
+        Assert.Contains("Plugin=Erweiterungen | MA=" & Globals.MitarbeiterNr, zeile)
+    End Sub
+
+    <Fact>
+    Public Sub About_shows_the_version()
+        Dim text As String = ""
+        Ui.Dialog = Sub(d)
+                        text = CType(d, frmAbout).Label1.Text
+                        CType(d, frmAbout).Button1.PerformClick()
+                    End Sub
+        m_Main.MenuItem20.PerformClick()
+        Assert.Empty(Ui.Boxes)
+        Assert.Equal("Version " & Globals.Version, text)
+    End Sub
+End Class
