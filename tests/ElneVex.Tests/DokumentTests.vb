@@ -16,7 +16,7 @@ Public Class DokumentTests
         Ui.Login()
         Aufraeumen()
         m_Vorher.AddRange(Neue_Dokumente())
-        TestDb.Scalar("insert into profil (profilnr, mitarbeiternr, bezeichnung, mandantnr, aktiv, unterschriftlinks, unterschriftrechts) values (990401, @p0, 'Testprofil', 1, 1, @p0, @p0)", Globals.MitarbeiterNr)
+        TestDb.Scalar("insert into profil (profilnr, mitarbeiternr, bezeichnung, mandantnr, aktiv, standard, unterschriftlinks, unterschriftrechts) values (990401, @p0, 'Testprofil', 1, 1, 0, @p0, @p0)", Globals.MitarbeiterNr)
         Using da As New SqlDataAdapter("select * from profil where profilnr = 990401", TestDb.ConnectionString)
             da.Fill(m_Profile)
         End Using
