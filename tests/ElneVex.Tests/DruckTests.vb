@@ -113,4 +113,16 @@ Public Class DruckTests
         f.Dispose()
         md.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub Barcode_labels_get_one_new_number_each()
+        Dim vorher As Integer = CInt(TestDb.Scalar("select coalesce(max(barcodenr), 0) from barcodeetikette"))
+        Try
+            Dim word As New WordLib ' as EDOKAMain's MenuItem11 does
+            word.Create_Labels()
+            Assert.Equal(4, CInt(TestDb.Scalar("select count(*) from barcodeetikette where barcodenr > @p0 and dokumentid = ''", vorher)))
+        Finally
+            TestDb.Scalar("delete from barcodeetikette where barcodenr > @p0", vorher)
+        End Try
+    End Sub
 End Class
