@@ -109,9 +109,9 @@ INSERT INTO pluginparameter (pluginparamnr, bezeichnung, beschreibung) VALUES (1
 INSERT INTO plugin (pluginnr, bezeichnung, beschreibung, aktiv) VALUES (1, 'Erweiterungen', 'Erweiterungen', 1);
 INSERT INTO pluginberechtigung (pluginnr, mitarbeiternr, aktiv) VALUES (1, 1, 1);
 
--- A function group that may merge partners, with the user in it.
-INSERT INTO funktionsgruppe (funktionsgruppenr, bezeichnung, mandantnr, Partnerzusammenlegung, aktiv, erstellt_am, mutiert_am, mutierer)
-SELECT COALESCE(MAX(f.funktionsgruppenr), 0) + 1, 'Partnerzusammenlegung', 1, 1, 1, NOW(3), NOW(3), 0 FROM funktionsgruppe f;
+-- A function group that may merge partners and print barcode labels, with the user in it.
+INSERT INTO funktionsgruppe (funktionsgruppenr, bezeichnung, mandantnr, Partnerzusammenlegung, barcodeetiketten, aktiv, erstellt_am, mutiert_am, mutierer)
+SELECT COALESCE(MAX(f.funktionsgruppenr), 0) + 1, 'Partnerzusammenlegung', 1, 1, 1, 1, NOW(3), NOW(3), 0 FROM funktionsgruppe f;
 INSERT INTO mitarbeiter_funktionsgruppe (mitarbeiter_funktionsgruppenr, mitarbeiternr, funktionsgruppenr, aktiv, mandantnr, erstellt_am,
   mutiert_am, mutierer)
 SELECT (SELECT COALESCE(MAX(mf.mitarbeiter_funktionsgruppenr), 0) + 1 FROM mitarbeiter_funktionsgruppe mf), 1,

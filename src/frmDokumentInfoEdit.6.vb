@@ -13,60 +13,11 @@ Partial Public Class frmDokumentInfoEdit
 
 #Region "Funktionen"
     Private Sub Dokumentfunktionen_Aktivieren()
-        Dim dt As DataTable = Generic_Select(5)
-        If dt.Rows.Count > 0 Then
-            SqlConnection1.ConnectionString = sConnectionString
-            SqlDataAdapter3.SelectCommand.Parameters.Item("@mandantnr").Value = MandantNr
-            DataSet3.Clear()
-            SqlDataAdapter3.Fill(DataSet3)
-            DokumentFunktionen = Generic_Select(6)
-            w.Save_DokumentFunktionen = Generic_Select(6)
-            DataSet4.Tables.Add(DokumentFunktionen)
-            DokumentFunktionenList.DataSource = DataSet4
-            DokumentFunktionenList.DataMember = DataSet4.Tables(0).TableName
-            DokumentFunktionenList.Columns("aktiv").FilterText = True
-            DokumentFunktionenList.FilterBar = False
-            DivFnkt.SpaltenTitel_Aktualisieren(DokumentFunktionenList, DokumentFunktionen, "berechtigungseinschraenkung")
-        Else
-            pnlBerechtigungen.Visible = False
-        End If
-        dt.Dispose()
+        Dokumentfunktionen_Einlesen(AddressOf Generic_Select, SqlConnection1, SqlDataAdapter3, DataSet3, DataSet4, DokumentFunktionenList, pnlBerechtigungen, w, DokumentFunktionen)
     End Sub
 
     Private Function FillMcbVerantwortlich()
-        Dim Table As New DataTable
-        Dim strFunktionen As String = ""
-        Try
-            For i = 0 To DokumentFunktionen.Rows.Count - 1
-                If DokumentFunktionen.Rows(i)("aktiv") = 1 Then
-                    If strFunktionen <> "" Then strFunktionen = strFunktionen & ";"
-                    strFunktionen = strFunktionen & LTrim(Str(DokumentFunktionen.Rows(i)("funktionsgruppenr")))
-                End If
-            Next
-        Catch
-        End Try
-        Try
-            Dim nr As Integer = mcbverantwortlich.SelectedValue
-            If nr = 0 Then nr = MitarbeiterNr
-            mcbverantwortlich.DataSource = Nothing
-            mcbverantwortlich.Items.Clear()
-            If cvertraulich.Checked Then
-                Table = DivFnkt.Berechtigte_Mitarbeiter(Dokumenttypnr, 0, Partnernr, "", 3, 0, 0, 1, strFunktionen)
-            Else
-                Table = DivFnkt.Berechtigte_Mitarbeiter(Dokumenttypnr, 0, Partnernr, "", 3, 0, 0, 0, strFunktionen)
-            End If
-            mcbverantwortlich.Fill_Data(Table, False)
-            mcbverantwortlich.SelectedValue = nr
-            If mcbverantwortlich.Items.Count = 0 Then
-                mcbverantwortlich.Text = ""
-                mcbverantwortlich.CheckNullValue = False
-            Else
-                mcbverantwortlich.CheckNullValue = True
-            End If
-        Catch
-        Finally
-            Table.Dispose()
-        End Try
+        Verantwortliche_Fuellen(mcbverantwortlich, DokumentFunktionen, Dokumenttypnr, Partnernr, cvertraulich.Checked)
     End Function
 
     ''' <summary>
@@ -117,22 +68,7 @@ Partial Public Class frmDokumentInfoEdit
         Me.Cursor = Cursors.WaitCursor
         Try
             If Not (Dokument_Ist_Abgeschlossen Or NurDokinfo) Then
-                Dim DT As DataTable = DataSet1.Tables(0)
-                For i = 0 To DT.Rows.Count - 1
-                    If DT.Rows(i).Item("zwingend") Is DBNull.Value Then Continue For
-                    If DT.Rows(i).Item("zwingend") = True Then
-                        If DT.Rows(i).Item("feldwert") Is DBNull.Value OrElse DT.Rows(i).Item("feldwert") = "" Then
-                            MyMsg.show_standardmessage(206, MsgBoxStyle.Critical)
-                            DokWertList.Focus()
-                            Exit Sub
-                        End If
-                    End If
-                Next
-                If mcbteam.SelectedValue = 0 Then
-                    MyMsg.show_standardmessage(207, MsgBoxStyle.Critical)
-                    mcbteam.Focus()
-                    Exit Sub
-                End If
+                If Not Pflichtwerte_Erfasst(DataSet1.Tables(0), DokWertList, mcbteam) Then Exit Sub
                 Dokument_Sichern()
                 Dokumentwerte_Sichern()
                 Dokumentersetzen_Sichern()
@@ -293,15 +229,7 @@ Partial Public Class frmDokumentInfoEdit
     End Sub
 
     Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Dim Partnersuche As New FrmPartnersuche
-        Partnersuche.Dokumenttypnrnr = Dokumenttypnr
-        Partnersuche.ShowDialog()
-        If Not Partnersuche.PartnerNr = 0 Then
-            txtZustelladresse.Text = Partnersuche.zustelladresse
-            txtAnredeZusteller.Text = Partnersuche.Anrede
-            txtZustelladresse.Focus()
-        End If
-        Partnersuche.Dispose()
+        Zusteller_Suchen(Dokumenttypnr, txtZustelladresse, txtAnredeZusteller)
     End Sub
 
     Private Sub txtZustelladresse_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtZustelladresse.Leave
@@ -315,61 +243,19 @@ Partial Public Class frmDokumentInfoEdit
     End Sub
 
     Private Sub MnuNeueNotiz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuNeueNotiz.Click
-        Dim newnotizen As New frmNotizen
-        newnotizen.Mutierer = MitarbeiterNr.ToString
-        newnotizen.Notiz = ""
-        newnotizen.Betreff = ""
-        newnotizen.ShowDialog()
-        If newnotizen.DialogResult = Windows.Forms.DialogResult.OK Then
-            Dim dr As DataRow = Notizen.NewRow
-            dr("betreff") = newnotizen.Betreff
-            dr("notiz") = newnotizen.Notiz
-            dr("aktiv") = True
-            dr("erstellt_am") = Now
-            dr("mutiert_am") = Now
-            dr("mutierer") = MitarbeiterNr
-            dr("ersteller") = MitarbeiterNr
-            Notizen.Rows.Add(dr)
-            Notizlist.DataSource = Nothing
-            Notizlist.DataSource = Notizen
-            load_Mitarbeiter()
-            DivFnkt.SpaltenTitel_Aktualisieren(Notizlist, Notizen, "notizen")
-        End If
-        newnotizen.Dispose()
+        If Notiz_Erfassen(Notizlist, Notizen) Is Nothing Then Exit Sub
+        load_Mitarbeiter()
+        DivFnkt.SpaltenTitel_Aktualisieren(Notizlist, Notizen, "notizen")
     End Sub
 
     Private Sub MnuEditNotiz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuEditNotiz.Click
-        If Notizen.Rows.Count = 0 Then Exit Sub
-        Dim editNotizen As New frmNotizen
-        editNotizen.Betreff = Notizlist.Columns("betreff").Value
-        editNotizen.Notiz = Notizlist.Columns("Notiz").Value
-        editNotizen.Mutierer = Notizlist.Columns("Mutierer").Text
-        editNotizen.MutiertAm = Notizlist.Columns("Mutiert_Am").Text
-        editNotizen.ShowDialog()
-        If editNotizen.DialogResult = Windows.Forms.DialogResult.OK Then
-            Notizlist.Columns("betreff").Value = editNotizen.Betreff
-            Notizlist.Columns("notiz").Value = editNotizen.Notiz
-            Notizlist.Columns("Mutierer").Value = MitarbeiterNr
-            Notizlist.Columns("Mutiert_Am").Value = Now
-        End If
-        editNotizen.Dispose()
+        Notiz_Aendern(Notizlist, Notizen.Rows.Count)
     End Sub
 #End Region
 
 #Region "Zuordnungen, Ersetzen, Empfänger, Berechtigungen"
     Private Sub MnuDokZuordnungAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuDokZuordnungAdd.Click
-        Dim list As frmTrefferliste = Dokument_Waehlen(Profilnr, txtPartnerInhaberNr.Text, "Dokument für Dokumentzuordnung auswählen")
-        If Not list.SelectedDokumentid = "" Then
-            Dim values(Dokumentzuorndungen.Columns.Count - 1) As Object
-            values(0) = 0
-            values(2) = 1
-            values(6) = 1
-            values(8) = list.SelectedDokumentid
-            values(10) = list.Dokumentbezeichnung
-            Dokumentzuorndungen.Rows.Add(values)
-            ZuordnungList.Refresh()
-        End If
-        list.Dispose()
+        Zuordnung_Hinzufuegen(ZuordnungList, Dokumentzuorndungen, Profilnr, txtPartnerInhaberNr.Text, False)
     End Sub
 
     Private Sub MnuDokzuordnungDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuDokzuordnungDelete.Click
@@ -390,21 +276,7 @@ Partial Public Class frmDokumentInfoEdit
     End Sub
 
     Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
-        Dim list As frmTrefferliste = Dokument_Waehlen(Profilnr, txtPartnerInhaberNr.Text, "Dokument für Dokumentzuordnung auswählen")
-        If Not list.SelectedDokumentid = "" Then
-            If Check_Dokumentersetzen(Dokumenttypnr, list.SelectedDokumentid) Then
-                Dim values(Dokumentersetzen.Columns.Count - 1) As Object
-                values(0) = DBNull.Value
-                values(1) = Dokumentid
-                values(2) = list.SelectedDokumentid
-                values(3) = True
-                values(8) = list.Dokumentbezeichnung
-                values(9) = list.dokumentdatum
-                Dokumentersetzen.Rows.Add(values)
-                ColdList.Refresh()
-            End If
-        End If
-        list.Dispose()
+        Ersetzen_Hinzufuegen(ColdList, Dokumentersetzen, Dokumenttypnr, Dokumentid, Profilnr, txtPartnerInhaberNr.Text, "Dokument für Dokumentzuordnung auswählen", False)
     End Sub
 
     Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
@@ -417,20 +289,7 @@ Partial Public Class frmDokumentInfoEdit
     End Sub
 
     Private Sub mnuInfoEmpfaengerAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInfoEmpfaengerAdd.Click
-        Dim empfaenger As New frmInformationsEmpfaenger
-        empfaenger.Dokumenttypnr = Dokumenttypnr
-        empfaenger.fromDokumenttyp = False
-        empfaenger.dokumentid = Dokumentid
-        empfaenger.ShowDialog()
-        If empfaenger.DialogResult = Windows.Forms.DialogResult.OK Then
-            If Len(empfaenger.Bemerkung) > 0 Then
-                empfaenger.Bemerkung = empfaenger.Bemerkung & vbCrLf & "----------------------" & vbCrLf & vbCrLf
-            End If
-            DokumentInfoMeldungen.Rows.Add(New Object() {0, 0, empfaenger.Empfaenger, empfaenger.Empaengertext, empfaenger.Meldungsnr, empfaenger.Meldung,
-                empfaenger.Bemerkung, empfaenger.Statusnr, empfaenger.Statustext, 1})
-            InfoMeldungList.Refresh()
-        End If
-        empfaenger.Dispose()
+        InfoEmpfaenger_Hinzufuegen(InfoMeldungList, DokumentInfoMeldungen, Dokumenttypnr, Dokumentid, False)
     End Sub
 
     Private Sub mnuInfoEmpfaengerDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInfoEmpfaengerDelete.Click
@@ -446,49 +305,11 @@ Partial Public Class frmDokumentInfoEdit
     End Sub
 
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
-        Dim sFunktionen As String = ""
-        Try
-            For i = 0 To DokumentFunktionen.Rows.Count - 1
-                If DokumentFunktionen.Rows(i)("aktiv") = 1 Then
-                    If sFunktionen <> "" Then sFunktionen = sFunktionen & ";"
-                    sFunktionen = sFunktionen & LTrim(Str(DokumentFunktionen.Rows(i)("funktionsgruppenr")))
-                End If
-            Next
-        Catch
-        End Try
-        Dim berechtigungen As New frmBerechtigungen
-        If cvertraulich.Checked Then
-            berechtigungen.Fill_Berechtigungen(Dokumenttypnr, Partnernr, 1, sFunktionen)
-        Else
-            berechtigungen.Fill_Berechtigungen(Dokumenttypnr, Partnernr, 0, sFunktionen)
-        End If
-        berechtigungen.ShowDialog()
-        berechtigungen.Dispose()
+        Berechtigungen_Anzeigen(Dokumenttypnr, Partnernr, cvertraulich.Checked, DokumentFunktionen)
     End Sub
 
     Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
-        Dim frmBerechtigung As New frmDokumentberechtigung
-        frmBerechtigung.Dokumenttyp = Dokumenttypnr
-        frmBerechtigung.Partnernr = Val(Partnernr)
-        frmBerechtigung.Vertraulich = cvertraulich.Checked
-        frmBerechtigung.ShowDialog()
-        If frmBerechtigung.DialogResult = Windows.Forms.DialogResult.OK Then
-            Dim values(DokumentFunktionen.Columns.Count - 1) As Object
-            values(0) = DBNull.Value
-            values(1) = frmBerechtigung.Funktionsgruppebezeichnung
-            values(2) = frmBerechtigung.Funktionsgruppenr
-            values(3) = frmBerechtigung.Anzeigen
-            values(4) = frmBerechtigung.Bearbeiten
-            values(5) = frmBerechtigung.Loeschen
-            values(6) = frmBerechtigung.Abschliessen
-            values(7) = True
-            values(8) = Now
-            values(9) = MitarbeiterNr
-            DokumentFunktionen.Rows.Add(values)
-            DokumentFunktionenList.Refresh()
-            FillMcbVerantwortlich()
-        End If
-        frmBerechtigung.Dispose()
+        If Berechtigung_Hinzufuegen(DokumentFunktionenList, DokumentFunktionen, Dokumenttypnr, Partnernr, cvertraulich.Checked) Then FillMcbVerantwortlich()
     End Sub
 
     Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
@@ -528,28 +349,7 @@ Partial Public Class frmDokumentInfoEdit
     End Sub
 
     Private Sub cbmoeglicheStati_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbmoeglicheStati.SelectedValueChanged
-        cbsave.Visible = False
-        cbmoeglicheStati.Width = 21
-        txtstatus.Text = cbmoeglicheStati.Text
-        Label11.Visible = True
-        txtstatus.Visible = True
-        If txtstatus.Text = mcbstatus.Text Then
-            Label11.Visible = False
-            txtstatus.Visible = False
-            selectedstatus = 0
-        Else
-            For i = 0 To moeglichestati.Rows.Count - 1
-                If txtstatus.Text = moeglichestati.Rows(i)("bezeichnung") Then
-                    selectedstatus = moeglichestati.Rows(i)("nr")
-                End If
-            Next
-        End If
-        funktionsliste = ""
-        Dim table As DataTable = Generic_Select(16)
-        For i = 0 To table.Rows.Count - 1
-            If funktionsliste <> "" Then funktionsliste = funktionsliste & ";"
-            funktionsliste = funktionsliste & LTrim(table.Rows(i)("funktionnr").ToString)
-        Next
+        Folgestatus_Waehlen(cbmoeglicheStati, cbsave, txtstatus, Label11, mcbstatus, moeglichestati, selectedstatus, funktionsliste, AddressOf Generic_Select)
         mcbverantwortlich.DataSource = Nothing
         mcbverantwortlich.Items.Clear()
         mcbverantwortlich.Fill_Data(DivFnkt.Berechtigte_Mitarbeiter(0, 0, 0, Dokumentid, 3, 0, 0, 0, funktionsliste), False)

@@ -298,31 +298,7 @@ Partial Public Class frmDokumentbearbeitung
         RBZustaendigZustaendiger.Checked = Not (dok.bZustaendig_kube.Value)
         teamzustaendig = dok.iZustaendiger.Value
         refresh_team()
-        Try
-            mcbteam.SelectedValue = dok.iMutierertieam.Value
-        Catch
-            mcbteam.SelectedIndex = 0
-        End Try
-        Try
-            DateTimePicker1.Value = dok.daErstellungsdatum.Value
-        Catch
-            DateTimePicker1.Value = Now
-        End Try
-        Try
-            DateTimePicker3.Value = dok.daArchivierungsdatum.Value
-        Catch
-            DateTimePicker3.Value = DateTimePicker1.Value
-        End Try
-        Try
-            If dok.daTermin.Value = CDate("01.01.1900") Then
-                DateTimePicker2.ResetText()
-                DateTimePicker2.Value = DBNull.Value
-            Else
-                DateTimePicker2.Value = dok.daTermin.Value
-            End If
-        Catch
-            DateTimePicker2.Value = DBNull.Value
-        End Try
+        Dokumentdaten_Anzeigen(dok, mcbteam, DateTimePicker1, DateTimePicker3, DateTimePicker2)
         dok.Dispose()
 
         Dokumentersetzen = Dokumentersetzen_Laden(DokumentID)
@@ -422,7 +398,7 @@ Partial Public Class frmDokumentbearbeitung
         Doktyp.SelectOne()
         doc = New edokadb.clsDokument
         If Doktyp.bFunktionen_zuweisen.Value = True Then
-            Dokumentfunktionen_Aktivieren()
+            Dokumentfunktionen_Einlesen(AddressOf Generic_Select, SqlConnection1, SqlDataAdapter3, DataSet3, DataSet4, DokumentFunktionenList, pnlBerechtigungen, w, DokumentFunktionen)
         Else
             w.Save_DokumentFunktionen = Generic_Select(6)
             pnlBerechtigungen.Visible = False
@@ -572,39 +548,6 @@ Partial Public Class frmDokumentbearbeitung
         txtBezeichnung.ReadOnly = Not Doktyp.bBezeichnungmut.Value
     End Sub
 
-    ''' <summary>Zeigt von der Werteliste nur Bezeichnung, Pflichtfeld (als Checkbox) und Feldwert, gefiltert auf die Felder der Benutzeroberfläche.</summary>
-    Private Sub Dokumentwerte_Anzeigen(ByVal grid As C1.Win.C1TrueDBGrid.C1TrueDBGrid)
-        For i = 3 To grid.Columns.Count - 1
-            grid.Splits(0).DisplayColumns(i).Visible = False
-        Next
-        grid.AllowFilter = True
-        grid.FilterActive = False
-        For i = 0 To grid.Columns.Count - 1
-            grid.Columns(i).FilterText = ""
-            If grid.Columns(i).DataField = "userinterface" Then grid.Columns(i).FilterText = True
-        Next
-        grid.Splits(0).DisplayColumns(0).Width = 110
-        grid.Splits(0).DisplayColumns(1).Width = 60
-        grid.Columns.Item(1).ValueItems.Presentation = C1.Win.C1TrueDBGrid.PresentationEnum.CheckBox
-        grid.Splits(0).DisplayColumns(0).Locked = True
-        grid.Splits(0).DisplayColumns(2).Width = 160
-    End Sub
-
-    Private Sub Zuordnungen_Anzeigen(ByVal grid As C1.Win.C1TrueDBGrid.C1TrueDBGrid)
-        grid.Columns("zuordnungnr").ValueItems.Presentation = C1.Win.C1TrueDBGrid.PresentationEnum.ComboBox
-        Dim zuordnungsadapter As New SqlDataAdapter("Select zuordnungnr, bezeichnung from zuordnung", sConnectionString)
-        Dim zuordnungsvaluedataset As New DataSet
-        zuordnungsadapter.Fill(zuordnungsvaluedataset, "dd")
-        For i = 0 To zuordnungsvaluedataset.Tables(0).Rows.Count - 1
-            Dim vi As New C1.Win.C1TrueDBGrid.ValueItem
-            vi.DisplayValue = zuordnungsvaluedataset.Tables(0).Rows(i).Item("bezeichnung")
-            vi.Value = zuordnungsvaluedataset.Tables(0).Rows(i).Item("zuordnungnr")
-            grid.Columns.Item("zuordnungnr").ValueItems.Values.Add(vi)
-        Next
-        grid.Columns.Item("zuordnungnr").ValueItems.Translate = True
-        zuordnungsadapter.Dispose()
-    End Sub
-
     Private Sub settooltip()
         Dim ttip As New ToolTip
         ttip.SetToolTip(cbmoeglicheStati, MyTxt.gettext(22000))
@@ -655,61 +598,8 @@ Partial Public Class frmDokumentbearbeitung
         If BedingteRetournierung Then Notizlistbr.Columns("mutierer").DropDown = drpMiatarbeiter
     End Sub
 
-    Private Sub Dokumentfunktionen_Aktivieren()
-        Dim dt As DataTable = Generic_Select(5)
-        If dt.Rows.Count > 0 Then
-            SqlConnection1.ConnectionString = sConnectionString
-            SqlDataAdapter3.SelectCommand.Parameters.Item("@mandantnr").Value = MandantNr
-            DataSet3.Clear()
-            SqlDataAdapter3.Fill(DataSet3)
-            DokumentFunktionen = Generic_Select(6)
-            w.Save_DokumentFunktionen = Generic_Select(6)
-            DataSet4.Tables.Add(DokumentFunktionen)
-            DokumentFunktionenList.DataSource = DataSet4
-            DokumentFunktionenList.DataMember = DataSet4.Tables(0).TableName
-            DokumentFunktionenList.Columns("aktiv").FilterText = True
-            DokumentFunktionenList.FilterBar = False
-            DivFnkt.SpaltenTitel_Aktualisieren(DokumentFunktionenList, DokumentFunktionen, "berechtigungseinschraenkung")
-        Else
-            pnlBerechtigungen.Visible = False
-        End If
-        dt.Dispose()
-    End Sub
-
     Private Function FillMcbVerantwortlich()
-        Dim Table As New DataTable
-        Dim strFunktionen As String = ""
-        Try
-            For i = 0 To DokumentFunktionen.Rows.Count - 1
-                If DokumentFunktionen.Rows(i)("aktiv") = 1 Then
-                    If strFunktionen <> "" Then strFunktionen = strFunktionen & ";"
-                    strFunktionen = strFunktionen & LTrim(Str(DokumentFunktionen.Rows(i)("funktionsgruppenr")))
-                End If
-            Next
-        Catch
-        End Try
-        Try
-            Dim nr As Integer = mcbverantwortlich.SelectedValue
-            If nr = 0 Then nr = MitarbeiterNr
-            mcbverantwortlich.DataSource = Nothing
-            mcbverantwortlich.Items.Clear()
-            If cvertraulich.Checked Then
-                Table = DivFnkt.Berechtigte_Mitarbeiter(Dokumenttypnr, 0, Partnernr, "", 3, 0, 0, 1, strFunktionen)
-            Else
-                Table = DivFnkt.Berechtigte_Mitarbeiter(Dokumenttypnr, 0, Partnernr, "", 3, 0, 0, 0, strFunktionen)
-            End If
-            mcbverantwortlich.Fill_Data(Table, False)
-            mcbverantwortlich.SelectedValue = nr
-            If mcbverantwortlich.Items.Count = 0 Then
-                mcbverantwortlich.Text = ""
-                mcbverantwortlich.CheckNullValue = False
-            Else
-                mcbverantwortlich.CheckNullValue = True
-            End If
-        Catch
-        Finally
-            Table.Dispose()
-        End Try
+        Verantwortliche_Fuellen(mcbverantwortlich, DokumentFunktionen, Dokumenttypnr, Partnernr, cvertraulich.Checked)
     End Function
 
     Private Sub fill_mcbmitarbeiter()
@@ -722,28 +612,8 @@ Partial Public Class frmDokumentbearbeitung
         mcbverantwortlich.Fill_Data(DivFnkt.Berechtigte_Mitarbeiter(0, 0, 0, DokumentID, 3, 0, 0, 0, funktionsliste), False)
     End Sub
 
-    Private Function check_banklagernd() As Integer
-        Dim cmd As New SqlCommand
-        Dim dsReturn As New DataTable
-        Dim sda As New SqlDataAdapter(cmd)
-        cmd.CommandText = "dbo.sp_check_banklagernd"
-        cmd.CommandType = CommandType.StoredProcedure
-        cmd.Connection = conn.scoDBConnection
-        Try
-            cmd.Parameters.Add(New SqlParameter("@nrpar00", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, txtPartnerInhaberNr.Text))
-            cmd.Parameters.Add(New SqlParameter("@banklagernd", SqlDbType.Int, 4, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, 0))
-            sda.Fill(dsReturn)
-            Return cmd.Parameters.Item("@banklagernd").Value
-        Catch ex As Exception
-            Throw New Exception("Dokument_Information_Wert::" & cmd.CommandText & "::Error occured." & ex.Message, ex)
-        Finally
-            cmd.Dispose()
-            sda.Dispose()
-        End Try
-    End Function
-
     Private Sub Banklagernd_Check()
-        Dim lagernd As Integer = check_banklagernd()
+        Dim lagernd As Integer = Banklagernd_Pruefen(txtPartnerInhaberNr.Text)
         If lagernd = 0 Then Exit Sub
         If Not Doktyp.bKundenDokument.Value Or Doktyp.bIntern.Value Then Exit Sub
         Try
@@ -787,56 +657,8 @@ Partial Public Class frmDokumentbearbeitung
         Finally
             cmd.Dispose()
         End Try
-        Adressen_Anzeigen(Partnernr)
+        Adressen_Anzeigen(Partnernr, txtInhaber, txtZusteller)
         Return True
-    End Function
-
-    ''' <summary>Inhaber- und Zustelladresse des Partners (Zeilen d1-d7 bzw. h1-h7 aus Partner_Detail).</summary>
-    Private Sub Adressen_Anzeigen(ByVal nrpar00 As String)
-        Try
-            Dim mypart As New edokadb.clsMyPartner
-            Dim dt1 As DataTable = mypart.Partner_Detail(nrpar00)
-            Dim s As String = ""
-            For i = 1 To 7
-                s = s + dt1.Rows(0).Item("d" & i).ToString + vbCrLf
-            Next
-            txtInhaber.Text = s
-            Dim hpan As String = dt1.Rows(0).Item("h1").ToString + dt1.Rows(0).Item("h2").ToString + dt1.Rows(0).Item("h3").ToString + dt1.Rows(0).Item("h4").ToString
-            If hpan = "" Then
-                If txtZusteller.Text = "" Then txtZusteller.Text = txtInhaber.Text
-            Else
-                s = ""
-                For i = 1 To 7
-                    s = s + dt1.Rows(0).Item("h" & i).ToString + vbCrLf
-                Next
-                txtZusteller.Text = s
-            End If
-        Catch
-        End Try
-    End Sub
-
-    Private Function Check_Dokumentfunktionen() As Boolean
-        Dim statusbearbeiten As Boolean = False
-        Dim statusabschliessen As Boolean = False
-        Dim UsedFunctions As Integer = 0
-        Check_Dokumentfunktionen = True
-        If pnlBerechtigungen.Visible = False Or DokumentFunktionen Is Nothing Then Exit Function
-        For i = 0 To DokumentFunktionen.Rows.Count - 1
-            If DokumentFunktionen.Rows(i).Item("aktiv") = 1 Then
-                If DokumentFunktionen.Rows(i).Item("bearbeiten") = True Then statusbearbeiten = True
-                If DokumentFunktionen.Rows(i).Item("abschliessen") = True Then statusabschliessen = True
-                UsedFunctions += 1
-            End If
-        Next
-        If UsedFunctions = 0 Then Exit Function
-        If Not statusbearbeiten Then
-            MyMsg.show_standardmessage(34, MsgBoxStyle.Critical)
-            Check_Dokumentfunktionen = False
-        End If
-        If Not statusabschliessen Then
-            MyMsg.show_standardmessage(35, MsgBoxStyle.Critical)
-            Check_Dokumentfunktionen = False
-        End If
     End Function
 #End Region
 

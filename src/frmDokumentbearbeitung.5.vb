@@ -6,26 +6,7 @@ Partial Public Class frmDokumentbearbeitung
 
 #Region "Buttons"
     Private Sub btnWeiter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWeiter.Click
-        If DivFnkt.PartnerTyp(Val(txtPartnerInhaberNr.Text)) = EDOKA.clsDivFnkt.ENUM_Partnertyp.EDOKA_Interessent Then
-            If DivFnkt.EDOKA_Partner_Dokument(3, Dokumenttypnr) = False Then
-                MyMsg.show_standardmessage(110, MsgBoxStyle.Critical)
-                Exit Sub
-            End If
-        End If
-        Dim TN As Integer
-        Try
-            TN = DivFnkt.Erstellung_Erlaubt(txtPartnerInhaberNr.Text, Dokumenttypnr)
-        Catch
-            TN = 0
-        End Try
-        Select Case TN
-            Case 1
-                MyMsg.show_standardmessage(60000, MsgBoxStyle.Critical)
-                Exit Sub
-            Case 2
-                MyMsg.show_standardmessage(60001, MsgBoxStyle.Critical)
-                Exit Sub
-        End Select
+        If Not Erstellung_Moeglich(txtPartnerInhaberNr.Text, Dokumenttypnr) Then Exit Sub
         If Check_Existing_Adresse = True And Trim(txtZustelladresse.Text) = "" Then
             MyMsg.show_standardmessage(610, MsgBoxStyle.Critical)
             Exit Sub
@@ -47,24 +28,8 @@ Partial Public Class frmDokumentbearbeitung
             txtPartnerInhaber.Text = "9999999"
             txtPartnerInhaberNr.Text = "9999999"
         End If
-        If Not Check_Dokumentfunktionen() Then Exit Sub
-
-        Dim DT As DataTable = DataSet1.Tables(0)
-        For i = 0 To DT.Rows.Count - 1
-            If DT.Rows(i).Item("zwingend") Is DBNull.Value Then Continue For
-            If DT.Rows(i).Item("zwingend") = True Then
-                If DT.Rows(i).Item("feldwert") Is DBNull.Value OrElse DT.Rows(i).Item("feldwert") = "" Then
-                    MyMsg.show_standardmessage(206, MsgBoxStyle.Critical)
-                    DokWertList.Focus()
-                    Exit Sub
-                End If
-            End If
-        Next
-        If mcbteam.SelectedValue = 0 Then
-            MyMsg.show_standardmessage(207, MsgBoxStyle.Critical)
-            mcbteam.Focus()
-            Exit Sub
-        End If
+        If Not Check_Dokumentfunktionen(pnlBerechtigungen, DokumentFunktionen) Then Exit Sub
+        If Not Pflichtwerte_Erfasst(DataSet1.Tables(0), DokWertList, mcbteam) Then Exit Sub
         btnWeiter.Enabled = False
         Dokument_Bearbeiten(CreateDocument)
     End Sub
@@ -143,15 +108,7 @@ Partial Public Class frmDokumentbearbeitung
     End Sub
 
     Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Dim Partnersuche As New FrmPartnersuche
-        Partnersuche.Dokumenttypnrnr = Dokumenttypnr
-        Partnersuche.ShowDialog()
-        If Not Partnersuche.PartnerNr = 0 Then
-            txtZustelladresse.Text = Partnersuche.zustelladresse
-            txtAnredeZusteller.Text = Partnersuche.Anrede
-            txtZustelladresse.Focus()
-        End If
-        Partnersuche.Dispose()
+        Zusteller_Suchen(Dokumenttypnr, txtZustelladresse, txtAnredeZusteller)
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click, Button3Br.Click
@@ -179,11 +136,11 @@ Partial Public Class frmDokumentbearbeitung
     End Sub
 
     Private Sub MnuEditNotiz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuEditNotiz.Click, Notizlist.DoubleClick
-        Notiz_Bearbeiten(Notizlist)
+        Notiz_Aendern(Notizlist, Notizlist.Splits(0).Rows.Count)
     End Sub
 
     Private Sub MenuItem18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem18.Click, Notizlistbr.DoubleClick
-        Notiz_Bearbeiten(Notizlistbr)
+        Notiz_Aendern(Notizlistbr, Notizlistbr.Splits(0).Rows.Count)
     End Sub
 
     Private Sub MnuDeleteNotiz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuDeleteNotiz.Click
@@ -195,58 +152,15 @@ Partial Public Class frmDokumentbearbeitung
     End Sub
 
     Private Sub Notiz_Neu(ByVal grid As C1TrueDBGrid, ByVal tabelle As DataTable)
-        Dim newnotizen As New frmNotizen
-        newnotizen.Mutierer = MitarbeiterNr.ToString
-        newnotizen.Notiz = ""
-        newnotizen.Betreff = ""
-        newnotizen.ShowDialog()
-        If newnotizen.DialogResult = Windows.Forms.DialogResult.OK Then
-            Dim dr As DataRow = tabelle.NewRow
-            dr("betreff") = newnotizen.Betreff
-            dr("notiz") = newnotizen.Notiz
-            dr("aktiv") = True
-            dr("erstellt_am") = Now
-            dr("mutiert_am") = Now
-            dr("mutierer") = MitarbeiterNr
-            dr("ersteller") = MitarbeiterNr
-            tabelle.Rows.Add(dr)
-            grid.DataSource = Nothing
-            grid.DataSource = tabelle
-            DivFnkt.SpaltenTitel_Aktualisieren(grid, tabelle, "notizen")
-            grid.Columns("mutierer").DropDown = drpMiatarbeiter
-            For i = 0 To grid.Splits(0).Rows.Count - 1
-                If grid.Columns("betreff").CellText(i) = newnotizen.Betreff Then
-                    grid.Bookmark = i
-                End If
-            Next
-        End If
-        newnotizen.Dispose()
-    End Sub
-
-    Private Sub Notiz_Bearbeiten(ByVal grid As C1TrueDBGrid)
-        If grid.Splits(0).Rows.Count = 0 Then Exit Sub
-        Dim editNotizen As New frmNotizen
-        editNotizen.Betreff = grid.Columns("betreff").Value
-        editNotizen.Notiz = grid.Columns("Notiz").Value
-        editNotizen.Mutierer = grid.Columns("Mutierer").Text
-        editNotizen.MutiertAm = grid.Columns("Mutiert_Am").Text
-        editNotizen.ShowDialog()
-        If editNotizen.DialogResult = Windows.Forms.DialogResult.OK Then
-            grid.Columns("betreff").Value = editNotizen.Betreff
-            grid.Columns("notiz").Value = editNotizen.Notiz
-            grid.Columns("Mutierer").Value = MitarbeiterNr
-            grid.Columns("Mutiert_Am").Value = Now
-        End If
-        editNotizen.Dispose()
-    End Sub
-
-    Private Sub Notiz_Loeschen(ByVal grid As C1TrueDBGrid)
-        Try
-            grid.Columns("aktiv").Value = False
-            grid.Refresh()
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
+        Dim betreff As String = Notiz_Erfassen(grid, tabelle)
+        If betreff Is Nothing Then Exit Sub
+        DivFnkt.SpaltenTitel_Aktualisieren(grid, tabelle, "notizen")
+        grid.Columns("mutierer").DropDown = drpMiatarbeiter
+        For i = 0 To grid.Splits(0).Rows.Count - 1
+            If grid.Columns("betreff").CellText(i) = betreff Then
+                grid.Bookmark = i
+            End If
+        Next
     End Sub
 #End Region
 
@@ -266,20 +180,7 @@ Partial Public Class frmDokumentbearbeitung
         Try
             Select Case UCase(grid.Columns("feldtyp").Value.ToString)
                 Case "DATUMSHORT", "DATUMMEDIUM", "DATUMLONG"
-                    Dim frmKalender As New frmCalendar
-                    frmKalender.ShowDialog()
-                    If frmKalender.DialogResult = Windows.Forms.DialogResult.OK Then
-                        Dim d As Date = frmKalender.MonthCalendar1.SelectionStart
-                        Select Case UCase(grid.Columns("feldtyp").Value.ToString)
-                            Case "DATUMSHORT"
-                                grid.Columns("feldwert").Value = d.ToShortDateString
-                            Case "DATUMMEDIUM"
-                                grid.Columns("feldwert").Value = Format(d, "dd. MMMM yyyy")
-                            Case Else
-                                grid.Columns("feldwert").Value = d.ToLongDateString
-                        End Select
-                    End If
-                    frmKalender.Dispose()
+                    Datum_Waehlen(grid)
                 Case "TEXT"
                     Dim herkunft As String = grid.Columns("Datenherkunft").Value.ToString
                     If Strings.Left(herkunft, 8) = "&Partner" Then
@@ -380,11 +281,11 @@ Partial Public Class frmDokumentbearbeitung
 
 #Region "Zuordnungen / Ersetzen"
     Private Sub MnuDokZuordnungAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuDokZuordnungAdd.Click
-        Zuordnung_Hinzufuegen(ZuordnungList, Dokumentzuorndungen)
+        Zuordnung_Hinzufuegen(ZuordnungList, Dokumentzuorndungen, Profilnr, txtPartnerInhaberNr.Text, True)
     End Sub
 
     Private Sub MenuItem13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem13.Click
-        Zuordnung_Hinzufuegen(ZuordnunglistBR, Dokumentzuorndungenbr)
+        Zuordnung_Hinzufuegen(ZuordnunglistBR, Dokumentzuorndungenbr, Profilnr, txtPartnerInhaberNr.Text, True)
     End Sub
 
     Private Sub MnuDokzuordnungDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuDokzuordnungDelete.Click
@@ -410,31 +311,12 @@ Partial Public Class frmDokumentbearbeitung
         MnuShowDoc.Enabled = ZuordnungList.Splits(0).Rows.Count > 0
     End Sub
 
-    Private Sub Zuordnung_Hinzufuegen(ByVal grid As C1TrueDBGrid, ByVal tabelle As DataTable)
-        Dim list As frmTrefferliste = Dokument_Waehlen(Profilnr, txtPartnerInhaberNr.Text, "Dokument für Dokumentzuordnung auswählen")
-        Try
-            If Not list.SelectedDokumentid = "" Then
-                Dim values(tabelle.Columns.Count - 1) As Object
-                values(0) = 0
-                values(2) = 1
-                values(6) = 1
-                values(8) = list.SelectedDokumentid
-                values(10) = list.Dokumentbezeichnung
-                tabelle.Rows.Add(values)
-                grid.Refresh()
-            End If
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
-        list.Dispose()
-    End Sub
-
     Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
-        Ersetzen_Hinzufuegen(ColdList, Dokumentersetzen, Dokumenttypnr, DokumentID)
+        Ersetzen_Hinzufuegen(ColdList, Dokumentersetzen, Dokumenttypnr, IIf(CreateDocument, "", DokumentID), Profilnr, txtPartnerInhaberNr.Text, "Zu ersetzendes Dokument auswählen", True)
     End Sub
 
     Private Sub MenuItem11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem11.Click
-        Ersetzen_Hinzufuegen(coldlistbr, Dokumentersetzenbr, DokumenttypNrBr, DokumentIDBR)
+        Ersetzen_Hinzufuegen(coldlistbr, Dokumentersetzenbr, DokumenttypNrBr, IIf(CreateDocument, "", DokumentIDBR), Profilnr, txtPartnerInhaberNr.Text, "Zu ersetzendes Dokument auswählen", True)
     End Sub
 
     Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
@@ -443,28 +325,6 @@ Partial Public Class frmDokumentbearbeitung
 
     Private Sub MenuItem12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem12.Click
         coldlistbr.Columns("aktiv").Value = False
-    End Sub
-
-    Private Sub Ersetzen_Hinzufuegen(ByVal grid As C1TrueDBGrid, ByVal tabelle As DataTable, ByVal typnr As Integer, ByVal hauptdokumentid As String)
-        Dim list As frmTrefferliste = Dokument_Waehlen(Profilnr, txtPartnerInhaberNr.Text, "Zu ersetzendes Dokument auswählen")
-        Try
-            If Not list.SelectedDokumentid = "" Then
-                If Check_Dokumentersetzen(typnr, list.SelectedDokumentid) Then
-                    Dim values(tabelle.Columns.Count - 1) As Object
-                    values(0) = DBNull.Value
-                    If CreateDocument Then values(1) = "" Else values(1) = hauptdokumentid
-                    values(2) = list.SelectedDokumentid
-                    values(3) = True
-                    values(8) = list.Dokumentbezeichnung
-                    values(9) = list.dokumentdatum
-                    tabelle.Rows.Add(values)
-                    grid.Refresh()
-                End If
-            End If
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
-        list.Dispose()
     End Sub
 
     Private Sub ContextMenu7_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu7.Popup
@@ -480,11 +340,11 @@ Partial Public Class frmDokumentbearbeitung
 
 #Region "Informationsempfänger"
     Private Sub mnuInfoEmpfaengerAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInfoEmpfaengerAdd.Click
-        InfoEmpfaenger_Hinzufuegen(InfoMeldungList, DokumentInfoMeldungen, Dokumenttypnr, DokumentID)
+        InfoEmpfaenger_Hinzufuegen(InfoMeldungList, DokumentInfoMeldungen, Dokumenttypnr, DokumentID, CreateDocument)
     End Sub
 
     Private Sub MenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem7.Click
-        InfoEmpfaenger_Hinzufuegen(InFoMeldungListBR, DokumentInfoMeldungenbr, DokumenttypNrBr, DokumentIDBR)
+        InfoEmpfaenger_Hinzufuegen(InFoMeldungListBR, DokumentInfoMeldungenbr, DokumenttypNrBr, DokumentIDBR, CreateDocument)
     End Sub
 
     Private Sub mnuInfoEmpfaengerDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInfoEmpfaengerDelete.Click
@@ -495,27 +355,6 @@ Partial Public Class frmDokumentbearbeitung
     Private Sub MenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem8.Click
         InFoMeldungListBR.Columns("aktiv").Value = False
         InFoMeldungListBR.Refresh()
-    End Sub
-
-    Private Sub InfoEmpfaenger_Hinzufuegen(ByVal grid As C1TrueDBGrid, ByVal tabelle As DataTable, ByVal typnr As Integer, ByVal dokumentid As String)
-        Dim empfaenger As New frmInformationsEmpfaenger
-        empfaenger.Dokumenttypnr = typnr
-        If CreateDocument Then
-            empfaenger.fromDokumenttyp = True
-        Else
-            empfaenger.fromDokumenttyp = False
-            empfaenger.dokumentid = dokumentid
-        End If
-        empfaenger.ShowDialog()
-        If empfaenger.DialogResult = Windows.Forms.DialogResult.OK Then
-            If Len(empfaenger.Bemerkung) > 0 Then
-                empfaenger.Bemerkung = empfaenger.Bemerkung & vbCrLf & "----------------------" & vbCrLf & vbCrLf
-            End If
-            tabelle.Rows.Add(New Object() {0, 0, empfaenger.Empfaenger, empfaenger.Empaengertext, empfaenger.Meldungsnr, empfaenger.Meldung,
-                empfaenger.Bemerkung, empfaenger.Statusnr, empfaenger.Statustext, 1})
-            grid.Refresh()
-        End If
-        empfaenger.Dispose()
     End Sub
 
     Private Sub InfoMeldungList_FetchRowStyle(ByVal sender As Object, ByVal e As C1.Win.C1TrueDBGrid.FetchRowStyleEventArgs) Handles InfoMeldungList.FetchRowStyle
@@ -537,35 +376,16 @@ Partial Public Class frmDokumentbearbeitung
 
 #Region "Berechtigungen"
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
-        Dim sFunktionen As String = ""
-        Try
-            For i = 0 To DokumentFunktionen.Rows.Count - 1
-                If DokumentFunktionen.Rows(i)("aktiv") = 1 Then
-                    If sFunktionen <> "" Then sFunktionen = sFunktionen & ";"
-                    sFunktionen = sFunktionen & LTrim(Str(DokumentFunktionen.Rows(i)("funktionsgruppenr")))
-                End If
-            Next
-        Catch
-        End Try
-        Me.Cursor = Cursors.WaitCursor
-        Dim berechtigungen As New frmBerechtigungen
-        If cvertraulich.Checked Then
-            berechtigungen.Fill_Berechtigungen(Dokumenttypnr, Partnernr, 1, sFunktionen)
-        Else
-            berechtigungen.Fill_Berechtigungen(Dokumenttypnr, Partnernr, 0, sFunktionen)
-        End If
-        Me.Cursor = Cursors.Default
-        berechtigungen.ShowDialog()
-        berechtigungen.Dispose()
+        Berechtigungen_Anzeigen(Dokumenttypnr, Partnernr, cvertraulich.Checked, DokumentFunktionen, Me)
     End Sub
 
     Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
-        Berechtigung_Hinzufuegen(DokumentFunktionenList, DokumentFunktionen, cvertraulich.Checked)
+        Berechtigung_Hinzufuegen(DokumentFunktionenList, DokumentFunktionen, Dokumenttypnr, Partnernr, cvertraulich.Checked)
         FillMcbVerantwortlich()
     End Sub
 
     Private Sub MenuItem20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem20.Click
-        Berechtigung_Hinzufuegen(DokumentFunktionenListBR, DokumentFunktionenbr, cVertraulichBR.Checked)
+        Berechtigung_Hinzufuegen(DokumentFunktionenListBR, DokumentFunktionenbr, Dokumenttypnr, Partnernr, cVertraulichBR.Checked)
     End Sub
 
     Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
@@ -577,30 +397,6 @@ Partial Public Class frmDokumentbearbeitung
     Private Sub MenuItem21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem21.Click
         DokumentFunktionenListBR.Columns("aktiv").Value = False
         DokumentFunktionenListBR.Refresh()
-    End Sub
-
-    Private Sub Berechtigung_Hinzufuegen(ByVal grid As C1TrueDBGrid, ByVal tabelle As DataTable, ByVal vertraulich As Boolean)
-        Dim frmBerechtigung As New frmDokumentberechtigung
-        frmBerechtigung.Dokumenttyp = Dokumenttypnr
-        frmBerechtigung.Partnernr = Val(Partnernr)
-        frmBerechtigung.Vertraulich = vertraulich
-        frmBerechtigung.ShowDialog()
-        If frmBerechtigung.DialogResult = Windows.Forms.DialogResult.OK Then
-            Dim values(tabelle.Columns.Count - 1) As Object
-            values(0) = DBNull.Value
-            values(1) = frmBerechtigung.Funktionsgruppebezeichnung
-            values(2) = frmBerechtigung.Funktionsgruppenr
-            values(3) = frmBerechtigung.Anzeigen
-            values(4) = frmBerechtigung.Bearbeiten
-            values(5) = frmBerechtigung.Loeschen
-            values(6) = frmBerechtigung.Abschliessen
-            values(7) = True
-            values(8) = Now
-            values(9) = MitarbeiterNr
-            tabelle.Rows.Add(values)
-            grid.Refresh()
-        End If
-        frmBerechtigung.Dispose()
     End Sub
 
     Private Sub cvertraulich_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cvertraulich.CheckedChanged
@@ -699,28 +495,7 @@ Partial Public Class frmDokumentbearbeitung
 
     ''' <summary>Zeigt, wer für den gewählten Folgestatus berechtigt ist: die Verantwortlichen-Liste folgt dessen Funktionen.</summary>
     Private Sub cbmoeglicheStati_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbmoeglicheStati.SelectedValueChanged
-        cbsave.Visible = False
-        cbmoeglicheStati.Width = 21
-        txtstatus.Text = cbmoeglicheStati.Text
-        Label11.Visible = True
-        txtstatus.Visible = True
-        If txtstatus.Text = mcbstatus.Text Then
-            Label11.Visible = False
-            txtstatus.Visible = False
-            selectedstatus = 0
-        Else
-            For i = 0 To moeglichestati.Rows.Count - 1
-                If txtstatus.Text = moeglichestati.Rows(i)("bezeichnung") Then
-                    selectedstatus = moeglichestati.Rows(i)("nr")
-                End If
-            Next
-        End If
-        funktionsliste = ""
-        Dim table As DataTable = Generic_Select(16)
-        For i = 0 To table.Rows.Count - 1
-            If funktionsliste <> "" Then funktionsliste = funktionsliste & ";"
-            funktionsliste = funktionsliste & LTrim(table.Rows(i)("funktionnr").ToString)
-        Next
+        Folgestatus_Waehlen(cbmoeglicheStati, cbsave, txtstatus, Label11, mcbstatus, moeglichestati, selectedstatus, funktionsliste, AddressOf Generic_Select)
         fill_mcbmitarbeiter()
         mcbverantwortlich.SelectedValue = saveverantwortlicher
         mcbverantwortlich.Focus()

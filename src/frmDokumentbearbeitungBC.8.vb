@@ -111,130 +111,22 @@ Partial Public Class frmDokumentbearbeitungBC
     End Function
 
     Private Function check_banklagernd() As Integer
-        Dim cmd As New SqlCommand
-        Dim dsReturn As New DataTable
-        Dim sda As New SqlDataAdapter(cmd)
-        cmd.CommandText = "dbo.sp_check_banklagernd"
-        cmd.CommandType = CommandType.StoredProcedure
-        cmd.Connection = conn.scoDBConnection
-        Try
-            cmd.Parameters.Add(New SqlParameter("@nrpar00", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, Val(txtPartnerInhaberNr.Text)))
-            cmd.Parameters.Add(New SqlParameter("@banklagernd", SqlDbType.Int, 4, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, 0))
-            sda.Fill(dsReturn)
-            Return cmd.Parameters.Item("@banklagernd").Value
-        Catch ex As Exception
-            Throw New Exception("Dokument_Information_Wert::" & cmd.CommandText & "::Error occured." & ex.Message, ex)
-        Finally
-            cmd.Dispose()
-            sda.Dispose()
-        End Try
+        Return Banklagernd_Pruefen(Val(txtPartnerInhaberNr.Text))
     End Function
 
     ''' <summary>Inhaber- und Zustelladresse des Partners (Zeilen d1-d7 bzw. h1-h7 aus Partner_Detail).</summary>
     Private Function check_other_adresses(ByVal nrpar00 As String) As Boolean
         If nrpar00 = "" Then Return False
-        Try
-            Dim mypart As New edokadb.clsMyPartner
-            Dim dt1 As DataTable = mypart.Partner_Detail(nrpar00)
-            Dim s As String = ""
-            For i = 1 To 7
-                s = s + dt1.Rows(0).Item("d" & i).ToString + vbCrLf
-            Next
-            txtInhaber.Text = s
-            Dim hpan As String = dt1.Rows(0).Item("h1").ToString + dt1.Rows(0).Item("h2").ToString + dt1.Rows(0).Item("h3").ToString + dt1.Rows(0).Item("h4").ToString
-            If hpan = "" Then
-                If txtZusteller.Text = "" Then txtZusteller.Text = txtInhaber.Text
-            Else
-                s = ""
-                For i = 1 To 7
-                    s = s + dt1.Rows(0).Item("h" & i).ToString + vbCrLf
-                Next
-                txtZusteller.Text = s
-            End If
-        Catch
-        End Try
+        Adressen_Anzeigen(nrpar00, txtInhaber, txtZusteller)
         Return True
     End Function
 
     Private Sub Dokumentfunktionen_Aktivieren()
-        Dim dt As DataTable = Generic_Select(5)
-        If dt.Rows.Count > 0 Then
-            SqlConnection1.ConnectionString = sConnectionString
-            SqlDataAdapter3.SelectCommand.Parameters.Item("@mandantnr").Value = MandantNr
-            DataSet3.Clear()
-            SqlDataAdapter3.Fill(DataSet3)
-            DokumentFunktionen = Generic_Select(6)
-            w.Save_DokumentFunktionen = Generic_Select(6)
-            DataSet4.Tables.Add(DokumentFunktionen)
-            DokumentFunktionenList.DataSource = DataSet4
-            DokumentFunktionenList.DataMember = DataSet4.Tables(0).TableName
-            DokumentFunktionenList.Columns("aktiv").FilterText = True
-            DokumentFunktionenList.FilterBar = False
-            DivFnkt.SpaltenTitel_Aktualisieren(DokumentFunktionenList, DokumentFunktionen, "berechtigungseinschraenkung")
-        Else
-            pnlBerechtigungen.Visible = False
-        End If
-        dt.Dispose()
+        Dokumentfunktionen_Einlesen(AddressOf Generic_Select, SqlConnection1, SqlDataAdapter3, DataSet3, DataSet4, DokumentFunktionenList, pnlBerechtigungen, w, DokumentFunktionen)
     End Sub
 
     Private Function FillMcbVerantwortlich()
-        Dim Table As New DataTable
-        Dim strFunktionen As String = ""
-        Try
-            For i = 0 To DokumentFunktionen.Rows.Count - 1
-                If DokumentFunktionen.Rows(i)("aktiv") = 1 Then
-                    If strFunktionen <> "" Then strFunktionen = strFunktionen & ";"
-                    strFunktionen = strFunktionen & LTrim(Str(DokumentFunktionen.Rows(i)("funktionsgruppenr")))
-                End If
-            Next
-        Catch
-        End Try
-        Try
-            Dim nr As Integer = mcbverantwortlich.SelectedValue
-            If nr = 0 Then nr = MitarbeiterNr
-            mcbverantwortlich.DataSource = Nothing
-            mcbverantwortlich.Items.Clear()
-            If cvertraulich.Checked Then
-                Table = DivFnkt.Berechtigte_Mitarbeiter(Dokumenttypnr, 0, Partnernr, "", 3, 0, 0, 1, strFunktionen)
-            Else
-                Table = DivFnkt.Berechtigte_Mitarbeiter(Dokumenttypnr, 0, Partnernr, "", 3, 0, 0, 0, strFunktionen)
-            End If
-            mcbverantwortlich.Fill_Data(Table, False)
-            mcbverantwortlich.SelectedValue = nr
-            If mcbverantwortlich.Items.Count = 0 Then
-                mcbverantwortlich.Text = ""
-                mcbverantwortlich.CheckNullValue = False
-            Else
-                mcbverantwortlich.CheckNullValue = True
-            End If
-        Catch
-        Finally
-            Table.Dispose()
-        End Try
-    End Function
-
-    Private Function Check_Dokumentfunktionen() As Boolean
-        Dim statusbearbeiten As Boolean = False
-        Dim statusabschliessen As Boolean = False
-        Dim UsedFunctions As Integer = 0
-        Check_Dokumentfunktionen = True
-        If pnlBerechtigungen.Visible = False Or DokumentFunktionen Is Nothing Then Exit Function
-        For i = 0 To DokumentFunktionen.Rows.Count - 1
-            If DokumentFunktionen.Rows(i).Item("aktiv") = 1 Then
-                If DokumentFunktionen.Rows(i).Item("bearbeiten") = True Then statusbearbeiten = True
-                If DokumentFunktionen.Rows(i).Item("abschliessen") = True Then statusabschliessen = True
-                UsedFunctions += 1
-            End If
-        Next
-        If UsedFunctions = 0 Then Exit Function
-        If Not statusbearbeiten Then
-            MyMsg.show_standardmessage(34, MsgBoxStyle.Critical)
-            Check_Dokumentfunktionen = False
-        End If
-        If Not statusabschliessen Then
-            MyMsg.show_standardmessage(35, MsgBoxStyle.Critical)
-            Check_Dokumentfunktionen = False
-        End If
+        Verantwortliche_Fuellen(mcbverantwortlich, DokumentFunktionen, Dokumenttypnr, Partnernr, cvertraulich.Checked)
     End Function
 
     Private Sub load_Mitarbeiter()
@@ -249,26 +141,7 @@ Partial Public Class frmDokumentbearbeitungBC
 
 #Region "Buttons"
     Private Sub btnWeiter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWeiter.Click
-        If DivFnkt.PartnerTyp(Val(txtPartnerInhaberNr.Text)) = EDOKA.clsDivFnkt.ENUM_Partnertyp.EDOKA_Interessent Then
-            If DivFnkt.EDOKA_Partner_Dokument(3, Dokumenttypnr) = False Then
-                MyMsg.show_standardmessage(110, MsgBoxStyle.Critical)
-                Exit Sub
-            End If
-        End If
-        Dim TN As Integer
-        Try
-            TN = DivFnkt.Erstellung_Erlaubt(txtPartnerInhaberNr.Text, Dokumenttypnr)
-        Catch
-            TN = 0
-        End Try
-        Select Case TN
-            Case 1
-                MyMsg.show_standardmessage(60000, MsgBoxStyle.Critical)
-                Exit Sub
-            Case 2
-                MyMsg.show_standardmessage(60001, MsgBoxStyle.Critical)
-                Exit Sub
-        End Select
+        If Not Erstellung_Moeglich(txtPartnerInhaberNr.Text, Dokumenttypnr) Then Exit Sub
         Try
             Dim partner As New edokadb.clsPartner
             partner.cpMainConnectionProvider = conn
@@ -294,23 +167,8 @@ Partial Public Class frmDokumentbearbeitungBC
             txtPartnerInhaber.Text = "9999999"
             txtPartnerInhaberNr.Text = "9999999"
         End If
-        If Not Check_Dokumentfunktionen() Then Exit Sub
-        Dim DT As DataTable = DataSet1.Tables(0)
-        For i = 0 To DT.Rows.Count - 1
-            If DT.Rows(i).Item("zwingend") Is DBNull.Value Then Continue For
-            If DT.Rows(i).Item("zwingend") = True Then
-                If DT.Rows(i).Item("feldwert") Is DBNull.Value OrElse DT.Rows(i).Item("feldwert") = "" Then
-                    MyMsg.show_standardmessage(206, MsgBoxStyle.Critical)
-                    DokWertList.Focus()
-                    Exit Sub
-                End If
-            End If
-        Next
-        If mcbteam.SelectedValue = 0 Then
-            MyMsg.show_standardmessage(207, MsgBoxStyle.Critical)
-            mcbteam.Focus()
-            Exit Sub
-        End If
+        If Not Check_Dokumentfunktionen(pnlBerechtigungen, DokumentFunktionen) Then Exit Sub
+        If Not Pflichtwerte_Erfasst(DataSet1.Tables(0), DokWertList, mcbteam) Then Exit Sub
         btnWeiter.Enabled = False
         Dokument_Bearbeiten(CreateDocument)
     End Sub
@@ -320,15 +178,7 @@ Partial Public Class frmDokumentbearbeitungBC
     End Sub
 
     Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Dim Partnersuche As New FrmPartnersuche
-        Partnersuche.Dokumenttypnrnr = Dokumenttypnr
-        Partnersuche.ShowDialog()
-        If Not Partnersuche.PartnerNr = 0 Then
-            txtZustelladresse.Text = Partnersuche.zustelladresse
-            txtAnredeZusteller.Text = Partnersuche.Anrede
-            txtZustelladresse.Focus()
-        End If
-        Partnersuche.Dispose()
+        Zusteller_Suchen(Dokumenttypnr, txtZustelladresse, txtAnredeZusteller)
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
@@ -352,53 +202,17 @@ Partial Public Class frmDokumentbearbeitungBC
     End Sub
 
     Private Sub MnuNeueNotiz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuNeueNotiz.Click
-        Dim newnotizen As New frmNotizen
-        newnotizen.Mutierer = MitarbeiterNr.ToString
-        newnotizen.Notiz = ""
-        newnotizen.Betreff = ""
-        newnotizen.ShowDialog()
-        If newnotizen.DialogResult = Windows.Forms.DialogResult.OK Then
-            Dim dr As DataRow = Notizen.NewRow
-            dr("betreff") = newnotizen.Betreff
-            dr("notiz") = newnotizen.Notiz
-            dr("aktiv") = True
-            dr("erstellt_am") = Now
-            dr("mutiert_am") = Now
-            dr("mutierer") = MitarbeiterNr
-            dr("ersteller") = MitarbeiterNr
-            Notizen.Rows.Add(dr)
-            Notizlist.DataSource = Nothing
-            Notizlist.DataSource = Notizen
-            load_Mitarbeiter()
-            DivFnkt.SpaltenTitel_Aktualisieren(Notizlist, Notizen, "notizen")
-        End If
-        newnotizen.Dispose()
+        If Notiz_Erfassen(Notizlist, Notizen) Is Nothing Then Exit Sub
+        load_Mitarbeiter()
+        DivFnkt.SpaltenTitel_Aktualisieren(Notizlist, Notizen, "notizen")
     End Sub
 
     Private Sub MnuDeleteNotiz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuDeleteNotiz.Click
-        Try
-            Notizlist.Columns("aktiv").Value = False
-            Notizlist.Refresh()
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
+        Notiz_Loeschen(Notizlist)
     End Sub
 
     Private Sub MnuEditNotiz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuEditNotiz.Click, Notizlist.DoubleClick
-        If Notizen.Rows.Count = 0 Then Exit Sub
-        Dim editNotizen As New frmNotizen
-        editNotizen.Betreff = Notizlist.Columns("betreff").Value
-        editNotizen.Notiz = Notizlist.Columns("Notiz").Value
-        editNotizen.Mutierer = Notizlist.Columns("Mutierer").Text
-        editNotizen.MutiertAm = Notizlist.Columns("Mutiert_Am").Text
-        editNotizen.ShowDialog()
-        If editNotizen.DialogResult = Windows.Forms.DialogResult.OK Then
-            Notizlist.Columns("betreff").Value = editNotizen.Betreff
-            Notizlist.Columns("notiz").Value = editNotizen.Notiz
-            Notizlist.Columns("Mutierer").Value = MitarbeiterNr
-            Notizlist.Columns("Mutiert_Am").Value = Now
-        End If
-        editNotizen.Dispose()
+        Notiz_Aendern(Notizlist, Notizen.Rows.Count)
     End Sub
 #End Region
 
@@ -408,20 +222,7 @@ Partial Public Class frmDokumentbearbeitungBC
         Try
             Select Case UCase(DokWertList.Columns("feldtyp").Value.ToString)
                 Case "DATUMSHORT", "DATUMMEDIUM", "DATUMLONG"
-                    Dim frmKalender As New frmCalendar
-                    frmKalender.ShowDialog()
-                    If frmKalender.DialogResult = Windows.Forms.DialogResult.OK Then
-                        Dim d As Date = frmKalender.MonthCalendar1.SelectionStart
-                        Select Case UCase(DokWertList.Columns("feldtyp").Value.ToString)
-                            Case "DATUMSHORT"
-                                DokWertList.Columns("feldwert").Value = d.ToShortDateString
-                            Case "DATUMMEDIUM"
-                                DokWertList.Columns("feldwert").Value = Format(d, "dd. MMMM yyyy")
-                            Case Else
-                                DokWertList.Columns("feldwert").Value = d.ToLongDateString
-                        End Select
-                    End If
-                    frmKalender.Dispose()
+                    Datum_Waehlen(DokWertList)
                 Case "TEXT"
                     Dim herkunft As String = DokWertList.Columns("Datenherkunft").Value.ToString
                     If Strings.Left(herkunft, 8) = "&Partner" Then
@@ -473,18 +274,7 @@ Partial Public Class frmDokumentbearbeitungBC
 
 #Region "Zuordnungen, Ersetzen, Empfänger, Berechtigungen"
     Private Sub MnuDokZuordnungAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuDokZuordnungAdd.Click
-        Dim list As frmTrefferliste = Dokument_Waehlen(Profilnr, txtPartnerInhaberNr.Text, "Dokument für Dokumentzuordnung auswählen")
-        If Not list.SelectedDokumentid = "" Then
-            Dim values(Dokumentzuorndungen.Columns.Count - 1) As Object
-            values(0) = 0
-            values(2) = 1
-            values(6) = 1
-            values(8) = list.SelectedDokumentid
-            values(10) = list.Dokumentbezeichnung
-            Dokumentzuorndungen.Rows.Add(values)
-            ZuordnungList.Refresh()
-        End If
-        list.Dispose()
+        Zuordnung_Hinzufuegen(ZuordnungList, Dokumentzuorndungen, Profilnr, txtPartnerInhaberNr.Text, False)
     End Sub
 
     Private Sub MnuDokzuordnungDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuDokzuordnungDelete.Click
@@ -502,21 +292,7 @@ Partial Public Class frmDokumentbearbeitungBC
     End Sub
 
     Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
-        Dim list As frmTrefferliste = Dokument_Waehlen(Profilnr, txtPartnerInhaberNr.Text, "Dokument für Dokumentzuordnung auswählen")
-        If Not list.SelectedDokumentid = "" Then
-            If Check_Dokumentersetzen(Dokumenttypnr, list.SelectedDokumentid) Then
-                Dim values(Dokumentersetzen.Columns.Count - 1) As Object
-                values(0) = DBNull.Value
-                If CreateDocument Then values(1) = "" Else values(1) = DokumentID
-                values(2) = list.SelectedDokumentid
-                values(3) = True
-                values(8) = list.Dokumentbezeichnung
-                values(9) = list.dokumentdatum
-                Dokumentersetzen.Rows.Add(values)
-                ColdList.Refresh()
-            End If
-        End If
-        list.Dispose()
+        Ersetzen_Hinzufuegen(ColdList, Dokumentersetzen, Dokumenttypnr, IIf(CreateDocument, "", DokumentID), Profilnr, txtPartnerInhaberNr.Text, "Dokument für Dokumentzuordnung auswählen", False)
     End Sub
 
     Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
@@ -529,24 +305,7 @@ Partial Public Class frmDokumentbearbeitungBC
     End Sub
 
     Private Sub mnuInfoEmpfaengerAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInfoEmpfaengerAdd.Click
-        Dim empfaenger As New frmInformationsEmpfaenger
-        empfaenger.Dokumenttypnr = Dokumenttypnr
-        If CreateDocument Then
-            empfaenger.fromDokumenttyp = True
-        Else
-            empfaenger.fromDokumenttyp = False
-            empfaenger.dokumentid = DokumentID
-        End If
-        empfaenger.ShowDialog()
-        If empfaenger.DialogResult = Windows.Forms.DialogResult.OK Then
-            If Len(empfaenger.Bemerkung) > 0 Then
-                empfaenger.Bemerkung = empfaenger.Bemerkung & vbCrLf & "----------------------" & vbCrLf & vbCrLf
-            End If
-            DokumentInfoMeldungen.Rows.Add(New Object() {0, 0, empfaenger.Empfaenger, empfaenger.Empaengertext, empfaenger.Meldungsnr, empfaenger.Meldung,
-                empfaenger.Bemerkung, empfaenger.Statusnr, empfaenger.Statustext, 1})
-            InfoMeldungList.Refresh()
-        End If
-        empfaenger.Dispose()
+        InfoEmpfaenger_Hinzufuegen(InfoMeldungList, DokumentInfoMeldungen, Dokumenttypnr, DokumentID, CreateDocument)
     End Sub
 
     Private Sub mnuInfoEmpfaengerDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInfoEmpfaengerDelete.Click
@@ -571,49 +330,11 @@ Partial Public Class frmDokumentbearbeitungBC
     End Sub
 
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
-        Dim sFunktionen As String = ""
-        Try
-            For i = 0 To DokumentFunktionen.Rows.Count - 1
-                If DokumentFunktionen.Rows(i)("aktiv") = 1 Then
-                    If sFunktionen <> "" Then sFunktionen = sFunktionen & ";"
-                    sFunktionen = sFunktionen & LTrim(Str(DokumentFunktionen.Rows(i)("funktionsgruppenr")))
-                End If
-            Next
-        Catch
-        End Try
-        Dim berechtigungen As New frmBerechtigungen
-        If cvertraulich.Checked Then
-            berechtigungen.Fill_Berechtigungen(Dokumenttypnr, Partnernr, 1, sFunktionen)
-        Else
-            berechtigungen.Fill_Berechtigungen(Dokumenttypnr, Partnernr, 0, sFunktionen)
-        End If
-        berechtigungen.ShowDialog()
-        berechtigungen.Dispose()
+        Berechtigungen_Anzeigen(Dokumenttypnr, Partnernr, cvertraulich.Checked, DokumentFunktionen)
     End Sub
 
     Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
-        Dim frmBerechtigung As New frmDokumentberechtigung
-        frmBerechtigung.Dokumenttyp = Dokumenttypnr
-        frmBerechtigung.Partnernr = Val(Partnernr)
-        frmBerechtigung.Vertraulich = cvertraulich.Checked
-        frmBerechtigung.ShowDialog()
-        If frmBerechtigung.DialogResult = Windows.Forms.DialogResult.OK Then
-            Dim values(DokumentFunktionen.Columns.Count - 1) As Object
-            values(0) = DBNull.Value
-            values(1) = frmBerechtigung.Funktionsgruppebezeichnung
-            values(2) = frmBerechtigung.Funktionsgruppenr
-            values(3) = frmBerechtigung.Anzeigen
-            values(4) = frmBerechtigung.Bearbeiten
-            values(5) = frmBerechtigung.Loeschen
-            values(6) = frmBerechtigung.Abschliessen
-            values(7) = True
-            values(8) = Now
-            values(9) = MitarbeiterNr
-            DokumentFunktionen.Rows.Add(values)
-            DokumentFunktionenList.Refresh()
-            FillMcbVerantwortlich()
-        End If
-        frmBerechtigung.Dispose()
+        If Berechtigung_Hinzufuegen(DokumentFunktionenList, DokumentFunktionen, Dokumenttypnr, Partnernr, cvertraulich.Checked) Then FillMcbVerantwortlich()
     End Sub
 
     Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click

@@ -206,31 +206,7 @@ Partial Public Class frmDokumentbearbeitungED
         RBZustaendigZustaendiger.Checked = Not (dok.bZustaendig_kube.Value)
         teamzustaendig = dok.iZustaendiger.Value
         refresh_team()
-        Try
-            mcbteam.SelectedValue = dok.iMutierertieam.Value
-        Catch
-            mcbteam.SelectedIndex = 0
-        End Try
-        Try
-            DateTimePicker1.Value = dok.daErstellungsdatum.Value
-        Catch
-            DateTimePicker1.Value = Now
-        End Try
-        Try
-            DateTimePicker3.Value = dok.daArchivierungsdatum.Value
-        Catch
-            DateTimePicker3.Value = DateTimePicker1.Value
-        End Try
-        Try
-            If dok.daTermin.Value = CDate("01.01.1900") Then
-                DateTimePicker2.ResetText()
-                DateTimePicker2.Value = DBNull.Value
-            Else
-                DateTimePicker2.Value = dok.daTermin.Value
-            End If
-        Catch
-            DateTimePicker2.Value = DBNull.Value
-        End Try
+        Dokumentdaten_Anzeigen(dok, mcbteam, DateTimePicker1, DateTimePicker3, DateTimePicker2)
         dok.Dispose()
 
         Notizen = Dokument_Laden("dbo.SP_Dokument_Notizen_select", -1)
@@ -244,7 +220,7 @@ Partial Public Class frmDokumentbearbeitungED
         DataSet1.Tables.Add(DokumentwertListe_laden())
         DokWertList.DataSource = DataSet1
         DokWertList.DataMember = DataSet1.Tables(0).TableName
-        Dokumentwerte_Anzeigen()
+        Dokumentwerte_Anzeigen(DokWertList)
         conn.CloseConnection(True)
 
         w.Save_ColdIndex = Generic_Select(9)
@@ -286,7 +262,7 @@ Partial Public Class frmDokumentbearbeitungED
         SqlDataAdapter1.Fill(DataSet1)
         DokWertList.DataSource = DataSet1
         DokWertList.DataMember = DataSet1.Tables(0).TableName
-        Dokumentwerte_Anzeigen()
+        Dokumentwerte_Anzeigen(DokWertList)
         progress.Bar1a.Value = 40
         progress.Refresh()
 
@@ -374,17 +350,7 @@ Partial Public Class frmDokumentbearbeitungED
         DivFnkt.SpaltenTitel_Aktualisieren(ZuordnungList, Dokumentzuorndungen, "dokumentzuordnungen")
         ZuordnungList.Columns("aktiv").FilterText = True
         ZuordnungList.FilterBar = False
-        ZuordnungList.Columns("zuordnungnr").ValueItems.Presentation = C1.Win.C1TrueDBGrid.PresentationEnum.ComboBox
-        Dim zuordnungsadapter As New SqlDataAdapter("Select zuordnungnr, bezeichnung from zuordnung", sConnectionString)
-        Dim zuordnungsvaluedataset As New DataSet
-        zuordnungsadapter.Fill(zuordnungsvaluedataset, "dd")
-        For i = 0 To zuordnungsvaluedataset.Tables(0).Rows.Count - 1
-            Dim vi As New C1.Win.C1TrueDBGrid.ValueItem
-            vi.DisplayValue = zuordnungsvaluedataset.Tables(0).Rows(i).Item("bezeichnung")
-            vi.Value = zuordnungsvaluedataset.Tables(0).Rows(i).Item("zuordnungnr")
-            ZuordnungList.Columns.Item("zuordnungnr").ValueItems.Values.Add(vi)
-        Next
-        ZuordnungList.Columns.Item("zuordnungnr").ValueItems.Translate = True
+        Zuordnungen_Anzeigen(ZuordnungList)
         progress.Bar1a.Value = 80
         progress.Refresh()
 
@@ -418,23 +384,6 @@ Partial Public Class frmDokumentbearbeitungED
         For i = 0 To moeglichestati.Rows.Count - 1
             cbmoeglicheStati.Items.Add(moeglichestati.Rows(i).Item("bezeichnung"))
         Next
-    End Sub
-
-    Private Sub Dokumentwerte_Anzeigen()
-        For i = 3 To DokWertList.Columns.Count - 1
-            DokWertList.Splits(0).DisplayColumns(i).Visible = False
-        Next
-        DokWertList.AllowFilter = True
-        DokWertList.FilterActive = False
-        For i = 0 To DokWertList.Columns.Count - 1
-            DokWertList.Columns(i).FilterText = ""
-            If DokWertList.Columns(i).DataField = "userinterface" Then DokWertList.Columns(i).FilterText = True
-        Next
-        DokWertList.Splits(0).DisplayColumns(0).Width = 110
-        DokWertList.Splits(0).DisplayColumns(1).Width = 60
-        DokWertList.Columns.Item(1).ValueItems.Presentation = C1.Win.C1TrueDBGrid.PresentationEnum.CheckBox
-        DokWertList.Splits(0).DisplayColumns(0).Locked = True
-        DokWertList.Splits(0).DisplayColumns(2).Width = 160
     End Sub
 
     ''' <summary>Liest eine Liste des Dokuments (beim Erstellen die leere Vorgabe); mit dokumenttypnr >= 0 wird auch @dokumenttypnr gesendet.</summary>
