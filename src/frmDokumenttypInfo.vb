@@ -1,5 +1,10 @@
 ''' <summary>The description of document type Key (sp_dokumenttyp_info); the caller sets the title.</summary>
 Public Class frmDokumenttypInfo
+    Inherits frmDatenliste
+
+    Public Sub New()
+        Text = "Dokumenttyp"
+    End Sub
 
     Public Key As Integer
 

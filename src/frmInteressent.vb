@@ -1,5 +1,10 @@
 ''' <summary>The data of prospect (EDOKA Interessent) Partnernr; Display shows it read-only.</summary>
 Public Class frmInteressent
+    Inherits frmDatenliste
+
+    Public Sub New()
+        Text = "Interessent"
+    End Sub
 
     Public Partnernr As Integer
     Public Display As Boolean

@@ -1,5 +1,10 @@
 ''' <summary>The master data of partner Partnernr (sp_partner_details).</summary>
 Public Class frmPartnerDetails
+    Inherits frmDatenliste
+
+    Public Sub New()
+        Text = "Partnerdetails"
+    End Sub
 
     Public Partnernr As Integer
 

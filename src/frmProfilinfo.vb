@@ -1,5 +1,10 @@
 ''' <summary>The settings of hit-list profile ProfilNr; the caller appends the profile's name to the title.</summary>
 Public Class frmProfilinfo
+    Inherits frmDatenliste
+
+    Public Sub New()
+        Text = "Profilinformation: "
+    End Sub
 
     Public ProfilNr As Integer
 

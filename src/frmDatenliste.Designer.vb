@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class frmInteressent
+Partial Class frmDatenliste
     Inherits System.Windows.Forms.Form
 
     Public Sub New()
@@ -49,16 +49,15 @@ Partial Class frmInteressent
         Me.btnSchliessen.TabIndex = 3
         Me.btnSchliessen.Text = "&Schliessen"
         '
-        'frmInteressent
+        'frmDatenliste
         '
         Me.CancelButton = Me.btnSchliessen
         Me.ClientSize = New System.Drawing.Size(484, 402)
         Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.grdDaten, Me.btnSchliessen})
         Me.MinimizeBox = False
-        Me.Name = "frmInteressent"
+        Me.Name = "frmDatenliste"
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.Text = "Interessent"
         CType(Me.grdDaten, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
