@@ -27,4 +27,33 @@ Public Class StartTests
             TestDb.Init()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Second_start_hands_its_action_file_to_the_running_program_and_ends()
+        Dim programm As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(EDOKAMain).Assembly.Location), "ElneVex.exe")
+        Dim spooler As String = CStr(TestDb.Scalar("select SpoolerDir from applikationsdaten where applikationsnr = 1 and mandantnr = 1"))
+        Dim datei As String = IO.Path.Combine(IO.Path.GetTempPath(), "elnevex-zweitstart.xml")
+        IO.File.WriteAllText(datei, "<Auftrag/>")
+        Dim erster As Process = Process.Start("mono", """" & programm & """")
+        Try
+            Dim zweiter As Process = Nothing
+            For i As Integer = 1 To 10 ' until the first start listens: then the second one ends at once
+                Threading.Thread.Sleep(500)
+                zweiter = Process.Start("mono", """" & programm & """ """ & datei & """")
+                If zweiter.WaitForExit(5000) Then Exit For
+                zweiter.Kill()
+            Next
+            Assert.Equal(0, zweiter.ExitCode)
+            Assert.False(erster.HasExited)
+            For i As Integer = 1 To 100
+                If IO.File.Exists(IO.Path.Combine(spooler, "elnevex-zweitstart.xml")) Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            Assert.True(IO.File.Exists(IO.Path.Combine(spooler, "elnevex-zweitstart.xml")))
+        Finally
+            erster.Kill()
+            IO.File.Delete(datei)
+            IO.File.Delete(IO.Path.Combine(spooler, "elnevex-zweitstart.xml"))
+        End Try
+    End Sub
 End Class
