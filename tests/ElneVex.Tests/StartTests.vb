@@ -56,4 +56,47 @@ Public Class StartTests
             IO.File.Delete(IO.Path.Combine(spooler, "elnevex-zweitstart.xml"))
         End Try
     End Sub
+
+    ''' <summary>The main window's entries that no other test takes: each opens its window or dialog, or says its result.</summary>
+    <Fact>
+    Public Sub Main_menu_entries_open_their_windows()
+        Ui.Login()
+        Dim main As New EDOKAMain
+        Dim mehrfachdruck As frmMehrfachdruck = Globals.fMehrfachdruck
+        Dim erwartet As New Dictionary(Of MenuItem, String) From {
+            {main.MenuItem17, "frmTrefferliste"}, {main.MenuItem16, "frmPartnerHost"}, {main.MenuItem63, "frmDokumentpaketuebersicht"},
+            {main.MenuItem44, "frmDokumentListe"}, {main.MenuItem36, "frmBLKunde"}, {main.mnublpartneruebersicht, "frmBlPartnerUebersicht"},
+            {main.MenuItem40, "FrmPartnersuche"}, {main.MenuItem70, "frmVorlagenauswahl"}, {main.MenuItem37, "Es sind keine Release-Informationen"},
+            {main.MenuItem61, "Server: 127.0.0.1,1433"}, {main.MenuItem69, "Im Spooler-Verzeichnis"}}
+        Try
+            Ui.Open(main)
+            For Each eintrag In erwartet
+                Dim vorher As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList()
+                Dim fenster As New List(Of String)
+                Ui.Boxes.Clear()
+                Ui.Dialog = Sub(d)
+                                fenster.Add(d.GetType.Name)
+                                If d.GetType.Name = "Form" Then ' the InputBox asking for the partner number
+                                    d.Controls.OfType(Of TextBox).First.Text = "10000001"
+                                    d.AcceptButton.PerformClick()
+                                Else
+                                    d.Close()
+                                End If
+                            End Sub
+                eintrag.Key.PerformClick()
+                Ui.Pump(300)
+                fenster.AddRange(Application.OpenForms.Cast(Of Form).Except(vorher).Select(Function(f) f.GetType.Name))
+                fenster.AddRange(Ui.Boxes)
+                Assert.Contains(fenster, Function(f) f.StartsWith(eintrag.Value))
+            Next
+            Assert.Contains(main.MdiChildren, Function(f) TypeOf f Is frmDokumentListe AndAlso CType(f, frmDokumentListe).DokList.Splits(0).Rows.Count > 0)
+            main.MenuItem15.PerformClick()
+            Assert.Empty(main.MdiChildren.Where(Function(f) f.Visible))
+        Finally
+            Ui.Dialog = Nothing
+            main.Timer2.Stop()
+            main.Dispose()
+            Globals.fMehrfachdruck = mehrfachdruck
+        End Try
+    End Sub
 End Class
