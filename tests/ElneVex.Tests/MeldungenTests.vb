@@ -107,10 +107,6 @@ Public Class MeldungenTests
         Assert.False(f.Visible Or Globals.Bearbeitung_Problemdokumente)
     End Sub
 
-    ''' <summary>
-    ''' The editing form of the package's template is answered while its Load still runs (frmProgress pumps messages
-    ''' there), so it is only checked for partner and type and cancelled; creating the document is DokumentTests' job.
-    ''' </summary>
     <Fact>
     Public Sub Document_package_is_started_from_the_menu_for_a_chosen_partner()
         TestDb.Scalar("insert into edex_dokumentpaket (dokumentpaketnr, bezeichnung, owner, individuelles_dp, mandantnr, aktiv, sort) values (990601, 'Testpaket', @p0, 1, 1, 1, 0); " &
@@ -118,13 +114,14 @@ Public Class MeldungenTests
         GetType(MenuItem).GetMethod("OnPopup", Flags).Invoke(m_Main.MenuItem62, {EventArgs.Empty})
         Assert.Equal("Testpaket", m_Main.mnudp1.Text)
         Dim bearbeitung As String = ""
+        Dim vorher As List(Of Object) = Ui.Liste("select dokumentid from dokument where nrpar00 = 880002")
         Ui.Dialog = Sub(d)
                         Dim s = CType(d, FrmPartnersuche)
                         s.txtSuche.Text = "880002"
                         s.btnSuchen.PerformClick()
                         Ui.Dialog = Sub(b)
                                         bearbeitung = CType(b, frmDokumentbearbeitung).Partnernr & "/" & CType(b, frmDokumentbearbeitung).Dokumenttypnr
-                                        CType(b, frmDokumentbearbeitung).btnCancel.PerformClick()
+                                        CType(b, frmDokumentbearbeitung).btnWeiter.PerformClick()
                                     End Sub
                         s.btnOK.PerformClick()
                     End Sub
@@ -132,6 +129,9 @@ Public Class MeldungenTests
         Ui.Pump()
         Assert.Empty(Ui.Boxes)
         Assert.Equal("880002/9701", bearbeitung)
+        Dim id As String = CStr(Assert.Single(Ui.Liste("select dokumentid from dokument where nrpar00 = 880002").Except(vorher)))
+        Assert.True(Ui.Gespeichert(id))
+        Ui.Entfernen(id)
         Assert.Equal("880002", Assert.Single(m_Main.MdiChildren.OfType(Of frmTrefferliste)).txtnrpar00.Text)
         Assert.True(Globals.DokumentPaket)
     End Sub

@@ -110,10 +110,11 @@ Public Module Ui
     End Sub
 
     ' An open message box (Mono's MessageBoxForm) is answered: the button of Answer, else its first one. Another modal
-    ' dialog is handed to Dialog (once, after the tick), or closed and its name kept in Boxes.
+    ' dialog is handed to Dialog (once, after the tick, once it is shown), or closed and its name kept in Boxes.
     Private Sub s_Timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles s_Timer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Visible OrElse Not f.Modal Then Continue For
+            If Not CBool(GetType(Form).GetField("shown_raised", Flags).GetValue(f)) Then Continue For ' its Load still runs
             If Not s_Dialoge.Add(f) Then Continue For
             If f.GetType.Name <> "MessageBoxForm" Then
                 If Dialog Is Nothing Then
