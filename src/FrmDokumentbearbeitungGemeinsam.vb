@@ -104,7 +104,7 @@ Friend Module DokumentbearbeitungGemeinsam
         End Try
     End Sub
 
-    ''' <summary>Die aktiven Funktionsgruppen der Berechtigungsliste, mit ";" getrennt.</summary>
+    ''' <summary>The active function groups of the permission list, separated by ";".</summary>
     Friend Function Aktive_Funktionsgruppen(ByVal funktionen As DataTable) As String
         Dim s As String = ""
         Try
@@ -119,7 +119,7 @@ Friend Module DokumentbearbeitungGemeinsam
         Return s
     End Function
 
-    ''' <summary>Füllt die Liste der Verantwortlichen mit den Berechtigten; die Auswahl (sonst der Mitarbeiter) bleibt.</summary>
+    ''' <summary>Fills the list of responsible persons with those permitted; the selection (else the employee) stays.</summary>
     Friend Sub Verantwortliche_Fuellen(ByVal mcb As MultiComboBox, ByVal funktionen As DataTable, ByVal typnr As Long, ByVal partnernr As String, ByVal vertraulich As Boolean)
         Dim Table As New DataTable
         Dim strFunktionen As String = Aktive_Funktionsgruppen(funktionen)
@@ -143,7 +143,7 @@ Friend Module DokumentbearbeitungGemeinsam
         End Try
     End Sub
 
-    ''' <summary>Zeigt die Berechtigungseinschränkung, wenn der Mitarbeiter Funktionen zuweisen darf (abfrage: Generic_Select des Formulars).</summary>
+    ''' <summary>Shows the permission restriction when the employee may assign functions (abfrage: the form's Generic_Select).</summary>
     Friend Sub Dokumentfunktionen_Einlesen(ByVal abfrage As Func(Of Integer, DataTable), ByVal verbindung As SqlConnection, ByVal adapter As SqlDataAdapter,
         ByVal ds3 As DataSet, ByVal ds4 As DataSet, ByVal grid As C1TrueDBGrid, ByVal panel As Control, ByVal w As WordLib, ByRef funktionen As DataTable)
         Dim dt As DataTable = abfrage(5)
@@ -166,7 +166,7 @@ Friend Module DokumentbearbeitungGemeinsam
         dt.Dispose()
     End Sub
 
-    ''' <summary>Zeigt die Berechtigten des Dokuments; mit formular steht während des Füllens die Sanduhr.</summary>
+    ''' <summary>Shows those permitted on the document; with formular, the wait cursor shows while it fills.</summary>
     Friend Sub Berechtigungen_Anzeigen(ByVal typnr As Long, ByVal partnernr As String, ByVal vertraulich As Boolean, ByVal funktionen As DataTable, Optional ByVal formular As Form = Nothing)
         Dim sFunktionen As String = Aktive_Funktionsgruppen(funktionen)
         If Not formular Is Nothing Then formular.Cursor = Cursors.WaitCursor
@@ -177,7 +177,7 @@ Friend Module DokumentbearbeitungGemeinsam
         berechtigungen.Dispose()
     End Sub
 
-    ''' <summary>Nimmt eine Funktionsgruppe in die Berechtigungsliste auf; True, wenn der Dialog bestätigt wurde.</summary>
+    ''' <summary>Adds a function group to the permission list; True when the dialog was confirmed.</summary>
     Friend Function Berechtigung_Hinzufuegen(ByVal grid As C1TrueDBGrid, ByVal tabelle As DataTable, ByVal typnr As Long, ByVal partnernr As String, ByVal vertraulich As Boolean) As Boolean
         Dim frmBerechtigung As New frmDokumentberechtigung
         frmBerechtigung.Dokumenttyp = typnr
@@ -203,7 +203,7 @@ Friend Module DokumentbearbeitungGemeinsam
         frmBerechtigung.Dispose()
     End Function
 
-    ''' <summary>Ordnet ein Dokument des Partners zu; mit meldung wird ein Fehler als Meldung gezeigt.</summary>
+    ''' <summary>Assigns a document of the partner; with meldung, an error is shown as a message.</summary>
     Friend Sub Zuordnung_Hinzufuegen(ByVal grid As C1TrueDBGrid, ByVal tabelle As DataTable, ByVal profil As Long, ByVal partnernr As String, ByVal meldung As Boolean)
         Dim list As frmTrefferliste = Dokument_Waehlen(profil, partnernr, "Dokument für Dokumentzuordnung auswählen")
         Try
@@ -223,7 +223,7 @@ Friend Module DokumentbearbeitungGemeinsam
         list.Dispose()
     End Sub
 
-    ''' <summary>Nimmt ein zu ersetzendes Dokument auf; mit meldung wird ein Fehler als Meldung gezeigt.</summary>
+    ''' <summary>Adds a document to be replaced; with meldung, an error is shown as a message.</summary>
     Friend Sub Ersetzen_Hinzufuegen(ByVal grid As C1TrueDBGrid, ByVal tabelle As DataTable, ByVal typnr As Long, ByVal hauptdokumentid As String,
         ByVal profil As Long, ByVal partnernr As String, ByVal titel As String, ByVal meldung As Boolean)
         Dim list As frmTrefferliste = Dokument_Waehlen(profil, partnernr, titel)
@@ -247,7 +247,7 @@ Friend Module DokumentbearbeitungGemeinsam
         list.Dispose()
     End Sub
 
-    ''' <summary>Nimmt einen Informationsempfänger auf (ausDokumenttyp: die Auswahl des Dokumenttyps, sonst des Dokuments).</summary>
+    ''' <summary>Adds an information recipient (ausDokumenttyp: chosen from the document type's, else from the document's).</summary>
     Friend Sub InfoEmpfaenger_Hinzufuegen(ByVal grid As C1TrueDBGrid, ByVal tabelle As DataTable, ByVal typnr As Long, ByVal dokumentid As String, ByVal ausDokumenttyp As Boolean)
         Dim empfaenger As New frmInformationsEmpfaenger
         empfaenger.Dokumenttypnr = typnr
@@ -269,7 +269,7 @@ Friend Module DokumentbearbeitungGemeinsam
         empfaenger.Dispose()
     End Sub
 
-    ''' <summary>Erfasst eine neue Notiz in tabelle und bindet sie neu an grid; gibt deren Betreff zurück (Nothing bei Abbruch).</summary>
+    ''' <summary>Records a new note in tabelle and binds it to grid again; returns its subject (Nothing when cancelled).</summary>
     Friend Function Notiz_Erfassen(ByVal grid As C1TrueDBGrid, ByVal tabelle As DataTable) As String
         Dim newnotizen As New frmNotizen
         newnotizen.Mutierer = MitarbeiterNr.ToString
@@ -293,7 +293,7 @@ Friend Module DokumentbearbeitungGemeinsam
         newnotizen.Dispose()
     End Function
 
-    ''' <summary>Bearbeitet die aktuelle Notiz von grid (nichts, wenn anzahl 0 ist).</summary>
+    ''' <summary>Edits the current note of grid (nothing when anzahl is 0).</summary>
     Friend Sub Notiz_Aendern(ByVal grid As C1TrueDBGrid, ByVal anzahl As Integer)
         If anzahl = 0 Then Exit Sub
         Dim editNotizen As New frmNotizen
@@ -320,7 +320,7 @@ Friend Module DokumentbearbeitungGemeinsam
         End Try
     End Sub
 
-    ''' <summary>False, nach der Meldung, wenn ein Pflichtwert fehlt oder kein Team gewählt ist.</summary>
+    ''' <summary>False, after its message, when a required value is missing or no team is chosen.</summary>
     Friend Function Pflichtwerte_Erfasst(ByVal werte As DataTable, ByVal grid As Control, ByVal team As MultiComboBox) As Boolean
         For i = 0 To werte.Rows.Count - 1
             If werte.Rows(i).Item("zwingend") Is DBNull.Value Then Continue For
@@ -340,7 +340,7 @@ Friend Module DokumentbearbeitungGemeinsam
         Return True
     End Function
 
-    ''' <summary>False, nach der Meldung, wenn für den Partner kein Dokument dieses Typs erstellt werden darf.</summary>
+    ''' <summary>False, after its message, when no document of this type may be created for the partner.</summary>
     Friend Function Erstellung_Moeglich(ByVal partnernr As String, ByVal typnr As Long) As Boolean
         If DivFnkt.PartnerTyp(Val(partnernr)) = EDOKA.clsDivFnkt.ENUM_Partnertyp.EDOKA_Interessent Then
             If DivFnkt.EDOKA_Partner_Dokument(3, typnr) = False Then
@@ -365,7 +365,7 @@ Friend Module DokumentbearbeitungGemeinsam
         Return True
     End Function
 
-    ''' <summary>False, nach der Meldung, wenn die aktiven Funktionen niemandem Bearbeiten oder Abschliessen erlauben.</summary>
+    ''' <summary>False, after its message, when the active functions allow nobody to edit or close the document.</summary>
     Friend Function Check_Dokumentfunktionen(ByVal panel As Control, ByVal funktionen As DataTable) As Boolean
         Dim statusbearbeiten As Boolean = False
         Dim statusabschliessen As Boolean = False
@@ -410,7 +410,7 @@ Friend Module DokumentbearbeitungGemeinsam
         End Try
     End Function
 
-    ''' <summary>Inhaber- und Zustelladresse des Partners (Zeilen d1-d7 bzw. h1-h7 aus Partner_Detail).</summary>
+    ''' <summary>The partner's owner and delivery address (lines d1-d7 and h1-h7 from Partner_Detail).</summary>
     Friend Sub Adressen_Anzeigen(ByVal nrpar00 As String, ByVal txtInhaber As Control, ByVal txtZusteller As Control)
         Try
             Dim mypart As New edokadb.clsMyPartner
@@ -434,7 +434,7 @@ Friend Module DokumentbearbeitungGemeinsam
         End Try
     End Sub
 
-    ''' <summary>Zeigt von der Werteliste nur Bezeichnung, Pflichtfeld (als Checkbox) und Feldwert, gefiltert auf die Felder der Benutzeroberfläche.</summary>
+    ''' <summary>Shows only name, required (as a check box) and value of the value list, filtered to the fields of the user interface.</summary>
     Friend Sub Dokumentwerte_Anzeigen(ByVal grid As C1TrueDBGrid)
         For i = 3 To grid.Columns.Count - 1
             grid.Splits(0).DisplayColumns(i).Visible = False
@@ -467,7 +467,7 @@ Friend Module DokumentbearbeitungGemeinsam
         zuordnungsadapter.Dispose()
     End Sub
 
-    ''' <summary>Das Team des Dokuments in mcbteam (sonst das erste) und seine Daten in die Datumsfelder (Termin 01.01.1900: leer).</summary>
+    ''' <summary>The document's team into mcbteam (else the first) and its dates into the date fields (date 01.01.1900: empty).</summary>
     Friend Sub Dokumentdaten_Anzeigen(ByVal dok As edokadb.clsDokument, ByVal mcbteam As MultiComboBox, ByVal erstellt As DateTimePicker,
         ByVal archiviert As DateTimePicker, ByVal termin As C1.Win.C1Input.C1DateEdit)
         Try
@@ -497,7 +497,7 @@ Friend Module DokumentbearbeitungGemeinsam
         End Try
     End Sub
 
-    ''' <summary>Der gewählte Folgestatus (selectedstatus, 0 für den aktuellen) und die Funktionen, die ihn bearbeiten dürfen (liste).</summary>
+    ''' <summary>The chosen next status (selectedstatus, 0 for the current one) and the functions that may work on it (liste).</summary>
     Friend Sub Folgestatus_Waehlen(ByVal cbmoeglicheStati As ComboBox, ByVal cbsave As Control, ByVal txtstatus As Control, ByVal Label11 As Control, ByVal mcbstatus As MultiComboBox,
         ByVal moeglichestati As DataTable, ByRef selectedstatus As Integer, ByRef liste As String, ByVal abfrage As Func(Of Integer, DataTable))
         cbsave.Visible = False
@@ -524,7 +524,7 @@ Friend Module DokumentbearbeitungGemeinsam
         Next
     End Sub
 
-    ''' <summary>Übernimmt die Zustelladresse und Anrede eines gesuchten Partners.</summary>
+    ''' <summary>Takes over the delivery address and salutation of a partner searched for.</summary>
     Friend Sub Zusteller_Suchen(ByVal typnr As Long, ByVal txtZustelladresse As Control, ByVal txtAnredeZusteller As Control)
         Dim Partnersuche As New FrmPartnersuche
         Partnersuche.Dokumenttypnrnr = typnr
@@ -537,7 +537,7 @@ Friend Module DokumentbearbeitungGemeinsam
         Partnersuche.Dispose()
     End Sub
 
-    ''' <summary>Setzt den Feldwert der aktuellen Zeile auf ein im Kalender gewähltes Datum, im Format ihres Feldtyps.</summary>
+    ''' <summary>Sets the current row's value to a date chosen in the calendar, in the format of its field type.</summary>
     Friend Sub Datum_Waehlen(ByVal grid As C1TrueDBGrid)
         Dim frmKalender As New frmCalendar
         frmKalender.ShowDialog()
