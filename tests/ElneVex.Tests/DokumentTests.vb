@@ -120,13 +120,7 @@ Public Class DokumentTests
         Dim id As String = Erstellen()
         Dim f As frmDokumentInfoEdit = InfoEdit(id)
         f.txtBemerkung.Text = "Kunde ruft zurück"
-        Ui.Dialog = Sub(d)
-                        Dim n = CType(d, frmNotizen)
-                        n.TextBox1.Text = "Rückruf"
-                        n.TextBox2.Text = "Am Montag anrufen"
-                        n.BtnOK.PerformClick()
-                    End Sub
-        f.MnuNeueNotiz.PerformClick()
+        Notiz_Erfassen(f.MnuNeueNotiz, "Rückruf", "Am Montag anrufen")
         f.btnWeiter.PerformClick()
         Ui.Pump()
         Assert.Empty(Ui.Boxes)
@@ -159,6 +153,17 @@ Public Class DokumentTests
         End Try
     End Sub
 
+    ''' <summary>The user records a note through the form's menu entry (frmNotizen: subject, text, OK).</summary>
+    Private Shared Sub Notiz_Erfassen(ByVal eintrag As MenuItem, ByVal betreff As String, ByVal notiz As String)
+        Ui.Dialog = Sub(d)
+                        Dim n = CType(d, frmNotizen)
+                        n.TextBox1.Text = betreff
+                        n.TextBox2.Text = notiz
+                        n.BtnOK.PerformClick()
+                    End Sub
+        eintrag.PerformClick()
+    End Sub
+
     ''' <summary>Type 990601: a copy of 9701 whose one field, "Betreff" (into the salutation's bookmark), the user fills.</summary>
     Private Sub Typ_Mit_Eingabefeld()
         TestDb.Scalar("drop temporary table if exists t; create temporary table t as select * from dokumenttyp where dokumenttypnr = 9701; " &
@@ -179,13 +184,7 @@ Public Class DokumentTests
         f.CreateDocument = True
         Ui.Open(f)
         Ui.Type(f.DokWertList, "Feldwert", "Ihre Anfrage")
-        Ui.Dialog = Sub(d)
-                        Dim n = CType(d, frmNotizen)
-                        n.TextBox1.Text = "Anfrage"
-                        n.TextBox2.Text = "Per Post beantwortet"
-                        n.BtnOK.PerformClick()
-                    End Sub
-        f.MnuNeueNotiz.PerformClick()
+        Notiz_Erfassen(f.MnuNeueNotiz, "Anfrage", "Per Post beantwortet")
         f.btnWeiter.PerformClick()
         Ui.Pump()
         Assert.Empty(Ui.Boxes)
@@ -235,13 +234,7 @@ Public Class DokumentTests
             f.CreateDocument = True
             Ui.Open(f)
             Ui.Type(f.DokWertList, "Feldwert", "Vertrag unterschrieben")
-            Ui.Dialog = Sub(d)
-                            Dim n = CType(d, frmNotizen)
-                            n.TextBox1.Text = "Eingang"
-                            n.TextBox2.Text = "Original im Tresor"
-                            n.BtnOK.PerformClick()
-                        End Sub
-            f.MnuNeueNotiz.PerformClick()
+            Notiz_Erfassen(f.MnuNeueNotiz, "Eingang", "Original im Tresor")
             Ui.Dialog = Sub(d)
                             Dim r = CType(d, frmInformationsEmpfaenger)
                             r.cbStatus.Text = "archiviert"
