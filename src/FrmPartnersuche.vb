@@ -17,7 +17,7 @@ Public Class FrmPartnersuche
 
     ''' <summary>Takes partner partnernr (modus 1: by its number) without showing the dialog; PartnerNr 0 when it is unknown.</summary>
     Public Sub Partner_Suche(ByVal partnernr As String, ByVal modus As Integer)
-        Dim t As DataTable = frmTrefferliste.Prozedur_Lesen("sp_partnersuche", "@nrpar00", CInt(Val(partnernr)), "@suchbegriff", "")
+        Dim t As DataTable = Statushandling.Prozedur("sp_partnersuche", "@nrpar00", CInt(Val(partnernr)), "@suchbegriff", "")
         If t.Rows.Count = 0 Then
             Partner_Uebernehmen(Nothing)
         Else
@@ -45,7 +45,7 @@ Public Class FrmPartnersuche
         Dim begriff As String = Trim(txtSuche.Text)
         If begriff = "" Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
-        grdPartner.DataSource = frmTrefferliste.Prozedur_Lesen("sp_partnersuche", "@nrpar00", 0, "@suchbegriff", begriff)
+        grdPartner.DataSource = Statushandling.Prozedur("sp_partnersuche", "@nrpar00", 0, "@suchbegriff", begriff)
         Me.Cursor = Cursors.Default
         For Each c As DataGridViewColumn In grdPartner.Columns
             c.Visible = c.Name = "nrpar00" Or c.Name = "bkpar00" Or c.Name = "ort"

@@ -15,7 +15,7 @@ Public Class frmDataReplikation
             txtBezeichnung.Focus()
             Exit Sub
         End If
-        frmTrefferliste.Prozedur_Lesen("sp_partner_replizieren", "@nrpar00", m_partnernr, "@bkpar00", Trim(txtBezeichnung.Text))
+        Statushandling.Prozedur("sp_partner_replizieren", "@nrpar00", m_partnernr, "@bkpar00", Trim(txtBezeichnung.Text))
         Me.DialogResult = DialogResult.OK
         Me.Close()
     End Sub

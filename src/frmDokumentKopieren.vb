@@ -56,7 +56,7 @@ Public Class frmDokumentKopieren
             Exit Sub
         End If
         Dim neu As String = DivFnkt.Generate_Key
-        frmTrefferliste.Prozedur_Lesen("sp_dokument_kopieren", "@dokumentid", propDokumentID, "@neu", neu, "@nrpar00", partner,
+        Statushandling.Prozedur("sp_dokument_kopieren", "@dokumentid", propDokumentID, "@neu", neu, "@nrpar00", partner,
                                        "@bezeichnung", Trim(txtBezeichnung.Text), "@mitarbeiternr", CInt(MitarbeiterNr))
         MsgBox("Das Dokument wurde als " & neu & " kopiert.", MsgBoxStyle.Information)
         Me.Close()

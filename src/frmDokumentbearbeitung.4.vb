@@ -871,45 +871,26 @@ Partial Public Class frmDokumentbearbeitung
         Dim t As DataTable = Dataset1BR.Tables(0)
         For Each r As DataRow In t.Rows
             If r("cold_indexfeld") Is DBNull.Value OrElse r("cold_indexfeld") = 0 Then
-                BR_Ausfuehren("dbo.SP_Dokument_Information_Wert", "@dokumentid", DokumentIDBR, "@vorlagenfeldnr", r("vorlagenfeldnr"), "@value", r("feldwert"))
+                Statushandling.Prozedur("dbo.SP_Dokument_Information_Wert", "@dokumentid", DokumentIDBR, "@vorlagenfeldnr", r("vorlagenfeldnr"), "@value", r("feldwert"))
             End If
         Next
         For Each r As DataRow In Notizenbr.Rows
-            BR_Ausfuehren("dbo.SP_Dokument_Notizen", "@dokumentid", DokumentIDBR, "@notiznr", r("notiznr"), "@betreff", r("betreff"), "@value", r("notiz"), "@aktiv", r("aktiv"), "@mutierer", r("mutierer"), "@ersteller", r("ersteller"))
+            Statushandling.Prozedur("dbo.SP_Dokument_Notizen", "@dokumentid", DokumentIDBR, "@notiznr", r("notiznr"), "@betreff", r("betreff"), "@value", r("notiz"), "@aktiv", r("aktiv"), "@mutierer", r("mutierer"), "@ersteller", r("ersteller"))
         Next
         For Each r As DataRow In Dokumentersetzenbr.Rows
-            BR_Ausfuehren("dbo.SP_Dokumentersetzen_sichern", "@dokumentersetzennr", r("dokumentersetzennr"), "@hauptdokumentid", DokumentIDBR, "@dokumentid", r("dokumentid"), "@aktiv", r("aktiv"), "@mitarbeiternr", MitarbeiterNr, "@coldstatus", r("coldstatus"))
+            Statushandling.Prozedur("dbo.SP_Dokumentersetzen_sichern", "@dokumentersetzennr", r("dokumentersetzennr"), "@hauptdokumentid", DokumentIDBR, "@dokumentid", r("dokumentid"), "@aktiv", r("aktiv"), "@mitarbeiternr", MitarbeiterNr, "@coldstatus", r("coldstatus"))
         Next
         For Each r As DataRow In Dokumentzuorndungenbr.Rows
-            BR_Ausfuehren("dbo.SP_Dokumentzuordnungen_sichern", "@dokumentid", DokumentIDBR, "@dokumentzuordnungnr", r("NrEintrag"), "@dokumentid2", r("DOKUMENTID2"), "@zuordnungnr", r("zuordnungnr"), "@aktiv", r("AKTIV"), "@mitarbeiternr", MitarbeiterNr, "@mandant", MandantNr)
+            Statushandling.Prozedur("dbo.SP_Dokumentzuordnungen_sichern", "@dokumentid", DokumentIDBR, "@dokumentzuordnungnr", r("NrEintrag"), "@dokumentid2", r("DOKUMENTID2"), "@zuordnungnr", r("zuordnungnr"), "@aktiv", r("AKTIV"), "@mitarbeiternr", MitarbeiterNr, "@mandant", MandantNr)
         Next
         For Each r As DataRow In DokumentInfoMeldungenbr.Rows
-            BR_Ausfuehren("dbo.SP_Dokumentinfomeldungen_sichern", "@dokumentinfomeldungnr", r("dokumentinfomeldungnr"), "@dokumentid", DokumentIDBR, "@empfaenger", r("empfaengernr"), "@bemerkung", r("bemerkung"), "@meldungstext", r("meldungstext"), "@beistatus", r("beistatus"), "@aktiv", r("aktiv"), "@mitarbeiternr", MitarbeiterNr, "@mandant", MandantNr, "@typ", r("typ"))
+            Statushandling.Prozedur("dbo.SP_Dokumentinfomeldungen_sichern", "@dokumentinfomeldungnr", r("dokumentinfomeldungnr"), "@dokumentid", DokumentIDBR, "@empfaenger", r("empfaengernr"), "@bemerkung", r("bemerkung"), "@meldungstext", r("meldungstext"), "@beistatus", r("beistatus"), "@aktiv", r("aktiv"), "@mitarbeiternr", MitarbeiterNr, "@mandant", MandantNr, "@typ", r("typ"))
         Next
         If Not DokumentFunktionenbr Is Nothing Then
             For Each r As DataRow In DokumentFunktionenbr.Rows
-                BR_Ausfuehren("dbo.SP_Dokumentfunktionen_Sichern", "@dokumentid", DokumentIDBR, "@dokumentfunktiongruppenr", r("dokumentfunktiongruppenr"), "@funktiongruppenr", r("funktionsgruppenr"), "@anzeigen", r("anzeigen"), "@bearbeiten", r("bearbeiten"), "@loeschen", r("loeschen"), "@abschliessen", r("abschliessen"), "@aktiv", r("aktiv"), "@mitarbeiternr", MitarbeiterNr, "@mandantnr", MandantNr)
+                Statushandling.Prozedur("dbo.SP_Dokumentfunktionen_Sichern", "@dokumentid", DokumentIDBR, "@dokumentfunktiongruppenr", r("dokumentfunktiongruppenr"), "@funktiongruppenr", r("funktionsgruppenr"), "@anzeigen", r("anzeigen"), "@bearbeiten", r("bearbeiten"), "@loeschen", r("loeschen"), "@abschliessen", r("abschliessen"), "@aktiv", r("aktiv"), "@mitarbeiternr", MitarbeiterNr, "@mandantnr", MandantNr)
             Next
         End If
-    End Sub
-
-    Private Sub BR_Ausfuehren(ByVal procname As String, ByVal ParamArray namenwerte() As Object)
-        Dim cmd As New SqlCommand
-        cmd.CommandText = procname
-        cmd.CommandType = CommandType.StoredProcedure
-        cmd.Connection = conn.scoDBConnection
-        For k As Integer = 0 To namenwerte.Length - 2 Step 2
-            cmd.Parameters.AddWithValue(CStr(namenwerte(k)), namenwerte(k + 1))
-        Next
-        cmd.Connection.Open()
-        Try
-            cmd.ExecuteNonQuery()
-        Catch ex As Exception
-            Throw New Exception("Bedingte_Retournierung::" & procname & "::Error occured." & ex.Message, ex)
-        Finally
-            cmd.Connection.Close()
-            cmd.Dispose()
-        End Try
     End Sub
 
     ''' <summary>Schreibt den Status (und den Verantwortlichen), wenn sie sich geändert haben, in die Statushistory des Dokuments.</summary>

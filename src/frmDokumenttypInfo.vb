@@ -9,7 +9,7 @@ Public Class frmDokumenttypInfo
     Public Key As Integer
 
     Private Sub frmDokumenttypInfo_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        grdDaten.DataSource = frmTrefferliste.Prozedur_Lesen("sp_dokumenttyp_info", "@dokumenttypnr", Key)
+        grdDaten.DataSource = Statushandling.Prozedur("sp_dokumenttyp_info", "@dokumenttypnr", Key)
     End Sub
 
 End Class

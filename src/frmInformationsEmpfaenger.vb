@@ -17,37 +17,18 @@ Public Class frmInformationsEmpfaenger
     Public Statustext As String = ""
 
     Private Sub frmInformationsEmpfaenger_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        cbEmpfaenger.DataSource = Liste("dbo.SP_Dokumentbearbeitung_Mitarbeiter")
+        cbEmpfaenger.DataSource = Statushandling.Prozedur("dbo.SP_Dokumentbearbeitung_Mitarbeiter")
         cbEmpfaenger.DisplayMember = "name"
         cbEmpfaenger.ValueMember = "mitarbeiternr"
-        cbMeldung.DataSource = Liste("dbo.sp_infomeldung_meldungen", "@sprache", Sprache)
+        cbMeldung.DataSource = Statushandling.Prozedur("dbo.sp_infomeldung_meldungen", "@sprache", Sprache)
         cbMeldung.DisplayMember = "inhalt"
         cbMeldung.ValueMember = "meldungstextnr"
         If fromDokumenttyp Then dokumentid = ""
-        cbStatus.DataSource = Liste("dbo.sp_infomeldung_status", "@dokumenttypnr", Dokumenttypnr, "@statustyp", Statustyp, "@dokumentid", dokumentid)
+        cbStatus.DataSource = Statushandling.Prozedur("dbo.sp_infomeldung_status", "@dokumenttypnr", Dokumenttypnr, "@statustyp", Statustyp, "@dokumentid", dokumentid)
         cbStatus.DisplayMember = "bezeichnung"
         cbStatus.ValueMember = "statusnr"
         txtBemerkung.Text = Bemerkung
     End Sub
-
-    Private Function Liste(ByVal procname As String, ByVal ParamArray namenwerte() As Object) As DataTable
-        Dim cmd As New SqlClient.SqlCommand(procname, conn.scoDBConnection)
-        cmd.CommandType = CommandType.StoredProcedure
-        For i As Integer = 0 To namenwerte.Length - 2 Step 2
-            cmd.Parameters.AddWithValue(CStr(namenwerte(i)), namenwerte(i + 1))
-        Next
-        Dim da As New SqlClient.SqlDataAdapter(cmd)
-        Dim dt As New DataTable
-        Try
-            da.Fill(dt)
-            Return dt
-        Catch ex As Exception
-            Throw New Exception("Informationsempfaenger::" & procname & "::Error occured." & ex.Message, ex)
-        Finally
-            cmd.Dispose()
-            da.Dispose()
-        End Try
-    End Function
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         If cbEmpfaenger.SelectedIndex < 0 Or cbMeldung.SelectedIndex < 0 Or cbStatus.SelectedIndex < 0 Then

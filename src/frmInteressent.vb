@@ -12,7 +12,7 @@ Public Class frmInteressent
     Private Sub frmInteressent_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Text = Text & " " & Partnernr
         grdDaten.ReadOnly = Display
-        grdDaten.DataSource = frmTrefferliste.Prozedur_Lesen("sp_partner_details", "@nrpar00", Partnernr)
+        grdDaten.DataSource = Statushandling.Prozedur("sp_partner_details", "@nrpar00", Partnernr)
     End Sub
 
 End Class

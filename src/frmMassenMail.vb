@@ -11,7 +11,7 @@ Public Class frmMassenMail
     Private Sub frmMassenMail_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Dim nr As Integer = 0
         If PartnerEingegeben Then nr = CInt(Val(Partnernr))
-        grdEmpfaenger.DataSource = frmTrefferliste.Prozedur_Lesen("sp_massenmail_empfaenger", "@profilnr", Profilnr, "@nrpar00", nr)
+        grdEmpfaenger.DataSource = Statushandling.Prozedur("sp_massenmail_empfaenger", "@profilnr", Profilnr, "@nrpar00", nr)
         lblEmpfaenger.Text = "Empfänger: " & grdEmpfaenger.Rows.Count
     End Sub
 

@@ -10,7 +10,7 @@ Public Class frmPartnerDetails
 
     Private Sub frmPartnerDetails_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Text = Text & " " & Partnernr
-        grdDaten.DataSource = frmTrefferliste.Prozedur_Lesen("sp_partner_details", "@nrpar00", Partnernr)
+        grdDaten.DataSource = Statushandling.Prozedur("sp_partner_details", "@nrpar00", Partnernr)
     End Sub
 
 End Class

@@ -19,7 +19,7 @@ Public Class frmProfil
 
     Private Sub Profile_Laden(ByVal auswahl As Integer)
         m_laden = True
-        m_profile = frmTrefferliste.Prozedur_Lesen("pv_profil_select", "@mitarbeiternr", CInt(MitarbeiterNr), "@mandantnr", MandantNr)
+        m_profile = Statushandling.Prozedur("pv_profil_select", "@mitarbeiternr", CInt(MitarbeiterNr), "@mandantnr", MandantNr)
         lstProfile.DataSource = m_profile
         lstProfile.DisplayMember = "bezeichnung"
         lstProfile.ValueMember = "profilnr"
@@ -84,7 +84,7 @@ Public Class frmProfil
     Private Sub btnLoeschen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnLoeschen.Click
         If ProfilNr = 0 Then Exit Sub
         If MsgBox("Profil """ & txtBezeichnung.Text & """ löschen?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) <> MsgBoxResult.Yes Then Exit Sub
-        frmTrefferliste.Prozedur_Lesen("sp_trefferliste_profil_loeschen", "@profilnr", ProfilNr, "@mitarbeiternr", CInt(MitarbeiterNr))
+        Statushandling.Prozedur("sp_trefferliste_profil_loeschen", "@profilnr", ProfilNr, "@mitarbeiternr", CInt(MitarbeiterNr))
         If ProfilNr = m_start Then Profile_Geaendert = True
         Profile_Laden(0)
     End Sub

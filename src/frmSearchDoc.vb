@@ -8,12 +8,12 @@ Public Class frmSearchDoc
 
     Private Sub frmSearchDoc_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         If Suchprofilnr = 0 Then Exit Sub
-        Dim t As DataTable = frmTrefferliste.Prozedur_Lesen("sp_suchprofil_name", "@suchprofilnr", Suchprofilnr)
+        Dim t As DataTable = Statushandling.Prozedur("sp_suchprofil_name", "@suchprofilnr", Suchprofilnr)
         If t.Rows.Count > 0 Then Text = Text & ": " & t.Rows(0)("profilname").ToString
     End Sub
 
     Public Sub Show_Doc()
-        Dim t As DataTable = frmTrefferliste.Prozedur_Lesen("sp_searchdoc", "@suchnr", Trim(txtbcknr.Text))
+        Dim t As DataTable = Statushandling.Prozedur("sp_searchdoc", "@suchnr", Trim(txtbcknr.Text))
         If t.Rows.Count = 0 Then
             Globals.MyMsg.show_standardmessage(85, MsgBoxStyle.Information)
             Exit Sub

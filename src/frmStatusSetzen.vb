@@ -11,7 +11,7 @@ Public Class frmStatusSetzen
         If Not dok.iVerantwortlich.IsNull Then m_verantwortlich = dok.iVerantwortlich.Value
         Dim typ As Integer = If(dok.iDokumenttypnr.IsNull, 0, dok.iDokumenttypnr.Value)
         dok.Dispose()
-        cboStatus.DataSource = frmTrefferliste.Prozedur_Lesen("SP_Dokumentbearbeitung_StatusSelektion", "@dokumenttypnr", typ,
+        cboStatus.DataSource = Statushandling.Prozedur("SP_Dokumentbearbeitung_StatusSelektion", "@dokumenttypnr", typ,
             "@dokumentid", TextBox1.Text, "@fnkt", 2, "@mitarbeiternr", CInt(MitarbeiterNr), "@bck", 0)
         cboStatus.DisplayMember = "Bezeichnung"
         cboStatus.ValueMember = "dokumentstatusnr"

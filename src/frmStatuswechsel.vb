@@ -9,12 +9,12 @@ Public Class frmStatuswechsel
     Public Mitarbeiternr As Integer
 
     Private Sub frmStatuswechsel_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        Dim info As DataTable = frmTrefferliste.Prozedur_Lesen("sp_status_dokumentinfo", "@dokumentid", Dokumentid, "@statusnr", CInt(Val(currentstatus)))
+        Dim info As DataTable = Statushandling.Prozedur("sp_status_dokumentinfo", "@dokumentid", Dokumentid, "@statusnr", CInt(Val(currentstatus)))
         If info.Rows.Count > 0 Then
             lblStatus.Text = info.Rows(0)("status").ToString
             Text = Text & ": " & info.Rows(0)("bezeichnung").ToString
         End If
-        Dim stati As DataTable = frmTrefferliste.Prozedur_Lesen("sp_dokumentbearbeitung_statuswechsel", "@dokumentid", Dokumentid, "@fnkt", 1)
+        Dim stati As DataTable = Statushandling.Prozedur("sp_dokumentbearbeitung_statuswechsel", "@dokumentid", Dokumentid, "@fnkt", 1)
         Dim keiner As DataRow = stati.NewRow()
         keiner("nr") = 0
         keiner("bezeichnung") = "(unverändert)"
@@ -22,7 +22,7 @@ Public Class frmStatuswechsel
         cboStatus.DataSource = stati
         cboStatus.DisplayMember = "bezeichnung"
         cboStatus.ValueMember = "nr"
-        cboVerantwortlich.DataSource = frmTrefferliste.Prozedur_Lesen("SP_Dokumentbearbeitung_Mitarbeiter")
+        cboVerantwortlich.DataSource = Statushandling.Prozedur("SP_Dokumentbearbeitung_Mitarbeiter")
         cboVerantwortlich.DisplayMember = "name"
         cboVerantwortlich.ValueMember = "mitarbeiternr"
         cboVerantwortlich.SelectedValue = Mitarbeiternr

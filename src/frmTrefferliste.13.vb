@@ -2,25 +2,6 @@ Imports System.IO
 
 Partial Public Class frmTrefferliste
 
-#Region "Datenbank"
-
-    ''' <summary>Runs procedure name with the name/value pairs in werte on a connection of its own and returns its first result set.</summary>
-    Friend Shared Function Prozedur_Lesen(ByVal name As String, ByVal ParamArray werte() As Object) As DataTable
-        Dim t As New DataTable
-        Using cn As New SqlClient.SqlConnection(Globals.sConnectionString), cmd As New SqlClient.SqlCommand(name, cn)
-            cmd.CommandType = CommandType.StoredProcedure
-            For i As Integer = 0 To werte.Length - 2 Step 2
-                cmd.Parameters.AddWithValue(CStr(werte(i)), If(werte(i + 1), DBNull.Value))
-            Next
-            Using da As New SqlClient.SqlDataAdapter(cmd)
-                da.Fill(t)
-            End Using
-        End Using
-        Return t
-    End Function
-
-#End Region
-
 #Region "Strukturbaum"
 
     ''' <summary>
@@ -88,7 +69,7 @@ Partial Public Class frmTrefferliste
             fall = Geschaeftsfall
             If fall <> "" Then partner = 0
         End If
-        Return Prozedur_Lesen("sp_trefferliste_getdata_new", "@profilnr", CInt(Profilnr), "@inrpar00", partner, "@isprache", Sprache,
+        Return Statushandling.Prozedur("sp_trefferliste_getdata_new", "@profilnr", CInt(Profilnr), "@inrpar00", partner, "@isprache", Sprache,
                               "@imandant", MandantNr, "@doklist", 1, "@partnerlist", 0, "@doklistdokumentartnr", dokart,
                               "@doklistpartnernr", partner, "@vollstaendig", If(AlleDokumente, 1, 0),
                               "@partnereingegeben", If(Partner_Eingegeben, 1, 0), "@fanummer3", fall)
@@ -249,7 +230,7 @@ Partial Public Class frmTrefferliste
         If f.DialogResult = DialogResult.OK Then
             Dim grund As String = f.txtLoeschgrund.Text
             If grund.Length > 254 Then grund = grund.Substring(0, 254)
-            Prozedur_Lesen("SP_Dokument_delete", "@dokumentid", dokumentid, "@mitarbeiter", CInt(MitarbeiterNr), "@loeschgrund", grund)
+            Statushandling.Prozedur("SP_Dokument_delete", "@dokumentid", dokumentid, "@mitarbeiter", CInt(MitarbeiterNr), "@loeschgrund", grund)
             If archiviert Then
                 Dim sh As New Statushandling
                 Archivfnkt.insert_coldupdate_status(sh.get_coldindex_and_statusnr(dokumentid, False, False), dokumentid, "Alt")
@@ -364,7 +345,7 @@ Partial Public Class frmTrefferliste
                 Exit Sub
             End If
             Dim dokumentid As String = DokList.Columns("dokumentid").Text
-            Dim info As DataTable = Prozedur_Lesen("sp_trefferliste_dokumentinfo", "@dokumentid", dokumentid)
+            Dim info As DataTable = Statushandling.Prozedur("sp_trefferliste_dokumentinfo", "@dokumentid", dokumentid)
             If info.Rows.Count = 0 Then
                 TabControl1.Visible = False
                 Exit Sub
@@ -398,7 +379,7 @@ Partial Public Class frmTrefferliste
     Private Sub Detail_Tab_Laden(ByVal seite As TabPage, ByVal dokumentid As String, ByVal gesperrt As Boolean)
         Try
             If seite Is TabPageStatus Then
-                Dim t As DataTable = Prozedur_Lesen("sp_trefferliste_status", "@dokumentid", If(gesperrt, "", dokumentid), "@history", If(statushistory, 1, 0))
+                Dim t As DataTable = Statushandling.Prozedur("sp_trefferliste_status", "@dokumentid", If(gesperrt, "", dokumentid), "@history", If(statushistory, 1, 0))
                 Statuslist.FetchRowStyles = True
                 Statuslist.DataSource = t
                 DivFnkt.SpaltenTitel_Aktualisieren(Statuslist, t, "statusliste")
@@ -413,25 +394,25 @@ Partial Public Class frmTrefferliste
                     Update_Coldindex()
                 End If
             ElseIf seite Is TabPageZuordnung Then
-                Dim t As DataTable = Prozedur_Lesen("SP_Dokumentzuordnungen_select", "@dokumentid", If(gesperrt, "", dokumentid))
+                Dim t As DataTable = Statushandling.Prozedur("SP_Dokumentzuordnungen_select", "@dokumentid", If(gesperrt, "", dokumentid))
                 Zuordnungslist.DataSource = t
                 DivFnkt.SpaltenTitel_Aktualisieren(Zuordnungslist, t, "dokumentzuordnungen")
             ElseIf seite Is TabPageNotizen Then
-                Dim t As DataTable = Prozedur_Lesen("SP_Dokument_Notizen_select", "@dokumentid", If(gesperrt, "", dokumentid))
+                Dim t As DataTable = Statushandling.Prozedur("SP_Dokument_Notizen_select", "@dokumentid", If(gesperrt, "", dokumentid))
                 Notizlist.DataSource = t
                 Mitarbeiter_Laden()
                 DivFnkt.SpaltenTitel_Aktualisieren(Notizlist, t, "notizen")
             ElseIf seite Is TabPageInfomeldung Then
-                Dim t As DataTable = Prozedur_Lesen("SP_Dokumentinfomeldung_select", "@dokumentid", If(gesperrt, "-", dokumentid),
+                Dim t As DataTable = Statushandling.Prozedur("SP_Dokumentinfomeldung_select", "@dokumentid", If(gesperrt, "-", dokumentid),
                                                     "@dokumenttypnr", CInt(Val(DokList.Columns("dokumenttypnr").Text)))
                 InfoMeldungList.DataSource = t
                 DivFnkt.SpaltenTitel_Aktualisieren(InfoMeldungList, t, "Dokumentinfomeldung")
             ElseIf seite Is TabPageBerechtigung Then
-                Dim t As DataTable = Prozedur_Lesen("sp_dokumentfunktion_zugewiesen", "@dokumentid", If(gesperrt, "", dokumentid))
+                Dim t As DataTable = Statushandling.Prozedur("sp_dokumentfunktion_zugewiesen", "@dokumentid", If(gesperrt, "", dokumentid))
                 DokumentFunktionenList.DataSource = t
                 DivFnkt.SpaltenTitel_Aktualisieren(DokumentFunktionenList, t, "berechtigungseinschraenkung")
             ElseIf seite Is TabPage2 Then
-                Dim t As DataTable = Prozedur_Lesen("sp_dokumentersetzen_select", "@dokumentid", If(gesperrt, "", dokumentid))
+                Dim t As DataTable = Statushandling.Prozedur("sp_dokumentersetzen_select", "@dokumentid", If(gesperrt, "", dokumentid))
                 ErsetzteDokumenteList.DataSource = t
                 DivFnkt.SpaltenTitel_Aktualisieren(ErsetzteDokumenteList, t, "dokumentersetzen")
             End If
@@ -510,12 +491,12 @@ Partial Public Class frmTrefferliste
 
     ''' <summary>The archived versions (COLD index types) of the current document and the index values of the first.</summary>
     Private Function Cold_Index_lesen(ByVal indextyp As Integer, ByVal fnkt As Integer) As DataTable
-        Return Prozedur_Lesen("sp_trefferliste_coldindexwerte", "@dokumentid", DokList.Columns("dokumentid").Text, "@indextyp", indextyp)
+        Return Statushandling.Prozedur("sp_trefferliste_coldindexwerte", "@dokumentid", DokList.Columns("dokumentid").Text, "@indextyp", indextyp)
     End Function
 
     Private Sub Update_Coldindex()
         Try
-            cdHierarchie = Prozedur_Lesen("sp_trefferliste_coldindex", "@dokumentid", DokList.Columns("dokumentid").Text)
+            cdHierarchie = Statushandling.Prozedur("sp_trefferliste_coldindex", "@dokumentid", DokList.Columns("dokumentid").Text)
             ColdListDokumente.DataSource = cdHierarchie
             DivFnkt.SpaltenTitel_Aktualisieren(ColdListDokumente, cdHierarchie, "colddokumente")
             m_ExpandColdListDokumente = 0
