@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' The documents that are open for editing, with employee and station; Freigeben releases the
 ''' chosen ones (e.g. after a crash), so they can be edited again.
@@ -19,24 +17,10 @@ Public Class frmDokumentInBearbeitung
     End Sub
 
     Private Sub Daten_Laden()
-        Dim cmd As New SqlCommand("dbo.sp_Dokument_in_Bearbeitung", conn.scoDBConnection)
-        Dim da As New SqlDataAdapter(cmd)
-        Dim dt As New DataTable("dokument_in_bearbeitung")
-        cmd.CommandType = CommandType.StoredProcedure
-        cmd.Parameters.Add(New SqlParameter("@fnkt", SqlDbType.Int)).Value = 4
-        cmd.Parameters.Add(New SqlParameter("@dokumentid", SqlDbType.VarChar, 22)).Value = ""
-        cmd.Parameters.Add(New SqlParameter("@mitarbeiternr", SqlDbType.VarChar, 22)).Value = MitarbeiterNr
-        cmd.Parameters.Add(New SqlParameter("@erstellung", SqlDbType.Bit)).Value = False
-        cmd.Parameters.Add(New SqlParameter("@dokumentname", SqlDbType.VarChar, 255)).Value = ""
-        cmd.Parameters.Add(New SqlParameter("@stationsname", SqlDbType.VarChar, 255)).Value = ""
         Try
-            da.Fill(dt)
-            DokList.DataSource = dt
+            DokList.DataSource = Statushandling.Prozedur("dbo.sp_Dokument_in_Bearbeitung", "@fnkt", 4, "@dokumentid", "", "@mitarbeiternr", MitarbeiterNr, "@erstellung", False, "@dokumentname", "", "@stationsname", "")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
-        Finally
-            cmd.Dispose()
-            da.Dispose()
         End Try
     End Sub
 

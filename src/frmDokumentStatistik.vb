@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' How many documents of each document type of the tenant were created in a period.
 ''' </summary>
@@ -16,22 +14,12 @@ Public Class frmDokumentStatistik
     End Sub
 
     Private Sub Daten_Laden()
-        Dim cmd As New SqlCommand("dbo.sp_dokumentstatistik", conn.scoDBConnection)
-        Dim da As New SqlDataAdapter(cmd)
-        Dim dt As New DataTable("statistik")
-        cmd.CommandType = CommandType.StoredProcedure
-        cmd.Parameters.Add(New SqlParameter("@von", SqlDbType.DateTime)).Value = dtVon.Value.Date
-        cmd.Parameters.Add(New SqlParameter("@bis", SqlDbType.DateTime)).Value = dtBis.Value.Date
-        cmd.Parameters.Add(New SqlParameter("@mandantnr", SqlDbType.Int)).Value = MandantNr
         Me.Cursor = Cursors.WaitCursor
         Try
-            da.Fill(dt)
-            StatistikList.DataSource = dt
+            StatistikList.DataSource = Statushandling.Prozedur("dbo.sp_dokumentstatistik", "@von", dtVon.Value.Date, "@bis", dtBis.Value.Date, "@mandantnr", MandantNr)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
-            cmd.Dispose()
-            da.Dispose()
             Me.Cursor = Cursors.Default
         End Try
     End Sub

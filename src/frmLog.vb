@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' The program's trace (table errorlog) of a period, newest first; the full message of the current
 ''' line shows below the list.
@@ -17,22 +15,13 @@ Public Class frmLog
     End Sub
 
     Private Sub Daten_Laden()
-        Dim cmd As New SqlCommand("dbo.sp_log_select", conn.scoDBConnection)
-        Dim da As New SqlDataAdapter(cmd)
-        Dim dt As New DataTable("errorlog")
-        cmd.CommandType = CommandType.StoredProcedure
-        cmd.Parameters.Add(New SqlParameter("@von", SqlDbType.DateTime)).Value = dtVon.Value.Date
-        cmd.Parameters.Add(New SqlParameter("@bis", SqlDbType.DateTime)).Value = dtBis.Value.Date
         Me.Cursor = Cursors.WaitCursor
         Try
-            da.Fill(dt)
-            LogList.DataSource = dt
+            LogList.DataSource = Statushandling.Prozedur("dbo.sp_log_select", "@von", dtVon.Value.Date, "@bis", dtBis.Value.Date)
             Meldung_Anzeigen()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
-            cmd.Dispose()
-            da.Dispose()
             Me.Cursor = Cursors.Default
         End Try
     End Sub

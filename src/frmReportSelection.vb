@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' The reports that the employee's roles may run; Ausführen (or a double-click) writes the report
 ''' file from the database and starts it.
@@ -19,20 +17,10 @@ Public Class frmReportSelection
     End Sub
 
     Private Sub Daten_Laden()
-        Dim cmd As New SqlCommand("dbo.sp_reportselection", conn.scoDBConnection)
-        Dim da As New SqlDataAdapter(cmd)
-        Dim dt As New DataTable("report")
-        cmd.CommandType = CommandType.StoredProcedure
-        cmd.Parameters.Add(New SqlParameter("@mitarbeiternr", SqlDbType.Int)).Value = MitarbeiterNr
-        cmd.Parameters.Add(New SqlParameter("@mandantnr", SqlDbType.Int)).Value = MandantNr
         Try
-            da.Fill(dt)
-            ReportList.DataSource = dt
+            ReportList.DataSource = Statushandling.Prozedur("dbo.sp_reportselection", "@mitarbeiternr", MitarbeiterNr, "@mandantnr", MandantNr)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
-        Finally
-            cmd.Dispose()
-            da.Dispose()
         End Try
     End Sub
 

@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' The restore journal, newest first: which problem documents were saved to the database or
 ''' dropped, by whom (clsPerformance.Insert_DocRestore writes it).
@@ -19,21 +17,10 @@ Public Class frmRestorJournal
     End Sub
 
     Private Sub Daten_Laden()
-        Dim cmd As New SqlCommand("dbo.sp_dokumentrestore", conn.scoDBConnection)
-        Dim da As New SqlDataAdapter(cmd)
-        Dim dt As New DataTable("dokumentrestore")
-        cmd.CommandType = CommandType.StoredProcedure
-        cmd.Parameters.Add(New SqlParameter("@mitarbeiternr", SqlDbType.Int)).Value = MitarbeiterNr
-        cmd.Parameters.Add(New SqlParameter("@meldung", SqlDbType.VarChar, 255)).Value = ""
-        cmd.Parameters.Add(New SqlParameter("@fnkt", SqlDbType.VarChar, 255)).Value = 2
         Try
-            da.Fill(dt)
-            JournalList.DataSource = dt
+            JournalList.DataSource = Statushandling.Prozedur("dbo.sp_dokumentrestore", "@mitarbeiternr", MitarbeiterNr, "@meldung", "", "@fnkt", 2)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
-        Finally
-            cmd.Dispose()
-            da.Dispose()
         End Try
     End Sub
 

@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' The backup journal, newest first: when an emergency backup was made, by whom, into which folder.
 ''' </summary>
@@ -14,18 +12,10 @@ Public Class frmSicherungsjournal
     End Sub
 
     Private Sub Daten_Laden()
-        Dim cmd As New SqlCommand("dbo.sp_sicherungsjournal_select", conn.scoDBConnection)
-        Dim da As New SqlDataAdapter(cmd)
-        Dim dt As New DataTable("sicherungsjournal")
-        cmd.CommandType = CommandType.StoredProcedure
         Try
-            da.Fill(dt)
-            JournalList.DataSource = dt
+            JournalList.DataSource = Statushandling.Prozedur("dbo.sp_sicherungsjournal_select")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
-        Finally
-            cmd.Dispose()
-            da.Dispose()
         End Try
     End Sub
 
