@@ -1,10 +1,11 @@
 Imports ElneVex
 
 ''' <summary>
-''' The tests run against the EDOKA database that .ci/services creates, through the SQL Server stand-in on 127.0.0.1.
+''' The tests run against the EDOKA database that .ci/services creates (ElneVex.connection names it), through the SQL Server stand-in on 127.0.0.1.
 ''' </summary>
 Public Module TestDb
-    Public Const ConnectionString As String = "Data Source=127.0.0.1,1433;Initial Catalog=edoka;User ID=edoka;Password=edoka;Encrypt=false"
+    ' The program's own connection file, as Sub Main reads it.
+    Public ReadOnly ConnectionString As String = IO.File.ReadAllText(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(EDOKAMain).Assembly.Location), "ElneVex.connection")).Trim
 
     Public Sub Init()
         Globals.sConnectionString = ConnectionString
