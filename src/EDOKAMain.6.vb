@@ -319,19 +319,14 @@ Partial Public Class EDOKAMain
     End Sub
 
     Private Sub MenuItem43_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem43.Click
-        Dim nr As String = Trim(InputBox("Dokument-Nr.:", "Dokument öffnen"))
-        If nr = "" Then Exit Sub
-        Dim SearchDoc As New frmSearchDoc
-        SearchDoc.txtbcknr.Text = nr
-        SearchDoc.Visible = False
-        SearchDoc.MdiParent = Me
-        SearchDoc.Show_Doc()
-        SearchDoc.Hide()
+        MDI_Anzeigen(New frmSearchDoc)
     End Sub
 
+    ''' <summary>The saved searches are managed in the search window (chosen, changed, saved, deleted); it opens on the first.</summary>
     Private Sub MenuItem56_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem56.Click
-        Dim partner As String = Partner_Suchen()
-        If partner <> "" Then Trefferliste_Oeffnen(0, partner)
+        Dim f As New frmSearchDoc
+        f.Suchprofilnr = spnr(0)
+        MDI_Anzeigen(f)
     End Sub
 
     Private Sub Suchprofil_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem46.Click, MenuItem47.Click, MenuItem48.Click, MenuItem49.Click, MenuItem50.Click, MenuItem51.Click, MenuItem52.Click, MenuItem53.Click, MenuItem54.Click, MenuItem55.Click

@@ -53,4 +53,33 @@ Public Class DokumentsucheTests
             dossier.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Search_saved_through_the_menu_is_listed_and_finds_its_documents_again()
+        Dim main As New EDOKAMain
+        Try
+            Ui.Open(main)
+            Ui.Boxes.Clear() ' the start's own questions are StartTests' matter
+            main.MenuItem43.PerformClick()
+            Dim neu As frmSearchDoc = main.MdiChildren.OfType(Of frmSearchDoc).Single
+            neu.grdKriterien.CurrentCell = neu.grdKriterien.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = "Dokumenttyp").Cells(0)
+            Ui.Type(neu.grdKriterien, "daten1", "Kontovertrag")
+            neu.btnAusfuehren.PerformClick()
+            neu.grdTreffer.Columns("Bezeichnung").Width = 321
+            neu.cbSuchprofil.Text = "Testsuche"
+            neu.btnSpeichern.PerformClick()
+            neu.Close()
+            GetType(MenuItem).GetMethod("OnPopup", Flags).Invoke(main.MenuItem45, {EventArgs.Empty})
+            main.MenuItem45.MenuItems.Cast(Of MenuItem).Single(Function(m) m.Visible AndAlso m.Text = "Testsuche").PerformClick()
+            Ui.Pump()
+            Dim gespeichert As frmSearchDoc = main.MdiChildren.OfType(Of frmSearchDoc).Single
+            Assert.Empty(Ui.Boxes)
+            Assert.Equal("Dokument suchen: Testsuche", gespeichert.Text)
+            Assert.Equal({"OFFEDK0002020000009404", "OFFEDK0002020000009402"}, gespeichert.grdTreffer.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Dokument-ID").Value)))
+            Assert.Equal(321, gespeichert.grdTreffer.Columns("Bezeichnung").Width)
+        Finally
+            main.Timer2.Stop()
+            main.Dispose()
+        End Try
+    End Sub
 End Class
