@@ -3,7 +3,8 @@
 # Connection: EDOKA_DB_HOST (127.0.0.1), EDOKA_DB_PORT (3306), EDOKA_DB_USER (edoka), EDOKA_DB_PASSWORD (edoka),
 # EDOKA_DB_NAME (edoka). The seed registers the login name EDOKA_USER (default: id -un) as the Mitarbeiter who
 # starts the program, EDOKA_DATA_DIR (default /tmp/edoka) as the folder of its files, and EDOKA_PROGRAM_DIR (default
-# src/bin/Debug/net48) as the folder of ElneVex.exe, where the archive client and the plug-in host stand beside it.
+# src/bin/Debug/net48) as the folder of ElneVex.exe, where the archive client, the plug-in host and the mail
+# program stand beside it.
 set -e
 cd "$(dirname "$0")"
 host=${EDOKA_DB_HOST:-127.0.0.1}
