@@ -1,7 +1,7 @@
 ' Part of the stand-ins for Word and Excel (no Office type of its own): what the code sets on one document or
 ' workbook (bookmarks, document variables, cells, sheet names), kept in memory and in a sidecar file beside the
 ' saved file (".<name>.werte.xml"), which a later Open reads again as long as the file is unchanged. A saved .docx
-' also gets its bookmark texts and variables written into it. Without a sidecar, bookmarks, variables and sheet
+' also gets its bookmarks (added ones too), their texts and its variables written into it. Without a sidecar, bookmarks, variables and sheet
 ' names are read from an Office Open XML file (.docx, .xlsx ...).
 
 Namespace Microsoft.Office.Interop
@@ -98,19 +98,21 @@ Namespace Microsoft.Office.Interop
         End Sub
 
         ''' <summary>
-        ''' Puts bookmark texts and document variables into a Word Open XML file (.docx ...), where Word keeps
-        ''' them: the text between a bookmark's start and end (when both sit in one paragraph) and w:docVars.
+        ''' Puts bookmarks, their texts and document variables into a Word Open XML file (.docx ...), where Word keeps
+        ''' them: a bookmark's start and end, the text between them (when both sit in one paragraph) and w:docVars.
         ''' </summary>
         Friend Sub InDocxSchreiben(datei As String)
             If Not Array.Exists({".docx", ".docm", ".dotx", ".dotm"}, Function(e) e = Path.GetExtension(datei).ToLowerInvariant()) Then Return
             Try
                 Using zip = ZipFile.Open(datei, ZipArchiveMode.Update)
-                    For Each e In zip.Entries.ToArray()
+                    Dim vorhanden As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+                    ' the body last: it gets the bookmarks that no part holds yet
+                    For Each e In zip.Entries.OrderBy(Function(z) z.FullName = "word/document.xml").ToArray()
                         Dim n = e.FullName
                         If n = "word/settings.xml" Then
                             Teil(e, AddressOf VariablenSchreiben)
                         ElseIf n = "word/document.xml" OrElse n Like "word/header*.xml" OrElse n Like "word/footer*.xml" Then
-                            Teil(e, AddressOf TextmarkenSchreiben)
+                            Teil(e, Sub(x, ns) TextmarkenSchreiben(x, ns, vorhanden))
                         End If
                     Next
                 End Using
@@ -155,7 +157,24 @@ Namespace Microsoft.Office.Interop
             Next
         End Sub
 
-        Private Sub TextmarkenSchreiben(x As XmlDocument, ns As XmlNamespaceManager)
+        Private Sub TextmarkenSchreiben(x As XmlDocument, ns As XmlNamespaceManager, vorhanden As HashSet(Of String))
+            Dim marken = x.SelectNodes("//w:bookmarkStart", ns).Cast(Of XmlElement).ToList()
+            vorhanden.UnionWith(marken.Select(Function(b) b.GetAttribute("name", W)))
+            If x.DocumentElement.LocalName = "document" Then
+                ' a bookmark added (Bookmarks.Add) that no part holds: where the selection is, at the start of the first paragraph
+                Dim p = x.SelectSingleNode("w:document/w:body/w:p", ns)
+                Dim id = marken.Select(Function(b) CInt(Val(b.GetAttribute("id", W)))).DefaultIfEmpty(0).Max()
+                For Each name In Namen("Textmarke").Where(Function(m) Not vorhanden.Contains(m))
+                    id += 1
+                    Dim st = x.CreateElement("w", "bookmarkStart", W)
+                    st.SetAttribute("id", W, id)
+                    st.SetAttribute("name", W, name)
+                    Dim ende = x.CreateElement("w", "bookmarkEnd", W)
+                    ende.SetAttribute("id", W, id)
+                    p.InsertAfter(ende, p.SelectSingleNode("w:pPr", ns))
+                    p.InsertAfter(st, p.SelectSingleNode("w:pPr", ns))
+                Next
+            End If
             For Each st As XmlElement In x.SelectNodes("//w:bookmarkStart", ns).Cast(Of XmlElement).ToList()
                 Dim name = st.GetAttribute("name", W)
                 If name.StartsWith("_") Then Continue For

@@ -1,7 +1,7 @@
 ' Stands in for Microsoft.Office.Interop.Word (Word, a host program that can't be had). CreateObject("Word.Application")
 ' finds Application by its ProgId. Documents are the files the code names: opened, added from a template (a copy
-' of it), saved and saved as to the path given, closed. Bookmark texts and document variables are kept per
-' document, written into a saved .docx and beside the saved file (see Werte). Nothing is shown: there is no Word window.
+' of it), saved and saved as to the path given, closed. Bookmarks with their texts and document variables are kept
+' per document, written into a saved .docx and beside the saved file (see Werte). Nothing is shown: there is no Word window.
 Namespace Microsoft.Office.Interop.Word
 
     <ProgId("Word.Application")>
