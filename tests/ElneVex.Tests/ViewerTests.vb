@@ -28,7 +28,7 @@ Public Class ViewerTests
     End Sub
 
     ''' <summary>The line the stand-in wrote to its log since the test began (waits up to 10 s); its process is ended.</summary>
-    Private Shared Function Protokoll(ByVal log As String, ByVal ab As Long) As String
+    Friend Shared Function Protokoll(ByVal log As String, ByVal ab As Long) As String
         Dim datei As String = IO.Path.Combine(IO.Path.GetTempPath(), log)
         For i As Integer = 1 To 100
             If IO.File.Exists(datei) AndAlso New IO.FileInfo(datei).Length > ab Then Exit For
@@ -48,7 +48,7 @@ Public Class ViewerTests
         Return zeile
     End Function
 
-    Private Shared Function Laenge(ByVal log As String) As Long
+    Friend Shared Function Laenge(ByVal log As String) As Long
         Dim datei As String = IO.Path.Combine(IO.Path.GetTempPath(), log)
         Return If(IO.File.Exists(datei), New IO.FileInfo(datei).Length, 0)
     End Function
