@@ -212,12 +212,12 @@ BEGIN
   ORDER BY d.erstelltam DESC;
 END//
 
--- isbck 1 for a backup copy of a document (bck, its number in bcknr).
+-- isbck 1 for a barcode-label document: a barcode label (barcodeetikette) is linked to it; the label's number in bcknr.
 DROP PROCEDURE IF EXISTS sp_check_bck//
 CREATE PROCEDURE sp_check_bck(IN dokumentid VARCHAR(22), INOUT isbck INT, INOUT bcknr INT)
 BEGIN
-  SET bcknr = IFNULL((SELECT d.bck FROM dokument d WHERE d.dokumentid = dokumentid), 0);
-  SET isbck = IF(bcknr > 0, 1, 0);
+  SET bcknr = IFNULL((SELECT MAX(b.barcodenr) FROM barcodeetikette b WHERE b.dokumentid = dokumentid), 0);
+  SET isbck = IF(EXISTS (SELECT 1 FROM barcodeetikette b WHERE b.dokumentid = dokumentid), 1, 0);
 END//
 
 DELIMITER ;
