@@ -202,6 +202,23 @@ BEGIN
   SET filter = 0;
 END//
 
+-- The partner and the folder of a dossier document, where the partner's hit list opens at it ("Partnerdossier öffnen"):
+-- doktyp EDOKA a document of dokument (its partner, the folder of its type), HOST a host document of partner partnernr
+-- (the host folder of its type in hostdokument, db/76_host.sql, else the HOST node 998).
+CREATE PROCEDURE sp_suchprofil_get_partner(IN doktyp VARCHAR(22), IN partnernr VARCHAR(22), IN valdat VARCHAR(22),
+    IN dokumentid VARCHAR(255), IN mitarbeiternr INT)
+BEGIN
+  IF doktyp = 'HOST' THEN
+    SELECT CAST(partnernr AS SIGNED) AS NRPAR00,
+           COALESCE((SELECT t.dokumentart_host FROM hostdokument h JOIN dokumenttyp t ON t.dokumenttypnr = h.dokumenttypnr
+                     WHERE h.dokumentid = dokumentid), 998) AS dokumentart;
+  ELSE
+    SELECT d.nrpar00 AS NRPAR00, COALESCE(t.dokumentart_kundendossier, t.dokumentart_neuerstellung, 0) AS dokumentart
+    FROM dokument d LEFT JOIN dokumenttyp t ON t.dokumenttypnr = d.dokumenttypnr
+    WHERE d.dokumentid = dokumentid;
+  END IF;
+END//
+
 -- The client adviser of the partner.
 CREATE PROCEDURE SP_edex_bl_get_kube_manr(IN nrpar00 INT, INOUT mitarbeiternr INT)
 BEGIN
