@@ -15,14 +15,20 @@ CREATE TABLE IF NOT EXISTS partnerperson (
 DELIMITER //
 
 -- doklist 1: the documents of partner doklistpartnernr in folder doklistdokumentartnr and its subfolders (0: all), or
--- of the business case fanummer3. Else, for a partner inrpar00 not entered: its folders (all with vollstaendig 1,
--- else those holding its documents; ParentID 2 hangs below the partner). Else the partners, grouped by person: the
--- partner entered (inrpar00) with the other partners of its person, those found by searchstring ("VV:" a VV number,
--- "PA:" a partner number), those of the business case, or those with documents that match the profile, 50 persons a
--- page from firstentry on (after it when pagedirection 2 asks for the next page); pagedirection returns 1 when more
--- persons follow. Without profil.inklalt only active documents count; the profile's lists of responsible (vma),
--- creating (ema) and changing (mma) employees, partners (dpartner), document types (ddokart) and status names
--- (ddokstatus) restrict the profile's list and its documents, not a partner entered.
+-- of the business case fanummer3; the host documents of the partner (hostdokument, db/76_host.sql) when the folder is
+-- the host folder of a host document type. Else, for a partner inrpar00 not entered: its folders (all with
+-- vollstaendig 1, else those holding its documents; ParentID 2 hangs below the partner), its own folders
+-- (dokumentartfolder, general ones and the profile owner's personal ones, below the folder they were made in) and the
+-- node "HOST " (998) when the host holds documents of it; for the HOST node (doklistdokumentartnr 998) the roots
+-- Gesamtstruktur and Host-Dokumente, then the host folders holding its host documents (ParentID 3 hangs below the
+-- node). Else the partners, grouped by person: the partner entered (inrpar00) with the other partners of its person,
+-- those found by searchstring ("VV:" a VV number, "PA:" a partner number, "VA:" a Valor, "IS:" an ISIN of their
+-- host documents; a search that finds none gives the one row "Keine Daten vorhanden"), those of the business case,
+-- or those with documents that match the profile, 50 persons a page from firstentry on (after it when pagedirection
+-- 2 asks for the next page); pagedirection returns 1 when more persons follow. Without profil.inklalt only active
+-- documents count; the profile's lists of responsible (vma), creating (ema) and changing (mma) employees, partners
+-- (dpartner), document types (ddokart) and status names (ddokstatus) restrict the profile's list and its documents,
+-- not a partner entered.
 CREATE PROCEDURE sp_trefferliste_getdata_new(IN profilnr INT, IN inrpar00 INT, IN isprache INT, IN imandant INT, IN doklist INT,
     IN partnerlist INT, IN doklistdokumentartnr INT, IN doklistpartnernr INT, IN vollstaendig INT, IN partnereingegeben INT,
     INOUT iErrorCode INT, INOUT ihasmessage INT, IN firstentry INT, IN lastentry INT, INOUT pagedirection INT,
@@ -32,6 +38,7 @@ BEGIN
   DECLARE v_filter INT DEFAULT 0;
   DECLARE v_person INT;
   DECLARE v_letzte INT;
+  DECLARE v_ma INT;
   DECLARE v_vma, v_ema, v_mma, v_dpartner, v_ddokart, v_ddokstatus VARCHAR(255) DEFAULT '';
   SET iErrorCode = 0;
   SET ihasmessage = 0;
@@ -62,7 +69,16 @@ BEGIN
       AND (v_ddokart = '' OR FIND_IN_SET(d.dokumenttypnr, v_ddokart) > 0)
       AND (v_ddokstatus = '' OR FIND_IN_SET(s.status_bezeichnungnr, v_ddokstatus) > 0)));
 
-  IF doklist = 1 THEN
+  IF doklist = 1 AND EXISTS (SELECT 1 FROM dokumenttyp t WHERE COALESCE(t.hostdokument, 0) = 1
+                                                         AND t.dokumentart_host = doklistdokumentartnr) THEN
+    SELECT h.dokumentid, t.bezeichnung AS dokumenttyp, h.valutadatum, h.partnernr_inhaber, h.partnername_inhaber,
+           CONCAT(h.partnernr_inhaber, ' ', COALESCE(h.partnername_inhaber, '')) AS Inhaber, COALESCE(h.notiz, '') AS Notiz,
+           h.valorennr, h.isinnr, h.dokumenttypnr
+    FROM hostdokument h JOIN dokumenttyp t ON t.dokumenttypnr = h.dokumenttypnr
+    WHERE CAST(h.partnernr_inhaber AS SIGNED) = doklistpartnernr AND t.dokumentart_host = doklistdokumentartnr
+    ORDER BY h.valutadatum DESC, h.dokumentid;
+
+  ELSEIF doklist = 1 THEN
     DROP TEMPORARY TABLE IF EXISTS tl_ordner;
     CREATE TEMPORARY TABLE tl_ordner AS
     WITH RECURSIVE o AS (
@@ -79,6 +95,7 @@ BEGIN
            d.dokumentid, d.bezeichnung AS Bezeichnung, t.bezeichnung AS dokumenttyp, d.erstellungsdatum AS Erstellungsdatum,
            b.bezeichnung AS Status, CONCAT(v.name, ' ', v.vorname) AS Verantwortlicher, d.termin,
            COALESCE(d.fanummer3, '') AS Geschaeftsfall, d.nrpar00 AS partnernr, p.BKPAR00 AS Partner,
+           CONCAT(d.nrpar00, ' ', COALESCE(p.BKPAR00, '')) AS Inhaber,
            d.dokumenttypnr, d.statusnr, s.status_bezeichnungnr, s.status_bezeichnungnr AS Statusbezeichnungnr,
            d.verantwortlich, d.vertraulich, d.aktiv AS aktivesdokument, COALESCE(d.anzeigestatus, 0) AS AnzeigeStatus,
            COALESCE((SELECT n.notiz FROM notizen n WHERE n.dokumentid = d.dokumentid AND COALESCE(n.aktiv, 1) = 1
@@ -101,8 +118,29 @@ BEGIN
     ORDER BY d.erstellungsdatum DESC, d.dokumentid;
     DROP TEMPORARY TABLE tl_ordner;
 
+  ELSEIF inrpar00 <> 0 AND partnereingegeben = 0 AND doklistdokumentartnr = 998 THEN
+    WITH RECURSIVE baum AS (
+      SELECT a.dokumentartnr, a.parentid, a.bezeichnung, a.imageindex, a.imageindexopen, a.sort, 1 AS tiefe
+      FROM dokumentart a WHERE a.parentid = 3 AND COALESCE(a.aktiv, 1) = 1
+      UNION ALL
+      SELECT a.dokumentartnr, a.parentid, a.bezeichnung, a.imageindex, a.imageindexopen, a.sort, b.tiefe + 1
+      FROM dokumentart a JOIN baum b ON a.parentid = b.dokumentartnr
+      WHERE COALESCE(a.aktiv, 1) = 1 AND b.tiefe < 20),
+    belegt AS (
+      SELECT t.dokumentart_host AS dokumentartnr FROM hostdokument h JOIN dokumenttyp t ON t.dokumenttypnr = h.dokumenttypnr
+      WHERE CAST(h.partnernr_inhaber AS SIGNED) = inrpar00
+      UNION SELECT a.parentid FROM dokumentart a JOIN belegt g ON a.dokumentartnr = g.dokumentartnr)
+    SELECT k.ParentID, k.dokumentartnr, k.bezeichnung, k.ImageIndex, k.ImageIndexOpen FROM (
+      SELECT COALESCE(r.parentid, 0) AS ParentID, r.dokumentartnr, r.bezeichnung, COALESCE(r.imageindex, 0) AS ImageIndex,
+             COALESCE(r.imageindexopen, 0) AS ImageIndexOpen, 0 AS tiefe, r.dokumentartnr AS sort
+      FROM dokumentart r WHERE r.dokumentartnr IN (1, 3)
+      UNION ALL
+      SELECT b.parentid, b.dokumentartnr, b.bezeichnung, COALESCE(b.imageindex, 0), COALESCE(b.imageindexopen, 0), b.tiefe, b.sort
+      FROM baum b WHERE b.dokumentartnr IN (SELECT g.dokumentartnr FROM belegt g)) k
+    ORDER BY k.tiefe, k.sort, k.bezeichnung;
+
   ELSEIF inrpar00 <> 0 AND partnereingegeben = 0 THEN
-    -- No host documents here (the HOST node, 998).
+    SET v_ma = (SELECT p.mitarbeiternr FROM profil p WHERE p.profilnr = profilnr);
     WITH RECURSIVE baum AS (
       SELECT a.dokumentartnr, 2 AS parentid, a.bezeichnung, a.imageindex, a.imageindexopen, a.sort, 1 AS tiefe
       FROM dokumentart a JOIN dokumentart r ON r.dokumentartnr = a.parentid
@@ -111,14 +149,26 @@ BEGIN
       SELECT a.dokumentartnr, a.parentid, a.bezeichnung, a.imageindex, a.imageindexopen, a.sort, b.tiefe + 1
       FROM dokumentart a JOIN baum b ON a.parentid = b.dokumentartnr
       WHERE COALESCE(a.aktiv, 1) = 1 AND b.tiefe < 20),
+    eigen AS (
+      SELECT f.ordnernr, f.dokumentartnr, f.bezeichnung FROM dokumentartfolder f
+      WHERE f.partnernr = inrpar00 AND f.aktiv = 1 AND (COALESCE(f.persoenlich, 0) = 0 OR f.ersteller = v_ma)),
     belegt AS (
       SELECT x.dokumentartnr FROM tl_dok x WHERE x.nrpar00 = inrpar00
-      UNION SELECT a.parentid FROM dokumentart a JOIN belegt g ON a.dokumentartnr = g.dokumentartnr)
-    SELECT b.parentid AS ParentID, b.dokumentartnr, b.bezeichnung, COALESCE(b.imageindex, 0) AS ImageIndex,
-           COALESCE(b.imageindexopen, 0) AS ImageIndexOpen
-    FROM baum b
-    WHERE doklistdokumentartnr <> 998 AND (vollstaendig = 1 OR b.dokumentartnr IN (SELECT g.dokumentartnr FROM belegt g))
-    ORDER BY b.tiefe, b.sort, b.bezeichnung;
+      UNION SELECT e.dokumentartnr FROM eigen e
+      UNION SELECT a.parentid FROM dokumentart a JOIN belegt g ON a.dokumentartnr = g.dokumentartnr),
+    knoten AS (
+      SELECT b.* FROM baum b WHERE vollstaendig = 1 OR b.dokumentartnr IN (SELECT g.dokumentartnr FROM belegt g))
+    SELECT k.ParentID, k.dokumentartnr, k.bezeichnung, k.ImageIndex, k.ImageIndexOpen FROM (
+      SELECT b.parentid AS ParentID, b.dokumentartnr, b.bezeichnung, COALESCE(b.imageindex, 0) AS ImageIndex,
+             COALESCE(b.imageindexopen, 0) AS ImageIndexOpen, b.tiefe, b.sort
+      FROM knoten b
+      UNION ALL
+      SELECT e.dokumentartnr, e.ordnernr, e.bezeichnung, 65, 65, 21, 0 FROM eigen e
+      WHERE e.dokumentartnr = 2 OR e.dokumentartnr IN (SELECT b.dokumentartnr FROM knoten b)
+      UNION ALL
+      SELECT 2, 998, 'HOST ', 1, 2, 1, 999 FROM DUAL
+      WHERE EXISTS (SELECT 1 FROM hostdokument h WHERE CAST(h.partnernr_inhaber AS SIGNED) = inrpar00)) k
+    ORDER BY k.tiefe, k.sort, k.bezeichnung;
 
   ELSE
     DROP TEMPORARY TABLE IF EXISTS tl_partner;
@@ -133,6 +183,12 @@ BEGIN
       WHERE CAST(e.NRVVG00 AS CHAR) = TRIM(SUBSTRING(searchstring, 4));
     ELSEIF searchstring LIKE 'PA:%' THEN
       INSERT IGNORE INTO tl_partner SELECT p.NRPAR00 FROM partner p WHERE CAST(p.NRPAR00 AS CHAR) = TRIM(SUBSTRING(searchstring, 4));
+    ELSEIF searchstring LIKE 'VA:%' THEN
+      INSERT IGNORE INTO tl_partner SELECT CAST(h.partnernr_inhaber AS SIGNED) FROM hostdokument h
+      WHERE h.valorennr = TRIM(SUBSTRING(searchstring, 4));
+    ELSEIF searchstring LIKE 'IS:%' THEN
+      INSERT IGNORE INTO tl_partner SELECT CAST(h.partnernr_inhaber AS SIGNED) FROM hostdokument h
+      WHERE h.isinnr = TRIM(SUBSTRING(searchstring, 4));
     ELSEIF searchstring = '' THEN
       INSERT IGNORE INTO tl_partner SELECT DISTINCT x.nrpar00 FROM tl_dok x WHERE x.nrpar00 IS NOT NULL;
     END IF;
@@ -148,6 +204,11 @@ BEGIN
     JOIN partner p ON p.NRPAR00 = s.nrpar00
     LEFT JOIN partnerperson pp ON pp.nrpar00 = p.NRPAR00
     LEFT JOIN partner pe ON pe.NRPAR00 = pp.person_nrpar00;
+    IF searchstring <> '' AND NOT EXISTS (SELECT 1 FROM tl_zeilen z) THEN
+      INSERT INTO tl_zeilen (Person_nrpar00, Person, Person_imageindex, Person_imageindexopen, Person_saldiert, nrpar00, Partner,
+                             imageindex, imageindexopen, saldiert)
+      VALUES (-1, 'Keine Daten vorhanden', 69, 69, 0, -1, 'Keine Daten vorhanden', 70, 70, 0);
+    END IF;
 
     DROP TEMPORARY TABLE IF EXISTS tl_seite;
     IF v_filter = 1 THEN
@@ -359,11 +420,13 @@ BEGIN
       WHERE mr.mitarbeiternr = mitarbeiternr AND COALESCE(mr.aktiv, 1) = 1 AND COALESCE(r.sysadminrolle, 0) = 1), 1, 0);
 END//
 
--- The electronic customer dossier of a partner is open to its customer advisers and to system administrators.
+-- The electronic customer dossier of a partner is open to its customer advisers and to system administrators; without
+-- a partner (0: the hit list checks it in its Load, before a partner is set) to every customer adviser.
 CREATE PROCEDURE sp_elektr_dossier_berechtigt(IN mitarbeiternr INT, IN partnernr INT, INOUT berechtigt INT)
 BEGIN
-  SET berechtigt = IF(EXISTS (SELECT 1 FROM partner p WHERE p.NRPAR00 = partnernr)
-    AND (EXISTS (SELECT 1 FROM edoka_etpar0 e WHERE e.NRPAR00 = partnernr AND mitarbeiternr IN (e.NRBEU01, e.NRBEU02))
+  SET berechtigt = IF((COALESCE(partnernr, 0) = 0 OR EXISTS (SELECT 1 FROM partner p WHERE p.NRPAR00 = partnernr))
+    AND (EXISTS (SELECT 1 FROM edoka_etpar0 e WHERE (COALESCE(partnernr, 0) = 0 OR e.NRPAR00 = partnernr)
+                 AND mitarbeiternr IN (e.NRBEU01, e.NRBEU02))
          OR EXISTS (SELECT 1 FROM mitarbeiterrolle mr JOIN rolle r ON r.rollenr = mr.rollenr
                     WHERE mr.mitarbeiternr = mitarbeiternr AND COALESCE(mr.aktiv, 1) = 1 AND COALESCE(r.sysadminrolle, 0) = 1)), 1, 0);
 END//
