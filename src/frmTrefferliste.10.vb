@@ -394,7 +394,9 @@ Partial Public Class frmTrefferliste
                 Dim dd2 As FrmDokartFolder = New FrmDokartFolder
                 dd2.Partnernr = Me.Partnernr
                 dd2.Dokart = Me.tvstruktur.SelectedNode.Tag
-                dd2.MdiParent = Me.MdiParent
+                ' Not a top-level window, so that it can go into the group box (as an MDI child
+                ' it would be none either, but Mono refuses a form with an MDI parent there).
+                dd2.TopLevel = False
                 dd2.NeuerOrdner = False
 
                 dd2.IsReadonly = True
