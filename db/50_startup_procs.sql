@@ -32,11 +32,16 @@ BEGIN
     WHERE l.mitarbeiternr = imitarbeiternr AND IFNULL(l.aktiv, 1) = 1), 1, 0);
 END$$
 
--- The employee's documents still registered as open for editing (problem documents, DocMgmt.check_doc).
+-- The employee's documents still registered as open for editing (problem documents, DocMgmt.check_doc), with the
+-- columns frmDefekteDokumente also fills for a recovery file: the partner and its short name, the document's creation
+-- date and type.
 CREATE PROCEDURE sp_check_dok(IN mitarbeiternr INT, IN fnkt INT)
 BEGIN
-  SELECT b.dokumentid AS Dokumentid, b.dokumentname AS Dokumentname, d.bezeichnung AS Kurzbezeichnung
+  SELECT b.dokumentid AS Dokumentid, d.nrpar00 AS PartnerNr, p.BKPAR00 AS Kurzbezeichnung, d.erstelltam AS "Erstellt am",
+         t.bezeichnung AS Dokument, b.dokumentname AS Dokumentname
   FROM dokument_in_bearbeitung b LEFT JOIN dokument d ON d.dokumentid = b.dokumentid
+  LEFT JOIN partner p ON p.NRPAR00 = d.nrpar00
+  LEFT JOIN dokumenttyp t ON t.dokumenttypnr = d.dokumenttypnr
   WHERE b.mitarbeiternr = mitarbeiternr ORDER BY b.erstellt_am;
 END$$
 
