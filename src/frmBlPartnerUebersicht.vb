@@ -223,7 +223,9 @@ Public Class frmBlPartnerUebersicht
             ' Output parameter; its value is not read here.
             cmdToExecute.Parameters.Add(New SqlClient.SqlParameter("@filter", SqlDbType.Int, 4, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, 0))
             da.Fill(skdata)
-            Return skdata
+            ' The procedure gives the whole dossier; the panel lists the documents no delivery has
+            ' handed over yet (no delivery number), as the dossier's "nicht ausgehändigt" does.
+            Return New DataView(skdata, "auslieferungnr is null", "", DataViewRowState.CurrentRows).ToTable()
         Catch ex As Exception
         Finally
             cmdToExecute.Dispose()
