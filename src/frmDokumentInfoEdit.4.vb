@@ -80,7 +80,7 @@ Partial Public Class frmDokumentInfoEdit
         Me.mcbstatus.DisplayColumnName = "Bezeichnung"
         Me.mcbstatus.ValueColumnName = "dokumentstatusnr"
 
-        Me.mcbstatus.Fill_Data(Generic_Select(2))
+        Me.mcbstatus.Fill_Data(Generic_Select(2), False)
 
         '**********************************************************************************************
         'kube
