@@ -144,6 +144,7 @@ Partial Public Class frmDokumentInfoEdit
 #Region "Indexmutation"
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Dim cmd As New SqlCommand
+        If TextBox1.Text = "" Then TextBox1.Text = txtPartnerInhaberNr.Text
         cmd.CommandText = "dbo.sp_dokumentinfo_indexmutation_sichern"
         cmd.CommandType = CommandType.StoredProcedure
         cmd.Connection = conn.scoDBConnection
