@@ -1966,7 +1966,7 @@ Public Class frmVorlagenauswahl
 
     Private Sub MnuIDVBearbeitung_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuIDVBearbeitung.Click
         Dim dl As New frmDokumentpaketdefinition(False, TagValue(FavoritenStruktur.SelectedNode.Tag), True)
-        dl.Show()
+        dl.ShowDialog()
         dl.Dispose()
         FavoritenStruktur.Nodes.Clear()
         Load_Struktur("", True)
@@ -1983,7 +1983,7 @@ Public Class frmVorlagenauswahl
         End If
 
         dl.Kopie = True
-        dl.Show()
+        dl.ShowDialog()
         dl.Dispose()
         FavoritenStruktur.Nodes.Clear()
         Load_Struktur("", True)
