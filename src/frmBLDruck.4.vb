@@ -206,6 +206,8 @@ Partial Public Class frmBLDruck
                 doc.sColdfolder = CStr(dt1.Rows(0)(0))
                 doc.sColdschema = CStr(dt1.Rows(0)(1))
                 doc.iAnzeigeStatus = 0
+                doc.bBl_scan = False
+                doc.bBldossier = False
                 Try
 
                     doc.Insert()
