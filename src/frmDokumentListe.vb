@@ -261,7 +261,7 @@ Public Class frmDokumentListe
     Private Sub PartnerdossierAnzeigenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PartnerdossierAnzeigenToolStripMenuItem.Click
         'Partnerdossier anzeigen
         Dim frm As New frmTrefferliste
-        frm.MdiParent = Globals.objSpooler.MdiParent
+        frm.MdiParent = Me.MdiParent
         frm.Show()
 
         frm.txtnrpar00.Text = DokList.Columns("PartnerNr").Text
