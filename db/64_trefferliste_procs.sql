@@ -245,7 +245,7 @@ BEGIN
          DATE_FORMAT(d.mutiertam, '%d.%m.%Y %H:%i') AS mutiert_am, CONCAT(m.name, ' ', m.vorname) AS mutierer,
          b.bezeichnung AS status, d.bemerkung, CONCAT(v.name, ' ', v.vorname) AS verantwortlich,
          CASE WHEN YEAR(d.termin) <> 1900 THEN DATE_FORMAT(d.termin, '%d.%m.%Y') END AS termin,
-         NULLIF(COALESCE(d.bck, d.barcodenr, 0), 0) AS barcode
+         COALESCE((SELECT MAX(e.barcodenr) FROM barcodeetikette e WHERE e.dokumentid = d.dokumentid), NULLIF(d.barcodenr, 0)) AS barcode
   FROM dokument d
   LEFT JOIN partner p ON p.NRPAR00 = d.nrpar00
   LEFT JOIN dokumenttyp t ON t.dokumenttypnr = d.dokumenttypnr
@@ -366,7 +366,7 @@ BEGIN
   DECLARE v_partner INT;
   DECLARE v_aktiv INT;
   SELECT d.nrpar00, COALESCE(d.aktiv, 1) INTO v_partner, v_aktiv FROM dokument d
-  WHERE d.dokumentid = TRIM(bcknr) OR CAST(d.bck AS CHAR) = TRIM(bcknr) OR CAST(d.barcodenr AS CHAR) = TRIM(bcknr)
+  WHERE d.dokumentid = TRIM(bcknr) OR EXISTS (SELECT 1 FROM barcodeetikette e WHERE e.dokumentid = d.dokumentid AND CAST(e.barcodenr AS CHAR) = TRIM(bcknr)) OR CAST(d.barcodenr AS CHAR) = TRIM(bcknr)
   ORDER BY d.dokumentid = TRIM(bcknr) DESC LIMIT 1;
   SET rc = IF(v_partner IS NULL, 1, 0);
   SET nrpar00 = COALESCE(v_partner, 0);
@@ -377,7 +377,7 @@ END//
 CREATE PROCEDURE sp_search_bck_DokID(IN bcknr VARCHAR(255), IN typ INT, INOUT DokumentID VARCHAR(255))
 BEGIN
   SET DokumentID = COALESCE((SELECT d.dokumentid FROM dokument d
-                             WHERE CAST(d.bck AS CHAR) = TRIM(bcknr) OR CAST(d.barcodenr AS CHAR) = TRIM(bcknr)
+                             WHERE EXISTS (SELECT 1 FROM barcodeetikette e WHERE e.dokumentid = d.dokumentid AND CAST(e.barcodenr AS CHAR) = TRIM(bcknr)) OR CAST(d.barcodenr AS CHAR) = TRIM(bcknr)
                              ORDER BY d.erstellungsdatum DESC LIMIT 1), TRIM(bcknr));
 END//
 
@@ -612,7 +612,7 @@ CREATE PROCEDURE sp_searchdoc(IN suchnr VARCHAR(255))
 BEGIN
   SELECT d.dokumentid, d.nrpar00, COALESCE(t.dokumentart_kundendossier, t.dokumentart_neuerstellung, 0) AS dokumentart
   FROM dokument d LEFT JOIN dokumenttyp t ON t.dokumenttypnr = d.dokumenttypnr
-  WHERE d.dokumentid = TRIM(suchnr) OR CAST(d.bck AS CHAR) = TRIM(suchnr) OR CAST(d.barcodenr AS CHAR) = TRIM(suchnr)
+  WHERE d.dokumentid = TRIM(suchnr) OR EXISTS (SELECT 1 FROM barcodeetikette e WHERE e.dokumentid = d.dokumentid AND CAST(e.barcodenr AS CHAR) = TRIM(suchnr)) OR CAST(d.barcodenr AS CHAR) = TRIM(suchnr)
   ORDER BY d.dokumentid = TRIM(suchnr) DESC
   LIMIT 1;
 END//

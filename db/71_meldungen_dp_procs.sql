@@ -151,7 +151,7 @@ BEGIN
   FROM dokument d
   JOIN dokumenttyp t ON t.dokumenttypnr = d.dokumenttypnr AND IFNULL(t.office_vorlagenr, 0) > 0
   LEFT JOIN partner p ON p.NRPAR00 = d.nrpar00
-  WHERE d.ersteller = mitarbeiternr AND IFNULL(d.aktiv, 1) = 1 AND IFNULL(d.bck, 0) = 0
+  WHERE d.ersteller = mitarbeiternr AND IFNULL(d.aktiv, 1) = 1 AND NOT EXISTS (SELECT 1 FROM barcodeetikette e WHERE e.dokumentid = d.dokumentid)
     AND d.erstelltam < NOW(3) - INTERVAL 10 MINUTE
     AND NOT EXISTS(SELECT 1 FROM doks k WHERE k.DokumentID = d.dokumentid)
     AND NOT EXISTS(SELECT 1 FROM dokument_in_bearbeitung b WHERE b.dokumentid = d.dokumentid)
