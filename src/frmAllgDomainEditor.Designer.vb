@@ -89,6 +89,7 @@ Partial Class frmAllgDomainEditor
         'c1Daten
         '
         Me.c1Daten.AllowAddNew = True
+        Me.c1Daten.AllowDelete = True
         Me.c1Daten.AlternatingRows = True
         Me.c1Daten.BackColor = System.Drawing.Color.Gray
         Me.c1Daten.CellTips = C1.Win.C1TrueDBGrid.CellTipEnum.Anchored
