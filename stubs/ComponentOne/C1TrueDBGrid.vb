@@ -388,13 +388,22 @@ Namespace C1.Win.C1TrueDBGrid
             RaiseEvent AfterInsert(Me, EventArgs.Empty)
         End Sub
 
-        ''' <summary>A new row the user typed into is kept, one left untouched is dropped.</summary>
+        ''' <summary>A new row the user typed into is kept, one left untouched is dropped; the cursor stays where it is.</summary>
         Private Sub FinishNewRow()
             Dim rv = _newRv
             If rv Is Nothing Then Return
             _newRv = Nothing
             If _newEdited Then rv.EndEdit() Else rv.CancelEdit()
-            If Rows.Count <> _view.Count Then CType(BindingContext(_view), CurrencyManager).Refresh()
+            If Rows.Count = _view.Count Then Return
+            Dim p = CurrentCellAddress
+            Quiet += 1
+            Try
+                CType(BindingContext(_view), CurrencyManager).Refresh()
+                If p.X >= 0 AndAlso p.Y >= 0 AndAlso p.Y < Rows.Count Then CurrentCell = MyBase.Item(p.X, p.Y)
+            Finally
+                Quiet -= 1
+                _last = CurrentCellAddress
+            End Try
         End Sub
 
         Private Function NewRowArea() As Rectangle
@@ -455,6 +464,11 @@ Namespace C1.Win.C1TrueDBGrid
             If _dirty Then RaiseEvent AfterColUpdate(Me, New ColEventArgs)
             _dirty = False
             RaiseEvent AfterColEdit(Me, New ColEventArgs)
+            ' A new row goes into the table once a cell of it is typed: the form's save and close find it also when the
+            ' cursor never left the row (in an empty grid there is no other row to move to).
+            If _newEdited AndAlso RowView(e.RowIndex) Is _newRv Then
+                If IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf FinishNewRow)) Else FinishNewRow()
+            End If
         End Sub
 
         ''' <summary>Leaving the grid stores the current row's edits in the bound table.</summary>
