@@ -513,6 +513,8 @@ Public Class _frmSysadminMenu
 
                 Case 92 'Zuordnung Dok-Makro-Vorlage
                     mFrmZuordnungen = New frmDomainZuordnungen
+                    mFrmZuordnungen.Eintragnr = CLng(SysMenu.SelectedNode.Tag)
+                    mFrmZuordnungen.Eintrag = SysMenu.SelectedNode.Text
                     mFrmZuordnungen.ShowDialog()
 
                 Case 93 'Dokumentverantwortlicher ändern 
