@@ -114,7 +114,10 @@ Partial Public Class EDOKAMain
         ma.Dispose()
     End Sub
 
-    ''' <summary>The plug-ins the employee may use (clsPlugin) in MnuItemPlugin1-10; mnucollection holds their names.</summary>
+    ''' <summary>
+    ''' The plug-ins the employee may use (clsPlugin) in MnuItemPlugin1-10; mnucollection holds their names. The menu is
+    ''' shown or hidden before its entries: Mono shows every entry again when the menu is shown.
+    ''' </summary>
     Private Sub Plugins_Laden()
         Dim mnu() As MenuItem = {MnuItemPlugin1, MnuItemPlugin2, MnuItemPlugin3, MnuItemPlugin4, MnuItemPlugin5, MnuItemPlugin6, MnuItemPlugin7, MnuItemPlugin8, MnuItemPlugin9, MnuItemPlugin10}
         Dim plugin As New clsPlugin
@@ -125,6 +128,7 @@ Partial Public Class EDOKAMain
                 mnucollection.Add(CStr(dr.Item(0)))
             Next
         End If
+        MenuitemErweiterungen.Visible = mnucollection.Count > 0
         For i As Integer = 0 To mnu.Length - 1
             If i < mnucollection.Count Then
                 mnu(i).Text = plugin.PluginRechte.Rows(i).Item(1).ToString
@@ -133,7 +137,6 @@ Partial Public Class EDOKAMain
                 mnu(i).Visible = False
             End If
         Next
-        MenuitemErweiterungen.Visible = mnucollection.Count > 0
     End Sub
 
     ''' <summary>

@@ -5,7 +5,8 @@ Imports System.XML
 Public Class frmOpenPlugin
     Public PluginName As String
     ''' <summary>
-    ''' PluginName must be set before the form loads. Each load starts a new host process.
+    ''' PluginName must be set before the form loads. Each load starts a new host process, which shows the plug-in in its
+    ''' own window; the form then closes.
     ''' </summary>
     Private Sub frmOpenPlugin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Gegeben: pluginname = als parameter mitgegeben, muss 100% übereinstimmen
@@ -17,5 +18,6 @@ Public Class frmOpenPlugin
         p.StartInfo.WindowStyle = ProcessWindowStyle.Minimized
         p.Start()
         Dim HandleOffice1 As IntPtr
+        Me.Close()
     End Sub
 End Class
