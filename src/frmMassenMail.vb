@@ -18,7 +18,7 @@ Public Class frmMassenMail
     Private Sub btnSenden_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSenden.Click
         Dim empfaenger As New System.Text.StringBuilder
         For Each r As DataGridViewRow In grdEmpfaenger.Rows
-            empfaenger.Append(r.Cells("nrpar00").Value.ToString & " " & r.Cells("bkpar00").Value.ToString & vbCrLf)
+            empfaenger.Append(r.Cells("nrpar00").Value.ToString & " " & r.Cells("bkpar00").Value.ToString & ", " & r.Cells("adresse").Value.ToString & vbCrLf)
         Next
         Dim text As String = txtText.Text & vbCrLf & vbCrLf & "Empfänger:" & vbCrLf & empfaenger.ToString
         Try
