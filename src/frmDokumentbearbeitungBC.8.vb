@@ -171,6 +171,8 @@ Partial Public Class frmDokumentbearbeitungBC
         If Not Pflichtwerte_Erfasst(DataSet1.Tables(0), DokWertList, mcbteam) Then Exit Sub
         btnWeiter.Enabled = False
         Dokument_Bearbeiten(CreateDocument)
+        ' A run that left the form hidden ends the dialog; Mono enables the windows it disabled only when the dialog closes.
+        If Not Me.Visible Then Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
