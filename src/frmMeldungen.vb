@@ -265,8 +265,9 @@ Partial Public Class frmMeldungen
             GroupBox1.Visible = False
 
             ' Opening an unread message (status 1) marks it read both in the grid and in the
-            ' database.
-            If meldunglist.Columns.Item("status").Value = 1 Then
+            ' database. The right button's MouseUp, which Mono sends after its context menu closed,
+            ' leaves the status the menu set.
+            If e.Button <> MouseButtons.Right AndAlso meldunglist.Columns.Item("status").Value = 1 Then
                 meldunglist.Columns.Item("status").Value = 2
                 Meldungsnr = meldunglist.Columns.Item("messagenr").Value
                 Generic_Select(2)
