@@ -56,7 +56,7 @@ Public Class DokumentPruefung
         ' The office document must exist in the temporary folder under the name in the first
         ' Save_Dokument row. Otherwise the user is told, nothing is restored and the .olib file
         ' stays in place.
-        If System.IO.File.Exists(Applikationsdaten.Rows(AppldataRow).Item("pfad_temporaer_dokumente") + "\" + olibdata.Tables("Save_Dokument").Rows(0).Item("dokumentname")) Then
+        If System.IO.File.Exists(IO.Path.Combine(Applikationsdaten.Rows(AppldataRow).Item("pfad_temporaer_dokumente"), olibdata.Tables("Save_Dokument").Rows(0).Item("dokumentname"))) Then
         Else
             MsgBox("Das Office-Dokument ist nicht vorhanden")
             Exit Sub
@@ -98,16 +98,16 @@ Public Class DokumentPruefung
         ' other value restores nothing.
         Select Case olibdata.Tables("Allgemein").Rows(0).Item("Applicationtype")
             Case 1
-                Wordarbeit.Dokumentfilename = Applikationsdaten.Rows(AppldataRow).Item("pfad_temporaer_dokumente") + "\" + olibdata.Tables("Save_Dokument").Rows(0).Item("dokumentname")
+                Wordarbeit.Dokumentfilename = IO.Path.Combine(Applikationsdaten.Rows(AppldataRow).Item("pfad_temporaer_dokumente"), olibdata.Tables("Save_Dokument").Rows(0).Item("dokumentname"))
                 Wordarbeit.StartWord()
-                Wordarbeit.LoadWord(Applikationsdaten.Rows(AppldataRow).Item("pfad_temporaer_dokumente") + "\" + olibdata.Tables("Save_Dokument").Rows(0).Item("dokumentname"))
+                Wordarbeit.LoadWord(IO.Path.Combine(Applikationsdaten.Rows(AppldataRow).Item("pfad_temporaer_dokumente"), olibdata.Tables("Save_Dokument").Rows(0).Item("dokumentname")))
                 ' The .olib file is deleted only after Word has loaded the document, so an
                 ' exception before this point leaves it for the next Check_Olib run.
                 System.IO.File.Delete(filename)
             Case 2
-                Wordarbeit.Dokumentfilename = Applikationsdaten.Rows(AppldataRow).Item("pfad_temporaer_dokumente") + "\" + olibdata.Tables("Save_Dokument").Rows(0).Item("dokumentname")
+                Wordarbeit.Dokumentfilename = IO.Path.Combine(Applikationsdaten.Rows(AppldataRow).Item("pfad_temporaer_dokumente"), olibdata.Tables("Save_Dokument").Rows(0).Item("dokumentname"))
                 Wordarbeit.StartExcel(False)
-                Wordarbeit.LoadExcel(Applikationsdaten.Rows(AppldataRow).Item("pfad_temporaer_dokumente") + "\" + olibdata.Tables("Save_Dokument").Rows(0).Item("dokumentname"))
+                Wordarbeit.LoadExcel(IO.Path.Combine(Applikationsdaten.Rows(AppldataRow).Item("pfad_temporaer_dokumente"), olibdata.Tables("Save_Dokument").Rows(0).Item("dokumentname")))
 
             Case Else
         End Select

@@ -19,16 +19,18 @@ Partial Public Class FolderSelect
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call
+        ' Node paths are joined with the system's separator ("\" on Windows, "/" on Linux).
+        TreeView1.PathSeparator = Path.DirectorySeparatorChar
 
     End Sub
 
 #Region "Member variables"
 
     ''' <summary>
-    ''' Each letter is tried as a drive root "X:\", and only roots that exist become top-level
-    ''' nodes.
+    ''' The system's roots (the drive roots "X:\" on Windows, "/" on Linux); only roots that exist
+    ''' become top-level nodes.
     ''' </summary>
-    Private driveLetters As String = "ABCDEFGHIJKLMNOPQRSTUVWXYZ"
+    Private driveLetters As String() = Directory.GetLogicalDrives()
     Private folder As DirectoryInfo
     Private SelectedNodeAlreadyExpanded As Boolean
     Private SelectedNodeAlreadyCollapsed As Boolean
@@ -50,11 +52,11 @@ Partial Public Class FolderSelect
     Private Sub fillTree()
         ' fill tree view with top level directories
         Dim rootDir As DirectoryInfo
-        Dim driveLetter As Char
+        Dim driveLetter As String
         Dim driveLetterPath As String = ""
         TreeView1.Nodes.Clear()
         For Each driveLetter In driveLetters
-            driveLetterPath = driveLetter & ":\"
+            driveLetterPath = driveLetter
             ' A drive that throws is logged and skipped, so the remaining letters are still
             ' listed.
             Try
@@ -98,9 +100,9 @@ Partial Public Class FolderSelect
                 Dim bIsSystem As Boolean = False
                 Dim bSkip As Boolean = False
 
-                ' parent.FullPath joins node texts with "\", so "C:\" and "Data" give
-                ' "C:\\Data".
-                rootDir = New DirectoryInfo(parent.FullPath)
+                ' parent.FullPath joins node texts with the separator, so "C:\" and "Data" give
+                ' "C:\\Data" and "/" and "tmp" give "//tmp"; fixPath drops the doubled one.
+                rootDir = New DirectoryInfo(fixPath(parent))
                 For Each rootSubDir In rootDir.GetDirectories
 
                     bIsHidden = False
@@ -141,7 +143,7 @@ Partial Public Class FolderSelect
                 ' Loading one level of grandchildren gives each child its expand sign before
                 ' the user opens it.
                 If node.Nodes.Count = 0 Then
-                    rootDir = New DirectoryInfo(node.FullPath)
+                    rootDir = New DirectoryInfo(fixPath(node))
                     ' An unreadable folder is left without children instead of ending the loop
                     ' for its siblings.
                     Try
@@ -167,10 +169,10 @@ Partial Public Class FolderSelect
         Try
             ' Fix bug in .NET Framework 1.1 SP1 and earlier with TreeNode.FullPath incorrectly having an extra backslash after drive letter
             returnValue = node.FullPath
-            ' For example, "C:\\Data\Archiv" becomes "C:\Data\Archiv". Requiring an index
-            ' above 1 leaves the leading "\\" of a network path untouched.
-            Dim slashesIndex As Integer = returnValue.IndexOf("\\")
-            If slashesIndex > 1 Then
+            ' For example, "C:\\Data\Archiv" becomes "C:\Data\Archiv" and "//tmp/x" becomes "/tmp/x". The
+            ' roots are the system's drives or "/", never a network path.
+            Dim slashesIndex As Integer = returnValue.IndexOf(TreeView1.PathSeparator & TreeView1.PathSeparator)
+            If slashesIndex > -1 Then
                 returnValue = node.FullPath.Remove(slashesIndex, 1)
             End If
         Catch ex As Exception
@@ -188,7 +190,7 @@ Partial Public Class FolderSelect
         getSubDirs(e.Node) ' Update
         ' foldername, fullPath and info report this field, so they stay Nothing until a node
         ' has been selected.
-        folder = New DirectoryInfo(e.Node.FullPath)
+        folder = New DirectoryInfo(fixPath(e.Node))
         ' Image indexes are 0 and 2 for a closed folder and 1 and 3 for an open one, the
         ' second of each pair while selected.
         If e.Node.IsExpanded Then
@@ -355,9 +357,9 @@ Partial Public Class FolderSelect
     ''' </summary>
     Public ReadOnly Property fullPath() As String
         Get
-            ' The SelectedNode check keeps fixPath from being called with no node.
-            If Not IsNothing(folder) AndAlso folder.Exists And Not IsNothing(TreeView1.SelectedNode) Then
-                Return fixPath(TreeView1.SelectedNode)
+            ' The folder of the node last selected: Mono's tree forgets its selected node once the dialog has closed.
+            If Not IsNothing(folder) AndAlso folder.Exists Then
+                Return folder.FullName
             Else
                 Return Nothing
             End If

@@ -172,15 +172,15 @@ Public Class frmExportDataFremdanwendung
         Try
 
             ' File-System-Objekt erstellen
-            If Not System.IO.Directory.Exists(strPath & "\temp") Then
-                System.IO.Directory.CreateDirectory(strPath & "\temp")
+            If Not System.IO.Directory.Exists(IO.Path.Combine(strPath, "temp")) Then
+                System.IO.Directory.CreateDirectory(IO.Path.Combine(strPath, "temp"))
             End If
 
             ' Stops at the first empty slot, so levels after a gap are never written.
             While arrVorlagenXML(i) <> ""
 
                 ' Dateien öffnen
-                Dim aFile As New System.IO.FileStream(strPath & "\temp\welvitix_edoka_dot_0" & CStr(i + 1) & "_" & Replace(DateTime.Now.ToShortDateString, ".", "") & ".xml", IO.FileMode.Create, IO.FileAccess.Write)
+                Dim aFile As New System.IO.FileStream(IO.Path.Combine(strPath, "temp", "welvitix_edoka_dot_0" & CStr(i + 1) & "_" & Replace(DateTime.Now.ToShortDateString, ".", "") & ".xml"), IO.FileMode.Create, IO.FileAccess.Write)
                 Dim strmWriteLog1 As New System.IO.StreamWriter(aFile)
 
                 ' Daten in Dateien schreiben
@@ -199,7 +199,7 @@ Public Class frmExportDataFremdanwendung
 
 
             ' loop through all created files and write them in the correct order
-            Dim sourceDir As New DirectoryInfo(strPath & "\temp")
+            Dim sourceDir As New DirectoryInfo(IO.Path.Combine(strPath, "temp"))
 
             Dim elem1, elem2 As Integer
             elem1 = 1
@@ -219,7 +219,7 @@ Public Class frmExportDataFremdanwendung
                     elem2 -= 1
                     ' CopyTo without an overwrite flag throws if the target file already exists in
                     ' the export folder.
-                    sourceFile.CopyTo(strPath & "\" & sFileName)
+                    sourceFile.CopyTo(IO.Path.Combine(strPath, sFileName))
                 End If
             Next
 
@@ -418,7 +418,7 @@ Public Class frmExportDataFremdanwendung
             sDotRefBack &= "</edokaDots>" + vbNewLine
 
             ' Vorlagen Referenzen in Dateien schreiben
-            Dim aFileReferences As New System.IO.FileStream(strPath & "\welvitix_edoka_dot_00_" & Replace(DateTime.Now.ToShortDateString, ".", "") & ".xml", IO.FileMode.Create, IO.FileAccess.Write)
+            Dim aFileReferences As New System.IO.FileStream(IO.Path.Combine(strPath, "welvitix_edoka_dot_00_" & Replace(DateTime.Now.ToShortDateString, ".", "") & ".xml"), IO.FileMode.Create, IO.FileAccess.Write)
             Dim strmWriteLogReferences As New System.IO.StreamWriter(aFileReferences)
 
             ' Daten in Dateien schreiben
@@ -451,7 +451,7 @@ Public Class frmExportDataFremdanwendung
 
             ' WriteSchema embeds the schema, so a reader can rebuild the column types without a
             ' separate XSD.
-            ds.WriteXml(Exportpfad & "\" & sFileName, System.Data.XmlWriteMode.WriteSchema)
+            ds.WriteXml(IO.Path.Combine(Exportpfad, sFileName), System.Data.XmlWriteMode.WriteSchema)
 
         Catch ex As Exception
             blnTransactionBen = False

@@ -113,7 +113,7 @@ Public Class frmNotfallDataGenerate
             oDaptor.Fill(ds)
             ' WriteSchema stores column types with the data, so each file can be read back into a
             ' DataSet without the database.
-            ds.WriteXml(Exportpfad & "\" & sFileName, XmlWriteMode.WriteSchema)
+            ds.WriteXml(IO.Path.Combine(Exportpfad, sFileName), XmlWriteMode.WriteSchema)
         Catch ex As Exception
             Retval = False
             Throw New Exception("Dokument_Information_Wert::" & oCmd.CommandText & "::Error occured." & ex.Message, ex)

@@ -151,13 +151,13 @@ Public Class frmSBEdit
     End Sub
 
     Private Sub IndexdatenFürMarkierteDatensätzeGenerierenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IndexdatenFürMarkierteDatensätzeGenerierenToolStripMenuItem.Click
-        If File.Exists(Applikationsdaten.Rows(0).Item("pfad_temporaer_dokumente") + "\EDKB08Struktur.xml") = False Then
+        If File.Exists(Path.Combine(Applikationsdaten.Rows(0).Item("pfad_temporaer_dokumente"), "EDKB08Struktur.xml")) = False Then
             MsgBox("Die Datei 'EDKB08Struktur.xml' muss für diesen Vorgang im Verzeichnis " _
                    + Applikationsdaten.Rows(0).Item("pfad_temporaer_dokumente") + " zur Verfügung stehen.", MsgBoxStyle.Critical)
             Exit Sub
         End If
         Dim importdata As New DataSet
-        importdata.ReadXml(Applikationsdaten.Rows(0).Item("pfad_temporaer_dokumente") + "\EDKB08Struktur.xml")
+        importdata.ReadXml(Path.Combine(Applikationsdaten.Rows(0).Item("pfad_temporaer_dokumente"), "EDKB08Struktur.xml"))
         ' The template supplies only the column layout; its rows are dropped. The four added
         ' columns must not already exist in the template, or Columns.Add throws a
         ' DuplicateNameException.
@@ -186,8 +186,8 @@ Public Class frmSBEdit
             Next item
         End If
         'Import-Datei generieren
-        importdata.WriteXml(Applikationsdaten.Rows(0).Item("pfad_temporaer_dokumente") + "\" + sb.iSerienbriefnr.Value.ToString + "_EDKB08_Import.xml")
-        MsgBox("Die Datei " + Applikationsdaten.Rows(0).Item("pfad_temporaer_dokumente") + "\" + sb.iSerienbriefnr.Value.ToString + "_EDKB08_Import.xml mit den generierten Indexdaten wurde erstellt.")
+        importdata.WriteXml(Path.Combine(Applikationsdaten.Rows(0).Item("pfad_temporaer_dokumente"), sb.iSerienbriefnr.Value.ToString + "_EDKB08_Import.xml"))
+        MsgBox("Die Datei " + Path.Combine(Applikationsdaten.Rows(0).Item("pfad_temporaer_dokumente"), sb.iSerienbriefnr.Value.ToString + "_EDKB08_Import.xml") + " mit den generierten Indexdaten wurde erstellt.")
 
     End Sub
 
@@ -252,13 +252,13 @@ Public Class frmSBEdit
 
     Private Sub DokumentePrüfenUndEDKB08StrukturGenerierenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DokumentePrüfenUndEDKB08StrukturGenerierenToolStripMenuItem.Click
         Try
-            If File.Exists(Applikationsdaten.Rows(0).Item("pfad_temporaer_dokumente") + "\EDKB08Struktur.xml") = False Then
+            If File.Exists(Path.Combine(Applikationsdaten.Rows(0).Item("pfad_temporaer_dokumente"), "EDKB08Struktur.xml")) = False Then
                 MsgBox("Die Datei 'EDKB08Struktur.xml' muss für diesen Vorgang im Verzeichnis " _
                        + Applikationsdaten.Rows(0).Item("pfad_temporaer_dokumente") + " zur Verfügung stehen.", MsgBoxStyle.Critical)
                 Exit Sub
             End If
             Dim importdata As New DataSet
-            importdata.ReadXml(Applikationsdaten.Rows(0).Item("pfad_temporaer_dokumente") + "\EDKB08Struktur.xml")
+            importdata.ReadXml(Path.Combine(Applikationsdaten.Rows(0).Item("pfad_temporaer_dokumente"), "EDKB08Struktur.xml"))
             importdata.Tables(0).Rows.Clear()
             importdata.Tables(0).Columns.Add("BLKunde")
             importdata.Tables(0).Columns.Add("Dokumentidbdr")
@@ -288,7 +288,7 @@ Public Class frmSBEdit
                     ' documents give _0 (51 rows), _1 (51 rows) and a final _2 (18 rows).
                     If dateiindex > 50 Then
                         'Import-Datei generieren
-                        importdata.WriteXml(Applikationsdaten.Rows(0).Item("pfad_temporaer_dokumente") + "\" + sb.iSerienbriefnr.Value.ToString + "_" + dateinummer.ToString + "_EDKB08_Import.IND")
+                        importdata.WriteXml(Path.Combine(Applikationsdaten.Rows(0).Item("pfad_temporaer_dokumente"), sb.iSerienbriefnr.Value.ToString + "_" + dateinummer.ToString + "_EDKB08_Import.IND"))
                         dateinummer += 1
                         dateiindex = 0
                         importdata.Tables(0).Rows.Clear()
@@ -297,13 +297,13 @@ Public Class frmSBEdit
                 End If
             Next
             'Import-Datei generieren
-            importdata.WriteXml(Applikationsdaten.Rows(0).Item("pfad_temporaer_dokumente") + "\" + sb.iSerienbriefnr.Value.ToString + "_" + dateinummer.ToString + "_EDKB08_Import.IND")
+            importdata.WriteXml(Path.Combine(Applikationsdaten.Rows(0).Item("pfad_temporaer_dokumente"), sb.iSerienbriefnr.Value.ToString + "_" + dateinummer.ToString + "_EDKB08_Import.IND"))
             dt.Dispose()
             dok.Dispose()
             Cursor = Cursors.Default
             ' index counts the rows over all written files, and (X) stands for the file number.
             MsgBox("Indexdaten für " + index.ToString + " Datensätze generiert" + vbNewLine + vbNewLine + _
-                    "Die Datei(en) " + Applikationsdaten.Rows(0).Item("pfad_temporaer_dokumente") + "\" + sb.iSerienbriefnr.Value.ToString + "_(X)_EDKB08_Import.IND" + " mit den generierten Indexdaten wurde erstellt.")
+                    "Die Datei(en) " + Path.Combine(Applikationsdaten.Rows(0).Item("pfad_temporaer_dokumente"), sb.iSerienbriefnr.Value.ToString + "_(X)_EDKB08_Import.IND") + " mit den generierten Indexdaten wurde erstellt.")
         Catch ex As Exception
             MsgBox("Bei der Prüfung ist ein Fehler aufgetreten:" + ex.Message)
             Cursor = Cursors.Default
