@@ -1,0 +1,171 @@
+Imports ElneVex
+
+''' <summary>
+''' Jobs that differ between Windows and Mono/Linux: a modal editing form that ends hidden, the right button's MouseUp
+''' after the context menu, paths joined with "\" or built from drive letters, and the Swiss German culture (de-CH, set
+''' by the test command) in the export's file names. From the running main window where the job starts there.
+''' </summary>
+Public Class PlattformTests
+    Implements IDisposable
+
+    Private ReadOnly m_Main As New EDOKAMain
+    Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+    Private Const Testdokument As String = "OFFEDK0002020990009503"
+    Private ReadOnly m_Temp As String
+    Private ReadOnly m_Ordner As String = IO.Path.Combine(IO.Path.GetTempPath(), "PlattformTests")
+
+    Public Sub New()
+        Ui.Login()
+        m_Temp = CStr(Globals.Applikationsdaten.Rows(Globals.AppldataRow)("pfad_temporaer_dokumente"))
+        Aufraeumen()
+        Ui.Open(m_Main)
+        Ui.Boxes.Clear()
+    End Sub
+
+    Private Sub Aufraeumen()
+        TestDb.Scalar("delete from message where titel = 'Testmeldung Plattform'; delete from edex_sb_serienbrief where serienbriefnr = 990801")
+        Ui.Entfernen(Testdokument)
+        For Each datei As String In {Testdokument & ".docx", "1_" & Testdokument & ".olib", "EDKB08Struktur.xml", "990801_EDKB08_Import.xml"}
+            IO.File.Delete(IO.Path.Combine(m_Temp, datei))
+        Next
+        If IO.Directory.Exists(m_Ordner) Then IO.Directory.Delete(m_Ordner, True)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_Main.Dispose()
+        Aufraeumen()
+    End Sub
+
+    Private Shared Function Knoten(ByVal nodes As TreeNodeCollection, ByVal tag As String) As TreeNode
+        For Each n As TreeNode In nodes
+            If CStr(n.Tag) = tag Then Return n
+            Dim k As TreeNode = Knoten(n.Nodes, tag)
+            If k IsNot Nothing Then Return k
+        Next
+        Return Nothing
+    End Function
+
+    <Fact>
+    Public Sub Document_created_from_the_main_menu_leaves_the_main_window_enabled()
+        Dim vorher As List(Of Object) = Ui.Liste("select dokumentid from dokument where nrpar00 = 880002")
+        Ui.Dialog = Sub(v)
+                        Dim va = CType(v, frmVorlagenauswahl)
+                        va.TVStruktur.SelectedNode = Knoten(va.TVStruktur.Nodes, "DT_9701")
+                        Ui.Dialog = Sub(p)
+                                        Dim ps = CType(p, FrmPartnersuche)
+                                        ps.txtSuche.Text = "880002"
+                                        ps.btnSuchen.PerformClick()
+                                        Ui.Dialog = Sub(d) CType(d, frmDokumentbearbeitung).btnWeiter.PerformClick()
+                                        ps.btnOK.PerformClick()
+                                    End Sub
+                        va.MnuDokumenterstellen.PerformClick()
+                    End Sub
+        m_Main.MenuItem70.PerformClick()
+        Ui.Pump()
+        Assert.Empty(Ui.Boxes)
+        Dim id As String = CStr(Assert.Single(Ui.Liste("select dokumentid from dokument where nrpar00 = 880002").Except(vorher)))
+        Assert.True(Ui.Gespeichert(id))
+        Ui.Entfernen(id)
+        Assert.True(m_Main.Enabled)
+        Assert.True(Assert.Single(m_Main.MdiChildren.OfType(Of frmTrefferliste)).Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub Message_marked_unread_with_the_right_button_stays_unread()
+        TestDb.Scalar("insert into message (absender, empfaenger, titel, meldung, status, weiterleiten, typ, absender_geloescht, erstellt_am) " &
+                      "values (@p0, @p0, 'Testmeldung Plattform', 'Bitte lesen', 2, 0, 1, 0, now(3))", Globals.MitarbeiterNr)
+        Dim nr As Integer = CInt(TestDb.Scalar("select messagenr from message where titel = 'Testmeldung Plattform'"))
+        m_Main.MenuItem39.PerformClick()
+        Dim f As frmMeldungen = m_Main.MdiChildren.OfType(Of frmMeldungen).Single
+        Ui.Press(f.ToolBar1, 4)
+        For i As Integer = 0 To f.meldunglist.Splits(0).Rows.Count - 1
+            If CInt(f.meldunglist.Columns("messagenr").CellValue(i)) = nr Then f.meldunglist.Row = i
+        Next
+        f.MenuItem1.PerformClick()
+        ' Mono sends the right button's MouseUp after the context menu closed.
+        GetType(Control).GetMethod("OnMouseUp", Flags).Invoke(f.meldunglist, {New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0)})
+        Assert.Equal(1, CInt(f.meldunglist.Columns("status").Value))
+        Assert.Equal(1, CInt(TestDb.Scalar("select status from message where messagenr = @p0", nr)))
+    End Sub
+
+    <Fact>
+    Public Sub Serial_letter_index_data_is_generated_from_the_structure_file_in_the_temporary_folder()
+        IO.File.WriteAllText(IO.Path.Combine(m_Temp, "EDKB08Struktur.xml"), "<EDKB08><Dokument><Funktion/><PARTNERNR/><Dokumenttypnr/><dateiname/>" &
+                             "<Dateiformat/><Archivdatum/><Ersteller/><HERKUNFTSAPPLIKATION/><DOKUMENTWERT2/></Dokument></EDKB08>")
+        TestDb.Scalar("insert into edex_sb_serienbrief (serienbriefnr, bezeichnung, dokumenttypnr, status, ausgeloest, erstellt, gedruckt, fehlerhaft, inbearbeitung, bldossier, bestaetigt) " &
+                      "values (990801, 'Testbrief Index', 9701, 1, 0, 2, 0, 0, 0, 0, 0)")
+        Dim sb As New edokadb.clsEdex_sb_serienbrief With {.cpMainConnectionProvider = Globals.conn, .iSerienbriefnr = 990801}
+        sb.SelectOne()
+        Dim empfaenger As New DataTable("Empfaenger")
+        For Each spalte As String In {"Partnernr", "Status", "Dokumentid", "Dokumentidbdr", "Ersteller", "BLKunde"}
+            empfaenger.Columns.Add(spalte)
+        Next
+        empfaenger.Rows.Add("880002", "2", Testdokument, "", Globals.MitarbeiterNr, "0")
+        Dim f As frmSBEdit = Ui.Open(New frmSBEdit(sb, empfaenger))
+        f.IndexdatenFürMarkierteDatensätzeGenerierenToolStripMenuItem.PerformClick()
+        Ui.Pump()
+        Dim index As New DataSet
+        index.ReadXml(IO.Path.Combine(m_Temp, "990801_EDKB08_Import.xml"))
+        Assert.Equal({Testdokument, "880002", "9701", "ADD"}, {"Dokumentid", "PARTNERNR", "Dokumenttypnr", "Funktion"}.Select(Function(c) CStr(index.Tables(0).Rows(0)(c))))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Data_export_for_other_applications_writes_its_files_into_the_chosen_folder()
+        Dim f As frmExportDataFremdanwendung = Ui.Open(New frmExportDataFremdanwendung)
+        f.txtPfad.Text = m_Ordner
+        Ui.Answer = DialogResult.OK
+        f.btnExport.PerformClick()
+        Assert.Equal({"Der angegebene Pfad existiert nicht, soll er erstellt werden?"}, Ui.Boxes)
+        Dim datum As String = Now.ToString("ddMMyyyy")
+        For Each datei As String In {"Dokumenttyp.xml", "Dokumentstruktur.xml", "welvitix_edoka_dot_00_" & datum & ".xml", "welvitix_edoka_dot_01_" & datum & ".xml"}
+            Assert.True(IO.File.Exists(IO.Path.Combine(m_Ordner, datei)), datei)
+        Next
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Emergency_backup_writes_its_files_into_the_folder_chosen_in_the_folder_tree()
+        IO.Directory.CreateDirectory(m_Ordner)
+        Dim f As frmNotfallDataGenerate = Ui.Open(New frmNotfallDataGenerate)
+        Ui.Dialog = Sub(d)
+                        Dim fs = CType(d, FolderSelect)
+                        Dim knoten As TreeNode = fs.TreeView1.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = IO.Path.GetPathRoot(m_Ordner))
+                        For Each teil As String In m_Ordner.Substring(IO.Path.GetPathRoot(m_Ordner).Length).Split(IO.Path.DirectorySeparatorChar)
+                            knoten.Expand()
+                            knoten = knoten.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = teil)
+                        Next
+                        fs.TreeView1.SelectedNode = knoten
+                        fs.btnSelect.PerformClick()
+                    End Sub
+        f.btnNotfallData.PerformClick()
+        Ui.Pump()
+        Assert.Equal({Globals.MyMsg.Get_Meldungstext(260)}, Ui.Boxes)
+        For Each datei As String In {"Dokumenttypen.xml", "Dokumentstruktur.xml", "Mitarbeiter.xml"}
+            Assert.True(IO.File.Exists(IO.Path.Combine(m_Ordner, datei)), datei)
+        Next
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Interrupted_edit_is_resumed_from_its_recovery_file()
+        TestDb.Scalar("create temporary table t as select * from dokument where dokumentid = 'OFFEDK0002020000009404'; " &
+                      "update t set dokumentid = @p0, dokumentname = concat(@p0, '.docx'); insert into dokument select * from t; drop temporary table t", Testdokument)
+        Assert.True(New DocMgmt().Get_From_DB("OFFEDK0002020000009404", IO.Path.Combine(m_Temp, Testdokument & ".docx")))
+        Dim olib As New DataSet
+        Dim allgemein As DataTable = olib.Tables.Add("Allgemein")
+        For Each spalte As String In {"save_historystatus", "save_historystatusbr", "dokumentid", "CreateDoc", "Dokumentidbr", "Dokumentcoldindex_Changed",
+                                      "dokumentid_changed", "Dokumentcoldindex_Changedbr", "dokumentid_changedbr", "Applicationtype"}
+            allgemein.Columns.Add(spalte)
+        Next
+        allgemein.Rows.Add("0", "0", Testdokument, "False", "", "False", "False", "False", "False", "1")
+        olib.Tables.Add("Save_Dokument").Columns.Add("dokumentname")
+        olib.Tables("Save_Dokument").Rows.Add(Testdokument & ".docx")
+        olib.WriteXml(IO.Path.Combine(m_Temp, "1_" & Testdokument & ".olib"))
+        m_Main.MenuItem33.PerformClick()
+        Ui.Pump()
+        Assert.Empty(Ui.Boxes)
+        Assert.False(IO.File.Exists(IO.Path.Combine(m_Temp, "1_" & Testdokument & ".olib")))
+        Assert.True(Ui.Gespeichert(Testdokument))
+    End Sub
+End Class
