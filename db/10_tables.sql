@@ -22,7 +22,7 @@ CREATE TABLE anwendung (
   PRIMARY KEY (anwendungnr)
 );
 CREATE TABLE avq_doktype (
-  eintrag INT NOT NULL,
+  eintrag INT NOT NULL AUTO_INCREMENT,
   mailingproduct VARCHAR(50) NULL,
   ordertype VARCHAR(50) NULL,
   doktype VARCHAR(50) NULL,
@@ -35,7 +35,7 @@ CREATE TABLE avq_doktype (
   PRIMARY KEY (eintrag)
 );
 CREATE TABLE bankinformation (
-  bankinformationnr INT NOT NULL,
+  bankinformationnr INT NOT NULL AUTO_INCREMENT,
   bankname VARCHAR(255) NULL,
   adresszeile1 VARCHAR(255) NULL,
   adresszeile2 VARCHAR(255) NULL,
@@ -53,7 +53,7 @@ CREATE TABLE bankinformation (
   PRIMARY KEY (bankinformationnr)
 );
 CREATE TABLE berechtigung (
-  berechtigungnr INT NOT NULL,
+  berechtigungnr INT NOT NULL AUTO_INCREMENT,
   bezeichnung VARCHAR(255) NULL,
   beschreibung VARCHAR(255) NULL,
   sysadminfunktion TINYINT(1) NULL,
@@ -107,7 +107,7 @@ CREATE TABLE blkundevip (
   PRIMARY KEY (blkundenr)
 );
 CREATE TABLE cold_folder (
-  cold_foldernr INT NOT NULL,
+  cold_foldernr INT NOT NULL AUTO_INCREMENT,
   bezeichnung VARCHAR(255) NULL,
   beschreibung VARCHAR(255) NULL,
   batch_parameter VARCHAR(255) NULL,
@@ -119,7 +119,7 @@ CREATE TABLE cold_folder (
   PRIMARY KEY (cold_foldernr)
 );
 CREATE TABLE cold_indexfeld (
-  indexfeldnr INT NOT NULL,
+  indexfeldnr INT NOT NULL AUTO_INCREMENT,
   bezeichnung VARCHAR(255) NULL,
   beschreibung VARCHAR(255) NULL,
   format VARCHAR(255) NULL,
@@ -597,7 +597,7 @@ CREATE TABLE faappl (
   PRIMARY KEY (ApplNr)
 );
 CREATE TABLE feldtyp (
-  feldtypNr INT NOT NULL,
+  feldtypNr INT NOT NULL AUTO_INCREMENT,
   feldtyp VARCHAR(50) NULL,
   format VARCHAR(50) NULL,
   beschreibung VARCHAR(50) NULL,
@@ -609,7 +609,7 @@ CREATE TABLE feldtyp (
   PRIMARY KEY (feldtypNr)
 );
 CREATE TABLE funktion (
-  funktionnr INT NOT NULL,
+  funktionnr INT NOT NULL AUTO_INCREMENT,
   bezeichnung VARCHAR(255) NULL,
   beschreibung VARCHAR(255) NULL,
   mandantnr INT NULL,
@@ -620,7 +620,7 @@ CREATE TABLE funktion (
   PRIMARY KEY (funktionnr)
 );
 CREATE TABLE funktionsgruppe (
-  funktionsgruppenr INT NOT NULL,
+  funktionsgruppenr INT NOT NULL AUTO_INCREMENT,
   bezeichnung VARCHAR(50) NULL,
   beschreibung VARCHAR(50) NULL,
   zugehoerigkeit VARCHAR(255) NULL,
@@ -649,7 +649,7 @@ CREATE TABLE funktionsgruppe_reportgruppe (
   PRIMARY KEY (FunktionsgruppeReportgruppeNr)
 );
 CREATE TABLE grund (
-  grundnr INT NOT NULL,
+  grundnr INT NOT NULL AUTO_INCREMENT,
   grund VARCHAR(255) NULL,
   grundtyp INT NULL,
   erstellt_am DATETIME(3) NULL,
@@ -674,7 +674,7 @@ CREATE TABLE idvmakro_office_vorlage (
   PRIMARY KEY (idvmakroofficevorlagenr)
 );
 CREATE TABLE idvmakros (
-  idvmakronr INT NOT NULL,
+  idvmakronr INT NOT NULL AUTO_INCREMENT,
   makro VARCHAR(255) NULL,
   beschreibung VARCHAR(255) NULL,
   ist_in_dll TINYINT(1) NULL,
@@ -732,7 +732,7 @@ CREATE TABLE land (
   PRIMARY KEY (NRLND00)
 );
 CREATE TABLE loeschgrund (
-  loeschgrundnr INT NOT NULL,
+  loeschgrundnr INT NOT NULL AUTO_INCREMENT,
   bezeichnung VARCHAR(255) NULL,
   beschreibung VARCHAR(255) NULL,
   mandantnr INT NULL,
@@ -743,7 +743,7 @@ CREATE TABLE loeschgrund (
   PRIMARY KEY (loeschgrundnr)
 );
 CREATE TABLE mailtexte (
-  mailtextnr INT NOT NULL,
+  mailtextnr INT NOT NULL AUTO_INCREMENT,
   beschreibung VARCHAR(50) NULL,
   sprache INT NULL,
   betreff VARCHAR(1024) NULL,
@@ -767,7 +767,7 @@ CREATE TABLE mandant (
   PRIMARY KEY (mandantnr)
 );
 CREATE TABLE marktbereich (
-  marktbereichnr INT NOT NULL,
+  marktbereichnr INT NOT NULL AUTO_INCREMENT,
   bezeichnung VARCHAR(255) NULL,
   beschreibung VARCHAR(255) NULL,
   mandantnr INT NULL,
@@ -825,7 +825,7 @@ CREATE TABLE notizen (
   PRIMARY KEY (notiznr)
 );
 CREATE TABLE objektbezeichnung (
-  objektbezeichnungnr INT NOT NULL,
+  objektbezeichnungnr INT NOT NULL AUTO_INCREMENT,
   bezeichnunung VARCHAR(50) NULL,
   beschreibung VARCHAR(50) NULL,
   mandantnr INT NULL,
@@ -939,7 +939,7 @@ CREATE TABLE partner_hauptadresse (
   PRIMARY KEY (NRPAR00)
 );
 CREATE TABLE physischesarchiv (
-  physischesarchivnr INT NOT NULL,
+  physischesarchivnr INT NOT NULL AUTO_INCREMENT,
   bezeichnung VARCHAR(50) NULL,
   beschreibung VARCHAR(50) NULL,
   sprache LONGBLOB NULL,
@@ -1148,7 +1148,7 @@ CREATE TABLE profildokauswertung (
   PRIMARY KEY (profilnr)
 );
 CREATE TABLE prozess (
-  prozessnr INT NOT NULL,
+  prozessnr INT NOT NULL AUTO_INCREMENT,
   bezeichnung VARCHAR(255) NULL,
   beschreibung VARCHAR(255) NULL,
   erstellung TINYINT(1) NULL,
@@ -1161,7 +1161,7 @@ CREATE TABLE prozess (
   PRIMARY KEY (prozessnr)
 );
 CREATE TABLE report (
-  reportNr INT NOT NULL,
+  reportNr INT NOT NULL AUTO_INCREMENT,
   bezeichnung VARCHAR(255) NULL,
   beschreibung VARCHAR(1024) NULL,
   dateiname VARCHAR(50) NULL,
@@ -1232,7 +1232,7 @@ CREATE TABLE reportfeldregel (
   PRIMARY KEY (reportfeldregelNr)
 );
 CREATE TABLE reportgruppe (
-  reportgruppeNr INT NOT NULL,
+  reportgruppeNr INT NOT NULL AUTO_INCREMENT,
   bezeichnung VARCHAR(255) NULL,
   beschreibung VARCHAR(255) NULL,
   aktiv TINYINT(1) NULL,
@@ -1371,7 +1371,7 @@ CREATE TABLE services (
   PRIMARY KEY (nreintrag)
 );
 CREATE TABLE sqlqueries (
-  querynr INT NOT NULL,
+  querynr INT NOT NULL AUTO_INCREMENT,
   query VARCHAR(8000) NULL,
   beschreibung VARCHAR(255) NULL,
   aktiv TINYINT(1) NULL,
@@ -1411,7 +1411,7 @@ CREATE TABLE status_bezeichnung (
   PRIMARY KEY (status_bezeichnungnr)
 );
 CREATE TABLE statustyp (
-  statustypnr INT NOT NULL,
+  statustypnr INT NOT NULL AUTO_INCREMENT,
   bezeichnung VARCHAR(50) NULL,
   beschreibung VARCHAR(255) NULL,
   mandantnr CHAR(10) NULL,
@@ -1422,7 +1422,7 @@ CREATE TABLE statustyp (
   PRIMARY KEY (statustypnr)
 );
 CREATE TABLE steuerbefehl (
-  feldsteuerungNr INT NOT NULL,
+  feldsteuerungNr INT NOT NULL AUTO_INCREMENT,
   steuerung VARCHAR(50) NULL,
   bezeichnung VARCHAR(50) NULL,
   aktiv TINYINT(1) NULL,
@@ -1549,7 +1549,7 @@ CREATE TABLE tempstatushistory (
   PRIMARY KEY (statushistorynr)
 );
 CREATE TABLE tiptexte (
-  tiptextnr INT NOT NULL,
+  tiptextnr INT NOT NULL AUTO_INCREMENT,
   sprache INT NULL,
   inhalt VARCHAR(1024) NULL,
   forciert TINYINT(1) NULL,
@@ -1580,7 +1580,7 @@ CREATE TABLE windowpositions (
   PRIMARY KEY (eintragnr)
 );
 CREATE TABLE zuordnung (
-  zuordnungnr INT NOT NULL,
+  zuordnungnr INT NOT NULL AUTO_INCREMENT,
   bezeichnung VARCHAR(50) NULL,
   beschreibung VARCHAR(50) NULL,
   aktiv TINYINT(1) NULL,

@@ -208,7 +208,7 @@ CREATE TABLE dokumentcoldindexwert (
   PRIMARY KEY (dokumentid, indextyp)
 );
 CREATE TABLE sysadminfunktion (
-  sysadminfnktnr INT NOT NULL,
+  sysadminfnktnr INT NOT NULL AUTO_INCREMENT,
   bezeichnung VARCHAR(255) NULL,
   ParentID INT NULL,
   Sort INT NULL,
@@ -323,7 +323,7 @@ CREATE TABLE barcodeetikette (
   PRIMARY KEY (barcodenr)
 );
 CREATE TABLE spalten (
-  eintragnr INT NOT NULL,
+  eintragnr INT NOT NULL AUTO_INCREMENT,
   tabelle VARCHAR(255) NULL,
   tabellenspalte VARCHAR(255) NULL,
   spalte VARCHAR(255) NULL,
