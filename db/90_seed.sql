@@ -51,14 +51,16 @@ INSERT INTO meldungstexte (meldungstextnr, sprache, inhalt, Beschreibung, aktiv,
   (900, 1, 'Sie sind in EDOKA nicht als Mitarbeiter erfasst. EDOKA wird beendet.', 'Programmstart', 1, NOW(3), NOW(3), 0, 1),
   (910000, 1, 'Es gibt defekte Dokumente. Wollen Sie die Liste der defekten Dokumente anzeigen?', 'Programmende', 1, NOW(3), NOW(3), 0, 1);
 
--- The system-administration tree (sysadminfunktion; the node number is what _frmSysadminMenu opens) under seven folders
--- (ParentID 0), all given to role 1.
-INSERT INTO sysadminfunktion (sysadminfnktnr, bezeichnung, ParentID, Sort, ImageIndex, ImageIndexOpen, beschreibung, mandantnr,
-  sprache, aktiv, erstellt_am, mutiert_am, mutierer)
-SELECT v.nr, v.bez, v.p, v.nr, 0, 0, v.bez, 1, 1, 1, NOW(3), NOW(3), 0 FROM (
-  SELECT 1 AS nr, 'Applikation' AS bez, 0 AS p UNION ALL SELECT 4, 'Dokumente', 0 UNION ALL SELECT 8, 'Benutzer und Rollen', 0
-  UNION ALL SELECT 9, 'Auswertungen', 0 UNION ALL SELECT 10, 'Archiv und Journale', 0
-  UNION ALL SELECT 13, 'Fremdanwendungen und Banklagernd', 0 UNION ALL SELECT 15, 'Tabellen', 0
+-- The system-administration tree (sysadminfunktion; the node number is what _frmSysadminMenu opens): one root (ParentID
+-- 0; "Menu Speichern" writes the nodes below the first root) with seven folders, all given to role 1; the images and
+-- window geometry (0: the form's own) as "Menu Speichern" writes them.
+INSERT INTO sysadminfunktion (sysadminfnktnr, bezeichnung, ParentID, Sort, ImageIndex, ImageIndexOpen, ftop, fleft, fwidth, fheight,
+  beschreibung, mandantnr, sprache, aktiv, erstellt_am, mutiert_am, mutierer)
+SELECT v.nr, v.bez, v.p, v.nr, IF(v.p IN (0, 14), 1, 3), IF(v.p IN (0, 14), 2, 3), 0, 0, 0, 0, v.bez, 1, 1, 1, NOW(3), NOW(3), 0 FROM (
+  SELECT 14 AS nr, 'Systemadministration' AS bez, 0 AS p
+  UNION ALL SELECT 1, 'Applikation', 14 UNION ALL SELECT 4, 'Dokumente', 14 UNION ALL SELECT 8, 'Benutzer und Rollen', 14
+  UNION ALL SELECT 9, 'Auswertungen', 14 UNION ALL SELECT 10, 'Archiv und Journale', 14
+  UNION ALL SELECT 13, 'Fremdanwendungen und Banklagernd', 14 UNION ALL SELECT 15, 'Tabellen', 14
   UNION ALL SELECT 2, 'Applikationen', 1 UNION ALL SELECT 3, 'Mandanten', 1 UNION ALL SELECT 5, 'Meldungstexte', 1
   UNION ALL SELECT 6, 'Tiptexte', 1 UNION ALL SELECT 7, 'Spalten', 1 UNION ALL SELECT 11, 'Sysadminfunktionen', 1
   UNION ALL SELECT 27, 'Funktionen', 1 UNION ALL SELECT 59, 'Anwendungen', 1 UNION ALL SELECT 66, 'Keytabelle', 1
@@ -72,6 +74,8 @@ SELECT v.nr, v.bez, v.p, v.nr, 0, 0, v.bez, 1, 1, 1, NOW(3), NOW(3), 0 FROM (
   UNION ALL SELECT 93, 'Dokumentverantwortlicher ändern', 4 UNION ALL SELECT 97, 'Neue Dokumente pro Niederlassung', 4
   UNION ALL SELECT 98, 'Dokumenttyp-Beschreibung', 4 UNION ALL SELECT 104, 'Lösch-/Reaktivierungsgründe', 4
   UNION ALL SELECT 110, 'Dokumentpaketübersicht', 4 UNION ALL SELECT 122, 'AVQ-Dokumenttypen', 4
+  UNION ALL SELECT 87, 'Neue Dokumente in die Verteilbuch generieren', 4 UNION ALL SELECT 89, 'Pagelabels', 4
+  UNION ALL SELECT 126, 'Dokumentenvorlagen Anzeigen', 4 UNION ALL SELECT 88, 'Genehmigung generieren', 8
   UNION ALL SELECT 45, 'Rollen', 8 UNION ALL SELECT 47, 'Rolle - Sysadminfunktion', 8 UNION ALL SELECT 49, 'Mitarbeiter', 8
   UNION ALL SELECT 118, 'Mitarbeiter-Administration', 8 UNION ALL SELECT 50, 'Teams', 8 UNION ALL SELECT 52, 'Marktbereiche', 8
   UNION ALL SELECT 53, 'Kostenstellen', 8 UNION ALL SELECT 54, 'Niederlassungen', 8 UNION ALL SELECT 71, 'Mitarbeiter - Rolle', 8
