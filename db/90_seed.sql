@@ -114,8 +114,9 @@ INSERT INTO plugin (pluginnr, bezeichnung, beschreibung, aktiv) VALUES (1, 'Erwe
 INSERT INTO pluginberechtigung (pluginnr, mitarbeiternr, aktiv) VALUES (1, 1, 1);
 
 -- A function group that may merge partners and print barcode labels, with the user in it.
-INSERT INTO funktionsgruppe (funktionsgruppenr, bezeichnung, mandantnr, Partnerzusammenlegung, barcodeetiketten, aktiv, erstellt_am, mutiert_am, mutierer)
-SELECT COALESCE(MAX(f.funktionsgruppenr), 0) + 1, 'Partnerzusammenlegung', 1, 1, 1, 1, NOW(3), NOW(3), 0 FROM funktionsgruppe f;
+INSERT INTO funktionsgruppe (funktionsgruppenr, bezeichnung, beschreibung, zugehoerigkeit, mandantnr, Partnerzusammenlegung,
+  barcodeetiketten, funktionszuweisung, edokapartner, Dokumentreaktivierung, BLV, aktiv, erstellt_am, mutiert_am, mutierer)
+SELECT COALESCE(MAX(f.funktionsgruppenr), 0) + 1, 'Partnerzusammenlegung', '', '', 1, 1, 1, 0, 0, 0, 0, 1, NOW(3), NOW(3), 0 FROM funktionsgruppe f;
 INSERT INTO mitarbeiter_funktionsgruppe (mitarbeiter_funktionsgruppenr, mitarbeiternr, funktionsgruppenr, aktiv, mandantnr, erstellt_am,
   mutiert_am, mutierer)
 SELECT (SELECT COALESCE(MAX(mf.mitarbeiter_funktionsgruppenr), 0) + 1 FROM mitarbeiter_funktionsgruppe mf), 1,

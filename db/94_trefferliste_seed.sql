@@ -1,7 +1,8 @@
--- Hit-list seed: a status type with its statuses, the customer-dossier folders and three document types in them, two
--- persons with their business partners (one VV number), five documents with their status history and a note, two
--- profiles of the user who runs the program (@edoka_user), the column titles of the hit list's grids and the texts
--- the hit list shows. Every row is added only when it is not there yet.
+-- Hit-list seed: a status type with its statuses, the customer-dossier folders and three document types in them (made
+-- from the Word template "Kundenbrief" of 97_dokument_seed.sql, in their folder also for new documents, owned by the user,
+-- the other values as a new type gets), two persons with their business partners (one VV number), five documents with
+-- their status history and a note, two profiles of the user who runs the program (@edoka_user), the column titles of the
+-- hit list's grids and the texts the hit list shows. Every row is added only when it is not there yet.
 
 SET @tl_ma = (SELECT m.mitarbeiternr FROM mitarbeiter m WHERE m.tgnummer = @edoka_user ORDER BY m.mitarbeiternr LIMIT 1);
 
@@ -17,8 +18,8 @@ WHERE NOT EXISTS (SELECT 1 FROM status_bezeichnung b WHERE b.status_bezeichnungn
 
 INSERT INTO status (statusnr, statustypnr, status_bezeichnungnr, reihenfolge, folgestatus_durch_anderen_verantwortlichen,
   dokumentbearbeitung_moeglich, dokument_ausgangsarchivieren, dokument_bearbeitung_abgeschlossen, mandantnr, aktiv,
-  erstellt_am, mutiert_am, mutierer)
-SELECT v.nr, 1, v.bez, v.nr, 0, v.bearb, v.arch, v.ab, 1, 1, NOW(3), NOW(3), 0 FROM (
+  erstellt_am, mutiert_am, mutierer, folgestatus_durch_andere_rolle, erledigung_ab)
+SELECT v.nr, 1, v.bez, v.nr, 0, v.bearb, v.arch, v.ab, 1, 1, NOW(3), NOW(3), 0, 0, -1 FROM (
   SELECT 1 AS nr, 1 AS bez, 1 AS bearb, 0 AS arch, 0 AS ab UNION ALL SELECT 2, 2, 1, 0, 0 UNION ALL SELECT 3, 3, 1, 0, 0
   UNION ALL SELECT 4, -2, 0, 1, 1 UNION ALL SELECT 5, -3, 0, 0, 1) v
 WHERE NOT EXISTS (SELECT 1 FROM status s WHERE s.statusnr = v.nr);
@@ -33,9 +34,14 @@ WHERE NOT EXISTS (SELECT 1 FROM dokumentart a WHERE a.dokumentartnr = v.nr);
 INSERT INTO dokumenttyp (dokumenttypnr, bezeichnung, beschreibung, zu_vercolden, zu_retournieren, vertrauliches_dokument,
   wird_nicht_geloescht, aufbewahrungsfrist_elektronisch, aufbewahrungsfrist_physisch, mandantnr, aktiv, erstellt_am, mutiert_am,
   mutierer, dokumentart_kundendossier, dokumentstatus, funktionen_zuweisen, unterschrift_links, unterschrift_rechts, cold_ersetzen,
-  bezeichnungmut, kundendokument, intern, vertrag, anzahl_tage, dbearbeitungszeit, tage_mutation, office_vorlagenr)
+  bezeichnungmut, kundendokument, intern, vertrag, anzahl_tage, dbearbeitungszeit, tage_mutation, office_vorlagenr,
+  eingang_ersetzt_ausgang, wird_importiert, partnersaldierung_statusalt, monate_bis_zur_archivierung, dokumentart_neuerstellung,
+  dokumentart_retournierung, dokumentart_coldausgang, dokumentart_coldeingang, dokumentart_host, dokumentart_weitere,
+  dokumentart_nativ, prozessnr, prozessnr1, amsdokument, hostdokument, hostdokumenttyp, cold_folder, physisches_archiv,
+  Dokument_wird_erstellt, Dokument_wird_retourniert, email_versand, dokumentstatus_barcode, nurnative, Owner, objektbezeichnungnr,
+  anzeigezurdokumenterstellung, eldokimport)
 SELECT v.nr, v.bez, v.bez, 0, v.ret, 0, 0, 10, 10, 1, 1, NOW(3), NOW(3), 0, v.art, 1, 0, 1, 1, 0, 1, 1, 0, v.ret, 0, 0, 0,
-  IF(v.nr = 9401, 9701, NULL) FROM (
+  9701, 0, 0, 0, 0, v.art, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, '', 0, 0, 1, 0, 0, 0, 0, @tl_ma, 0, 1, 0 FROM (
   SELECT 9401 AS nr, 'Brief an Kunde' AS bez, 0 AS ret, 9401 AS art UNION ALL SELECT 9402, 'Kontovertrag', 1, 9402
   UNION ALL SELECT 9403, 'Hypothekarvertrag', 1, 9404) v
 WHERE NOT EXISTS (SELECT 1 FROM dokumenttyp t WHERE t.dokumenttypnr = v.nr);
@@ -83,11 +89,19 @@ WHERE NOT EXISTS (SELECT 1 FROM edoka_etpar0 e WHERE e.NRPAR00 = v.nr);
 INSERT INTO edoka_etbez0 (NRBEZ00, NRPAR00, NRVVG00)
 SELECT 9401, 10000001, 4711 FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM edoka_etbez0 b WHERE b.NRBEZ00 = 9401);
 
+-- The documents carry what frmDokumentbearbeitung writes for a new document: the user's team (9701,
+-- 97_dokument_seed.sql), the user as the one in charge, post delivery 0, "no date" 01.01.1900 and the type's periods.
 INSERT INTO dokument (dokumentid, nrpar00, dokumentname, ersteller, erstelltam, mutierer, mutiertam, gesperrt, bezeichnung, bemerkung,
   dokumenttypnr, verantwortlich, unterschriftlinks, aktiv, statusnr, vertraulich, erstellungsdatum, termin, anzeigestatus,
-  fanummer3)
+  fanummer3, mitarbeiternr, erstellerteam, mutierertieam, mutiererteam, gesperrt_durch, auserstuebernahme, unvollstaendig,
+  bereit_zur_archivierung, ausgangsarchiviert, ma_ausgangsarchivierung, zu_retournieren, eingangsarchiviert, ma_eingangsarchivierung,
+  coldstatus, colddokumentid, amsdokument, zustaendiger, unterschriftrechts, postzustellung, zustaendig_kube, zustelladresse,
+  archivierungsdatum, anredezustelladresse, bl_scan, bldossier, aufbewahrung_elektronisch, aufbewahrung_phaysisch, bck,
+  bearbeitung_nach_abschluss, bearbeitungszeit_in_minuten, dokdurchkubeweitergegeben, monierung_in_tagen, bedrdokumentid,
+  coldfolder, coldschema)
 SELECT v.id, v.partner, CONCAT(v.id, '.docx'), @tl_ma, v.datum, @tl_ma, v.datum, 0, v.bez, '', v.typ, @tl_ma, @tl_ma, 1, NULL, 0,
-       v.datum, v.termin, 0, v.fall
+       v.datum, COALESCE(v.termin, '1900-01-01'), 0, v.fall, @tl_ma, 9701, 9701, 9701, 0, 0, 0, 0, 0, 0, v.typ <> 9401, 0, 0, 0, '',
+       0, @tl_ma, @tl_ma, 0, 0, '', v.datum, '', 0, 0, 10, 10, 1, 0, 0, 0, 0, '', '', ''
 FROM (
   SELECT 'OFFEDK0002020000009401' AS id, 10000001 AS partner, 9401 AS typ, 'Begrüssungsbrief' AS bez,
          '2020-03-02 09:15' AS datum, NULL AS termin, 'GF-100' AS fall
@@ -106,9 +120,9 @@ FROM dokument d WHERE d.dokumentid IN ('OFFEDK0002020000009402', 'OFFEDK00020200
 UPDATE dokument d SET d.statusnr = CASE WHEN d.dokumentid IN ('OFFEDK0002020000009402', 'OFFEDK0002020000009403') THEN 2 ELSE 1 END
 WHERE d.dokumentid LIKE 'OFFEDK00020200000094%' AND d.statusnr IS NULL;
 
-INSERT INTO notizen (notiznr, dokumentid, betreff, notiz, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer)
+INSERT INTO notizen (notiznr, dokumentid, betreff, notiz, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer, ersteller)
 SELECT (SELECT COALESCE(MAX(n.notiznr), 0) + 1 FROM notizen n), 'OFFEDK0002020000009402', 'Unterschrift',
-       'Vertrag vom Kunden unterschrieben zurück erwarten.', 1, 1, '2020-03-02 09:35', '2020-03-02 09:35', @tl_ma FROM DUAL
+       'Vertrag vom Kunden unterschrieben zurück erwarten.', 1, 1, '2020-03-02 09:35', '2020-03-02 09:35', @tl_ma, @tl_ma FROM DUAL
 WHERE @tl_ma IS NOT NULL AND NOT EXISTS (SELECT 1 FROM notizen n WHERE n.dokumentid = 'OFFEDK0002020000009402');
 
 DELIMITER //

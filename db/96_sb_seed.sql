@@ -1,8 +1,8 @@
 -- Serial-letter seed: the permission "Serienbriefe" for the roles of the user who runs the program (@edoka_user), the
 -- rules of the serial-letter standard fields (numbers as frmtextmarken reads them: 10 address, 20 salutation,
 -- 89 name, 111 first name, 98 street, 96 postcode, 93 place), a serial-letter template (document type "Serienbrief
--- Kundeninformation", a Word file whose bookmarks hold address and salutation, stored one byte longer as the program
--- reads it), and two partners with an address block for a partner list.
+-- Kundeninformation" of the standard status type, owned by the user, a Word file whose bookmarks hold address and
+-- salutation, stored one byte longer as the program reads it), and two partners with an address block for a partner list.
 
 INSERT INTO berechtigung (berechtigungnr, bezeichnung, beschreibung, sysadminfunktion, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer)
 SELECT COALESCE(MAX(b.berechtigungnr), 0) + 1, 'Serienbriefe', 'Serienbriefe und Partnerlisten', 0, 1, 1, NOW(3), NOW(3), 0
@@ -14,8 +14,9 @@ FROM mitarbeiter m JOIN mitarbeiterrolle mr ON mr.mitarbeiternr = m.mitarbeitern
 JOIN berechtigung b ON b.bezeichnung = 'Serienbriefe'
 WHERE m.tgnummer = @edoka_user AND NOT EXISTS (SELECT 1 FROM rolleberechtigung x WHERE x.rollenr = mr.rollenr AND x.berechtigungnr = b.berechtigungnr);
 
-INSERT INTO vorlagenfeldregel (vorlagenfeldregelnr, bezeichnung, beschreibung, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer)
-SELECT v.nr, v.bez, 'Serienbrief', 1, 1, NOW(3), NOW(3), 0 FROM (
+INSERT INTO vorlagenfeldregel (vorlagenfeldregelnr, bezeichnung, beschreibung, datenherkunft, feldtyp, zwingend, cold_indexfeld,
+  eingabeformat, validierungsregel, readonly, userinterface, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer)
+SELECT v.nr, v.bez, 'Serienbrief', '', 'Text', 0, 0, '', '', 1, 0, 1, 1, NOW(3), NOW(3), 0 FROM (
   SELECT 10 AS nr, 'Zustelladresse' AS bez UNION ALL SELECT 20, 'Briefanrede' UNION ALL SELECT 89, 'Name'
   UNION ALL SELECT 111, 'Vorname' UNION ALL SELECT 98, 'Strasse' UNION ALL SELECT 96, 'PLZ' UNION ALL SELECT 93, 'Ort') v
 WHERE NOT EXISTS (SELECT 1 FROM vorlagenfeldregel r WHERE r.vorlagenfeldregelnr = v.nr);
@@ -38,9 +39,13 @@ INSERT INTO dokumenttyp (dokumenttypnr, bezeichnung, beschreibung, zu_vercolden,
   vertrauliches_dokument, unterschrift_links, unterschrift_rechts, monate_bis_zur_archivierung, aufbewahrungsfrist_elektronisch,
   aufbewahrungsfrist_physisch, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer, office_vorlagenr, amsdokument, hostdokument,
   Dokument_wird_erstellt, Dokument_wird_retourniert, nurnative, dokumentart_kundendossier, anzeigezurdokumenterstellung,
-  funktionen_zuweisen, cold_ersetzen, bezeichnungmut, intern, kundendokument, vertrag)
+  funktionen_zuweisen, cold_ersetzen, bezeichnungmut, intern, kundendokument, vertrag, dokumentart_neuerstellung,
+  dokumentart_retournierung, dokumentart_coldausgang, dokumentart_coldeingang, dokumentart_host, dokumentart_weitere,
+  dokumentart_nativ, prozessnr, prozessnr1, hostdokumenttyp, cold_folder, physisches_archiv, dokumentstatus, email_versand,
+  dokumentstatus_barcode, Owner, objektbezeichnungnr, eldokimport)
 SELECT s.dtnr, 'Serienbrief Kundeninformation', 'Serienbrief Kundeninformation', 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 10, 10, 1, 1,
-  NOW(3), NOW(3), 0, s.ovnr, 0, 0, 1, 0, 0, 9401, 1, 0, 0, 1, 0, 1, 0 FROM sb_seed s;
+  NOW(3), NOW(3), 0, s.ovnr, 0, 0, 1, 0, 0, 9401, 1, 0, 0, 1, 0, 1, 0, 9401, 0, 0, 0, 0, 0, 0, 0, 0, '', 0, 0, 1, 0, 0,
+  (SELECT m.mitarbeiternr FROM mitarbeiter m WHERE m.tgnummer = @edoka_user ORDER BY m.mitarbeiternr LIMIT 1), 0, 0 FROM sb_seed s;
 INSERT INTO vorlagenfeld (vorlagenfeldnr, dokumenttypnr, vorlagenfeldregelnr, feldname, beginntextmarke, endetextmarke, ausstiegsmakro,
   einstiegsmakro, testdaten, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer)
 SELECT s.vfnr + v.i, s.dtnr, v.nr, v.bez, v.tm, '', 0, 0, '', 1, 1, NOW(3), NOW(3), 0 FROM sb_seed s JOIN (
@@ -49,8 +54,8 @@ SELECT s.vfnr + v.i, s.dtnr, v.nr, v.bez, v.tm, '', 0, 0, '', 1, 1, NOW(3), NOW(
   UNION ALL SELECT 5, 98, 'Strasse', 'TGEDKStrasse' UNION ALL SELECT 6, 96, 'PLZ', 'TGEDKPLZ' UNION ALL SELECT 7, 93, 'Ort', 'TGEDKOrt') v;
 DROP TEMPORARY TABLE sb_seed;
 
-INSERT INTO partner (NRPAR00, BKPAR00, saldiert, CDVIG00, AZEPL00, CDVSA00)
-SELECT v.nr, v.bez, 0, 'N', 0, 0 FROM (SELECT 880001 AS nr, 'Muster Hans, Frauenfeld' AS bez UNION ALL SELECT 880002, 'Beispiel Anna, Weinfelden') v
+INSERT INTO partner (NRPAR00, BKPAR00, NRPARAD, saldiert, CDVIG00, AZEPL00, CDVSA00)
+SELECT v.nr, v.bez, CAST(v.nr AS CHAR), 0, 'N', 0, 0 FROM (SELECT 880001 AS nr, 'Muster Hans, Frauenfeld' AS bez UNION ALL SELECT 880002, 'Beispiel Anna, Weinfelden') v
 WHERE NOT EXISTS (SELECT 1 FROM partner p WHERE p.NRPAR00 = v.nr);
 INSERT INTO edoka_adressen (nrpar00, adresszeile1, adresszeile2, adresszeile3, adresszeile4, adresszeile5, adresszeile6,
   adresszeile7)

@@ -11,8 +11,8 @@ WHERE m.tgnummer = @edoka_user AND NOT EXISTS (SELECT 1 FROM teammitarbeiter tm 
 ORDER BY m.mitarbeiternr LIMIT 1;
 
 INSERT INTO vorlagenfeldregel (vorlagenfeldregelnr, bezeichnung, beschreibung, datenherkunft, feldtyp, zwingend, readonly,
-  userinterface, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer)
-SELECT v.nr, v.bez, v.bez, v.herkunft, 'Text', 0, 1, 0, 1, 1, NOW(3), NOW(3), 0 FROM (
+  userinterface, cold_indexfeld, eingabeformat, validierungsregel, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer)
+SELECT v.nr, v.bez, v.bez, v.herkunft, 'Text', 0, 1, 0, 0, '', '', 1, 1, NOW(3), NOW(3), 0 FROM (
   SELECT 9701 AS nr, 'Anrede' AS bez, '&Adresszeile1&' AS herkunft UNION ALL SELECT 9702, 'Adresszeile 2', '&Adresszeile2&') v
 WHERE NOT EXISTS (SELECT 1 FROM vorlagenfeldregel r WHERE r.vorlagenfeldregelnr = v.nr);
 
@@ -31,9 +31,14 @@ INSERT INTO dokumenttyp (dokumenttypnr, bezeichnung, beschreibung, zu_vercolden,
   vertrauliches_dokument, unterschrift_links, unterschrift_rechts, monate_bis_zur_archivierung, aufbewahrungsfrist_elektronisch,
   aufbewahrungsfrist_physisch, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer, office_vorlagenr, amsdokument, hostdokument,
   Dokument_wird_erstellt, Dokument_wird_retourniert, nurnative, cold_ersetzen, email_versand, funktionen_zuweisen, vertrag,
-  bezeichnungmut, anzeigezurdokumenterstellung, eldokimport, intern, kundendokument, dokumentstatus, dokumentart_kundendossier)
+  bezeichnungmut, anzeigezurdokumenterstellung, eldokimport, intern, kundendokument, dokumentstatus, dokumentart_kundendossier,
+  dokumentart_neuerstellung, dokumentart_retournierung, dokumentart_coldausgang, dokumentart_coldeingang, dokumentart_host,
+  dokumentart_weitere, dokumentart_nativ, prozessnr, prozessnr1, hostdokumenttyp, cold_folder, physisches_archiv,
+  dokumentstatus_barcode, Owner, objektbezeichnungnr)
 SELECT 9701, 'Kundenbrief', 'Brief an den Kunden', 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 1, 1, 0, 10, 10, 1, 1, NOW(3), NOW(3), 0, 9701, 0, 0,
-  1, 0, 0, 0, 0, 0, 0, 1, 1, 0, 0, 1, 1, 9401 FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM dokumenttyp t WHERE t.dokumenttypnr = 9701);
+  1, 0, 0, 0, 0, 0, 0, 1, 1, 0, 0, 1, 1, 9401, 9401, 0, 0, 0, 0, 0, 0, 0, 0, '', 0, 0, 0,
+  (SELECT m.mitarbeiternr FROM mitarbeiter m WHERE m.tgnummer = @edoka_user ORDER BY m.mitarbeiternr LIMIT 1), 0
+FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM dokumenttyp t WHERE t.dokumenttypnr = 9701);
 INSERT INTO vorlagenfeld (vorlagenfeldnr, dokumenttypnr, vorlagenfeldregelnr, feldname, beginntextmarke, endetextmarke, ausstiegsmakro,
   einstiegsmakro, testdaten, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer)
 SELECT v.nr, 9701, v.regel, v.feld, v.marke, '', 0, 0, '', 1, 1, NOW(3), NOW(3), 0 FROM (

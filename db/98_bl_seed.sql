@@ -30,8 +30,10 @@ UPDATE bl_doktyp SET dokumenttypnr = (SELECT COALESCE(MAX(t.dokumenttypnr), 0) +
 INSERT INTO dokumenttyp SELECT * FROM bl_doktyp;
 
 -- The BLV function group and the user in it.
-INSERT INTO funktionsgruppe (funktionsgruppenr, bezeichnung, mandantnr, BLV, aktiv, erstellt_am, mutiert_am, mutierer)
-SELECT COALESCE(MAX(f.funktionsgruppenr), 0) + 1, 'Banklagernd-Verantwortliche', 1, 1, 1, NOW(3), NOW(3), 0 FROM funktionsgruppe f
+INSERT INTO funktionsgruppe (funktionsgruppenr, bezeichnung, beschreibung, zugehoerigkeit, mandantnr, BLV, funktionszuweisung,
+  barcodeetiketten, edokapartner, Dokumentreaktivierung, Partnerzusammenlegung, aktiv, erstellt_am, mutiert_am, mutierer)
+SELECT COALESCE(MAX(f.funktionsgruppenr), 0) + 1, 'Banklagernd-Verantwortliche', '', '', 1, 1, 0, 0, 0, 0, 0, 1, NOW(3), NOW(3), 0
+FROM funktionsgruppe f
 HAVING NOT EXISTS (SELECT 1 FROM funktionsgruppe x WHERE x.BLV = 1);
 INSERT INTO mitarbeiter_funktionsgruppe (mitarbeiter_funktionsgruppenr, mitarbeiternr, funktionsgruppenr, aktiv, mandantnr,
   erstellt_am, mutiert_am, mutierer)
