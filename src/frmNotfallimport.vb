@@ -31,6 +31,10 @@ Public Class frmNotfallimport
         Dim frmBC As frmDokumentbearbeitungBC
         If txtDatei.Text <> "" Then frmBC = New frmDokumentbearbeitungBC(txtDatei.Text) Else frmBC = New frmDokumentbearbeitungBC
         frmBC.Notfallimport = True
+        ' The user's profile, as the other callers hand it: its owner's teams are the document's teams.
+        Dim profile As DataTable = Statushandling.Prozedur("dbo.pv_profil_select", "@mitarbeiternr", CInt(MitarbeiterNr), "@mandantnr", MandantNr)
+        frmBC.Profile = profile
+        If profile.Rows.Count > 0 Then frmBC.Profilnr = profile.Rows(0)("profilnr")
         frmBC.Partnernr = txtPartnernr.Text
         frmBC.Dokumenttypnr = CLng(cbDokumenttyp.SelectedValue)
         frmBC.CreateDocument = True
