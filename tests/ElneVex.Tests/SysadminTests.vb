@@ -197,8 +197,9 @@ Public Class SysadminTests
             main.MnuSystemadministration_Neu.PerformClick()
             Ui.Pump()
             Dim menu As _frmSysadminMenu = main.MdiChildren.OfType(Of _frmSysadminMenu).Single
-            ' 129 (frmBinData) reads the process's first argument as its settings file: here the test runner's.
-            For Each node As TreeNode In Knoten(menu.SysMenu.Nodes).Where(Function(n) CInt(n.Tag) <> 129).ToList()
+            ' 129 (frmBinData) reads the process's first argument as its settings file: here the test runner's. 87, 88 and
+            ' 89 run a job without a form (DatenbankTests).
+            For Each node As TreeNode In Knoten(menu.SysMenu.Nodes).Where(Function(n) Not {87, 88, 89, 129}.Contains(CInt(n.Tag))).ToList()
                 Dim vorher As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList()
                 Dim modal As String = Nothing
                 Ui.Boxes.Clear()

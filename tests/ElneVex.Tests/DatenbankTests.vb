@@ -1,0 +1,419 @@
+Imports ElneVex
+
+''' <summary>
+''' The database as db/ seeds it, seen from the running program: the column titles of the table editors (spalten), the
+''' seeded rows the forms read, keys the database numbers, timestamps a grid writes back unchanged, and the seeded
+''' sysadmin nodes.
+''' </summary>
+Public Class DatenbankTests
+    Implements IDisposable
+
+    Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+    Private ReadOnly m_Main As New EDOKAMain
+    Private m_Menu As _frmSysadminMenu
+
+    Public Sub New()
+        Ui.Login()
+        Ui.Open(m_Main)
+        Ui.Boxes.Clear() ' the start's own questions are StartTests' matter
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ui.Dialog = Nothing
+        m_Main.Timer2.Stop() ' the spooler timer would run on after Dispose
+        m_Main.Dispose()
+    End Sub
+
+    Private Shared Function RowOf(ByVal grid As C1.Win.C1TrueDBGrid.C1TrueDBGrid, ByVal field As String, ByVal value As Object) As Integer
+        For i As Integer = 0 To grid.Splits(0).Rows.Count - 1
+            If CStr(grid.Columns(field).CellValue(i)) = CStr(value) Then Return i
+        Next
+        Return -1
+    End Function
+
+    Private Shared Function Knoten(ByVal nodes As TreeNodeCollection, ByVal tag As Integer) As TreeNode
+        For Each n As TreeNode In nodes
+            If CInt(n.Tag) = tag Then Return n
+            Dim k As TreeNode = Knoten(n.Nodes, tag)
+            If k IsNot Nothing Then Return k
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>The sysadmin tree as the main menu opens it.</summary>
+    Private Function Menu() As _frmSysadminMenu
+        If m_Menu Is Nothing Then
+            m_Main.MnuSystemadministration_Neu.PerformClick()
+            Ui.Pump()
+            m_Menu = m_Main.MdiChildren.OfType(Of _frmSysadminMenu).Single
+        End If
+        Return m_Menu
+    End Function
+
+    ''' <summary>The user double-clicks the node tag in the sysadmin tree; the forms it opens are returned.</summary>
+    Private Function Oeffnen(ByVal tag As Integer) As List(Of Form)
+        Menu()
+        Dim vorher As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList()
+        Menu().SysMenu.SelectedNode = Knoten(Menu().SysMenu.Nodes, tag)
+        Assert.NotNull(Menu().SysMenu.SelectedNode)
+        GetType(Control).GetMethod("OnDoubleClick", Flags).Invoke(Menu().SysMenu, {EventArgs.Empty})
+        Ui.Pump()
+        Return Application.OpenForms.Cast(Of Form).Except(vorher).ToList()
+    End Function
+
+    ''' <summary>The title that spalten gives column feld of table tabelle (as the program names it), or Nothing.</summary>
+    Private Shared Function Titel(ByVal tabelle As String, ByVal feld As String) As Object
+        Return TestDb.Scalar("select spalte from spalten where tabelle = @p0 and tabellenspalte = @p1 and binary tabelle = @p0", tabelle, feld)
+    End Function
+
+    ''' <summary>Every shown column of the grid carries its title from spalten; at least two are shown.</summary>
+    Private Shared Sub Spalten_Pruefen(ByVal fehler As List(Of String), ByVal wo As String, ByVal tabelle As String, ByVal grid As C1.Win.C1TrueDBGrid.C1TrueDBGrid)
+        Dim gezeigt As Integer = 0
+        For i As Integer = 0 To grid.Columns.Count - 1
+            If Not grid.Splits(0).DisplayColumns(i).Visible OrElse grid.Splits(0).DisplayColumns(i).Width < 10 Then Continue For
+            gezeigt += 1
+            Dim t As Object = Titel(tabelle, grid.Columns(i).DataField)
+            If t Is Nothing OrElse CStr(t) <> grid.Columns(i).Caption Then fehler.Add(wo & " " & tabelle & "." & grid.Columns(i).DataField & ": " & grid.Columns(i).Caption)
+        Next
+        If gezeigt < 2 Then fehler.Add(wo & " " & tabelle & ": " & gezeigt & " Spalten")
+    End Sub
+
+    <Fact>
+    Public Sub Table_editors_show_their_columns_with_titles_from_spalten()
+        Dim fehler As New List(Of String)
+        For Each tag As Integer In {3, 5, 6, 7, 11, 12, 27, 32, 33, 42, 52, 59, 66, 68, 70, 90, 92, 100, 101, 104, 122}
+            Ui.Dialog = Sub(d)
+                            Pruefen(fehler, tag, d)
+                            d.Close()
+                        End Sub
+            For Each f As Form In Oeffnen(tag)
+                Pruefen(fehler, tag, f)
+                f.Close()
+            Next
+            Ui.Pump(0)
+        Next
+        ' Extras > Banklagernd-Kunden, and the saved queries of the query analyser (node 102, its toolbar button 5).
+        m_Main.MenuItem36.PerformClick()
+        Dim bl As frmBLKunde = m_Main.MdiChildren.OfType(Of frmBLKunde).Single
+        Pruefen(fehler, 0, bl)
+        bl.Close()
+        Dim q As frmQuery = Oeffnen(102).OfType(Of frmQuery).Single
+        Ui.Dialog = Sub(d)
+                        Pruefen(fehler, 102, d)
+                        d.Close()
+                    End Sub
+        Ui.Press(q.ToolBar1, 5)
+        q.Close()
+        Assert.Empty(Ui.Boxes)
+        Assert.Empty(fehler)
+    End Sub
+
+    Private Shared Sub Pruefen(ByVal fehler As List(Of String), ByVal tag As Integer, ByVal f As Form)
+        If TypeOf f Is _frmDomainEditor Then
+            Dim d = CType(f, _frmDomainEditor)
+            Spalten_Pruefen(fehler, tag & " " & f.Name, d.TableName, d.DomainList)
+        ElseIf TypeOf f Is EDOKA.frmRelEditor Then
+            Dim d = CType(f, EDOKA.frmRelEditor)
+            d.TBLeft.Row = 0
+            CallByName(f, "Refresh_TBBottom", CallType.Method)
+            Spalten_Pruefen(fehler, tag & " " & f.Name, d.TableNameLeft, d.TBLeft)
+            Spalten_Pruefen(fehler, tag & " " & f.Name, d.TableNameRight, d.TBRight)
+            Spalten_Pruefen(fehler, tag & " " & f.Name, d.TableNameBottom, d.TBBottom)
+        Else
+            fehler.Add(tag & " " & f.Name & ": kein Tabelleneditor")
+        End If
+    End Sub
+
+    <Fact>
+    Public Sub Seeded_team_is_changed_and_saved()
+        Dim f As frmDomainTeam = Oeffnen(50).OfType(Of frmDomainTeam).Single
+        Try
+            f.DomainList.Row = RowOf(f.DomainList, "teamnr", 9701)
+            Ui.Type(f.DomainList, "bezeichnung", "Kundenberatung Ost")
+            Ui.Key(f.DomainList, Keys.Up)
+            Ui.Press(f.ToolBar1, 1)
+            Assert.Empty(Ui.Boxes)
+            Assert.Equal("Kundenberatung Ost", TestDb.Scalar("select bezeichnung from team where teamnr = 9701"))
+        Finally
+            f.Close()
+            TestDb.Scalar("update team set bezeichnung = 'Kundenberatung' where teamnr = 9701")
+        End Try
+    End Sub
+
+    ''' <summary>The user adds a row at the end of the grid: its name and tenant; the key is the database's.</summary>
+    Private Shared Sub Zeile_Anfuegen(ByVal f As _frmDomainEditor, ByVal bezeichnung As String)
+        f.DomainList.Row = f.DomainList.Splits(0).Rows.Count - 1
+        Ui.Key(f.DomainList, Keys.Down)
+        Ui.Type(f.DomainList, "bezeichnung", bezeichnung)
+        Ui.Type(f.DomainList, "mandantnr", "1")
+        Ui.Key(f.DomainList, Keys.Up)
+        Ui.Press(f.ToolBar1, 1)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Sysadmin_function_and_function_group_are_added_with_a_key_of_the_database()
+        Try
+            Zeile_Anfuegen(Oeffnen(11).OfType(Of frmDomainSysadminfuntkion).Single, "Testfunktion 29")
+            Zeile_Anfuegen(Oeffnen(81).OfType(Of frmDomainFunktionsgruppe).Single, "Testgruppe 29")
+            Assert.Empty(Ui.Boxes)
+            Assert.True(CInt(TestDb.Scalar("select sysadminfnktnr from sysadminfunktion where bezeichnung = 'Testfunktion 29'")) > 148)
+            Assert.True(CInt(TestDb.Scalar("select funktionsgruppenr from funktionsgruppe where bezeichnung = 'Testgruppe 29'")) > 0)
+        Finally
+            TestDb.Scalar("delete from sysadminfunktion where bezeichnung = 'Testfunktion 29'; delete from funktionsgruppe where bezeichnung = 'Testgruppe 29'")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Nodes 87 (new documents into the template tree), 88 (rights, after the question), 89 (barcode labels in Word) and 126
+    ''' (the templates' list) run from the tree; then a node added under "Dokumente" is stored with "Menu Speichern".
+    ''' </summary>
+    <Fact>
+    Public Sub Seeded_nodes_run_their_jobs_and_Menu_Speichern_stores_a_new_node()
+        Dim etiketten As Integer = CInt(TestDb.Scalar("select coalesce(max(barcodenr), 0) from barcodeetikette"))
+        Try
+            Assert.Empty(Oeffnen(87))
+            Ui.Answer = DialogResult.Yes
+            Assert.Empty(Oeffnen(88))
+            Assert.Equal({"Berechtigungen wirklich neu generieren?", "Berechtigungen wurden generiert."}, Ui.Boxes)
+            Ui.Boxes.Clear()
+            Oeffnen(89)
+            Assert.True(CInt(TestDb.Scalar("select count(*) from barcodeetikette where barcodenr > @p0", etiketten)) > 0)
+            Dim liste As Form = Assert.Single(Oeffnen(126))
+            Assert.Equal("Dokumentvorlagen", liste.Text)
+            liste.Close()
+            Assert.Empty(Ui.Boxes)
+
+            Menu().SysMenu.SelectedNode = Knoten(Menu().SysMenu.Nodes, 4)
+            Ui.Dialog = Sub(d)
+                            d.Controls.OfType(Of TextBox)().First().Text = "Testknoten 29"
+                            d.AcceptButton.PerformClick()
+                        End Sub
+            Menu().MnuNeuerKnoten.PerformClick()
+            Ui.Pump()
+            Menu().MnuSave.PerformClick()
+            Ui.Pump()
+            Assert.Empty(Ui.Boxes)
+            Assert.Equal(4, CInt(TestDb.Scalar("select ParentID from sysadminfunktion where bezeichnung = 'Testknoten 29'")))
+        Finally
+            TestDb.Scalar("delete from sysadminfunktion where bezeichnung = 'Testknoten 29'; delete from barcodeetikette where barcodenr > @p0", etiketten)
+        End Try
+    End Sub
+
+    ''' <summary>The user's first profile, as the hit list holds it.</summary>
+    Private Shared Function Profil() As DataTable
+        Dim t As New DataTable
+        Using da As New SqlDataAdapter("select * from profil where mitarbeiternr = @p0 order by profilnr", TestDb.ConnectionString)
+            da.SelectCommand.Parameters.AddWithValue("@p0", Globals.MitarbeiterNr)
+            da.Fill(t)
+        End Using
+        Return t
+    End Function
+
+    ''' <summary>
+    ''' Every seeded document, as the hit list opens it: "Dokumentinformationen bearbeiten" (frmDokumentInfoEdit) and
+    ''' "Dokument bearbeiten" (frmDokumentbearbeitung, the file in Word) each save a changed remark without a message.
+    ''' </summary>
+    <Fact>
+    Public Sub Seeded_documents_open_for_editing_and_save_a_remark()
+        Dim ids As List(Of Object) = Ui.Liste("select dokumentid from dokument where dokumentid like 'OFFEDK00020200000094%' order by 1")
+        Dim stati As List(Of Object) = Ui.Liste("select statusnr from dokument where dokumentid like 'OFFEDK00020200000094%' order by dokumentid")
+        Dim historie As Integer = CInt(TestDb.Scalar("select max(statushistorynr) from statushistory"))
+        Dim profile As DataTable = Profil()
+        Try
+            Assert.Equal(5, ids.Count)
+            For Each id As String In ids
+                Dim i As New frmDokumentInfoEdit
+                i.Profilnr = CInt(profile.Rows(0)("profilnr"))
+                i.Profile = profile
+                i.EditDokumentid = id
+                i.Partnernr = CStr(TestDb.Scalar("select nrpar00 from dokument where dokumentid = @p0", id))
+                i.Dokumenttypnr = CLng(TestDb.Scalar("select dokumenttypnr from dokument where dokumentid = @p0", id))
+                i.Dokumentinfobearbeiten = True
+                i.CreateDocument = False
+                Ui.Open(i)
+                i.txtBemerkung.Text = "Geprüft"
+                i.btnWeiter.PerformClick()
+                Ui.Pump()
+                Assert.Empty(Ui.Boxes.Select(Function(b) id & ": " & b))
+                Assert.Equal("Geprüft", TestDb.Scalar("select bemerkung from dokument where dokumentid = @p0", id))
+                i.Dispose()
+
+                Globals.DivFnkt.Status_Dokumentbearbeitung(1, id, False, "")
+                Dim f As New frmDokumentbearbeitung
+                f.Profilnr = CInt(profile.Rows(0)("profilnr"))
+                f.EditDokumentid = id
+                f.EditDokumentidbr = ""
+                f.Profile = profile
+                f.Dokumentinfobearbeiten = False
+                f.Partnerwechsel = True
+                f.CreateDocument = False
+                Ui.Open(f)
+                f.txtBemerkung.Text = "Bearbeitet"
+                f.btnWeiter.PerformClick()
+                Ui.Pump()
+                Assert.Empty(Ui.Boxes.Select(Function(b) id & ": " & b))
+                Assert.Equal("Bearbeitet", TestDb.Scalar("select bemerkung from dokument where dokumentid = @p0", id))
+                For w As Integer = 1 To 100
+                    If Globals.NewFileWacher.FilesToWatch.Count = 0 Then Exit For
+                    Ui.Pump(100)
+                Next
+                f.Dispose()
+            Next
+        Finally
+            For n As Integer = 0 To ids.Count - 1
+                TestDb.Scalar("update dokument set bemerkung = '', statusnr = @p1 where dokumentid = @p0", ids(n), stati(n))
+            Next
+            TestDb.Scalar("delete from statushistory where statushistorynr > @p0", historie)
+        End Try
+    End Sub
+
+    ''' <summary>The modal dialogs to come, each handled by its step in turn.</summary>
+    Private Shared Sub Dialoge(ByVal ParamArray schritte() As Action(Of Form))
+        Dim i As Integer = 0
+        Dim naechster As Action(Of Form) = Nothing
+        naechster = Sub(d)
+                        Dim schritt As Action(Of Form) = schritte(i)
+                        i += 1
+                        If i < schritte.Length Then Ui.Dialog = naechster
+                        schritt(d)
+                    End Sub
+        Ui.Dialog = naechster
+    End Sub
+
+    ''' <summary>In the template selection the user double-clicks the template (or package) with tag.</summary>
+    Private Shared Function Vorlage(ByVal tag As String) As Action(Of Form)
+        Return Sub(d)
+                   Dim va As frmVorlagenauswahl = CType(d, frmVorlagenauswahl)
+                   va.TVStruktur.SelectedNode = va.TVStruktur.Nodes.Cast(Of TreeNode).SelectMany(AddressOf Alle).Single(Function(n) CStr(n.Tag) = tag)
+                   va.MnuDokumenterstellen.PerformClick()
+               End Sub
+    End Function
+
+    Private Shared Function Alle(ByVal n As TreeNode) As IEnumerable(Of TreeNode)
+        Return {n}.Concat(n.Nodes.Cast(Of TreeNode).SelectMany(AddressOf Alle))
+    End Function
+
+    Private Shared ReadOnly Weiter As Action(Of Form) = Sub(d) CType(d, frmDokumentbearbeitung).btnWeiter.PerformClick()
+
+    ''' <summary>
+    ''' The hit list creates documents for the person of partner 10000001 through the template selection: the serial-letter
+    ''' template 9404, then a package of 9401 and 9402, each document made in frmDokumentbearbeitung and stored.
+    ''' </summary>
+    <Fact>
+    Public Sub Template_9404_and_a_package_of_9401_and_9402_make_their_documents()
+        Dim vorher As List(Of Object) = Ui.Liste("select dokumentid from dokument")
+        TestDb.Scalar("insert into edex_dokumentpaket (dokumentpaketnr, bezeichnung, owner, individuelles_dp, dokumentartnr, mandantnr, aktiv, sort) " &
+                      "values (990291, 'Testpaket 29', @p0, 0, 9401, 1, 1, 0); " &
+                      "insert into edex_dokumentpaketvorlage (dokumentpaketnr, dokumenttypnr, zwingend, aktiv, sort) values (990291, 9401, 1, 1, 1), (990291, 9402, 1, 1, 2)", Globals.MitarbeiterNr)
+        Globals.profilnr = CInt(Profil().Rows(0)("profilnr"))
+        Dim liste As frmTrefferliste = Ui.Open(New frmTrefferliste)
+        Try
+            liste.txtnrpar00.Text = "10000001"
+            GetType(Control).GetMethod("OnKeyDown", Flags).Invoke(liste.txtnrpar00, {New KeyEventArgs(Keys.Enter)})
+            Ui.Pump()
+            Dialoge(Vorlage("DT_9404"), Weiter)
+            GetType(frmTrefferliste).GetMethod("Create_Dokument", Flags).Invoke(liste, {False, False})
+            Ui.Pump()
+            Dialoge(Vorlage("DP_990291"), Weiter, Weiter)
+            GetType(frmTrefferliste).GetMethod("Create_Dokument", Flags).Invoke(liste, {False, False})
+            Ui.Pump()
+            Assert.Empty(Ui.Boxes)
+            Dim ids As List(Of Object) = Ui.Liste("select dokumentid from dokument").Except(vorher).ToList()
+            Dim neu As String = "select {0} from dokument where dokumentid in ('" & String.Join("','", ids) & "') order by 1"
+            Assert.Equal({9401, 9402, 9404}, Ui.Liste(String.Format(neu, "dokumenttypnr")).Select(Function(o) CInt(o)))
+            Assert.Equal({liste.Partnernr}, Ui.Liste(String.Format(neu, "distinct nrpar00")).Select(Function(o) CStr(o)))
+            For Each id As String In ids
+                Assert.True(Ui.Gespeichert(id))
+            Next
+        Finally
+            liste.Close()
+            Globals.DokumentPaket = False
+            For Each id As Object In Ui.Liste("select dokumentid from dokument").Except(vorher)
+                Ui.Entfernen(CStr(id))
+            Next
+            TestDb.Scalar("delete from edex_dokumentpaketvorlage where dokumentpaketnr = 990291; delete from edex_dokumentpaket where dokumentpaketnr = 990291; " &
+                          "delete from edex_dp_verwendung where dokumentpaketnr = 990291")
+        End Try
+    End Sub
+
+    ''' <summary>Sysadmin 37: a double click on a seeded document type opens its detail editor.</summary>
+    <Fact>
+    Public Sub Seeded_document_type_opens_in_its_detail_editor()
+        Dim f As frmDomainDokumenttyp = Oeffnen(37).OfType(Of frmDomainDokumenttyp).Single
+        Dim detail As String = Nothing
+        Try
+            f.DomainList.Row = RowOf(f.DomainList, "dokumenttypnr", 9402)
+            Ui.Dialog = Sub(d)
+                            detail = CType(d, frmDomainDokumenttypDetail).TxTBezeichnung.Text
+                            d.Close()
+                        End Sub
+            GetType(Control).GetMethod("OnDoubleClick", Flags).Invoke(f.DomainList, {EventArgs.Empty})
+            Ui.Pump()
+            Assert.Empty(Ui.Boxes)
+            Assert.Equal("Kontovertrag", detail)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Sysadmin 108 "Notfallimport": partner and document type go to the barcode form in its emergency mode, which loads its
+    ''' defaults, shows the partner and makes the document for him.
+    ''' </summary>
+    <Fact>
+    Public Sub Notfallimport_makes_a_barcode_document_with_its_partner()
+        Dim vorher As List(Of Object) = Ui.Liste("select dokumentid from dokument")
+        Dim inhaber As String = Nothing
+        Try
+            Dialoge(Sub(d)
+                        Dim n = CType(d, frmNotfallimport)
+                        n.txtPartnernr.Text = "10000001"
+                        n.cbDokumenttyp.SelectedValue = 9701
+                        n.btnImportieren.PerformClick()
+                        ' "Schliessen" (Cancel): Mono leaves the dialog disabled after the nested one, so its result is set.
+                        n.DialogResult = DialogResult.Cancel
+                    End Sub,
+                    Sub(d)
+                        Dim bc = CType(d, frmDokumentbearbeitungBC)
+                        inhaber = bc.txtPartnerInhaber.Text
+                        bc.btnWeiter.PerformClick()
+                    End Sub)
+            For Each f As Form In Oeffnen(108) ' WordLib's progress window stays open after the document is made
+                f.Close()
+            Next
+            Assert.Empty(Ui.Boxes)
+            Dim id As String = CStr(Assert.Single(Ui.Liste("select dokumentid from dokument").Except(vorher)))
+            Assert.Equal(10000001, CInt(TestDb.Scalar("select nrpar00 from dokument where dokumentid = @p0", id)))
+            Assert.StartsWith(" 10000001 ", inhaber)
+        Finally
+            For Each id As Object In Ui.Liste("select dokumentid from dokument").Except(vorher)
+                Ui.Entfernen(CStr(id))
+            Next
+        End Try
+    End Sub
+    ''' <summary>Sysadmin 33 (Statustypen): a row is added, changed and deleted, each saved and read back after reopening.</summary>
+    <Fact>
+    Public Sub Table_editor_adds_changes_and_deletes_a_row()
+        Try
+            Zeile_Anfuegen(Oeffnen(33).OfType(Of frmDomainStatusTyp).Single, "Teststatustyp 29")
+            Dim f As frmDomainStatusTyp = Oeffnen(33).OfType(Of frmDomainStatusTyp).Single
+            f.DomainList.Row = RowOf(f.DomainList, "bezeichnung", "Teststatustyp 29")
+            Ui.Type(f.DomainList, "beschreibung", "Nur für den Test")
+            Ui.Key(f.DomainList, Keys.Up)
+            Ui.Press(f.ToolBar1, 1)
+            f.Close()
+            f = Oeffnen(33).OfType(Of frmDomainStatusTyp).Single
+            f.DomainList.Row = RowOf(f.DomainList, "bezeichnung", "Teststatustyp 29")
+            Assert.Equal("Nur für den Test", f.DomainList.Columns("beschreibung").Text)
+            f.DomainList.SelectedRows.Add(f.DomainList.Row) ' its record selector
+            Ui.Key(f.DomainList, Keys.Delete)
+            Ui.Press(f.ToolBar1, 1)
+            f.Close()
+            Assert.Empty(Ui.Boxes)
+            Assert.Equal(0, CInt(TestDb.Scalar("select count(*) from statustyp where bezeichnung = 'Teststatustyp 29'")))
+        Finally
+            TestDb.Scalar("delete from statustyp where bezeichnung = 'Teststatustyp 29'")
+        End Try
+    End Sub
+End Class
