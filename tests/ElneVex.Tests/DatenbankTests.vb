@@ -306,6 +306,7 @@ Public Class DatenbankTests
         TestDb.Scalar("insert into edex_dokumentpaket (dokumentpaketnr, bezeichnung, owner, individuelles_dp, dokumentartnr, mandantnr, aktiv, sort) " &
                       "values (990291, 'Testpaket 29', @p0, 0, 9401, 1, 1, 0); " &
                       "insert into edex_dokumentpaketvorlage (dokumentpaketnr, dokumenttypnr, zwingend, aktiv, sort) values (990291, 9401, 1, 1, 1), (990291, 9402, 1, 1, 2)", Globals.MitarbeiterNr)
+        Globals.Vorlagendata = New DataTable ' the template tree is read again, as at a new start (the run keeps it)
         Globals.profilnr = CInt(Profil().Rows(0)("profilnr"))
         Dim liste As frmTrefferliste = Ui.Open(New frmTrefferliste)
         Try
