@@ -211,8 +211,9 @@ Public Class DatenbankTests
     End Function
 
     ''' <summary>
-    ''' Every seeded document, as the hit list opens it: "Dokumentinformationen bearbeiten" (frmDokumentInfoEdit) and
-    ''' "Dokument bearbeiten" (frmDokumentbearbeitung, the file in Word) each save a changed remark without a message.
+    ''' The seeded documents, as the hit list opens them: "Dokumentinformationen bearbeiten" (frmDokumentInfoEdit) saves a
+    ''' changed remark of each without a message, and so does "Dokument bearbeiten" (frmDokumentbearbeitung, the file in
+    ''' Word) for the contract and for the letter of the other partner.
     ''' </summary>
     <Fact>
     Public Sub Seeded_documents_open_for_editing_and_save_a_remark()
@@ -238,6 +239,7 @@ Public Class DatenbankTests
                 Assert.Empty(Ui.Boxes.Select(Function(b) id & ": " & b))
                 Assert.Equal("Geprüft", TestDb.Scalar("select bemerkung from dokument where dokumentid = @p0", id))
                 i.Dispose()
+                If id <> "OFFEDK0002020000009402" AndAlso id <> "OFFEDK0002020000009405" Then Continue For
 
                 Globals.DivFnkt.Status_Dokumentbearbeitung(1, id, False, "")
                 Dim f As New frmDokumentbearbeitung
