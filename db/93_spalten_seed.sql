@@ -38,8 +38,8 @@ INSERT INTO sp_tabelle VALUES
   ('vorlagenfeldbezeichnung', 'vorlagenfeldbezeichnung', 0), ('dokumentindexmutation', 'dokumentindexmutation', 0),
   ('dokumentaufhebung', 'dokumentaufhebung', 0);
 
--- Titles (and widths, NULL: by the column's type) of columns that mean the same in every table; a key without one
--- of these titles is "Nr".
+-- Titles (and widths, NULL: by the column's type) of columns that mean the same in every table; a table's own key (a
+-- one-column primary key) is "Nr".
 CREATE TEMPORARY TABLE sp_titel (feld VARCHAR(64) NOT NULL PRIMARY KEY, titel VARCHAR(255) NOT NULL, breite INT NULL);
 INSERT INTO sp_titel VALUES
   ('bezeichnung', 'Bezeichnung', 180), ('beschreibung', 'Beschreibung', 220), ('mandantnr', 'Mandant', 60),
@@ -183,10 +183,10 @@ INSERT INTO sp_spalte VALUES
 -- One row per column of these tables, and the procedures' second copies of a key (hidden).
 CREATE TEMPORARY TABLE sp_neu AS
 SELECT t.tabelle, c.COLUMN_NAME AS feld,
-       COALESCE(s.titel, IF(c.COLUMN_KEY = 'PRI' AND g.titel IS NULL, 'Nr', g.titel), c.COLUMN_NAME) AS titel,
+       COALESCE(s.titel, IF(c.COLUMN_KEY = 'PRI' AND k.n = 1, 'Nr', g.titel), c.COLUMN_NAME) AS titel,
        IF(c.COLUMN_NAME IN ('erstellt_am', 'mutiert_am', 'mutierer') OR (c.COLUMN_KEY = 'PRI' AND t.benutzer_nr = 0), 1, 0) AS nur_lesen,
        IF(c.COLUMN_TYPE = 'tinyint(1)', 1, 0) AS haken,
-       COALESCE(s.breite, IF(c.COLUMN_KEY = 'PRI' AND g.titel IS NULL, 50, g.breite),
+       COALESCE(s.breite, IF(c.COLUMN_KEY = 'PRI' AND k.n = 1, 50, g.breite),
                 CASE WHEN c.DATA_TYPE IN ('longblob', 'longtext') THEN 0 WHEN c.COLUMN_TYPE = 'tinyint(1)' THEN 60
                      WHEN c.DATA_TYPE = 'datetime' THEN 120 WHEN c.DATA_TYPE = 'int' THEN 70
                      ELSE LEAST(GREATEST(c.CHARACTER_MAXIMUM_LENGTH, 80), 250) END) AS breite,
@@ -195,6 +195,8 @@ FROM sp_tabelle t
 JOIN information_schema.COLUMNS c ON c.TABLE_SCHEMA = DATABASE() AND c.TABLE_NAME = t.tab
 LEFT JOIN sp_spalte s ON BINARY s.tabelle = t.tabelle AND s.feld = c.COLUMN_NAME
 LEFT JOIN sp_titel g ON g.feld = c.COLUMN_NAME
+JOIN (SELECT x.TABLE_NAME, COUNT(*) AS n FROM information_schema.COLUMNS x
+      WHERE x.TABLE_SCHEMA = DATABASE() AND x.COLUMN_KEY = 'PRI' GROUP BY x.TABLE_NAME) k ON k.TABLE_NAME = t.tab
 UNION ALL SELECT 'cold_folder', 'Cold_Folder_Nr', 'Nr', 1, 0, 0, 10
 UNION ALL SELECT 'reportgruppe', 'report_gruppenr', 'Nr', 1, 0, 0, 9;
 
