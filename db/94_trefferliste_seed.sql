@@ -90,19 +90,18 @@ INSERT INTO edoka_etbez0 (NRBEZ00, NRPAR00, NRVVG00)
 SELECT 9401, 10000001, 4711 FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM edoka_etbez0 b WHERE b.NRBEZ00 = 9401);
 
 -- The documents carry what frmDokumentbearbeitung writes for a new document: the user's team (9701,
--- 97_dokument_seed.sql), the user as the one in charge, post delivery 0, "no date" 01.01.1900 and the type's periods;
--- bck stays unset, since sp_check_bck takes a document with bck as a barcode document.
+-- 97_dokument_seed.sql), the user as the one in charge, post delivery 0, "no date" 01.01.1900 and the type's periods.
 INSERT INTO dokument (dokumentid, nrpar00, dokumentname, ersteller, erstelltam, mutierer, mutiertam, gesperrt, bezeichnung, bemerkung,
   dokumenttypnr, verantwortlich, unterschriftlinks, aktiv, statusnr, vertraulich, erstellungsdatum, termin, anzeigestatus,
   fanummer3, mitarbeiternr, erstellerteam, mutierertieam, mutiererteam, gesperrt_durch, auserstuebernahme, unvollstaendig,
   bereit_zur_archivierung, ausgangsarchiviert, ma_ausgangsarchivierung, zu_retournieren, eingangsarchiviert, ma_eingangsarchivierung,
   coldstatus, colddokumentid, amsdokument, zustaendiger, unterschriftrechts, postzustellung, zustaendig_kube, zustelladresse,
-  archivierungsdatum, anredezustelladresse, bl_scan, bldossier, aufbewahrung_elektronisch, aufbewahrung_phaysisch,
+  archivierungsdatum, anredezustelladresse, bl_scan, bldossier, aufbewahrung_elektronisch, aufbewahrung_phaysisch, bck,
   bearbeitung_nach_abschluss, bearbeitungszeit_in_minuten, dokdurchkubeweitergegeben, monierung_in_tagen, bedrdokumentid,
   coldfolder, coldschema)
 SELECT v.id, v.partner, CONCAT(v.id, '.docx'), @tl_ma, v.datum, @tl_ma, v.datum, 0, v.bez, '', v.typ, @tl_ma, @tl_ma, 1, NULL, 0,
        v.datum, COALESCE(v.termin, '1900-01-01'), 0, v.fall, @tl_ma, 9701, 9701, 9701, 0, 0, 0, 0, 0, 0, v.typ <> 9401, 0, 0, 0, '',
-       0, @tl_ma, @tl_ma, 0, 0, '', v.datum, '', 0, 0, 10, 10, 0, 0, 0, 0, '', '', ''
+       0, @tl_ma, @tl_ma, 0, 0, '', v.datum, '', 0, 0, 10, 10, 1, 0, 0, 0, 0, '', '', ''
 FROM (
   SELECT 'OFFEDK0002020000009401' AS id, 10000001 AS partner, 9401 AS typ, 'Begrüssungsbrief' AS bez,
          '2020-03-02 09:15' AS datum, NULL AS termin, 'GF-100' AS fall
