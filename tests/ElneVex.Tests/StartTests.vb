@@ -34,8 +34,13 @@ Public Class StartTests
         Dim spooler As String = CStr(TestDb.Scalar("select SpoolerDir from applikationsdaten where applikationsnr = 1 and mandantnr = 1"))
         Dim datei As String = IO.Path.Combine(IO.Path.GetTempPath(), "elnevex-zweitstart.xml")
         IO.File.WriteAllText(datei, "<Auftrag/>")
+        Dim beginn As DateTime = DateTime.Now.AddSeconds(-1)
         Dim erster As Process = Process.Start("mono", """" & programm & """")
         Try
+            For i As Integer = 1 To 600 ' until the first start wrote its port file: a second start before that takes the first's place
+                If IO.Directory.GetFiles(IO.Path.GetTempPath(), "ElneVex." & Environment.UserName & ".*.port").Any(Function(f) IO.File.GetLastWriteTime(f) >= beginn) Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
             Dim zweiter As Process = Nothing
             For i As Integer = 1 To 10 ' until the first start listens: then the second one ends at once
                 Threading.Thread.Sleep(500)
