@@ -118,13 +118,13 @@ BEGIN
   SET iErrorCode = 0;
 END//
 
--- fnkt 1: the employee starts editing the document (his earlier row for it is replaced); 2: the document is
--- released; 3: the rows of other employees who edit it (any row blocks it); 4: all documents in editing with
+-- fnkt 1: the employee starts editing the document (his earlier row for it is replaced; none for no document, as
+-- the hit list passes for a document without a conditional-return document); 2: the document is released; 3: the rows of other employees who edit it (any row blocks it); 4: all documents in editing with
 -- their editor (frmDokumentInBearbeitung).
 CREATE PROCEDURE sp_Dokument_in_Bearbeitung(IN fnkt INT, IN dokumentid VARCHAR(22), IN mitarbeiternr VARCHAR(22),
   IN erstellung TINYINT(1), IN dokumentname VARCHAR(255), IN stationsname VARCHAR(255))
 BEGIN
-  IF fnkt = 1 THEN
+  IF fnkt = 1 AND dokumentid IS NOT NULL THEN
     DELETE b FROM dokument_in_bearbeitung b WHERE b.dokumentid = dokumentid AND b.mitarbeiternr = mitarbeiternr;
     INSERT INTO dokument_in_bearbeitung (dokumentid, mitarbeiternr, erstellung, dokumentname, stationsname, erstellt_am)
     VALUES (dokumentid, mitarbeiternr, erstellung, dokumentname, stationsname, NOW(3));
