@@ -95,6 +95,8 @@ Namespace C1.Win.C1TrueDBGrid
             Dim rv = RowView(row)
             If rv Is Nothing Then Return
             rv(c.DataField) = c.Conv(value)
+            ' Set while the grid has no focus, the value goes into the table at once, as leaving the grid stores a row's edits.
+            If AllowUpdateOnBlur AndAlso Not ContainsFocus AndAlso rv IsNot _newRv Then rv.EndEdit()
             InvalidateRow(row)
         End Sub
 

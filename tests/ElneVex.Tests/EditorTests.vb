@@ -39,7 +39,7 @@ Public Class EditorTests
         Return -1
     End Function
 
-    ''' <summary>The permission list holds the five permissions the code sets (anzeigen to abschliessen); linking shows no message.</summary>
+    ''' <summary>The permission list holds the five permissions the code sets (anzeigen to abschliessen); linking shows no message; a permission checked is saved.</summary>
     <Fact>
     Public Sub Role_is_linked_to_a_document_type_without_a_message()
         TestDb.Scalar("delete from rolle_dokumenttyp where dokumenttypnr = 9403")
@@ -53,6 +53,11 @@ Public Class EditorTests
             Assert.Empty(Ui.Boxes)
             Assert.Equal(1, CInt(TestDb.Scalar("select count(*) from rolle_dokumenttyp where rollenr = 1 and dokumenttypnr = 9403 and aktiv = 1")))
             Assert.True(RowOf(f.TBBottom, "dokumenttypnr", 9403) >= 0)
+            f.CheckedListBox1.SelectedIndex = 2 ' Bearbeiten, checked with the grid not focused, then Speichern
+            f.CheckedListBox1.SetItemChecked(2, True)
+            Ui.Press(f.ToolBar1, 1)
+            Assert.Empty(Ui.Boxes)
+            Assert.True(CBool(TestDb.Scalar("select bearbeiten from rolle_dokumenttyp where rollenr = 1 and dokumenttypnr = 9403")))
         Finally
             f.Close()
             TestDb.Scalar("delete from rolle_dokumenttyp where dokumenttypnr = 9403")
