@@ -206,7 +206,7 @@ Public Class frmExportDataFremdanwendung
             elem2 = i
             Dim sourceFile As FileInfo
             Dim sFileName As String
-            For Each sourceFile In sourceDir.GetFiles()
+            For Each sourceFile In sourceDir.GetFiles().OrderBy(Function(d) d.Name) ' by name, as Windows lists them
                 ' The pattern allows exactly one character after "dot_0", so only level numbers 1
                 ' to 9 are picked up.
                 If sourceFile.Name Like "welvitix_edoka_dot_0?_" & Replace(DateTime.Now.ToShortDateString, ".", "") & ".xml" Then
