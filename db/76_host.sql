@@ -25,8 +25,15 @@ WHERE NOT EXISTS (SELECT 1 FROM dokumentart a WHERE a.dokumentartnr = 9301);
 
 INSERT INTO dokumenttyp (dokumenttypnr, bezeichnung, beschreibung, zu_vercolden, zu_retournieren, vertrauliches_dokument,
   wird_nicht_geloescht, aufbewahrungsfrist_elektronisch, aufbewahrungsfrist_physisch, mandantnr, aktiv, erstellt_am, mutiert_am,
-  mutierer, hostdokument, hostdokumenttyp, dokumentart_host, Dokument_wird_erstellt)
-SELECT 9301, 'Börsenabrechnung', 'Börsenabrechnung', 0, 0, 0, 0, 10, 10, 1, 1, NOW(3), NOW(3), 0, 1, 'BA', 9301, 0 FROM DUAL
+  mutierer, hostdokument, hostdokumenttyp, dokumentart_host, Dokument_wird_erstellt, eingang_ersetzt_ausgang, wird_importiert,
+  anzahl_tage, dbearbeitungszeit, tage_mutation, partnersaldierung_statusalt, unterschrift_links, unterschrift_rechts,
+  monate_bis_zur_archivierung, office_vorlagenr, dokumentart_kundendossier, dokumentart_neuerstellung, dokumentart_retournierung,
+  dokumentart_coldausgang, dokumentart_coldeingang, dokumentart_weitere, dokumentart_nativ, prozessnr, prozessnr1, amsdokument,
+  cold_folder, physisches_archiv, dokumentstatus, Dokument_wird_retourniert, cold_ersetzen, email_versand, funktionen_zuweisen,
+  dokumentstatus_barcode, nurnative, Owner, vertrag, objektbezeichnungnr, bezeichnungmut, anzeigezurdokumenterstellung,
+  eldokimport, intern, kundendokument)
+SELECT 9301, 'Börsenabrechnung', 'Börsenabrechnung', 0, 0, 0, 0, 10, 10, 1, 1, NOW(3), NOW(3), 0, 1, 'BA', 9301, 0, 0, 0, 0, 0,
+  0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 1, 0, 0, 0, 0, 0, 0, 1, 0, 0, 0, 0, 0, 0, 1 FROM DUAL
 WHERE NOT EXISTS (SELECT 1 FROM dokumenttyp t WHERE t.dokumenttypnr = 9301);
 
 INSERT INTO hostdokument (dokumentid, partnernr_inhaber, partnername_inhaber, dokumenttypnr, valutadatum, valorennr, isinnr, notiz)

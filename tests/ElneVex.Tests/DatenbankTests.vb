@@ -340,21 +340,24 @@ Public Class DatenbankTests
         End Try
     End Sub
 
-    ''' <summary>Sysadmin 37: a double click on a seeded document type opens its detail editor.</summary>
+    ''' <summary>Sysadmin 37: a double click on a seeded document type, and on the seeded host document type, opens its detail editor.</summary>
     <Fact>
     Public Sub Seeded_document_type_opens_in_its_detail_editor()
         Dim f As frmDomainDokumenttyp = Oeffnen(37).OfType(Of frmDomainDokumenttyp).Single
         Dim detail As String = Nothing
         Try
-            f.DomainList.Row = RowOf(f.DomainList, "dokumenttypnr", 9402)
-            Ui.Dialog = Sub(d)
-                            detail = CType(d, frmDomainDokumenttypDetail).TxTBezeichnung.Text
-                            d.Close()
-                        End Sub
-            GetType(Control).GetMethod("OnDoubleClick", Flags).Invoke(f.DomainList, {EventArgs.Empty})
-            Ui.Pump()
-            Assert.Empty(Ui.Boxes)
-            Assert.Equal("Kontovertrag", detail)
+            For Each nr As Integer In {9402, 9301}
+                f.DomainList.Row = RowOf(f.DomainList, "dokumenttypnr", nr)
+                detail = Nothing
+                Ui.Dialog = Sub(d)
+                                detail = CType(d, frmDomainDokumenttypDetail).TxTBezeichnung.Text
+                                d.Close()
+                            End Sub
+                GetType(Control).GetMethod("OnDoubleClick", Flags).Invoke(f.DomainList, {EventArgs.Empty})
+                Ui.Pump()
+                Assert.Empty(Ui.Boxes.Select(Function(b) nr & ": " & b))
+                Assert.Equal(TestDb.Scalar("select bezeichnung from dokumenttyp where dokumenttypnr = @p0", nr), detail)
+            Next
         Finally
             f.Close()
         End Try
