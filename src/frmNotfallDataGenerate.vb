@@ -181,10 +181,10 @@ Public Class frmNotfallDataGenerate
             ' templates do not stay. If that fails, the whole export stops and the final success
             ' message is skipped.
             If DataTableSearch.Rows(i)("ParentID") = 0 Then
-                If Globals.DivFnkt.FolderExist(Exportpfad & "\" & DataTableSearch.Rows(i)("bezeichnung")) Then
+                If Globals.DivFnkt.FolderExist(IO.Path.Combine(Exportpfad, DataTableSearch.Rows(i)("bezeichnung"))) Then
                     If Not bCheck Then
                         Try
-                            If Not Globals.DivFnkt.Delete_Directory(Exportpfad & "\" & DataTableSearch.Rows(i)("bezeichnung")) Then
+                            If Not Globals.DivFnkt.Delete_Directory(IO.Path.Combine(Exportpfad, DataTableSearch.Rows(i)("bezeichnung"))) Then
                                 MsgBox(Globals.MyMsg.Get_Meldungstext(262), MsgBoxStyle.Exclamation)
                                 bCheck = True
                                 Exit For
@@ -226,8 +226,9 @@ Public Class frmNotfallDataGenerate
                                 sPfad = Replace(sPfad, "?", "-")
                                 sPfad = Replace(sPfad, """", "-")
 
-                                ' sPfad already starts with "\", so no separator is added.
-                                sPfad = Exportpfad & sPfad
+                                ' sPfad already starts with "\", so no separator is added; its "\" become the
+                                ' system's separator.
+                                sPfad = Exportpfad & Replace(sPfad, "\", IO.Path.DirectorySeparatorChar)
 
                                 Call Globals.DivFnkt.Create_Folders(sPfad)
                                 oldDokArtNr = DataTableSearch.Rows(i)("dokumentartnr")

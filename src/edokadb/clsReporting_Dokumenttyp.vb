@@ -215,10 +215,10 @@ Public Class clsReporting_Dokumenttyp
 
         'Pfad überprüfen
         Try
-            ' This ensures a trailing backslash so the path and file name can be joined, e.g.
+            ' This ensures a trailing separator so the path and file name can be joined, e.g.
             ' "C:\Docs" becomes "C:\Docs\" plus the name.
-            If Right(DokumentePfad, 1) <> "\" Then
-                DokumentePfad = DokumentePfad & "\"
+            If Right(DokumentePfad, 1) <> IO.Path.DirectorySeparatorChar Then
+                DokumentePfad = DokumentePfad & IO.Path.DirectorySeparatorChar
             End If
             If IO.Directory.Exists(DokumentePfad) = False Then
                 IO.Directory.CreateDirectory(DokumentePfad)

@@ -128,22 +128,30 @@ Public Class PlattformTests
     Public Sub Emergency_backup_writes_its_files_into_the_folder_chosen_in_the_folder_tree()
         IO.Directory.CreateDirectory(m_Ordner)
         Dim f As frmNotfallDataGenerate = Ui.Open(New frmNotfallDataGenerate)
-        Ui.Dialog = Sub(d)
-                        Dim fs = CType(d, FolderSelect)
-                        Dim knoten As TreeNode = fs.TreeView1.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = IO.Path.GetPathRoot(m_Ordner))
-                        For Each teil As String In m_Ordner.Substring(IO.Path.GetPathRoot(m_Ordner).Length).Split(IO.Path.DirectorySeparatorChar)
-                            knoten.Expand()
-                            knoten = knoten.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = teil)
-                        Next
-                        fs.TreeView1.SelectedNode = knoten
-                        fs.btnSelect.PerformClick()
-                    End Sub
+        Dim waehlen As Action(Of Form) = Sub(d)
+                                             Dim fs = CType(d, FolderSelect)
+                                             Dim knoten As TreeNode = fs.TreeView1.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = IO.Path.GetPathRoot(m_Ordner))
+                                             For Each teil As String In m_Ordner.Substring(IO.Path.GetPathRoot(m_Ordner).Length).Split(IO.Path.DirectorySeparatorChar)
+                                                 knoten.Expand()
+                                                 knoten = knoten.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = teil)
+                                             Next
+                                             fs.TreeView1.SelectedNode = knoten
+                                             fs.btnSelect.PerformClick()
+                                         End Sub
+        Ui.Dialog = waehlen
         f.btnNotfallData.PerformClick()
         Ui.Pump()
         Assert.Equal({Globals.MyMsg.Get_Meldungstext(260)}, Ui.Boxes)
         For Each datei As String In {"Dokumenttypen.xml", "Dokumentstruktur.xml", "Mitarbeiter.xml"}
             Assert.True(IO.File.Exists(IO.Path.Combine(m_Ordner, datei)), datei)
         Next
+        ' The templates follow in the folders of the template tree, inside the chosen folder.
+        Ui.Boxes.Clear()
+        Ui.Dialog = waehlen
+        f.btnNotfallExpVorlagen.PerformClick()
+        Ui.Pump()
+        Assert.Equal({Globals.MyMsg.Get_Meldungstext(260)}, Ui.Boxes)
+        Assert.True(IO.File.Exists(IO.Path.Combine(m_Ordner, "Kundendossier", "Korrespondenz", "Kundenbrief.docx")))
         f.Close()
     End Sub
 
