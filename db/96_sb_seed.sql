@@ -57,6 +57,8 @@ DROP TEMPORARY TABLE sb_seed;
 INSERT INTO partner (NRPAR00, BKPAR00, NRPARAD, saldiert, CDVIG00, AZEPL00, CDVSA00)
 SELECT v.nr, v.bez, CAST(v.nr AS CHAR), 0, 'N', 0, 0 FROM (SELECT 880001 AS nr, 'Muster Hans, Frauenfeld' AS bez UNION ALL SELECT 880002, 'Beispiel Anna, Weinfelden') v
 WHERE NOT EXISTS (SELECT 1 FROM partner p WHERE p.NRPAR00 = v.nr);
+INSERT INTO partnerperson (nrpar00, person_nrpar00)
+SELECT 880001, 100000001 FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM partnerperson pp WHERE pp.nrpar00 = 880001);
 INSERT INTO edoka_adressen (nrpar00, adresszeile1, adresszeile2, adresszeile3, adresszeile4, adresszeile5, adresszeile6,
   adresszeile7)
 SELECT v.nr, v.a1, v.a2, v.a3, v.a4, '', '', '' FROM (

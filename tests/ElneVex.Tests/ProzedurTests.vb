@@ -100,10 +100,11 @@ Public Class ProzedurTests
 
     <Fact>
     Public Sub BL_dossier_opens_the_partner_dossier_at_the_document()
+        Dim partner As Integer = CInt(TestDb.Scalar("select min(nrpar00) from blkunde where aktiv = 1"))
         Dim dossier As New frmBLDossier
         Try
-            TestDb.Scalar("update dokument set bldossier = 1 where dokumentid = @p0", Vertrag)
-            dossier.NRPar00 = 10000001
+            TestDb.Scalar("update dokument set bldossier = 1, nrpar00 = @p1 where dokumentid = @p0", Vertrag, partner)
+            dossier.NRPar00 = partner
             Ui.Open(dossier)
             For i As Integer = 0 To dossier.DokList.Splits(0).Rows.Count - 1
                 If CStr(dossier.DokList.Columns("dokumentid").CellValue(i)) = Vertrag Then dossier.DokList.Row = i
@@ -112,13 +113,13 @@ Public Class ProzedurTests
             Ui.Pump()
             Assert.Empty(Ui.Boxes)
             m_Liste = Offen(Of frmTrefferliste)()
-            Assert.Equal("10000001", m_Liste.txtnrpar00.Text)
-            Assert.Equal(" 10000001- 9402", CStr(m_Liste.tvstruktur.SelectedNode.Tag))
+            Assert.Equal(CStr(partner), m_Liste.txtnrpar00.Text)
+            Assert.Equal(" " & partner & "- 9402", CStr(m_Liste.tvstruktur.SelectedNode.Tag))
             Assert.Equal(Vertrag, CStr(m_Liste.DokList.Columns("dokumentid").Value))
         Finally
             If m_Liste IsNot Nothing Then m_Liste.Close()
             dossier.Close()
-            TestDb.Scalar("update dokument set bldossier = null where dokumentid = @p0", Vertrag)
+            TestDb.Scalar("update dokument set bldossier = null, nrpar00 = 10000001 where dokumentid = @p0", Vertrag)
         End Try
     End Sub
 
