@@ -300,6 +300,11 @@ Partial Public Class EDOKAMain
     ''' <summary>The employee's saved document searches (table suchprofil) in MenuItem46-55, spnr.</summary>
     Private Sub MenuItem45_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem45.Popup
         Dim mnu() As MenuItem = {MenuItem46, MenuItem47, MenuItem48, MenuItem49, MenuItem50, MenuItem51, MenuItem52, MenuItem53, MenuItem54, MenuItem55}
+        ' With a hit list open the menu shown is a merged copy (Mono copies the items): its own entries are set
+        Dim suche As MenuItem = CType(sender, MenuItem)
+        For i As Integer = 0 To mnu.Length - 1
+            mnu(i) = suche.MenuItems(mnu(i).Index)
+        Next
         Dim cmd As New SqlClient.SqlCommand("dbo.sp_get_suchprofile", conn.scoDBConnection)
         cmd.CommandType = CommandType.StoredProcedure
         cmd.Parameters.AddWithValue("@mitarbeiternr", MitarbeiterNr)
@@ -318,7 +323,7 @@ Partial Public Class EDOKAMain
                 mnu(i).Visible = False
             End If
         Next
-        MenuItem57.Visible = dt.Rows.Count > 0
+        suche.MenuItems(MenuItem57.Index).Visible = dt.Rows.Count > 0
     End Sub
 
     Private Sub MenuItem43_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem43.Click

@@ -69,8 +69,11 @@ Public Class DokumentsucheTests
             neu.cbSuchprofil.Text = "Testsuche"
             neu.btnSpeichern.PerformClick()
             neu.Close()
-            GetType(MenuItem).GetMethod("OnPopup", Flags).Invoke(main.MenuItem45, {EventArgs.Empty})
-            main.MenuItem45.MenuItems.Cast(Of MenuItem).Single(Function(m) m.Visible AndAlso m.Text = "Testsuche").PerformClick()
+            main.MenuItem17.PerformClick() ' with a hit list open the main window shows the menu merged with the list's
+            Dim datei As MenuItem = main.MdiChildren.OfType(Of frmTrefferliste).Single.MergedMenu.MenuItems.Cast(Of MenuItem).First(Function(m) m.Text = main.MenuItem1.Text)
+            Dim suche As MenuItem = datei.MenuItems.Cast(Of MenuItem).First(Function(m) m.Text = main.MenuItem45.Text)
+            GetType(MenuItem).GetMethod("OnPopup", Flags).Invoke(suche, {EventArgs.Empty})
+            suche.MenuItems.Cast(Of MenuItem).Single(Function(m) m.Visible AndAlso m.Text = "Testsuche").PerformClick()
             Ui.Pump()
             Dim gespeichert As frmSearchDoc = main.MdiChildren.OfType(Of frmSearchDoc).Single
             Assert.Empty(Ui.Boxes)
