@@ -119,7 +119,7 @@ Public Class ProzedurTests
         Finally
             If m_Liste IsNot Nothing Then m_Liste.Close()
             dossier.Close()
-            TestDb.Scalar("update dokument set bldossier = null, nrpar00 = 10000001 where dokumentid = @p0", Vertrag)
+            TestDb.Scalar("update dokument set bldossier = 0, nrpar00 = 10000001 where dokumentid = @p0", Vertrag)
         End Try
     End Sub
 
