@@ -154,6 +154,8 @@ Public Class MultiComboBox
     End Sub
 
     Private Sub m_Combo_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles m_Combo.Leave
+        ' Mono drops the selection on any key in the text, Escape too, while the text still shows the entry.
+        If m_Combo.SelectedIndex = -1 AndAlso m_Combo.Text <> "" Then m_Combo.SelectedIndex = m_Combo.FindStringExact(m_Combo.Text)
         If CheckNullValue AndAlso m_Combo.SelectedIndex = -1 AndAlso m_Combo.Text <> "" Then
             MsgBox(NullValueMessage, MsgBoxStyle.Exclamation)
             m_Combo.Text = ""

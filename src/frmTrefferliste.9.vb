@@ -121,6 +121,8 @@ Partial Public Class frmTrefferliste
         End If
     End Function
     Private Sub tvstruktur_AfterExpand(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvstruktur.AfterExpand
+        ' Windows selects the tree's first node when the tree gets focus; Mono leaves none.
+        If tvstruktur.SelectedNode Is Nothing Then tvstruktur.SelectedNode = tvstruktur.Nodes(0)
         If tvstruktur.SelectedNode.Text = "HOST " Then
             ' OnAfterExpand makes the nested expand and select events exit during ExpandAll.
             OnAfterExpand = True

@@ -715,6 +715,8 @@ Public Class frmVorlagenauswahl
     End Sub
 
     Private Sub ContextMenu1_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu1.Popup
+        ' Windows selects the tree's first node when the tree gets focus; Mono leaves none.
+        If TVStruktur.SelectedNode Is Nothing Then TVStruktur.SelectedNode = TVStruktur.Nodes(0)
         ' Preview is offered only for document types.
         If TagArt(TVStruktur.SelectedNode.Tag) <> "DT_" Then
             MenuItem6.Enabled = False

@@ -88,11 +88,17 @@ Public Class DokumentTests
         f.CreateDocument = False
         Ui.Open(f)
         Assert.True(f.TabControl2.Enabled)
+        Dim status As Object = TestDb.Scalar("select statusnr from dokument where dokumentid = @p0", id)
+        ' Escape in the status list (the key's character, as the keyboard sends it), then on to the remark.
+        f.cbdokumentstatus.Select()
+        GetType(ComboBox).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.cbdokumentstatus, {Message.Create(f.cbdokumentstatus.Handle, &H102, New IntPtr(27), IntPtr.Zero)})
+        f.txtBemerkung.Select()
         f.txtBemerkung.Text = "Zweite Fassung"
         f.btnWeiter.PerformClick()
         Ui.Pump()
         Assert.Empty(Ui.Boxes)
         Assert.Equal("Zweite Fassung", TestDb.Scalar("select bemerkung from dokument where dokumentid = @p0", id))
+        Assert.Equal(status, TestDb.Scalar("select statusnr from dokument where dokumentid = @p0", id))
         For i As Integer = 1 To 100
             If Globals.NewFileWacher.FilesToWatch.Count = 0 Then Exit For
             Ui.Pump(100)

@@ -50,6 +50,9 @@ Public Class PlattformTests
         Dim vorher As List(Of Object) = Ui.Liste("select dokumentid from dokument where nrpar00 = 880002")
         Ui.Dialog = Sub(v)
                         Dim va = CType(v, frmVorlagenauswahl)
+                        ' First a right click in the tree, off its nodes, before a template is chosen.
+                        GetType(Control).GetMethod("OnMouseDown", Flags).Invoke(va.TVStruktur, {New MouseEventArgs(MouseButtons.Right, 1, 5, va.TVStruktur.Height - 5, 0)})
+                        GetType(ContextMenu).GetMethod("OnPopup", Flags).Invoke(va.ContextMenu1, {EventArgs.Empty})
                         va.TVStruktur.SelectedNode = Knoten(va.TVStruktur.Nodes, "DT_9701")
                         Ui.Dialog = Sub(p)
                                         Dim ps = CType(p, FrmPartnersuche)

@@ -47,6 +47,18 @@ Public Class TrefferlisteTests
     End Function
 
     <Fact>
+    Public Sub Partner_opened_with_plus_before_one_is_selected_shows_his_accounts()
+        Try
+            Dim partner As TreeNode = Knoten(m_Liste.tvstruktur.Nodes, "100000002")
+            partner.Expand() ' what Mono's tree does on the mouse down on "+", before the form's MouseDown selects a node
+            Ui.Pump()
+            Assert.NotNull(Knoten(partner.Nodes, "10000003"))
+        Finally
+            m_Liste.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Partner_is_found_his_documents_show_and_a_status_change_is_shown()
         Dim vorher As Integer = CInt(TestDb.Scalar("select coalesce(max(statushistorynr), 0) from statushistory"))
         Dim meldungen As Integer = CInt(TestDb.Scalar("select coalesce(max(messagenr), 0) from message"))
