@@ -97,7 +97,8 @@ Namespace C1.Win.C1TrueDBGrid
             rv(c.DataField) = c.Conv(value)
             ' Set while the grid has no focus, the value goes into the table at once, as leaving the grid stores a row's edits.
             If AllowUpdateOnBlur AndAlso Not ContainsFocus AndAlso rv IsNot _newRv Then rv.EndEdit()
-            InvalidateRow(row)
+            ' A row that the stored value filters out (a note set inactive) is no longer there to redraw.
+            If row < Rows.Count Then InvalidateRow(row)
         End Sub
 
 #Region "Binding"
@@ -138,6 +139,9 @@ Namespace C1.Win.C1TrueDBGrid
             Quiet += 1
             Try
                 If BindingContext Is Nothing Then BindingContext = New BindingContext
+                ' Mono's DataGridView binds its source again when its handle is made (a hidden tab page shown first), which
+                ' would drop the column setup made after binding: the handle is made before.
+                If Not IsHandleCreated Then CreateHandle()
                 _view = v : _newRv = Nothing
                 MyBase.DataSource = v
             Finally

@@ -75,8 +75,9 @@ Public Class DokumentTests
     End Sub
 
     <Fact>
-    Public Sub Document_opened_again_in_Word_is_saved_back_with_its_changed_remark()
+    Public Sub Document_opened_again_in_Word_is_saved_back_with_its_changed_remark_and_its_note_edited_and_deleted()
         Dim id As String = Erstellen()
+        TestDb.Scalar("insert into notizen (notiznr, dokumentid, betreff, notiz, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer, ersteller) select coalesce(max(notiznr), 0) + 1, @p0, 'Alt', 'Text', 1, 1, now(), now(), @p1, @p1 from notizen", id, Globals.MitarbeiterNr)
         Globals.DivFnkt.Status_Dokumentbearbeitung(1, id, False, "")
         Dim f As New frmDokumentbearbeitung
         f.Profilnr = 990401
@@ -88,11 +89,24 @@ Public Class DokumentTests
         f.CreateDocument = False
         Ui.Open(f)
         Assert.True(f.TabControl2.Enabled)
+        f.TabControl2.SelectedTab = f.TabPage5
+        Ui.Pump()
+        ' The notes grid shows the note columns as set up (locked) while its page was hidden.
+        Dim spalten = f.Notizlist.Splits(0).DisplayColumns
+        Assert.Equal({"betreff", "notiz", "mutiert_am", "mutierer"}, Enumerable.Range(0, spalten.Count).Where(Function(i) spalten(i).Visible).Select(Function(i) f.Notizlist.Columns(i).DataField))
+        Assert.True(spalten("betreff").Locked)
+        Ui.Dialog = Sub(d)
+                        CType(d, frmNotizen).TextBox1.Text = "Neu"
+                        CType(d, frmNotizen).BtnOK.PerformClick()
+                    End Sub
+        f.MnuEditNotiz.PerformClick()
+        f.MnuDeleteNotiz.PerformClick()
         f.txtBemerkung.Text = "Zweite Fassung"
         f.btnWeiter.PerformClick()
         Ui.Pump()
         Assert.Empty(Ui.Boxes)
         Assert.Equal("Zweite Fassung", TestDb.Scalar("select bemerkung from dokument where dokumentid = @p0", id))
+        Assert.Equal("Neu", TestDb.Scalar("select betreff from notizen where dokumentid = @p0 and not aktiv", id))
         For i As Integer = 1 To 100
             If Globals.NewFileWacher.FilesToWatch.Count = 0 Then Exit For
             Ui.Pump(100)
