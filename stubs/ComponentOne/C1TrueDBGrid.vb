@@ -159,6 +159,8 @@ Namespace C1.Win.C1TrueDBGrid
             End Get
             Set(value As Integer)
                 If value < 0 OrElse value >= Rows.Count OrElse value = CurrentCellAddress.Y Then Return
+                ' The marked rows stay marked (Mono's DataGridView clears them when the current row moves).
+                Dim marked = SelectedRows.Cast(Of Integer).ToList()
                 Dim c = CurrentCellAddress.X
                 If c < 0 OrElse Not MyBase.Columns(c).Visible Then
                     Dim fc = MyBase.Columns.GetFirstColumn(DataGridViewElementStates.Visible)
@@ -169,6 +171,7 @@ Namespace C1.Win.C1TrueDBGrid
                 ElseIf _view IsNot Nothing Then
                     BindingContext(_view).Position = value
                 End If
+                For Each r In marked : MyBase.Rows(r).Selected = True : Next
             End Set
         End Property
 
@@ -434,7 +437,13 @@ Namespace C1.Win.C1TrueDBGrid
 
         Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
             If NewRowArea().Contains(e.Location) Then AddNewRow()
+            ' A right click leaves the marked rows marked; a click on a record selector makes its row current as well
+            ' (Mono's DataGridView clears the marks on any click and only marks the row of a record selector).
+            Dim marked = If(e.Button = MouseButtons.Right, SelectedRows.Cast(Of Integer).ToList(), New List(Of Integer))
             MyBase.OnMouseDown(e)
+            For Each r In marked : MyBase.Rows(r).Selected = True : Next
+            Dim h = HitTest(e.X, e.Y)
+            If e.Button = MouseButtons.Left AndAlso h.Type = DataGridViewHitTestType.RowHeader Then Bookmark = h.RowIndex
         End Sub
 
         Protected Overrides Function ProcessDataGridViewKey(e As KeyEventArgs) As Boolean

@@ -188,6 +188,26 @@ Public Class SysadminTests
     ''' error box (a modal one is closed when it shows), then it is closed.
     ''' </summary>
     <Fact>
+    Public Sub Query_chosen_by_its_record_selector_is_taken_into_the_query_analyzer()
+        TestDb.Scalar("delete from sqlqueries where querynr in (990201, 990202); insert into sqlqueries (querynr, query, beschreibung, aktiv, mandantnr) values (990201, 'select 1', 'Erste', 1, 1), (990202, 'select 2', 'Zweite', 1, 1)")
+        Dim f As New frmQuery
+        Try
+            Ui.Open(f)
+            Ui.Dialog = Sub(d)
+                            Dim q = CType(d, frmDomainSQLQueries)
+                            Ui.Click(q.DomainList, RowOf(q.DomainList, "querynr", 990202))
+                            Ui.Press(q.ToolBar1, 0)
+                        End Sub
+            Ui.Press(f.ToolBar1, 5)
+            Assert.Empty(Ui.Boxes)
+            Assert.Equal("select 2", f.TextBox1.Text)
+        Finally
+            f.Close()
+            TestDb.Scalar("delete from sqlqueries where querynr in (990201, 990202)")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Every_node_of_the_sysadmin_tree_opens_its_form_without_an_error()
         Dim main As New EDOKAMain
         Dim mehrfachdruck As frmMehrfachdruck = Globals.fMehrfachdruck

@@ -95,4 +95,28 @@ Public Class TrefferlisteTests
             TestDb.Scalar("delete from message where dokumentid = @p0 and messagenr > @p1", Dokument, meldungen)
         End Try
     End Sub
+    <Fact>
+    Public Sub Multiple_delete_lists_the_marked_documents_when_the_right_click_is_on_a_marked_one()
+        Const Kopie As String = "OFFEDK0002020000009499"
+        TestDb.Scalar("drop temporary table if exists t; create temporary table t as select * from dokument where dokumentid = @p0; update t set dokumentid = @p1; insert into dokument select * from t; drop temporary table t", Dokument, Kopie)
+        Try
+            Partner_Eingeben("10.000.001")
+            Ordner_Waehlen("10000001", 9402)
+            m_Liste.cbmultiselect.Checked = True
+            m_Liste.DokList.SelectedRows.Add(0)
+            m_Liste.DokList.SelectedRows.Add(1)
+            Ui.Click(m_Liste.DokList, 1, "dokumentid", MouseButtons.Right)
+            Dim zeilen As Integer = -1
+            Ui.Dialog = Sub(d)
+                            zeilen = CType(d, frmMultiDelete).DokList.Splits(0).Rows.Count
+                            CType(d, frmMultiDelete).btnCancel.PerformClick()
+                        End Sub
+            m_Liste.mnuDokumenteAufhebenLoeschen.PerformClick()
+            Assert.Empty(Ui.Boxes)
+            Assert.Equal(2, zeilen)
+        Finally
+            m_Liste.Close()
+            Ui.Entfernen(Kopie)
+        End Try
+    End Sub
 End Class

@@ -90,6 +90,16 @@ Public Module Ui
         Pump()
     End Sub
 
+    ''' <summary>A click of the user with button on the cell of column field in row row of the grid (no field: the row's record selector).</summary>
+    Public Sub Click(ByVal grid As DataGridView, ByVal row As Integer, Optional ByVal field As String = Nothing, Optional ByVal button As MouseButtons = MouseButtons.Left)
+        Dim col = If(field Is Nothing, -1, grid.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.DataPropertyName = field).Index)
+        Dim r = grid.GetCellDisplayRectangle(col, row, False)
+        Dim e As New MouseEventArgs(button, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)
+        GetType(Control).GetMethod("OnMouseDown", Flags).Invoke(grid, {e})
+        GetType(Control).GetMethod("OnMouseUp", Flags).Invoke(grid, {e})
+        Pump()
+    End Sub
+
     ''' <summary>A click on button i of the toolbar.</summary>
     Public Sub Press(ByVal bar As ToolBar, ByVal i As Integer)
         GetType(ToolBar).GetMethod("OnButtonClick", Flags).Invoke(bar, {New ToolBarButtonClickEventArgs(bar.Buttons(i))})
