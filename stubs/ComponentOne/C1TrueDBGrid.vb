@@ -97,7 +97,8 @@ Namespace C1.Win.C1TrueDBGrid
             rv(c.DataField) = c.Conv(value)
             ' Set while the grid has no focus, the value goes into the table at once, as leaving the grid stores a row's edits.
             If AllowUpdateOnBlur AndAlso Not ContainsFocus AndAlso rv IsNot _newRv Then rv.EndEdit()
-            InvalidateRow(row)
+            ' A row that the stored value filters out (a note set inactive) is no longer there to redraw.
+            If row < Rows.Count Then InvalidateRow(row)
         End Sub
 
 #Region "Binding"
@@ -138,6 +139,9 @@ Namespace C1.Win.C1TrueDBGrid
             Quiet += 1
             Try
                 If BindingContext Is Nothing Then BindingContext = New BindingContext
+                ' Mono's DataGridView binds its source again when its handle is made (a hidden tab page shown first), which
+                ' would drop the column setup made after binding: the handle is made before.
+                If Not IsHandleCreated Then CreateHandle()
                 _view = v : _newRv = Nothing
                 MyBase.DataSource = v
             Finally
@@ -155,6 +159,8 @@ Namespace C1.Win.C1TrueDBGrid
             End Get
             Set(value As Integer)
                 If value < 0 OrElse value >= Rows.Count OrElse value = CurrentCellAddress.Y Then Return
+                ' The marked rows stay marked (Mono's DataGridView clears them when the current row moves).
+                Dim marked = SelectedRows.Cast(Of Integer).ToList()
                 Dim c = CurrentCellAddress.X
                 If c < 0 OrElse Not MyBase.Columns(c).Visible Then
                     Dim fc = MyBase.Columns.GetFirstColumn(DataGridViewElementStates.Visible)
@@ -165,6 +171,7 @@ Namespace C1.Win.C1TrueDBGrid
                 ElseIf _view IsNot Nothing Then
                     BindingContext(_view).Position = value
                 End If
+                For Each r In marked : MyBase.Rows(r).Selected = True : Next
             End Set
         End Property
 
@@ -430,7 +437,13 @@ Namespace C1.Win.C1TrueDBGrid
 
         Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
             If NewRowArea().Contains(e.Location) Then AddNewRow()
+            ' A right click leaves the marked rows marked; a click on a record selector makes its row current as well
+            ' (Mono's DataGridView clears the marks on any click and only marks the row of a record selector).
+            Dim marked = If(e.Button = MouseButtons.Right, SelectedRows.Cast(Of Integer).ToList(), New List(Of Integer))
             MyBase.OnMouseDown(e)
+            For Each r In marked : MyBase.Rows(r).Selected = True : Next
+            Dim h = HitTest(e.X, e.Y)
+            If e.Button = MouseButtons.Left AndAlso h.Type = DataGridViewHitTestType.RowHeader Then Bookmark = h.RowIndex
         End Sub
 
         Protected Overrides Function ProcessDataGridViewKey(e As KeyEventArgs) As Boolean
