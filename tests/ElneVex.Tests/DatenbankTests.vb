@@ -24,22 +24,6 @@ Public Class DatenbankTests
         m_Main.Dispose()
     End Sub
 
-    Private Shared Function RowOf(ByVal grid As C1.Win.C1TrueDBGrid.C1TrueDBGrid, ByVal field As String, ByVal value As Object) As Integer
-        For i As Integer = 0 To grid.Splits(0).Rows.Count - 1
-            If CStr(grid.Columns(field).CellValue(i)) = CStr(value) Then Return i
-        Next
-        Return -1
-    End Function
-
-    Private Shared Function Knoten(ByVal nodes As TreeNodeCollection, ByVal tag As Integer) As TreeNode
-        For Each n As TreeNode In nodes
-            If CInt(n.Tag) = tag Then Return n
-            Dim k As TreeNode = Knoten(n.Nodes, tag)
-            If k IsNot Nothing Then Return k
-        Next
-        Return Nothing
-    End Function
-
     ''' <summary>The sysadmin tree as the main menu opens it.</summary>
     Private Function Menu() As _frmSysadminMenu
         If m_Menu Is Nothing Then
@@ -287,13 +271,9 @@ Public Class DatenbankTests
     Private Shared Function Vorlage(ByVal tag As String) As Action(Of Form)
         Return Sub(d)
                    Dim va As frmVorlagenauswahl = CType(d, frmVorlagenauswahl)
-                   va.TVStruktur.SelectedNode = va.TVStruktur.Nodes.Cast(Of TreeNode).SelectMany(AddressOf Alle).Single(Function(n) CStr(n.Tag) = tag)
+                   va.TVStruktur.SelectedNode = Knoten(va.TVStruktur.Nodes).Single(Function(n) CStr(n.Tag) = tag)
                    va.MnuDokumenterstellen.PerformClick()
                End Sub
-    End Function
-
-    Private Shared Function Alle(ByVal n As TreeNode) As IEnumerable(Of TreeNode)
-        Return {n}.Concat(n.Nodes.Cast(Of TreeNode).SelectMany(AddressOf Alle))
     End Function
 
     Private Shared ReadOnly Weiter As Action(Of Form) = Sub(d) CType(d, frmDokumentbearbeitung).btnWeiter.PerformClick()

@@ -98,16 +98,6 @@ Public Class DokumentjobsTests
         f.Dispose()
     End Sub
 
-    ''' <summary>The node whose tag is tag, anywhere in the tree.</summary>
-    Private Shared Function Knoten(ByVal nodes As TreeNodeCollection, ByVal tag As String) As TreeNode
-        For Each n As TreeNode In nodes
-            If CStr(n.Tag) = tag Then Return n
-            Dim k As TreeNode = Knoten(n.Nodes, tag)
-            If k IsNot Nothing Then Return k
-        Next
-        Return Nothing
-    End Function
-
     ''' <summary>
     ''' The user's package (two templates, filed in his package folder) is edited, then copied into that folder, each in the
     ''' definition form that the favourites' menu opens, saved with the toolbar's save button and closed.

@@ -28,17 +28,6 @@ Public Class EditorTests
         Return Application.OpenForms.Cast(Of Form).Except(vorher).FirstOrDefault()
     End Function
 
-    Private Shared Function Knoten(ByVal nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
-        Return nodes.Cast(Of TreeNode).SelectMany(Function(n) {n}.Concat(Knoten(n.Nodes)))
-    End Function
-
-    Private Shared Function RowOf(ByVal grid As C1.Win.C1TrueDBGrid.C1TrueDBGrid, ByVal field As String, ByVal value As Object) As Integer
-        For i As Integer = 0 To grid.Splits(0).Rows.Count - 1
-            If CStr(grid.Columns(field).CellValue(i)) = CStr(value) Then Return i
-        Next
-        Return -1
-    End Function
-
     ''' <summary>The permission list holds the five permissions the code sets (anzeigen to abschliessen); linking shows no message; a permission checked is saved.</summary>
     <Fact>
     Public Sub Role_is_linked_to_a_document_type_without_a_message()

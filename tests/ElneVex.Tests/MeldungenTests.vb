@@ -38,13 +38,6 @@ Public Class MeldungenTests
         Ui.Pump()
     End Sub
 
-    Private Shared Function RowOf(ByVal grid As C1.Win.C1TrueDBGrid.C1TrueDBGrid, ByVal field As String, ByVal value As Object) As Integer
-        For i As Integer = 0 To grid.Splits(0).Rows.Count - 1
-            If CStr(grid.Columns(field).CellValue(i)) = CStr(value) Then Return i
-        Next
-        Return -1
-    End Function
-
     <Fact>
     Public Sub Message_sent_to_the_user_shows_as_unread_and_opens()
         m_Main.MenuItem39.PerformClick()

@@ -36,15 +36,6 @@ Public Class PlattformTests
         Aufraeumen()
     End Sub
 
-    Private Shared Function Knoten(ByVal nodes As TreeNodeCollection, ByVal tag As String) As TreeNode
-        For Each n As TreeNode In nodes
-            If CStr(n.Tag) = tag Then Return n
-            Dim k As TreeNode = Knoten(n.Nodes, tag)
-            If k IsNot Nothing Then Return k
-        Next
-        Return Nothing
-    End Function
-
     <Fact>
     Public Sub Document_created_from_the_main_menu_leaves_the_main_window_enabled()
         Dim vorher As List(Of Object) = Ui.Liste("select dokumentid from dokument where nrpar00 = 880002")

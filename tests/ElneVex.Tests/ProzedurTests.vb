@@ -27,16 +27,6 @@ Public Class ProzedurTests
         Ui.Pump()
     End Sub
 
-    ''' <summary>The node whose tag (trimmed) is tag, anywhere in the tree.</summary>
-    Private Function Knoten(ByVal nodes As TreeNodeCollection, ByVal tag As String) As TreeNode
-        For Each n As TreeNode In nodes
-            If Trim(CStr(n.Tag)) = tag Then Return n
-            Dim k As TreeNode = Knoten(n.Nodes, tag)
-            If k IsNot Nothing Then Return k
-        Next
-        Return Nothing
-    End Function
-
     ''' <summary>The user clicks the folder of the partner whose number is ordner.</summary>
     Private Sub Ordner(ByVal partner As String, ByVal ordner As Integer)
         m_Liste.tvstruktur.SelectedNode = Knoten(m_Liste.tvstruktur.Nodes, partner & "- " & ordner)
@@ -45,9 +35,7 @@ Public Class ProzedurTests
 
     ''' <summary>The user clicks the document's row.</summary>
     Private Sub Zeile(ByVal dokumentid As String)
-        For i As Integer = 0 To m_Liste.DokList.Splits(0).Rows.Count - 1
-            If CStr(m_Liste.DokList.Columns("dokumentid").CellValue(i)) = dokumentid Then m_Liste.DokList.Row = i
-        Next
+        m_Liste.DokList.Row = RowOf(m_Liste.DokList, "dokumentid", dokumentid)
         Ui.Pump()
         Assert.Equal(dokumentid, CStr(m_Liste.DokList.Columns("dokumentid").Value))
     End Sub

@@ -43,15 +43,6 @@ Public Class SerienbriefTests
         Ui.Dialog = naechster
     End Sub
 
-    Private Shared Function Knoten(ByVal nodes As TreeNodeCollection, ByVal tag As String) As TreeNode
-        For Each n As TreeNode In nodes
-            If CStr(n.Tag) = tag Then Return n
-            Dim k As TreeNode = Knoten(n.Nodes, tag)
-            If k IsNot Nothing Then Return k
-        Next
-        Return Nothing
-    End Function
-
     ''' <summary>An input box (InputBox) answered with text.</summary>
     Private Shared Function Eingabe(ByVal text As String) As Action(Of Form)
         Return Sub(d)

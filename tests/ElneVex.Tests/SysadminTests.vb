@@ -6,13 +6,6 @@ Public Class SysadminTests
         Ui.Login()
     End Sub
 
-    Private Shared Function RowOf(ByVal grid As C1.Win.C1TrueDBGrid.C1TrueDBGrid, ByVal field As String, ByVal value As Object) As Integer
-        For i As Integer = 0 To grid.Splits(0).Rows.Count - 1
-            If CStr(grid.Columns(field).CellValue(i)) = CStr(value) Then Return i
-        Next
-        Return -1
-    End Function
-
     <Fact>
     Public Sub Domain_editor_grid_shows_its_rows_and_raises_RowColChange_when_the_user_moves()
         TestDb.Scalar("delete from team where teamnr in (990101, 990102)")
@@ -178,10 +171,6 @@ Public Class SysadminTests
             TestDb.Scalar("delete from dokumenttyp where bezeichnung = 'Testdokumenttyp 990'")
         End Try
     End Sub
-
-    Private Shared Function Knoten(ByVal nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
-        Return nodes.Cast(Of TreeNode).SelectMany(Function(n) {n}.Concat(Knoten(n.Nodes)))
-    End Function
 
     ''' <summary>
     ''' From the program's start: every node of the menu is selected and double-clicked; a form must open without an

@@ -23,28 +23,11 @@ Public Class TrefferlisteTests
         Ui.Pump()
     End Sub
 
-    ''' <summary>The node whose tag (trimmed) is tag, anywhere in the tree.</summary>
-    Private Function Knoten(ByVal nodes As TreeNodeCollection, ByVal tag As String) As TreeNode
-        For Each n As TreeNode In nodes
-            If Trim(CStr(n.Tag)) = tag Then Return n
-            Dim k As TreeNode = Knoten(n.Nodes, tag)
-            If k IsNot Nothing Then Return k
-        Next
-        Return Nothing
-    End Function
-
     ''' <summary>The user clicks the folder of document type dokumentart under the partner.</summary>
     Private Sub Ordner_Waehlen(ByVal partner As String, ByVal dokumentart As Integer)
         m_Liste.tvstruktur.SelectedNode = Knoten(m_Liste.tvstruktur.Nodes, partner & "- " & dokumentart)
         Ui.Pump()
     End Sub
-
-    Private Function Zeile(ByVal dokumentid As String) As Integer
-        For i As Integer = 0 To m_Liste.DokList.Splits(0).Rows.Count - 1
-            If CStr(m_Liste.DokList.Columns("dokumentid").CellValue(i)) = dokumentid Then Return i
-        Next
-        Return -1
-    End Function
 
     <Fact>
     Public Sub Partner_is_found_his_documents_show_and_a_status_change_is_shown()
@@ -62,12 +45,12 @@ Public Class TrefferlisteTests
             Assert.Equal("10000002", m_Liste.txtnrpar00.Text)
             Assert.Null(Knoten(m_Liste.tvstruktur.Nodes, "100000002"))
             Ordner_Waehlen("10000002", 9402)
-            Assert.True(Zeile("OFFEDK0002020000009404") >= 0)
+            Assert.True(RowOf(m_Liste.DokList, "dokumentid", "OFFEDK0002020000009404") >= 0)
 
             Partner_Eingeben("10.000.001")
             Ordner_Waehlen("10000001", 9402)
-            Assert.Equal(-1, Zeile("OFFEDK0002020000009404"))
-            m_Liste.DokList.Row = Zeile(Dokument)
+            Assert.Equal(-1, RowOf(m_Liste.DokList, "dokumentid", "OFFEDK0002020000009404"))
+            m_Liste.DokList.Row = RowOf(m_Liste.DokList, "dokumentid", Dokument)
             Ui.Pump()
             Assert.Equal(Dokument, m_Liste.TextBox1.Text)
             Assert.Equal("in Bearbeitung", m_Liste.TextBox11.Text)

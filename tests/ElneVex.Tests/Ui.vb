@@ -96,6 +96,24 @@ Public Module Ui
         Pump()
     End Sub
 
+    ''' <summary>The first row of the grid whose cell in column field reads value, or -1.</summary>
+    Public Function RowOf(ByVal grid As C1.Win.C1TrueDBGrid.C1TrueDBGrid, ByVal field As String, ByVal value As Object) As Integer
+        For i As Integer = 0 To grid.Splits(0).Rows.Count - 1
+            If CStr(grid.Columns(field).CellValue(i)) = CStr(value) Then Return i
+        Next
+        Return -1
+    End Function
+
+    ''' <summary>All nodes of the tree, each before its children.</summary>
+    Public Function Knoten(ByVal nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        Return nodes.Cast(Of TreeNode).SelectMany(Function(n) {n}.Concat(Knoten(n.Nodes)))
+    End Function
+
+    ''' <summary>The first node whose tag (trimmed) is tag, anywhere in the tree, or Nothing.</summary>
+    Public Function Knoten(ByVal nodes As TreeNodeCollection, ByVal tag As String) As TreeNode
+        Return Knoten(nodes).FirstOrDefault(Function(n) Trim(CStr(n.Tag)) = tag)
+    End Function
+
     ' The dialog must be closed once the test's action on it is done; if not, or if the action fails, that is noted.
     Private Sub Bedienen(ByVal d As Action(Of Form), ByVal f As Form)
         Try

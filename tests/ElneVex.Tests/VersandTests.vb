@@ -13,15 +13,6 @@ Public Class VersandTests
         Ui.Login()
     End Sub
 
-    Private Shared Function Knoten(ByVal nodes As TreeNodeCollection, ByVal tag As String) As TreeNode
-        For Each n As TreeNode In nodes
-            If Trim(CStr(n.Tag)) = tag Then Return n
-            Dim k As TreeNode = Knoten(n.Nodes, tag)
-            If k IsNot Nothing Then Return k
-        Next
-        Return Nothing
-    End Function
-
     <Fact>
     Public Sub Link_to_a_document_goes_to_the_mail_program()
         Const Dokument As String = "OFFEDK0002020000009402"
