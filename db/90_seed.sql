@@ -39,6 +39,11 @@ INSERT INTO office_2010_params (nreintrag, param, binfile) VALUES
     '<QUAVARELMakroLib></QUAVARELMakroLib>', '</Configuration>', CHAR(10))),
   (2, 'False', NULL), (3, 'False', NULL), (4, '0', NULL), (5, 'False', NULL), (6, 'False', NULL), (7, 'False', NULL);
 
+-- Application parameters read at the start (Get_Office2016_Params: number, name, value): 110 no Office 2016 folders,
+-- 180 each document in editing keeps its recovery file (.olib) in the temporary folder until it is stored.
+INSERT INTO office_2016_windownames (nreintrag, applikation, windowname) VALUES (110, 'Office 2016 verwenden', 'False'),
+  (180, 'use Olibfile', 'True');
+
 -- Texts of the start, exit and print messages (German, sprache 1).
 INSERT INTO meldungstexte (meldungstextnr, sprache, inhalt, Beschreibung, aktiv, erstellt_am, mutiert_am, mutierer, mandantnr) VALUES
   (1, 1, 'Wollen Sie EDOKA beenden?', 'Programmende', 1, NOW(3), NOW(3), 0, 1),

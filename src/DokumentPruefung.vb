@@ -53,10 +53,9 @@ Public Class DokumentPruefung
 
     End Sub
     Public Sub restart_dokumentbearbeitung(ByVal olibdata As DataSet, ByVal filename As String)
-        ' The office document must exist in the temporary folder under the name in the first
-        ' Save_Dokument row. Otherwise the user is told, nothing is restored and the .olib file
-        ' stays in place.
-        If System.IO.File.Exists(IO.Path.Combine(Applikationsdaten.Rows(AppldataRow).Item("pfad_temporaer_dokumente"), olibdata.Tables("Save_Dokument").Rows(0).Item("dokumentname"))) Then
+        ' The office document must exist under the file name in the Allgemein row. Otherwise the
+        ' user is told, nothing is restored and the .olib file stays in place.
+        If System.IO.File.Exists(olibdata.Tables("Allgemein").Rows(0).Item("Dokumentfilename")) Then
         Else
             MsgBox("Das Office-Dokument ist nicht vorhanden")
             Exit Sub
@@ -98,16 +97,16 @@ Public Class DokumentPruefung
         ' other value restores nothing.
         Select Case olibdata.Tables("Allgemein").Rows(0).Item("Applicationtype")
             Case 1
-                Wordarbeit.Dokumentfilename = IO.Path.Combine(Applikationsdaten.Rows(AppldataRow).Item("pfad_temporaer_dokumente"), olibdata.Tables("Save_Dokument").Rows(0).Item("dokumentname"))
+                Wordarbeit.Dokumentfilename = olibdata.Tables("Allgemein").Rows(0).Item("Dokumentfilename")
                 Wordarbeit.StartWord()
-                Wordarbeit.LoadWord(IO.Path.Combine(Applikationsdaten.Rows(AppldataRow).Item("pfad_temporaer_dokumente"), olibdata.Tables("Save_Dokument").Rows(0).Item("dokumentname")))
+                Wordarbeit.LoadWord(olibdata.Tables("Allgemein").Rows(0).Item("Dokumentfilename"))
                 ' The .olib file is deleted only after Word has loaded the document, so an
                 ' exception before this point leaves it for the next Check_Olib run.
                 System.IO.File.Delete(filename)
             Case 2
-                Wordarbeit.Dokumentfilename = IO.Path.Combine(Applikationsdaten.Rows(AppldataRow).Item("pfad_temporaer_dokumente"), olibdata.Tables("Save_Dokument").Rows(0).Item("dokumentname"))
+                Wordarbeit.Dokumentfilename = olibdata.Tables("Allgemein").Rows(0).Item("Dokumentfilename")
                 Wordarbeit.StartExcel(False)
-                Wordarbeit.LoadExcel(IO.Path.Combine(Applikationsdaten.Rows(AppldataRow).Item("pfad_temporaer_dokumente"), olibdata.Tables("Save_Dokument").Rows(0).Item("dokumentname")))
+                Wordarbeit.LoadExcel(olibdata.Tables("Allgemein").Rows(0).Item("Dokumentfilename"))
 
             Case Else
         End Select

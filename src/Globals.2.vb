@@ -51,7 +51,7 @@ Public Class NewFileCheck
         Dim ts As String = Now.ToString("yyyyMMddHHmmssFFF")
         ' File name is "<timestamp>_<DokumentID>.olib" in the temp folder. It is kept in a shared
         ' field that Save_Wordlibdata writes to.
-        Filename = Applikationsdaten.Rows(AppldataRow)!pfad_temporaer_dokumente + "\" + ts + "_" + wlib.DokumentID + ".olib"
+        Filename = IO.Path.Combine(Applikationsdaten.Rows(AppldataRow)!pfad_temporaer_dokumente, ts + "_" + wlib.DokumentID + ".olib")
         Try
             If UseOlibFile Then
                 Save_Wordlibdata(wlib, Apptype)

@@ -25,7 +25,7 @@ Public Class PlattformTests
     Private Sub Aufraeumen()
         TestDb.Scalar("delete from message where titel = 'Testmeldung Plattform'; delete from edex_sb_serienbrief where serienbriefnr = 990801")
         Ui.Entfernen(Testdokument)
-        For Each datei As String In {Testdokument & ".docx", "1_" & Testdokument & ".olib", "EDKB08Struktur.xml", "990801_EDKB08_Import.xml"}
+        For Each datei As String In {"EDKB08Struktur.xml", "990801_EDKB08_Import.xml"}
             IO.File.Delete(IO.Path.Combine(m_Temp, datei))
         Next
         If IO.Directory.Exists(m_Ordner) Then IO.Directory.Delete(m_Ordner, True)
@@ -45,8 +45,8 @@ Public Class PlattformTests
         Return Nothing
     End Function
 
-    <Fact>
-    Public Sub Document_created_from_the_main_menu_leaves_the_main_window_enabled()
+    ''' <summary>A document of type 9701 for partner 880002, made through Extras "Dokument erstellen" (MenuItem70); returns its id.</summary>
+    Private Function Erstellen() As String
         Dim vorher As List(Of Object) = Ui.Liste("select dokumentid from dokument where nrpar00 = 880002")
         Ui.Dialog = Sub(v)
                         Dim va = CType(v, frmVorlagenauswahl)
@@ -63,7 +63,12 @@ Public Class PlattformTests
         m_Main.MenuItem70.PerformClick()
         Ui.Pump()
         Assert.Empty(Ui.Boxes)
-        Dim id As String = CStr(Assert.Single(Ui.Liste("select dokumentid from dokument where nrpar00 = 880002").Except(vorher)))
+        Return CStr(Assert.Single(Ui.Liste("select dokumentid from dokument where nrpar00 = 880002").Except(vorher)))
+    End Function
+
+    <Fact>
+    Public Sub Document_created_from_the_main_menu_leaves_the_main_window_enabled()
+        Dim id As String = Erstellen()
         Assert.True(Ui.Gespeichert(id))
         Ui.Entfernen(id)
         Assert.True(m_Main.Enabled)
@@ -157,23 +162,21 @@ Public Class PlattformTests
 
     <Fact>
     Public Sub Interrupted_edit_is_resumed_from_its_recovery_file()
-        TestDb.Scalar("create temporary table t as select * from dokument where dokumentid = 'OFFEDK0002020000009404'; " &
-                      "update t set dokumentid = @p0, dokumentname = concat(@p0, '.docx'); insert into dokument select * from t; drop temporary table t", Testdokument)
-        Assert.True(New DocMgmt().Get_From_DB("OFFEDK0002020000009404", IO.Path.Combine(m_Temp, Testdokument & ".docx")))
-        Dim olib As New DataSet
-        Dim allgemein As DataTable = olib.Tables.Add("Allgemein")
-        For Each spalte As String In {"save_historystatus", "save_historystatusbr", "dokumentid", "CreateDoc", "Dokumentidbr", "Dokumentcoldindex_Changed",
-                                      "dokumentid_changed", "Dokumentcoldindex_Changedbr", "dokumentid_changedbr", "Applicationtype"}
-            allgemein.Columns.Add(spalte)
-        Next
-        allgemein.Rows.Add("0", "0", Testdokument, "False", "", "False", "False", "False", "False", "1")
-        olib.Tables.Add("Save_Dokument").Columns.Add("dokumentname")
-        olib.Tables("Save_Dokument").Rows.Add(Testdokument & ".docx")
-        olib.WriteXml(IO.Path.Combine(m_Temp, "1_" & Testdokument & ".olib"))
-        m_Main.MenuItem33.PerformClick()
-        Ui.Pump()
-        Assert.Empty(Ui.Boxes)
-        Assert.False(IO.File.Exists(IO.Path.Combine(m_Temp, "1_" & Testdokument & ".olib")))
-        Assert.True(Ui.Gespeichert(Testdokument))
+        ' Word stays open (the watcher does not look) until the program is killed: the watch list is gone, the .olib stays.
+        Dim uhr = CType(GetType(NewFileCheck).GetField("_IntTimer", Flags).GetValue(Globals.NewFileWacher), Timers.Timer)
+        uhr.Interval = 3600000
+        Dim id As String = Erstellen()
+        Globals.NewFileWacher.FilesToWatch.Clear()
+        uhr.Interval = Globals.Check_Doc_Timer
+        Try
+            Assert.Single(IO.Directory.GetFiles(m_Temp, "*_" & id & ".olib"))
+            m_Main.MenuItem33.PerformClick()
+            Ui.Pump()
+            Assert.Empty(Ui.Boxes)
+            Assert.True(Ui.Gespeichert(id))
+        Finally
+            uhr.Interval = Globals.Check_Doc_Timer
+            Ui.Entfernen(id)
+        End Try
     End Sub
 End Class
