@@ -114,7 +114,8 @@ Partial Public Class frmDokumentbearbeitungBC
 		'This call is required by the Windows Form Designer.
 		InitializeComponent()
 
-		Me.Importfilename = importfilename
+		Globals.Dokument_Importfilename = importfilename
+		Use_Importfile = True
 	End Sub
 
 	Dim ErsetzenMoeglich As Boolean = False

@@ -364,18 +364,22 @@ Public Class DatenbankTests
     End Sub
 
     ''' <summary>
-    ''' Sysadmin 108 "Notfallimport": partner and document type go to the barcode form in its emergency mode, which loads its
-    ''' defaults, shows the partner and makes the document for him.
+    ''' Sysadmin 108 "Notfallimport": partner, document type and the chosen PDF go to the barcode form in its emergency mode,
+    ''' which loads its defaults, shows the partner and stores the PDF as his document.
     ''' </summary>
     <Fact>
-    Public Sub Notfallimport_makes_a_barcode_document_with_its_partner()
+    Public Sub Notfallimport_stores_the_chosen_file_as_a_barcode_document_of_its_partner()
         Dim vorher As List(Of Object) = Ui.Liste("select dokumentid from dokument")
         Dim inhaber As String = Nothing
+        Dim pdf As String = IO.Path.Combine(IO.Path.GetTempPath(), "Notfallimport.pdf")
+        Dim zurueck As String = pdf & ".zurueck"
+        IO.File.WriteAllText(pdf, "%PDF-1.4" & vbLf & "%%EOF" & vbLf)
         Try
             Dialoge(Sub(d)
                         Dim n = CType(d, frmNotfallimport)
                         n.txtPartnernr.Text = "10000001"
                         n.cbDokumenttyp.SelectedValue = 9701
+                        n.txtDatei.Text = pdf
                         n.btnImportieren.PerformClick()
                         ' "Schliessen" (Cancel): Mono leaves the dialog disabled after the nested one, so its result is set.
                         n.DialogResult = DialogResult.Cancel
@@ -388,11 +392,19 @@ Public Class DatenbankTests
             For Each f As Form In Oeffnen(108) ' WordLib's progress window stays open after the document is made
                 f.Close()
             Next
-            Assert.Empty(Ui.Boxes)
+            Assert.Equal({Globals.MyMsg.Get_Meldungstext(50200)}, Ui.Boxes)
             Dim id As String = CStr(Assert.Single(Ui.Liste("select dokumentid from dokument").Except(vorher)))
             Assert.Equal(10000001, CInt(TestDb.Scalar("select nrpar00 from dokument where dokumentid = @p0", id)))
             Assert.StartsWith(" 10000001 ", inhaber)
+            For i As Integer = 1 To 100 ' a document from the template would be stored once NewFileCheck finds Word closed
+                If Globals.NewFileWacher.FilesToWatch.Count = 0 Then Exit For
+                Ui.Pump(100)
+            Next
+            Assert.True(New DocMgmt().Get_From_DB(id, zurueck))
+            Assert.Equal(IO.File.ReadAllBytes(pdf), IO.File.ReadAllBytes(zurueck))
         Finally
+            IO.File.Delete(pdf)
+            IO.File.Delete(zurueck)
             For Each id As Object In Ui.Liste("select dokumentid from dokument").Except(vorher)
                 Ui.Entfernen(CStr(id))
             Next
