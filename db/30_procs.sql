@@ -1,5 +1,6 @@
 -- Row procedures: pr_ of the existing edokadb DAL classes (those the code calls) and pv_/pf_ of the
--- domain-editor adapters. Parameters are named like the client's parameters without "@".
+-- domain-editor adapters. Parameters are named like the client's parameters without "@". A pv_/pf_ insert ends with a
+-- SELECT of the new row: the adapter reads it back into the grid's row (the key the database gave it).
 
 DELIMITER $$
 CREATE PROCEDURE pr_coldindex_Insert(IN icoldindexnr INT, IN sbezeichnung VARCHAR(255),
@@ -360,12 +361,15 @@ BEGIN
   DELETE t FROM sysadminfunktion t WHERE t.sysadminfnktnr = Original_sysadminfnktnr;
 END$$
 
+-- A function added in the grid gets what the tree writes for a new node where the grid leaves it empty: the leaf icon
+-- (3) and the positions 0 (the tree reads them back at "Menu Speichern").
 CREATE PROCEDURE pf_sysadminfunktion_insert(IN sysadminfnktnr INT, IN bezeichnung VARCHAR(255), IN ParentID INT,
   IN Sort INT, IN ImageIndex INT, IN ImageIndexOpen INT, IN ftop INT, IN fleft INT, IN fwidth INT, IN fheight INT,
   IN beschreibung VARCHAR(255), IN mandantnr INT, IN sprache INT, IN aktiv TINYINT(1), IN erstellt_am DATETIME(3),
   IN mutiert_am DATETIME(3), IN mutierer INT)
 BEGIN
-  INSERT INTO sysadminfunktion (sysadminfnktnr, bezeichnung, ParentID, Sort, ImageIndex, ImageIndexOpen, ftop, fleft, fwidth, fheight, beschreibung, mandantnr, sprache, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (sysadminfnktnr, bezeichnung, ParentID, Sort, ImageIndex, ImageIndexOpen, ftop, fleft, fwidth, fheight, beschreibung, mandantnr, sprache, aktiv, erstellt_am, mutiert_am, mutierer);
+  INSERT INTO sysadminfunktion (sysadminfnktnr, bezeichnung, ParentID, Sort, ImageIndex, ImageIndexOpen, ftop, fleft, fwidth, fheight, beschreibung, mandantnr, sprache, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (sysadminfnktnr, bezeichnung, ParentID, Sort, COALESCE(ImageIndex, 3), COALESCE(ImageIndexOpen, 3), COALESCE(ftop, 0), COALESCE(fleft, 0), COALESCE(fwidth, 0), COALESCE(fheight, 0), beschreibung, mandantnr, sprache, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM sysadminfunktion t WHERE t.sysadminfnktnr = COALESCE(sysadminfnktnr, LAST_INSERT_ID());
 END$$
 
 CREATE PROCEDURE pf_sysadminfunktion_select(IN mandantnr INT)
@@ -396,6 +400,7 @@ CREATE PROCEDURE pv_anwendung_insert(IN anwendungnr INT, IN bezeichnung VARCHAR(
   IN mandantnr INT, IN aktiv TINYINT(1), IN erstellt_am DATETIME(3), IN mutiert_am DATETIME(3), IN mutierer INT)
 BEGIN
   INSERT INTO anwendung (anwendungnr, bezeichnung, beschreibung, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (anwendungnr, bezeichnung, beschreibung, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM anwendung t WHERE t.anwendungnr = anwendungnr;
 END$$
 
 CREATE PROCEDURE pv_anwendung_select(IN mandantnr INT)
@@ -425,6 +430,7 @@ CREATE PROCEDURE pv_avq_doktype_insert(IN eintrag INT, IN mailingproduct VARCHAR
   IN mutiert_am DATETIME(3), IN mutierer INT, IN korrigiert_am DATETIME(3))
 BEGIN
   INSERT INTO avq_doktype (eintrag, mailingproduct, ordertype, doktype, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer, korrigiert_am) VALUES (eintrag, mailingproduct, ordertype, doktype, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer, korrigiert_am);
+  SELECT t.* FROM avq_doktype t WHERE t.eintrag = COALESCE(eintrag, LAST_INSERT_ID());
 END$$
 
 CREATE PROCEDURE pv_avq_doktype_select(IN mandantnr INT)
@@ -458,6 +464,7 @@ CREATE PROCEDURE pv_bankinformation_insert(IN bankinformationnr INT, IN bankname
   IN mandantnr INT, IN aktiv TINYINT(1), IN erstellt_am DATETIME(3), IN mutiert_am DATETIME(3), IN mutierer INT)
 BEGIN
   INSERT INTO bankinformation (bankinformationnr, bankname, adresszeile1, adresszeile2, plz, ort, telefon, telefax, email, internet, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (bankinformationnr, bankname, adresszeile1, adresszeile2, plz, ort, telefon, telefax, email, internet, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM bankinformation t WHERE t.bankinformationnr = COALESCE(bankinformationnr, LAST_INSERT_ID());
 END$$
 
 CREATE PROCEDURE pv_bankinformation_select(IN mandantnr INT)
@@ -496,6 +503,7 @@ CREATE PROCEDURE pv_berechtigung_insert(IN berechtigungnr INT, IN bezeichnung VA
   IN erstellt_am DATETIME(3), IN mutiert_am DATETIME(3), IN mutierer INT)
 BEGIN
   INSERT INTO berechtigung (berechtigungnr, bezeichnung, beschreibung, sysadminfunktion, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (berechtigungnr, bezeichnung, beschreibung, sysadminfunktion, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM berechtigung t WHERE t.berechtigungnr = COALESCE(berechtigungnr, LAST_INSERT_ID());
 END$$
 
 CREATE PROCEDURE pv_berechtigung_ohne_Dokumente_select(IN mandantnr INT)
@@ -532,6 +540,7 @@ CREATE PROCEDURE pv_blkunde_insert(IN blkundenr INT, IN NRPAR00 INT, IN partnert
   IN bl_periodische_auslieferung TINYINT(1))
 BEGIN
   INSERT INTO blkunde (blkundenr, NRPAR00, partnertyp, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer, banklagernd_erklaerung, banklagernd_erklaerung_vom, bl_periodische_auslieferung) VALUES (blkundenr, NRPAR00, partnertyp, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer, banklagernd_erklaerung, banklagernd_erklaerung_vom, bl_periodische_auslieferung);
+  SELECT t.* FROM blkunde t WHERE t.blkundenr = blkundenr;
 END$$
 
 CREATE PROCEDURE pv_blkunde_select(IN mandantnr INT)
@@ -566,6 +575,7 @@ CREATE PROCEDURE pv_blkundema_insert(IN blkundenr INT, IN NRPAR00 INT, IN partne
   IN bl_periodische_auslieferung TINYINT(1))
 BEGIN
   INSERT INTO blkundema (blkundenr, NRPAR00, partnertyp, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer, banklagernd_erklaerung, banklagernd_erklaerung_vom, bl_periodische_auslieferung) VALUES (blkundenr, NRPAR00, partnertyp, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer, banklagernd_erklaerung, banklagernd_erklaerung_vom, bl_periodische_auslieferung);
+  SELECT t.* FROM blkundema t WHERE t.blkundenr = blkundenr;
 END$$
 
 CREATE PROCEDURE pv_blkundema_select(IN mandantnr INT)
@@ -600,6 +610,7 @@ CREATE PROCEDURE pv_blkundevip_insert(IN blkundenr INT, IN NRPAR00 INT, IN partn
   IN bl_periodische_auslieferung TINYINT(1))
 BEGIN
   INSERT INTO blkundevip (blkundenr, NRPAR00, partnertyp, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer, banklagernd_erklaerung, banklagernd_erklaerung_vom, bl_periodische_auslieferung) VALUES (blkundenr, NRPAR00, partnertyp, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer, banklagernd_erklaerung, banklagernd_erklaerung_vom, bl_periodische_auslieferung);
+  SELECT t.* FROM blkundevip t WHERE t.blkundenr = blkundenr;
 END$$
 
 CREATE PROCEDURE pv_blkundevip_select(IN mandantnr INT)
@@ -632,6 +643,7 @@ CREATE PROCEDURE pv_cold_folder_insert(IN cold_foldernr INT, IN bezeichnung VARC
   IN erstellt_am DATETIME(3), IN mutiert_am DATETIME(3), IN mutierer INT, IN Cold_Folder_Nr INT)
 BEGIN
   INSERT INTO cold_folder (cold_foldernr, bezeichnung, beschreibung, batch_parameter, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (COALESCE(cold_foldernr, Cold_Folder_Nr), bezeichnung, beschreibung, batch_parameter, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM cold_folder t WHERE t.cold_foldernr = COALESCE(cold_foldernr, LAST_INSERT_ID());
 END$$
 
 CREATE PROCEDURE pv_cold_folder_select(IN mandantnr INT)
@@ -662,6 +674,7 @@ CREATE PROCEDURE pv_cold_indexfeld_insert(IN indexfeldnr INT, IN bezeichnung VAR
   IN aktiv TINYINT(1), IN erstellt_am DATETIME(3), IN mutiert_am DATETIME(3), IN mutierer INT)
 BEGIN
   INSERT INTO cold_indexfeld (indexfeldnr, bezeichnung, beschreibung, format, durch_edoka_befuellt, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (indexfeldnr, bezeichnung, beschreibung, format, durch_edoka_befuellt, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM cold_indexfeld t WHERE t.indexfeldnr = COALESCE(indexfeldnr, LAST_INSERT_ID());
 END$$
 
 CREATE PROCEDURE pv_cold_indexfeld_select(IN mandantnr INT)
@@ -693,6 +706,7 @@ CREATE PROCEDURE pv_coldindex_insert(IN coldindexnr INT, IN bezeichnung VARCHAR(
   IN mutiert_am DATETIME(3), IN mutierer INT, IN cold_indexfeldnr INT, IN cold_foldernr INT)
 BEGIN
   INSERT INTO coldindex (coldindexnr, bezeichnung, beschreibung, zwingend, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer, cold_indexfeldnr, cold_foldernr) VALUES (coldindexnr, bezeichnung, beschreibung, zwingend, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer, cold_indexfeldnr, cold_foldernr);
+  SELECT t.* FROM coldindex t WHERE t.coldindexnr = coldindexnr;
 END$$
 
 CREATE PROCEDURE pv_coldindex_update(IN coldindexnr INT, IN bezeichnung VARCHAR(255), IN beschreibung VARCHAR(255),
@@ -747,6 +761,7 @@ CREATE PROCEDURE pv_dokument_insert(IN dokumentid VARCHAR(22), IN mitarbeiternr 
   IN anredezustelladresse VARCHAR(255))
 BEGIN
   INSERT INTO dokument (dokumentid, mitarbeiternr, mitarbeiternr1, nrpar00, dokumentidn, dokumentname, ersteller, erstellerteam, erstelltam, mutierer, mutierertieam, mutiertam, speicherort, gesperrt, gesperrt_durch, gesperrtam, bezeichnung, bemerkung, auserstuebernahme, dokumenttypnr, unvollstaendig, bemerkunguvm, bereit_zur_archivierung, ausgangsarchiviert, datum_ausgangsarchivierung, ma_ausgangsarchivierung, zu_retournieren, eingangsarchiviert, datum_eingangsarchivierung, ma_eingangsarchivierung, status_edoka_batch_ausgang, status_edoka_batch_eingang, loeschgrund, coldstatus, versandadresse, barcodenr, colddokumentid, amsdokument, verantwortlich, zustaendiger, unterschriftlinks, unterschriftrechts, postzustellung, aktiv, statusnr, zustaendig_kube, zustelladresse, vertraulich, erstellungsdatum, archivierungsdatum, termin, mutiererteam, anredezustelladresse) VALUES (dokumentid, mitarbeiternr, mitarbeiternr1, nrpar00, dokumentidn, dokumentname, ersteller, erstellerteam, erstelltam, mutierer, mutierertieam, mutiertam, speicherort, gesperrt, gesperrt_durch, gesperrtam, bezeichnung, bemerkung, auserstuebernahme, dokumenttypnr, unvollstaendig, bemerkunguvm, bereit_zur_archivierung, ausgangsarchiviert, datum_ausgangsarchivierung, ma_ausgangsarchivierung, zu_retournieren, eingangsarchiviert, datum_eingangsarchivierung, ma_eingangsarchivierung, status_edoka_batch_ausgang, status_edoka_batch_eingang, loeschgrund, coldstatus, versandadresse, barcodenr, colddokumentid, amsdokument, verantwortlich, zustaendiger, unterschriftlinks, unterschriftrechts, postzustellung, aktiv, statusnr, zustaendig_kube, zustelladresse, vertraulich, erstellungsdatum, archivierungsdatum, termin, mutiererteam, anredezustelladresse);
+  SELECT t.* FROM dokument t WHERE t.dokumentid = dokumentid;
 END$$
 
 CREATE PROCEDURE pv_dokument_select(IN dokumentid VARCHAR(22))
@@ -828,6 +843,7 @@ CREATE PROCEDURE pv_dokumenttyp_insert(IN dokumenttypnr INT, IN bezeichnung VARC
   IN Dokument_wird_retourniert TINYINT(1))
 BEGIN
   INSERT INTO dokumenttyp (dokumenttypnr, bezeichnung, beschreibung, zu_vercolden, zu_retournieren, eingang_ersetzt_ausgang, wird_importiert, anzahl_tage, dbearbeitungszeit, tage_mutation, partnersaldierung_statusalt, wird_nicht_geloescht, vertrauliches_dokument, unterschrift_links, unterschrift_rechts, monate_bis_zur_archivierung, aufbewahrungsfrist_elektronisch, aufbewahrungsfrist_physisch, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer, office_vorlagenr, dokumentart_kundendossier, dokumentart_neuerstellung, dokumentart_retournierung, dokumentart_coldausgang, dokumentart_coldeingang, dokumentart_host, dokumentart_weitere, prozessnr, prozessnr1, amsdokument, hostdokument, hostdokumenttyp, cold_folder, physisches_archiv, dokumentstatus, Dokument_wird_erstellt, Dokument_wird_retourniert) VALUES (dokumenttypnr, bezeichnung, beschreibung, zu_vercolden, zu_retournieren, eingang_ersetzt_ausgang, wird_importiert, anzahl_tage, dbearbeitungszeit, tage_mutation, partnersaldierung_statusalt, wird_nicht_geloescht, vertrauliches_dokument, unterschrift_links, unterschrift_rechts, monate_bis_zur_archivierung, aufbewahrungsfrist_elektronisch, aufbewahrungsfrist_physisch, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer, office_vorlagenr, dokumentart_kundendossier, dokumentart_neuerstellung, dokumentart_retournierung, dokumentart_coldausgang, dokumentart_coldeingang, dokumentart_host, dokumentart_weitere, prozessnr, prozessnr1, amsdokument, hostdokument, hostdokumenttyp, cold_folder, physisches_archiv, dokumentstatus, Dokument_wird_erstellt, Dokument_wird_retourniert);
+  SELECT t.* FROM dokumenttyp t WHERE t.dokumenttypnr = dokumenttypnr;
 END$$
 
 CREATE PROCEDURE pv_dokumenttyp_nl_select(IN mandantnr INT)
@@ -885,6 +901,7 @@ CREATE PROCEDURE pv_faappl_insert(IN Bezeichnung VARCHAR(50), IN EDOKA_Mitarbeit
   IN mutierer INT, IN aktiv TINYINT(1), IN mandantnr INT)
 BEGIN
   INSERT INTO faappl (Bezeichnung, EDOKA_Mitarbeiter, Log_erstellung, Mail_Empfaneger, Mail_Periodizitaet, Verarbeitungsart, OutputFormat, DTO_Parameter, Reserve_1, erstellt_am, mutiert_am, mutierer, aktiv, mandantnr) VALUES (Bezeichnung, EDOKA_Mitarbeiter, Log_erstellung, Mail_Empfaneger, Mail_Periodizitaet, Verarbeitungsart, OutputFormat, DTO_Parameter, Reserve_1, erstellt_am, mutiert_am, mutierer, aktiv, mandantnr);
+  SELECT t.* FROM faappl t WHERE t.ApplNr = LAST_INSERT_ID();
 END$$
 
 CREATE PROCEDURE pv_faappl_select(IN mandantnr INT)
@@ -918,6 +935,7 @@ CREATE PROCEDURE pv_feldtyp_insert(IN feldtypNr INT, IN feldtyp VARCHAR(50), IN 
   IN erstellt_am DATETIME(3), IN mutierer INT)
 BEGIN
   INSERT INTO feldtyp (feldtypNr, feldtyp, format, beschreibung, aktiv, mandantnr, mutiert_am, erstellt_am, mutierer) VALUES (feldtypNr, feldtyp, format, beschreibung, aktiv, mandantnr, mutiert_am, erstellt_am, mutierer);
+  SELECT t.* FROM feldtyp t WHERE t.feldtypNr = COALESCE(feldtypNr, LAST_INSERT_ID());
 END$$
 
 CREATE PROCEDURE pv_feldtyp_select(IN mandantnr INT)
@@ -946,6 +964,7 @@ CREATE PROCEDURE pv_funktion_insert(IN funktionnr INT, IN bezeichnung VARCHAR(25
   IN mandantnr INT, IN aktiv TINYINT(1), IN erstellt_am DATETIME(3), IN mutiert_am DATETIME(3), IN mutierer INT)
 BEGIN
   INSERT INTO funktion (funktionnr, bezeichnung, beschreibung, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (funktionnr, bezeichnung, beschreibung, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM funktion t WHERE t.funktionnr = COALESCE(funktionnr, LAST_INSERT_ID());
 END$$
 
 CREATE PROCEDURE pv_funktion_select(IN mandantnr INT)
@@ -979,6 +998,7 @@ CREATE PROCEDURE pv_funktionsgruppe_insert(IN funktionsgruppenr INT, IN bezeichn
   IN Partnerzusammenlegung TINYINT(1), IN BLV TINYINT(1))
 BEGIN
   INSERT INTO funktionsgruppe (funktionsgruppenr, bezeichnung, beschreibung, zugehoerigkeit, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer, funktionszuweisung, barcodeetiketten, edokapartner, Dokumentreaktivierung, Partnerzusammenlegung, BLV) VALUES (funktionsgruppenr, bezeichnung, beschreibung, zugehoerigkeit, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer, funktionszuweisung, barcodeetiketten, edokapartner, Dokumentreaktivierung, Partnerzusammenlegung, BLV);
+  SELECT t.* FROM funktionsgruppe t WHERE t.funktionsgruppenr = COALESCE(funktionsgruppenr, LAST_INSERT_ID());
 END$$
 
 CREATE PROCEDURE pv_Funktionsgruppe_Reportgruppe_delete(IN Original_FunktionsgruppeReportgruppeNr INT,
@@ -994,6 +1014,7 @@ CREATE PROCEDURE pv_Funktionsgruppe_Reportgruppe_insert(IN FunktionsgruppeReport
   IN erstellt_am DATETIME(3), IN mutierer INT)
 BEGIN
   INSERT INTO funktionsgruppe_reportgruppe (FunktionsgruppeReportgruppeNr, funktionsgruppeNr, reportgruppeNr, aktiv, mandantnr, mutiert_am, erstellt_am, mutierer) VALUES (FunktionsgruppeReportgruppeNr, funktionsgruppeNr, reportgruppeNr, aktiv, mandantnr, mutiert_am, erstellt_am, mutierer);
+  SELECT t.* FROM funktionsgruppe_reportgruppe t WHERE t.FunktionsgruppeReportgruppeNr = FunktionsgruppeReportgruppeNr;
 END$$
 
 CREATE PROCEDURE pv_Funktionsgruppe_Reportgruppe_update(IN FunktionsgruppeReportgruppeNr INT,
@@ -1018,6 +1039,7 @@ CREATE PROCEDURE pv_funktionsgruppe_rolle_insert(IN Funktionsgrupperollenr INT, 
   IN mutierer INT)
 BEGIN
   INSERT INTO funktionsgruppe_rolle (Funktionsgrupperollenr, funktionsgruppenr, rollenr, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (Funktionsgrupperollenr, funktionsgruppenr, rollenr, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM funktionsgruppe_rolle t WHERE t.Funktionsgrupperollenr = Funktionsgrupperollenr;
 END$$
 
 CREATE PROCEDURE pv_funktionsgruppe_rolle_update(IN Funktionsgrupperollenr INT, IN funktionsgruppenr INT,
@@ -1060,6 +1082,7 @@ CREATE PROCEDURE pv_grund_insert(IN grundnr INT, IN grund VARCHAR(255), IN grund
   IN mutiert_am DATETIME(3), IN mutierer INT, IN aktiv TINYINT(1), IN mandantnr INT)
 BEGIN
   INSERT INTO grund (grundnr, grund, grundtyp, erstellt_am, mutiert_am, mutierer, aktiv, mandantnr) VALUES (grundnr, grund, grundtyp, erstellt_am, mutiert_am, mutierer, aktiv, mandantnr);
+  SELECT t.* FROM grund t WHERE t.grundnr = COALESCE(grundnr, LAST_INSERT_ID());
 END$$
 
 CREATE PROCEDURE pv_grund_select(IN mandantnr INT)
@@ -1088,6 +1111,7 @@ CREATE PROCEDURE pv_idvmakros_insert(IN idvmakronr INT, IN makro VARCHAR(255), I
   IN mutiert_am DATETIME(3), IN mutierer INT)
 BEGIN
   INSERT INTO idvmakros (idvmakronr, makro, beschreibung, ist_in_dll, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (idvmakronr, makro, beschreibung, ist_in_dll, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM idvmakros t WHERE t.idvmakronr = COALESCE(idvmakronr, LAST_INSERT_ID());
 END$$
 
 CREATE PROCEDURE pv_idvmakros_officevorlage_delete(IN Original_idvmakroofficevorlagenr INT,
@@ -1103,6 +1127,7 @@ CREATE PROCEDURE pv_idvmakros_officevorlage_insert(IN idvmakroofficevorlagenr IN
   IN office_vorlagenr INT, IN idvmakronr INT)
 BEGIN
   INSERT INTO idvmakro_office_vorlage (idvmakroofficevorlagenr, reihenfolge, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer, office_vorlagenr, idvmakronr) VALUES (idvmakroofficevorlagenr, reihenfolge, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer, office_vorlagenr, idvmakronr);
+  SELECT t.* FROM idvmakro_office_vorlage t WHERE t.idvmakroofficevorlagenr = idvmakroofficevorlagenr;
 END$$
 
 CREATE PROCEDURE pv_idvmakros_officevorlage_update(IN idvmakroofficevorlagenr INT, IN reihenfolge INT,
@@ -1141,6 +1166,7 @@ CREATE PROCEDURE pv_key_tabelle_insert(IN beschreibung VARCHAR(255), IN key_wert
   IN aktiv TINYINT(1), IN erstellt_am DATETIME(3), IN mutiert_am DATETIME(3), IN mutierer INT)
 BEGIN
   INSERT INTO key_tabelle (beschreibung, key_wert, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (beschreibung, key_wert, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM key_tabelle t WHERE t.keynr = LAST_INSERT_ID();
 END$$
 
 CREATE PROCEDURE pv_key_tabelle_select()
@@ -1169,6 +1195,7 @@ CREATE PROCEDURE pv_loeschgrund_insert(IN loeschgrundnr INT, IN bezeichnung VARC
   IN mutiert_am DATETIME(3), IN mutierer VARCHAR(10))
 BEGIN
   INSERT INTO loeschgrund (loeschgrundnr, bezeichnung, beschreibung, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (loeschgrundnr, bezeichnung, beschreibung, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM loeschgrund t WHERE t.loeschgrundnr = COALESCE(loeschgrundnr, LAST_INSERT_ID());
 END$$
 
 CREATE PROCEDURE pv_loeschgrund_select(IN mandantnr INT)
@@ -1198,6 +1225,7 @@ CREATE PROCEDURE pv_mailtexte_insert(IN mailtextnr INT, IN beschreibung VARCHAR(
   IN mutiert_am DATETIME(3), IN mutierer INT, IN mandantnr INT)
 BEGIN
   INSERT INTO mailtexte (mailtextnr, beschreibung, sprache, betreff, inhalt, aktiv, erstellt_am, mutiert_am, mutierer, mandantnr) VALUES (mailtextnr, beschreibung, sprache, betreff, inhalt, aktiv, erstellt_am, mutiert_am, mutierer, mandantnr);
+  SELECT t.* FROM mailtexte t WHERE t.mailtextnr = COALESCE(mailtextnr, LAST_INSERT_ID());
 END$$
 
 CREATE PROCEDURE pv_mailtexte_select(IN mandantnr INT)
@@ -1227,6 +1255,7 @@ CREATE PROCEDURE pv_marktbereich_insert(IN marktbereichnr INT, IN bezeichnung VA
   IN mutiert_am DATETIME(3), IN mutierer INT)
 BEGIN
   INSERT INTO marktbereich (marktbereichnr, bezeichnung, beschreibung, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (marktbereichnr, bezeichnung, beschreibung, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM marktbereich t WHERE t.marktbereichnr = COALESCE(marktbereichnr, LAST_INSERT_ID());
 END$$
 
 CREATE PROCEDURE pv_marktbereich_select(IN mandantnr INT)
@@ -1255,6 +1284,7 @@ CREATE PROCEDURE pv_meldungstexte_insert(IN meldungstextnr INT, IN sprache INT, 
   IN mutierer INT, IN mandantnr INT)
 BEGIN
   INSERT INTO meldungstexte (meldungstextnr, sprache, inhalt, Beschreibung, aktiv, erstellt_am, mutiert_am, mutierer, mandantnr) VALUES (meldungstextnr, sprache, inhalt, Beschreibung, aktiv, erstellt_am, mutiert_am, mutierer, mandantnr);
+  SELECT t.* FROM meldungstexte t WHERE t.meldungstextnr = meldungstextnr AND t.sprache = sprache;
 END$$
 
 CREATE PROCEDURE pv_meldungstexte_select(IN mandantnr INT)
@@ -1284,6 +1314,7 @@ CREATE PROCEDURE pv_mitarbeiter_funktionsgruppe_insert(IN mitarbeiter_funktionsg
   IN mutiert_am DATETIME(3), IN mutierer INT)
 BEGIN
   INSERT INTO mitarbeiter_funktionsgruppe (mitarbeiter_funktionsgruppenr, mitarbeiternr, funktionsgruppenr, aktiv, mandantnr, erstellt_am, mutiert_am, mutierer) VALUES (mitarbeiter_funktionsgruppenr, mitarbeiternr, funktionsgruppenr, aktiv, mandantnr, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM mitarbeiter_funktionsgruppe t WHERE t.mitarbeiter_funktionsgruppenr = mitarbeiter_funktionsgruppenr;
 END$$
 
 CREATE PROCEDURE pv_mitarbeiter_funktionsgruppe_update(IN mitarbeiter_funktionsgruppenr INT, IN mitarbeiternr INT,
@@ -1312,6 +1343,7 @@ CREATE PROCEDURE pv_mitarbeiterrolle_insert(IN mitarbeiterrollenr INT, IN mitarb
   IN mandantnr INT, IN aktiv TINYINT(1), IN erstellt_am DATETIME(3), IN mutiert_am DATETIME(3), IN mutierer INT)
 BEGIN
   INSERT INTO mitarbeiterrolle (mitarbeiterrollenr, mitarbeiternr, rollenr, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (mitarbeiterrollenr, mitarbeiternr, rollenr, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM mitarbeiterrolle t WHERE t.mitarbeiterrollenr = mitarbeiterrollenr;
 END$$
 
 CREATE PROCEDURE pv_mitarbeiterrolle_update(IN mitarbeiterrollenr INT, IN mitarbeiternr INT, IN rollenr INT,
@@ -1339,6 +1371,7 @@ CREATE PROCEDURE pv_nldokumenttyp_insert(IN nldokumenttypnr INT, IN niederlassun
   IN aktiv TINYINT(1), IN erstellt_am DATETIME(3), IN mutiert_am DATETIME(3), IN mutierer INT)
 BEGIN
   INSERT INTO nldokumenttyp (nldokumenttypnr, niederlassungnr, dokumenttypnr, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (nldokumenttypnr, niederlassungnr, dokumenttypnr, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM nldokumenttyp t WHERE t.nldokumenttypnr = nldokumenttypnr;
 END$$
 
 CREATE PROCEDURE pv_nldokumenttyp_update(IN nldokumenttypnr INT, IN niederlassungnr INT, IN dokumenttypnr INT,
@@ -1362,6 +1395,7 @@ CREATE PROCEDURE pv_objektbezeichnung_insert(IN objektbezeichnungnr INT, IN beze
   IN mutiert_am DATETIME(3), IN mutierer INT)
 BEGIN
   INSERT INTO objektbezeichnung (objektbezeichnungnr, bezeichnung, beschreibung, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (objektbezeichnungnr, bezeichnung, beschreibung, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM objektbezeichnung t WHERE t.objektbezeichnungnr = COALESCE(objektbezeichnungnr, LAST_INSERT_ID());
 END$$
 
 CREATE PROCEDURE pv_objektbezeichnung_select(IN mandantnr INT)
@@ -1396,6 +1430,7 @@ CREATE PROCEDURE pv_ParameterSetName_insert(IN ParameterSetNameID INT, IN bezeic
   IN erstellt_am DATETIME(3), IN mutiert_am DATETIME(3), IN mutierer INT)
 BEGIN
   INSERT INTO parametersetname (ParameterSetNameID, bezeichnung, beschreibung, mitarbeiternr, reportNr, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (ParameterSetNameID, bezeichnung, beschreibung, mitarbeiternr, reportNr, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM parametersetname t WHERE t.ParameterSetNameID = ParameterSetNameID;
 END$$
 
 CREATE PROCEDURE pv_ParameterSetName_select(IN mitarbeiternr INT, IN reportnr INT)
@@ -1425,6 +1460,7 @@ CREATE PROCEDURE pv_physischesarchiv_insert(IN physischesarchivnr INT, IN bezeic
   IN erstellt_am DATETIME(3), IN mutiert_am DATETIME(3), IN mutierer INT)
 BEGIN
   INSERT INTO physischesarchiv (physischesarchivnr, bezeichnung, beschreibung, sprache, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (physischesarchivnr, bezeichnung, beschreibung, sprache, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM physischesarchiv t WHERE t.physischesarchivnr = COALESCE(physischesarchivnr, LAST_INSERT_ID());
 END$$
 
 CREATE PROCEDURE pv_physischesarchiv_select(IN mandantnr LONGBLOB)
@@ -1460,6 +1496,7 @@ CREATE PROCEDURE pv_prozess_insert(IN prozessnr INT, IN beschreibung VARCHAR(255
   IN erstellt_am DATETIME(3), IN mutiert_am DATETIME(3), IN mutierer INT)
 BEGIN
   INSERT INTO prozess (prozessnr, beschreibung, bezeichnung, erstellung, verwendung, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (prozessnr, beschreibung, bezeichnung, erstellung, verwendung, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM prozess t WHERE t.prozessnr = COALESCE(prozessnr, LAST_INSERT_ID());
 END$$
 
 CREATE PROCEDURE pv_prozess_select(IN mandantnr INT)
@@ -1497,6 +1534,7 @@ CREATE PROCEDURE pv_report_insert(IN reportNr INT, IN bezeichnung VARCHAR(255), 
   IN sqlclient TINYINT(1))
 BEGIN
   INSERT INTO report (reportNr, bezeichnung, beschreibung, dateiname, aktiv, mandantnr, mutiert_am, erstellt_am, mutierer, reportfile, odbc, oledb, sqlclient) VALUES (reportNr, bezeichnung, beschreibung, dateiname, aktiv, mandantnr, mutiert_am, erstellt_am, mutierer, reportfile, odbc, oledb, sqlclient);
+  SELECT t.* FROM report t WHERE t.reportNr = COALESCE(reportNr, LAST_INSERT_ID());
 END$$
 
 CREATE PROCEDURE pv_report_reportfeldregel_delete(IN Original_ReportReportfeldregelNr INT,
@@ -1512,6 +1550,7 @@ CREATE PROCEDURE pv_report_reportfeldregel_insert(IN ReportReportfeldregelNr INT
   IN erstellt_am DATETIME(3), IN mutierer INT, IN eingabe_zwingend TINYINT(1))
 BEGIN
   INSERT INTO report_reportfeldregel (ReportReportfeldregelNr, reportNr, ReportFeldRegelNr, aktiv, Reihenfolge, mandantnr, mutiert_am, erstellt_am, mutierer, eingabe_zwingend) VALUES (ReportReportfeldregelNr, reportNr, ReportFeldRegelNr, aktiv, Reihenfolge, mandantnr, mutiert_am, erstellt_am, mutierer, eingabe_zwingend);
+  SELECT t.* FROM report_reportfeldregel t WHERE t.ReportReportfeldregelNr = ReportReportfeldregelNr;
 END$$
 
 CREATE PROCEDURE pv_report_reportfeldregel_update(IN ReportReportfeldregelNr INT, IN reportNr INT,
@@ -1529,6 +1568,7 @@ CREATE PROCEDURE pv_report_reportgruppe_insert(IN report_reportgruppenr INT, IN 
   IN mutiert_am DATETIME(3), IN mutierer INT, IN reportnr INT, IN report_gruppenr INT)
 BEGIN
   INSERT INTO report_reportgruppe (report_reportgruppenr, bezeichnung, beschreibung, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer, reportnr, report_gruppenr) VALUES (report_reportgruppenr, bezeichnung, beschreibung, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer, reportnr, report_gruppenr);
+  SELECT t.* FROM report_reportgruppe t WHERE t.report_reportgruppenr = report_reportgruppenr;
 END$$
 
 CREATE PROCEDURE pv_report_reportgruppe_update(IN report_reportgruppenr INT, IN bezeichnung VARCHAR(255),
@@ -1572,6 +1612,7 @@ CREATE PROCEDURE pv_reportfeld_insert(IN reportfeld_nr INT, IN reportfeldregelnr
   IN mutierer INT)
 BEGIN
   INSERT INTO reportfeld (reportfeld_nr, reportfeldregelnr, reportnr, reihenfolge, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (reportfeld_nr, reportfeldregelnr, reportnr, reihenfolge, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM reportfeld t WHERE t.reportfeld_nr = reportfeld_nr;
 END$$
 
 CREATE PROCEDURE pv_reportfeld_update(IN reportfeld_nr INT, IN reportfeldregelnr INT, IN reportnr INT,
@@ -1601,6 +1642,7 @@ CREATE PROCEDURE pv_reportgruppe_insert(IN reportgruppeNr INT, IN bezeichnung VA
   IN erstellt_am DATETIME(3), IN mutierer INT, IN funktionsgruppenr INT, IN report_gruppenr INT)
 BEGIN
   INSERT INTO reportgruppe (reportgruppeNr, bezeichnung, beschreibung, aktiv, mandantnr, mutiert_am, erstellt_am, mutierer) VALUES (COALESCE(reportgruppeNr, funktionsgruppenr, report_gruppenr), bezeichnung, beschreibung, aktiv, mandantnr, mutiert_am, erstellt_am, mutierer);
+  SELECT t.* FROM reportgruppe t WHERE t.reportgruppeNr = COALESCE(reportgruppeNr, LAST_INSERT_ID());
 END$$
 
 CREATE PROCEDURE pv_reportgruppe_report_delete(IN Original_ReportgruppeReportNr INT, IN Original_aktiv TINYINT(1),
@@ -1614,6 +1656,7 @@ CREATE PROCEDURE pv_reportgruppe_report_insert(IN ReportgruppeReportNr INT, IN r
   IN aktiv TINYINT(1), IN mandantnr INT, IN mutiert_am DATETIME(3), IN erstellt_am DATETIME(3), IN mutierer INT)
 BEGIN
   INSERT INTO reportgruppe_report (ReportgruppeReportNr, reportgruppeNr, reportNr, aktiv, mandantnr, mutiert_am, erstellt_am, mutierer) VALUES (ReportgruppeReportNr, reportgruppeNr, reportNr, aktiv, mandantnr, mutiert_am, erstellt_am, mutierer);
+  SELECT t.* FROM reportgruppe_report t WHERE t.ReportgruppeReportNr = ReportgruppeReportNr;
 END$$
 
 CREATE PROCEDURE pv_reportgruppe_report_update(IN ReportgruppeReportNr INT, IN reportgruppeNr INT, IN reportNr INT,
@@ -1660,6 +1703,7 @@ CREATE PROCEDURE pv_rolle_report_gruppe_insert(IN rolle_report_gruppe_nr INT, IN
   IN mandantnr INT, IN aktiv TINYINT(1), IN erstellt_am DATETIME(3), IN mutiert_am DATETIME(3), IN mutierer INT)
 BEGIN
   INSERT INTO rolle_report_gruppe (rolle_report_gruppe_nr, rollenr, report_gruppenr, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (rolle_report_gruppe_nr, rollenr, report_gruppenr, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM rolle_report_gruppe t WHERE t.rolle_report_gruppe_nr = rolle_report_gruppe_nr;
 END$$
 
 CREATE PROCEDURE pv_rolle_report_gruppe_update(IN rolle_report_gruppe_nr INT, IN rollenr INT, IN report_gruppenr INT,
@@ -1688,6 +1732,7 @@ CREATE PROCEDURE pv_rolle_sysadminfunktion_insert(IN rolle_sysadminfnktnr INT, I
   IN mandant INT)
 BEGIN
   INSERT INTO rolle_sysadminfunktion (rolle_sysadminfnktnr, aktiv, erstellt_am, mutiert_am, mutierer, sysadminfnktnr, rollenr, mandant) VALUES (rolle_sysadminfnktnr, aktiv, erstellt_am, mutiert_am, mutierer, sysadminfnktnr, rollenr, mandant);
+  SELECT t.* FROM rolle_sysadminfunktion t WHERE t.rolle_sysadminfnktnr = rolle_sysadminfnktnr;
 END$$
 
 CREATE PROCEDURE pv_rolle_sysadminfunktion_update(IN rolle_sysadminfnktnr INT, IN aktiv TINYINT(1),
@@ -1711,6 +1756,7 @@ CREATE PROCEDURE pv_rolleberechtigung_insert(IN rolleberechtigungnr INT, IN bere
   IN mutiert_am DATETIME(3), IN mutierer INT)
 BEGIN
   INSERT INTO rolleberechtigung (rolleberechtigungnr, berechtigungnr, rollenr, beschreibung, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (rolleberechtigungnr, berechtigungnr, rollenr, beschreibung, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM rolleberechtigung t WHERE t.rolleberechtigungnr = rolleberechtigungnr;
 END$$
 
 CREATE PROCEDURE pv_rolleberechtigung_update(IN rolleberechtigungnr INT, IN berechtigungnr INT, IN rollenr INT,
@@ -1737,6 +1783,7 @@ CREATE PROCEDURE pv_spalten_insert(IN eintragnr INT, IN tabelle VARCHAR(255), IN
   IN mutierer INT, IN mandantnr INT)
 BEGIN
   INSERT INTO spalten (eintragnr, tabelle, tabellenspalte, spalte, Readonly, alsHacken, Breite, Reihenfolge, tiptext, aktiv, erstellt_am, mutiert_am, mutierer, mandantnr) VALUES (eintragnr, tabelle, tabellenspalte, spalte, Readonly, alsHacken, Breite, Reihenfolge, tiptext, aktiv, erstellt_am, mutiert_am, mutierer, mandantnr);
+  SELECT t.* FROM spalten t WHERE t.eintragnr = COALESCE(eintragnr, LAST_INSERT_ID());
 END$$
 
 CREATE PROCEDURE pv_spalten_select(IN mandantnr INT)
@@ -1767,6 +1814,7 @@ CREATE PROCEDURE pv_sqlqueries_insert(IN querynr INT, IN query VARCHAR(8000), IN
   IN aktiv TINYINT(1), IN erstellt_am DATETIME(3), IN mutiert_am DATETIME(3), IN mutierer INT, IN mandantnr INT)
 BEGIN
   INSERT INTO sqlqueries (querynr, query, beschreibung, aktiv, erstellt_am, mutiert_am, mutierer, mandantnr) VALUES (querynr, query, beschreibung, aktiv, erstellt_am, mutiert_am, mutierer, mandantnr);
+  SELECT t.* FROM sqlqueries t WHERE t.querynr = COALESCE(querynr, LAST_INSERT_ID());
 END$$
 
 CREATE PROCEDURE pv_sqlqueries_select(IN mandantnr INT)
@@ -1795,6 +1843,7 @@ CREATE PROCEDURE pv_status_bezeichnung_insert(IN status_bezeichnungnr INT, IN be
   IN mutiert_am DATETIME(3), IN mutierer INT)
 BEGIN
   INSERT INTO status_bezeichnung (status_bezeichnungnr, bezeichnung, beschreibung, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (status_bezeichnungnr, bezeichnung, beschreibung, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM status_bezeichnung t WHERE t.status_bezeichnungnr = status_bezeichnungnr;
 END$$
 
 CREATE PROCEDURE pv_status_bezeichnung_select(IN mandantnr INT)
@@ -1829,6 +1878,7 @@ CREATE PROCEDURE pv_status_insert(IN statusnr INT, IN statustypnr INT, IN status
   IN aktiv TINYINT(1), IN erstellt_am DATETIME(3), IN mutiert_am DATETIME(3), IN mutierer INT)
 BEGIN
   INSERT INTO status (statusnr, statustypnr, status_bezeichnungnr, reihenfolge, folgestatus_durch_anderen_verantwortlichen, folgestatus_durch_andere_rolle, dokumentbearbeitung_moeglich, erledigung_ab, dokument_ausgangsarchivieren, dokument_bearbeitung_abgeschlossen, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (statusnr, statustypnr, status_bezeichnungnr, reihenfolge, folgestatus_durch_anderen_verantwortlichen, folgestatus_durch_andere_rolle, dokumentbearbeitung_moeglich, erledigung_ab, dokument_ausgangsarchivieren, dokument_bearbeitung_abgeschlossen, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM status t WHERE t.statusnr = statusnr;
 END$$
 
 CREATE PROCEDURE pv_status_update(IN statusnr INT, IN statustypnr INT, IN status_bezeichnungnr INT,
@@ -1858,6 +1908,7 @@ CREATE PROCEDURE pv_statustyp_insert(IN statustypnr INT, IN bezeichnung VARCHAR(
   IN mutierer INT)
 BEGIN
   INSERT INTO statustyp (statustypnr, bezeichnung, beschreibung, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (statustypnr, bezeichnung, beschreibung, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM statustyp t WHERE t.statustypnr = COALESCE(statustypnr, LAST_INSERT_ID());
 END$$
 
 CREATE PROCEDURE pv_statustyp_select(IN mandantnr CHAR(10))
@@ -1885,6 +1936,7 @@ CREATE PROCEDURE pv_Steuerbefehl_insert(IN feldsteuerungNr INT, IN steuerung VAR
   IN aktiv TINYINT(1), IN mandantnr INT, IN mutiert_am DATETIME(3), IN erstellt_am DATETIME(3), IN mutierer INT)
 BEGIN
   INSERT INTO steuerbefehl (feldsteuerungNr, steuerung, bezeichnung, aktiv, mandantnr, mutiert_am, erstellt_am, mutierer) VALUES (feldsteuerungNr, steuerung, bezeichnung, aktiv, mandantnr, mutiert_am, erstellt_am, mutierer);
+  SELECT t.* FROM steuerbefehl t WHERE t.feldsteuerungNr = COALESCE(feldsteuerungNr, LAST_INSERT_ID());
 END$$
 
 CREATE PROCEDURE pv_Steuerbefehl_select(IN mandantnr INT)
@@ -1918,6 +1970,7 @@ CREATE PROCEDURE pv_tiptexte_insert(IN tiptextnr INT, IN sprache INT, IN inhalt 
   IN mutierer INT, IN mandantnr INT)
 BEGIN
   INSERT INTO tiptexte (tiptextnr, sprache, inhalt, forciert, aktiv, erstellt_am, mutiert_am, mutierer, mandantnr) VALUES (tiptextnr, sprache, inhalt, forciert, aktiv, erstellt_am, mutiert_am, mutierer, mandantnr);
+  SELECT t.* FROM tiptexte t WHERE t.tiptextnr = COALESCE(tiptextnr, LAST_INSERT_ID());
 END$$
 
 CREATE PROCEDURE pv_tiptexte_select(IN mandantnr INT)
@@ -1955,6 +2008,7 @@ CREATE PROCEDURE pv_zuordung_insert(IN zuordnungnr INT, IN bezeichnung VARCHAR(5
   IN aktiv TINYINT(1), IN mandantnr INT, IN erstellt_am DATETIME(3), IN mutiert_am DATETIME(3), IN mutierer INT)
 BEGIN
   INSERT INTO zuordnung (zuordnungnr, bezeichnung, beschreibung, aktiv, mandantnr, erstellt_am, mutiert_am, mutierer) VALUES (zuordnungnr, bezeichnung, beschreibung, aktiv, mandantnr, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM zuordnung t WHERE t.zuordnungnr = COALESCE(zuordnungnr, LAST_INSERT_ID());
 END$$
 
 CREATE PROCEDURE pv_zuordung_select(IN mandantnr INT)

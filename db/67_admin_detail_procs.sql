@@ -63,6 +63,7 @@ BEGIN
     teamnr, funktionnr, sprache, fuermandant, showtip, partnernr, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer)
   VALUES (mitarbeiternr, vorname, name, tgnummer, email, fax, telefon, unterschrift_text, kostenstellenr, teamnr,
     funktionnr, sprache, fuermandant, showtip, partnernr, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM mitarbeiter t WHERE t.mitarbeiternr = mitarbeiternr;
 END//
 
 CREATE PROCEDURE pv_mitarbeiter_update(IN mitarbeiternr INT, IN vorname VARCHAR(50), IN name VARCHAR(50),
@@ -104,6 +105,7 @@ CREATE PROCEDURE pv_teammitarbeiter_insert(IN teammitarbeiternr INT, IN teamnr I
 BEGIN
   INSERT INTO teammitarbeiter (teammitarbeiternr, teamnr, mitarbeiternr, anteil, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer)
   VALUES (teammitarbeiternr, teamnr, mitarbeiternr, anteil, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM teammitarbeiter t WHERE t.teammitarbeiternr = teammitarbeiternr;
 END//
 
 CREATE PROCEDURE pv_teammitarbeiter_update(IN teammitarbeiternr INT, IN teamnr INT, IN mitarbeiternr INT, IN anteil INT,
@@ -434,6 +436,7 @@ BEGIN
   INSERT INTO dokumentstatus_rolle (dokumentstatus_rollenr, dokumentstatusnr, rollenr, aktiv, mandantnr, erstellt_am,
     mutiert_am, mutierer)
   VALUES (dokumentstatus_rollenr, dokumentstatusnr, rollenr, aktiv, mandantnr, erstellt_am, mutiert_am, mutierer);
+  SELECT t.* FROM dokumentstatus_rolle t WHERE t.dokumentstatus_rollenr = dokumentstatus_rollenr;
 END//
 
 CREATE PROCEDURE pv_dokumentstatus_rolle_update(IN dokumentstatus_rollenr INT, IN rollenr INT, IN aktiv TINYINT(1),

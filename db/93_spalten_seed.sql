@@ -1,9 +1,10 @@
 -- Column titles of the tables that the program's table editors show (_frmDomainEditor and its subclasses, the link
 -- editors frmRelEditor, the employee and document-type editors): a grid hides every column without a spalten row.
 -- Tabellenspalte finds a row by the table name the form gives (case included) and the column's name; each column
--- gets its German title, its width (0 hides it: files, and the procedures' second copies of a key), its position as
--- order, a check box for flags, and is read-only when it is a key that the database or the program numbers, or the
--- creation and mutation stamp. Rows that earlier scripts made for these tables get the same values.
+-- gets its German title, its width (0 hides it: files, a column that no procedure of the editor writes, and the
+-- procedures' second copies of a key), its position as order, a check box for flags, and is read-only when it is a key
+-- that the database or the program numbers, or the creation and mutation stamp. Rows that earlier scripts made for
+-- these tables get the same values.
 
 -- The tables as the forms name them (tabelle), their table in the database (tab), and whether the user gives the key
 -- (benutzer_nr 1: the editor has no other source for it).
@@ -96,7 +97,7 @@ INSERT INTO sp_spalte VALUES
   ('bankinformation', 'adresszeile2', 'Adresszeile 2', 150), ('bankinformation', 'plz', 'PLZ', 60),
   ('bankinformation', 'ort', 'Ort', 120), ('bankinformation', 'telefax', 'Telefax', 100), ('bankinformation', 'internet', 'Internet', 150),
   ('mailtexte', 'betreff', 'Betreff', 250), ('mailtexte', 'inhalt', 'Mailtext', 350),
-  ('Objektbezeichnung', 'bezeichnunung', 'Kurzbezeichnung', 150),
+  ('Objektbezeichnung', 'bezeichnunung', 'Kurzbezeichnung', 0),
   ('Feldtyp', 'feldtyp', 'Feldtyp', 120), ('Steuerbefehle', 'steuerung', 'Steuerung', 150),
   ('status', 'statustypnr', 'Statustyp', 70), ('status', 'folgestatus_durch_anderen_verantwortlichen', 'Folgestatus durch anderen Verantwortlichen', 120),
   ('status', 'folgestatus_durch_andere_rolle', 'Folgestatus durch Rolle', 100), ('status', 'dokumentbearbeitung_moeglich', 'Bearbeitung möglich', 90),

@@ -112,6 +112,12 @@ Public Class DatenbankTests
         If TypeOf f Is _frmDomainEditor Then
             Dim d = CType(f, _frmDomainEditor)
             Spalten_Pruefen(fehler, tag & " " & f.Name, d.TableName, d.DomainList)
+            ' a column shown for typing is one that the editor's insert stores
+            Dim a = CType(f.GetType.GetProperty("SqlDataAdapter1", Flags)?.GetValue(f), SqlDataAdapter)
+            For i As Integer = 0 To d.DomainList.Columns.Count - 1
+                If a Is Nothing OrElse Not d.DomainList.Splits(0).DisplayColumns(i).Visible OrElse d.DomainList.Splits(0).DisplayColumns(i).Locked Then Continue For
+                If Not a.InsertCommand.Parameters.Cast(Of SqlParameter).Any(Function(p) p.SourceColumn = d.DomainList.Columns(i).DataField) Then fehler.Add(tag & " " & d.TableName & "." & d.DomainList.Columns(i).DataField & ": nicht gespeichert")
+            Next
         ElseIf TypeOf f Is EDOKA.frmRelEditor Then
             Dim d = CType(f, EDOKA.frmRelEditor)
             d.TBLeft.Row = 0
@@ -140,38 +146,64 @@ Public Class DatenbankTests
         End Try
     End Sub
 
-    ''' <summary>The user adds a row at the end of the grid: its name and tenant; the key is the database's.</summary>
-    Private Shared Sub Zeile_Anfuegen(ByVal f As _frmDomainEditor, ByVal bezeichnung As String)
+    ''' <summary>The user adds a row at the end of the grid: its name and tenant, and saves it; the window stays open.</summary>
+    Private Shared Function Zeile_Anfuegen(ByVal f As _frmDomainEditor, ByVal bezeichnung As String, ParamArray felder() As String) As _frmDomainEditor
         f.DomainList.Row = f.DomainList.Splits(0).Rows.Count - 1
         Ui.Key(f.DomainList, Keys.Down)
         Ui.Type(f.DomainList, "bezeichnung", bezeichnung)
         Ui.Type(f.DomainList, "mandantnr", "1")
+        For i As Integer = 0 To felder.Length - 1 Step 2
+            Ui.Type(f.DomainList, felder(i), felder(i + 1))
+        Next
         Ui.Key(f.DomainList, Keys.Up)
         Ui.Press(f.ToolBar1, 1)
-        f.Close()
-    End Sub
+        Return f
+    End Function
 
+    ''' <summary>
+    ''' Nodes 11 and 81: a row is added, then changed, then deleted in the same window, each saved; the key is the
+    ''' database's, and the grid has it back from the insert.
+    ''' </summary>
     <Fact>
-    Public Sub Sysadmin_function_and_function_group_are_added_with_a_key_of_the_database()
+    Public Sub Sysadmin_function_and_function_group_are_added_changed_and_deleted_in_one_window()
         Try
-            Zeile_Anfuegen(Oeffnen(11).OfType(Of frmDomainSysadminfuntkion).Single, "Testfunktion 29")
-            Zeile_Anfuegen(Oeffnen(81).OfType(Of frmDomainFunktionsgruppe).Single, "Testgruppe 29")
-            Assert.Empty(Ui.Boxes)
-            Assert.True(CInt(TestDb.Scalar("select sysadminfnktnr from sysadminfunktion where bezeichnung = 'Testfunktion 29'")) > 148)
-            Assert.True(CInt(TestDb.Scalar("select funktionsgruppenr from funktionsgruppe where bezeichnung = 'Testgruppe 29'")) > 0)
+            For Each t As String In {"11 sysadminfunktion sysadminfnktnr", "81 funktionsgruppe funktionsgruppenr"}
+                Dim n As String() = t.Split(" "c)
+                Dim f As _frmDomainEditor = Zeile_Anfuegen(Oeffnen(CInt(n(0))).OfType(Of _frmDomainEditor).Single, "Testzeile 35")
+                Dim sql As String = "select {0} from " & n(1) & " where bezeichnung = 'Testzeile 35'"
+                Assert.True(CInt(TestDb.Scalar(String.Format(sql, n(2)))) > If(n(0) = "11", 148, 0))
+                f.DomainList.Row = RowOf(f.DomainList, "bezeichnung", "Testzeile 35")
+                Ui.Type(f.DomainList, "beschreibung", "Geändert")
+                Ui.Key(f.DomainList, Keys.Up)
+                Ui.Press(f.ToolBar1, 1)
+                Assert.Equal("Geändert", TestDb.Scalar(String.Format(sql, "beschreibung")))
+                f.DomainList.Row = RowOf(f.DomainList, "bezeichnung", "Testzeile 35")
+                f.DomainList.SelectedRows.Add(f.DomainList.Row) ' its record selector
+                Ui.Key(f.DomainList, Keys.Delete)
+                Ui.Press(f.ToolBar1, 1)
+                f.Close()
+                Assert.Empty(Ui.Boxes)
+                Assert.Null(TestDb.Scalar(String.Format(sql, n(2))))
+            Next
         Finally
-            TestDb.Scalar("delete from sysadminfunktion where bezeichnung = 'Testfunktion 29'; delete from funktionsgruppe where bezeichnung = 'Testgruppe 29'")
+            TestDb.Scalar("delete from sysadminfunktion where bezeichnung = 'Testzeile 35'; delete from funktionsgruppe where bezeichnung = 'Testzeile 35'")
         End Try
     End Sub
 
     ''' <summary>
     ''' Nodes 87 (new documents into the template tree), 88 (rights, after the question), 89 (barcode labels in Word) and 126
-    ''' (the templates' list) run from the tree; then a node added under "Dokumente" is stored with "Menu Speichern".
+    ''' (the templates' list) run from the tree; then a node added under "Dokumente" is stored with "Menu Speichern", with
+    ''' a function added in node 11 under "Dokumente" (linked to the user's role) in the tree.
     ''' </summary>
     <Fact>
     Public Sub Seeded_nodes_run_their_jobs_and_Menu_Speichern_stores_a_new_node()
         Dim etiketten As Integer = CInt(TestDb.Scalar("select coalesce(max(barcodenr), 0) from barcodeetikette"))
         Try
+            Zeile_Anfuegen(Oeffnen(11).OfType(Of frmDomainSysadminfuntkion).Single, "Testfunktion 35", "ParentID", "4").Close()
+            TestDb.Scalar("insert into rolle_sysadminfunktion (rolle_sysadminfnktnr, aktiv, sysadminfnktnr, rollenr, mandant) " &
+                          "select 990351, 1, sysadminfnktnr, 1, 1 from sysadminfunktion where bezeichnung = 'Testfunktion 35'")
+            m_Menu.Close() ' the tree is read anew
+            m_Menu = Nothing
             Assert.Empty(Oeffnen(87))
             Ui.Answer = DialogResult.Yes
             Assert.Empty(Oeffnen(88))
@@ -195,8 +227,10 @@ Public Class DatenbankTests
             Ui.Pump()
             Assert.Empty(Ui.Boxes)
             Assert.Equal(4, CInt(TestDb.Scalar("select ParentID from sysadminfunktion where bezeichnung = 'Testknoten 29'")))
+            Assert.NotNull(TestDb.Scalar("select Sort from sysadminfunktion where bezeichnung = 'Testfunktion 35'"))
         Finally
-            TestDb.Scalar("delete from sysadminfunktion where bezeichnung = 'Testknoten 29'; delete from barcodeetikette where barcodenr > @p0", etiketten)
+            TestDb.Scalar("delete from sysadminfunktion where bezeichnung in ('Testknoten 29', 'Testfunktion 35'); delete from barcodeetikette where barcodenr > @p0; " &
+                          "delete from rolle_sysadminfunktion where rolle_sysadminfnktnr = 990351", etiketten)
         End Try
     End Sub
 
@@ -213,7 +247,7 @@ Public Class DatenbankTests
     ''' <summary>
     ''' The seeded documents, as the hit list opens them: "Dokumentinformationen bearbeiten" (frmDokumentInfoEdit) saves a
     ''' changed remark of each without a message, and so does "Dokument bearbeiten" (frmDokumentbearbeitung, the file in
-    ''' Word) for the contract and for the letter of the other partner.
+    ''' Word) for the contract and for the letter of the other partner, which shows the partner's owner and delivery address.
     ''' </summary>
     <Fact>
     Public Sub Seeded_documents_open_for_editing_and_save_a_remark()
@@ -251,6 +285,9 @@ Public Class DatenbankTests
                 f.Partnerwechsel = True
                 f.CreateDocument = False
                 Ui.Open(f)
+                Assert.StartsWith(CStr(TestDb.Scalar("select concat_ws(char(10), adresszeile1, adresszeile2, adresszeile3) from edoka_adressen a " &
+                                                     "join dokument d on d.nrpar00 = a.nrpar00 where d.dokumentid = @p0", id)), f.txtInhaber.Text.Replace(vbCr, ""))
+                Assert.Equal(f.txtInhaber.Text, f.txtZusteller.Text)
                 f.txtBemerkung.Text = "Bearbeitet"
                 f.btnWeiter.PerformClick()
                 Ui.Pump()
@@ -402,7 +439,7 @@ Public Class DatenbankTests
     <Fact>
     Public Sub Table_editor_adds_changes_and_deletes_a_row()
         Try
-            Zeile_Anfuegen(Oeffnen(33).OfType(Of frmDomainStatusTyp).Single, "Teststatustyp 29")
+            Zeile_Anfuegen(Oeffnen(33).OfType(Of frmDomainStatusTyp).Single, "Teststatustyp 29").Close()
             Dim f As frmDomainStatusTyp = Oeffnen(33).OfType(Of frmDomainStatusTyp).Single
             f.DomainList.Row = RowOf(f.DomainList, "bezeichnung", "Teststatustyp 29")
             Ui.Type(f.DomainList, "beschreibung", "Nur für den Test")
