@@ -943,7 +943,7 @@ CREATE TABLE physischesarchiv (
   bezeichnung VARCHAR(50) NULL,
   beschreibung VARCHAR(50) NULL,
   sprache LONGBLOB NULL,
-  mandantnr LONGBLOB NULL,
+  mandantnr VARCHAR(10) NULL,
   aktiv TINYINT(1) NULL,
   erstellt_am DATETIME(3) NULL,
   mutiert_am DATETIME(3) NULL,

@@ -1427,7 +1427,7 @@ BEGIN
   INSERT INTO physischesarchiv (physischesarchivnr, bezeichnung, beschreibung, sprache, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer) VALUES (physischesarchivnr, bezeichnung, beschreibung, sprache, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer);
 END$$
 
-CREATE PROCEDURE pv_physischesarchiv_select(IN mandantnr LONGBLOB)
+CREATE PROCEDURE pv_physischesarchiv_select(IN mandantnr VARCHAR(10))
 BEGIN
   SELECT t.* FROM physischesarchiv t WHERE t.mandantnr = mandantnr;
 END$$

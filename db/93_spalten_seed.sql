@@ -163,7 +163,7 @@ INSERT INTO sp_spalte VALUES
   ('report', 'sqlclient', 'SqlClient', 60),
   ('reportfeldregel', 'darstellung', 'Darstellung', 100), ('reportfeldregel', 'multiselect', 'Mehrfachauswahl', 150),
   ('report_reportfeldregel', 'eingabe_zwingend', 'Eingabe zwingend', 90),
-  ('physischesarchiv', 'sprache', 'Sprache', 0), ('physischesarchiv', 'mandantnr', 'Mandant', 0),
+  ('physischesarchiv', 'sprache', 'Sprache', 0),
   ('cold_folder', 'batch_parameter', 'Batch-Parameter', 150), ('cold_indexfeld', 'durch_edoka_befuellt', 'Durch EDOKA befüllt', 100),
   ('fa_appl', 'EDOKA_Mitarbeiter', 'EDOKA-Mitarbeiter', 100), ('fa_appl', 'Log_erstellung', 'Journal', 70),
   ('fa_appl', 'Mail_Empfaneger', 'Mail-Empfänger', 150), ('fa_appl', 'Mail_Periodizitaet', 'Mail-Periodizität', 90),

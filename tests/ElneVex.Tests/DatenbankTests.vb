@@ -398,28 +398,36 @@ Public Class DatenbankTests
             Next
         End Try
     End Sub
-    ''' <summary>Sysadmin 33 (Statustypen): a row is added, changed and deleted, each saved and read back after reopening.</summary>
-    <Fact>
-    Public Sub Table_editor_adds_changes_and_deletes_a_row()
+    ''' <summary>
+    ''' Sysadmin 33 (Statustypen) and 42 (Physische Archive): a row is added, changed and deleted, each saved and read back
+    ''' after reopening.
+    ''' </summary>
+    <Theory>
+    <InlineData(33)>
+    <InlineData(42)>
+    Public Sub Table_editor_adds_changes_and_deletes_a_row(ByVal tag As Integer)
+        Dim tabelle As String = Nothing
         Try
-            Zeile_Anfuegen(Oeffnen(33).OfType(Of frmDomainStatusTyp).Single, "Teststatustyp 29")
-            Dim f As frmDomainStatusTyp = Oeffnen(33).OfType(Of frmDomainStatusTyp).Single
-            f.DomainList.Row = RowOf(f.DomainList, "bezeichnung", "Teststatustyp 29")
+            Dim f As _frmDomainEditor = Oeffnen(tag).OfType(Of _frmDomainEditor).Single
+            tabelle = f.TableName
+            Zeile_Anfuegen(f, "Testzeile 29")
+            f = Oeffnen(tag).OfType(Of _frmDomainEditor).Single
+            f.DomainList.Row = RowOf(f.DomainList, "bezeichnung", "Testzeile 29")
             Ui.Type(f.DomainList, "beschreibung", "Nur für den Test")
             Ui.Key(f.DomainList, Keys.Up)
             Ui.Press(f.ToolBar1, 1)
             f.Close()
-            f = Oeffnen(33).OfType(Of frmDomainStatusTyp).Single
-            f.DomainList.Row = RowOf(f.DomainList, "bezeichnung", "Teststatustyp 29")
+            f = Oeffnen(tag).OfType(Of _frmDomainEditor).Single
+            f.DomainList.Row = RowOf(f.DomainList, "bezeichnung", "Testzeile 29")
             Assert.Equal("Nur für den Test", f.DomainList.Columns("beschreibung").Text)
             f.DomainList.SelectedRows.Add(f.DomainList.Row) ' its record selector
             Ui.Key(f.DomainList, Keys.Delete)
             Ui.Press(f.ToolBar1, 1)
             f.Close()
             Assert.Empty(Ui.Boxes)
-            Assert.Equal(0, CInt(TestDb.Scalar("select count(*) from statustyp where bezeichnung = 'Teststatustyp 29'")))
+            Assert.Equal(0, CInt(TestDb.Scalar("select count(*) from " & tabelle & " where bezeichnung = 'Testzeile 29'")))
         Finally
-            TestDb.Scalar("delete from statustyp where bezeichnung = 'Teststatustyp 29'")
+            If tabelle IsNot Nothing Then TestDb.Scalar("delete from " & tabelle & " where bezeichnung = 'Testzeile 29'")
         End Try
     End Sub
 End Class
