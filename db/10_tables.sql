@@ -1710,8 +1710,8 @@ CREATE TABLE plugin (
 );
 CREATE TABLE pluginberechtigung (
   pluginberechtigungnr INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  pluginnr INT NULL,
   mitarbeiternr INT NULL,
+  pluginnr INT NULL,
   aktiv TINYINT(1) NULL
 );
 CREATE TABLE pluginparameter (

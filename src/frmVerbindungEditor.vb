@@ -249,9 +249,9 @@ Public Class frmVerbindungEditor
                 Else : idLeft = CType(c1DatenLeft.Columns(0).CellValue(Rows(x)), Integer)
                 End If
             End If
-            ' The key column names of the left and right tables name the linking columns; each
-            ' link is saved on its own.
-            domaintablebottom.Insert_Bottom_Table(Domaintableleft.Tabledata.Tables(0).Columns(0).ColumnName, idLeft, Domaintableright.Tabledata.Tables(0).Columns(0).ColumnName, CStr(idRight))
+            ' Columns 1 and 2 of the link table take the left and right key, as the bottom grid
+            ' filters them; each link is saved on its own.
+            domaintablebottom.Insert_Bottom_Table(domaintablebottom.Tabledata.Tables(0).Columns(1).ColumnName, idLeft, domaintablebottom.Tabledata.Tables(0).Columns(2).ColumnName, CStr(idRight))
             domaintablebottom.Save_Data()
         Next
         Refresh_Bottomtable()

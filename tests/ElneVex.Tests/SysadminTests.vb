@@ -117,6 +117,26 @@ Public Class SysadminTests
     End Sub
 
     <Fact>
+    Public Sub Link_editor_146_links_a_function_group_to_a_document_type()
+        TestDb.Scalar("delete from dokumentindexmutation where funktionnr = 990202; delete from funktionsgruppe where funktionsgruppenr = 990202")
+        TestDb.Scalar("insert into funktionsgruppe (funktionsgruppenr, bezeichnung, mandantnr, aktiv) values (990202, 'Testfunktion I', 1, 1)")
+        Dim f As New frmVerbindungEditor("Dokumenttyp", "funktionsgruppe", "dokumentindexmutation", 146)
+        Try
+            Ui.Open(f)
+            f.c1DatenLeft.Row = RowOf(f.c1DatenLeft, "dokumenttypnr", 9402)
+            f.c1DatenRight.Row = RowOf(f.c1DatenRight, "funktionsgruppenr", 990202)
+            f.BtnVerbinden.PerformClick()
+            Ui.Pump()
+            Assert.Empty(Ui.Boxes)
+            Assert.Equal(1, CInt(TestDb.Scalar("select count(*) from dokumentindexmutation where dokumenttypnr = 9402 and funktionnr = 990202 and aktiv = 1")))
+            Assert.True(RowOf(f.c1DatenBottom, "funktionnr", 990202) >= 0)
+        Finally
+            f.Close()
+            TestDb.Scalar("delete from dokumentindexmutation where funktionnr = 990202; delete from funktionsgruppe where funktionsgruppenr = 990202")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Employee_is_added_to_a_team_and_a_function_and_saved()
         Dim loeschen As String = "delete from teammitarbeiter where teamnr = 990301; delete from mitarbeiter_funktionsgruppe where funktionsgruppenr = 990302; " &
             "delete from mitarbeiter where tgnummer = 'TEST990'; delete from team where teamnr = 990301; delete from funktionsgruppe where funktionsgruppenr = 990302"
