@@ -29,7 +29,9 @@ VALUES (238, 1, 'Die Statuszuordnung des Dokumenttyps ist geändert, aber nicht 
         'Dokumenttyp', 1, NOW(3), NOW(3), 0, 1);
 
 -- The plainest entries the document type's lists and structure need: the structure roots (Mnu* of frmRolleDokumentTyp
--- ask for roots 1-4), a COLD folder, a physical archive, an object name, a team and a function group.
+-- ask for roots 1-4), a COLD folder with its index fields, a physical archive, an object name, a team and a function group.
+-- An index field's bezeichnung names its column of dokumentcoldindexwert; the hit list fills 7 (status), 10 (COLD key)
+-- and 11 (batch number) from the archived version.
 INSERT IGNORE INTO dokumentart (dokumentartnr, bezeichnung, parentid, sort, imageindex, imageindexopen, beschreibung, mandantnr, sprache, aktiv, erstellt_am, mutiert_am, mutierer)
 VALUES (1, 'Gesamtstruktur', 0, 1, 0, 0, '', 1, 1, 1, NOW(3), NOW(3), 0),
        (2, 'Kundendossier', 0, 2, 0, 0, '', 1, 1, 1, NOW(3), NOW(3), 0),
@@ -39,8 +41,18 @@ VALUES (1, 'Gesamtstruktur', 0, 1, 0, 0, '', 1, 1, 1, NOW(3), NOW(3), 0),
        (6, 'Verträge', 4, 1, 0, 0, '', 1, 1, 1, NOW(3), NOW(3), 0);
 INSERT IGNORE INTO cold_folder (cold_foldernr, bezeichnung, beschreibung, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer)
 VALUES (1, 'Standard', '', 1, 1, NOW(3), NOW(3), 0);
+INSERT IGNORE INTO cold_indexfeld (indexfeldnr, bezeichnung, beschreibung, format, durch_edoka_befuellt, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer)
+VALUES (1, 'NRPAR00', 'Partner-Nr', '', 1, 1, 1, NOW(3), NOW(3), 0), (2, 'BKPAR00', 'Partner', '', 1, 1, 1, NOW(3), NOW(3), 0),
+       (3, 'NAVVG00', 'VV-Nr', '', 1, 1, 1, NOW(3), NOW(3), 0), (4, 'BEBEZ00', 'Bezeichnung', '', 1, 1, 1, NOW(3), NOW(3), 0),
+       (5, 'DMSTA01', 'Statusdatum', '', 1, 1, 1, NOW(3), NOW(3), 0), (6, 'BEDAT00', 'Archivdatum', '', 1, 1, 1, NOW(3), NOW(3), 0),
+       (7, 'BESTA00', 'Status', '', 1, 1, 1, NOW(3), NOW(3), 0), (8, 'BEORT00', 'Ablageort', '', 1, 1, 1, NOW(3), NOW(3), 0),
+       (9, 'BEGSF00', 'Geschäftsfall', '', 1, 1, 1, NOW(3), NOW(3), 0), (10, 'NRDOC00', 'COLD-Dokument-Nr', '', 1, 1, 1, NOW(3), NOW(3), 0),
+       (11, 'NRSTA00', 'Stapel-Nr', '', 1, 1, 1, NOW(3), NOW(3), 0), (12, 'BEUSR00', 'Benutzer', '', 1, 1, 1, NOW(3), NOW(3), 0),
+       (13, 'BERES03', 'Reserve', '', 1, 1, 1, NOW(3), NOW(3), 0);
+INSERT IGNORE INTO coldindex (coldindexnr, bezeichnung, beschreibung, zwingend, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer, cold_indexfeldnr, cold_foldernr)
+SELECT f.indexfeldnr, f.beschreibung, '', 0, 1, 1, NOW(3), NOW(3), 0, f.indexfeldnr, 1 FROM cold_indexfeld f;
 INSERT IGNORE INTO physischesarchiv (physischesarchivnr, bezeichnung, beschreibung, sprache, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer)
-VALUES (1, 'Zentralarchiv', '', '1', '1', 1, NOW(3), NOW(3), 0);
+VALUES (1, 'Zentralarchiv', 'ZA', '1', '1', 1, NOW(3), NOW(3), 0);
 INSERT IGNORE INTO objektbezeichnung (objektbezeichnungnr, bezeichnung, beschreibung, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer)
 VALUES (1, 'Dokument', '', 1, 1, NOW(3), NOW(3), 0);
 INSERT IGNORE INTO team (teamnr, bezeichnung, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer)

@@ -33,7 +33,7 @@ INSERT INTO dokumenttyp (dokumenttypnr, bezeichnung, beschreibung, zu_vercolden,
   dokumentstatus_barcode, nurnative, Owner, vertrag, objektbezeichnungnr, bezeichnungmut, anzeigezurdokumenterstellung,
   eldokimport, intern, kundendokument)
 SELECT 9301, 'Börsenabrechnung', 'Börsenabrechnung', 0, 0, 0, 0, 10, 10, 1, 1, NOW(3), NOW(3), 0, 1, 'BA', 9301, 0, 0, 0, 0, 0,
-  0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 1, 0, 0, 0, 0, 0, 0, 1, 0, 0, 0, 0, 0, 0, 1 FROM DUAL
+  0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 1, 1, 1, 0, 0, 0, 0, 0, 0, 1, 0, 0, 0, 0, 0, 0, 1 FROM DUAL
 WHERE NOT EXISTS (SELECT 1 FROM dokumenttyp t WHERE t.dokumenttypnr = 9301);
 
 INSERT INTO hostdokument (dokumentid, partnernr_inhaber, partnername_inhaber, dokumenttypnr, valutadatum, valorennr, isinnr, notiz)

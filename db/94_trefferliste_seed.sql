@@ -41,7 +41,7 @@ INSERT INTO dokumenttyp (dokumenttypnr, bezeichnung, beschreibung, zu_vercolden,
   Dokument_wird_erstellt, Dokument_wird_retourniert, email_versand, dokumentstatus_barcode, nurnative, Owner, objektbezeichnungnr,
   anzeigezurdokumenterstellung, eldokimport)
 SELECT v.nr, v.bez, v.bez, 0, v.ret, 0, 0, 10, 10, 1, 1, NOW(3), NOW(3), 0, v.art, 1, 0, 1, 1, 0, 1, 1, 0, v.ret, 0, 0, 0,
-  9701, 0, 0, 0, 0, v.art, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, '', 0, 0, 1, 0, 0, 0, 0, @tl_ma, 0, 1, 0 FROM (
+  9701, 0, 0, 0, 0, v.art, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, '', 1, 1, 1, 0, 0, 0, 0, @tl_ma, 0, 1, 0 FROM (
   SELECT 9401 AS nr, 'Brief an Kunde' AS bez, 0 AS ret, 9401 AS art UNION ALL SELECT 9402, 'Kontovertrag', 1, 9402
   UNION ALL SELECT 9403, 'Hypothekarvertrag', 1, 9404) v
 WHERE NOT EXISTS (SELECT 1 FROM dokumenttyp t WHERE t.dokumenttypnr = v.nr);

@@ -44,7 +44,7 @@ INSERT INTO dokumenttyp (dokumenttypnr, bezeichnung, beschreibung, zu_vercolden,
   dokumentart_nativ, prozessnr, prozessnr1, hostdokumenttyp, cold_folder, physisches_archiv, dokumentstatus, email_versand,
   dokumentstatus_barcode, Owner, objektbezeichnungnr, eldokimport)
 SELECT s.dtnr, 'Serienbrief Kundeninformation', 'Serienbrief Kundeninformation', 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 10, 10, 1, 1,
-  NOW(3), NOW(3), 0, s.ovnr, 0, 0, 1, 0, 0, 9401, 1, 0, 0, 1, 0, 1, 0, 9401, 0, 0, 0, 0, 0, 0, 0, 0, '', 0, 0, 1, 0, 0,
+  NOW(3), NOW(3), 0, s.ovnr, 0, 0, 1, 0, 0, 9401, 1, 0, 0, 1, 0, 1, 0, 9401, 0, 0, 0, 0, 0, 0, 0, 0, '', 1, 1, 1, 0, 0,
   (SELECT m.mitarbeiternr FROM mitarbeiter m WHERE m.tgnummer = @edoka_user ORDER BY m.mitarbeiternr LIMIT 1), 0, 0 FROM sb_seed s;
 INSERT INTO vorlagenfeld (vorlagenfeldnr, dokumenttypnr, vorlagenfeldregelnr, feldname, beginntextmarke, endetextmarke, ausstiegsmakro,
   einstiegsmakro, testdaten, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer)

@@ -36,7 +36,7 @@ INSERT INTO dokumenttyp (dokumenttypnr, bezeichnung, beschreibung, zu_vercolden,
   dokumentart_weitere, dokumentart_nativ, prozessnr, prozessnr1, hostdokumenttyp, cold_folder, physisches_archiv,
   dokumentstatus_barcode, Owner, objektbezeichnungnr)
 SELECT 9701, 'Kundenbrief', 'Brief an den Kunden', 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 1, 1, 0, 10, 10, 1, 1, NOW(3), NOW(3), 0, 9701, 0, 0,
-  1, 0, 0, 0, 0, 0, 0, 1, 1, 0, 0, 1, 1, 9401, 9401, 0, 0, 0, 0, 0, 0, 0, 0, '', 0, 0, 0,
+  1, 0, 0, 0, 0, 0, 0, 1, 1, 0, 0, 1, 1, 9401, 9401, 0, 0, 0, 0, 0, 0, 0, 0, '', 1, 1, 0,
   (SELECT m.mitarbeiternr FROM mitarbeiter m WHERE m.tgnummer = @edoka_user ORDER BY m.mitarbeiternr LIMIT 1), 0
 FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM dokumenttyp t WHERE t.dokumenttypnr = 9701);
 INSERT INTO vorlagenfeld (vorlagenfeldnr, dokumenttypnr, vorlagenfeldregelnr, feldname, beginntextmarke, endetextmarke, ausstiegsmakro,

@@ -244,7 +244,7 @@ Public Class DokumentTests
             f.mnuInfoEmpfaengerAdd.PerformClick()
             f.btnWeiter.PerformClick()
             Ui.Pump()
-            Assert.StartsWith("Das Dokument mit der Barcode-Etikette", Assert.Single(Ui.Boxes))
+            Assert.Equal("Das Dokument mit der Barcode-Etikette bitte im Archiv Zentralarchiv (ZA) ablegen.", Assert.Single(Ui.Boxes))
             Ui.Boxes.Clear()
             Dim id As String = Assert.Single(Neue_Dokumente())
             Assert.Equal(id, TestDb.Scalar("select dokumentid from barcodeetikette where barcodenr = 990701"))

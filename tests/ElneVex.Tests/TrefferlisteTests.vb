@@ -64,6 +64,7 @@ Public Class TrefferlisteTests
             Ordner_Waehlen("10000002", 9402)
             Assert.True(Zeile("OFFEDK0002020000009404") >= 0)
 
+            TestDb.Scalar("call SP_Dokument_Cold_Index(@p0, 1)", Dokument) ' its archived version, as archiving writes it
             Partner_Eingeben("10.000.001")
             Ordner_Waehlen("10000001", 9402)
             Assert.Equal(-1, Zeile("OFFEDK0002020000009404"))
@@ -72,6 +73,8 @@ Public Class TrefferlisteTests
             Assert.Equal(Dokument, m_Liste.TextBox1.Text)
             Assert.Equal("in Bearbeitung", m_Liste.TextBox11.Text)
             Assert.Equal("Unterschrift", m_Liste.Notizlist.Columns("betreff").CellValue(0))
+            Assert.Equal("Partner-Nr", m_Liste.ColdList.Columns("Indexfeld").CellValue(0))
+            Assert.Equal("10000001", m_Liste.ColdList.Columns("IndexWert").CellValue(0))
 
             GetType(ContextMenu).GetMethod("OnPopup", Flags).Invoke(m_Liste.ContextMenu1, {EventArgs.Empty})
             Assert.True(m_Liste.MenuItem6.Enabled)
@@ -93,6 +96,7 @@ Public Class TrefferlisteTests
             TestDb.Scalar("delete from statushistory where dokumentid = @p0 and statushistorynr > @p1", Dokument, vorher)
             TestDb.Scalar("update dokument set statusnr = 2 where dokumentid = @p0", Dokument)
             TestDb.Scalar("delete from message where dokumentid = @p0 and messagenr > @p1", Dokument, meldungen)
+            TestDb.Scalar("delete from dokumentcoldindexwert where dokumentid = @p0", Dokument)
         End Try
     End Sub
 End Class
