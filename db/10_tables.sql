@@ -943,7 +943,7 @@ CREATE TABLE physischesarchiv (
   bezeichnung VARCHAR(50) NULL,
   beschreibung VARCHAR(50) NULL,
   sprache LONGBLOB NULL,
-  mandantnr LONGBLOB NULL,
+  mandantnr VARCHAR(10) NULL,
   aktiv TINYINT(1) NULL,
   erstellt_am DATETIME(3) NULL,
   mutiert_am DATETIME(3) NULL,
@@ -1710,8 +1710,8 @@ CREATE TABLE plugin (
 );
 CREATE TABLE pluginberechtigung (
   pluginberechtigungnr INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  pluginnr INT NULL,
   mitarbeiternr INT NULL,
+  pluginnr INT NULL,
   aktiv TINYINT(1) NULL
 );
 CREATE TABLE pluginparameter (

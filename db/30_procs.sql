@@ -1463,7 +1463,7 @@ BEGIN
   SELECT t.* FROM physischesarchiv t WHERE t.physischesarchivnr = COALESCE(physischesarchivnr, LAST_INSERT_ID());
 END$$
 
-CREATE PROCEDURE pv_physischesarchiv_select(IN mandantnr LONGBLOB)
+CREATE PROCEDURE pv_physischesarchiv_select(IN mandantnr VARCHAR(10))
 BEGIN
   SELECT t.* FROM physischesarchiv t WHERE t.mandantnr = mandantnr;
 END$$
