@@ -1,6 +1,6 @@
 -- Banklagernd seed: the delivery states, the periods, the BL parameters with the receipt's document type (a copy of
 -- the first active document type that has an Office template), a BLV function group for the user who runs the program
--- (@edoka_user), the first partner as BL customer, "no attachment" for receipts, and the column titles of the BL grids.
+-- (@edoka_user), the first partner as BL customer with the user as client adviser, "no attachment" for receipts, and the column titles of the BL grids.
 
 INSERT INTO edex_bl_status (BLStatusnr, Bezeichnung, mandantnr, aktiv, erstellt_am, mutiert_ma, mutierer)
 SELECT v.nr, v.bez, 1, 1, NOW(3), NOW(3), 0 FROM (
@@ -61,6 +61,14 @@ INSERT INTO blkunde (blkundenr, NRPAR00, aktiv, banklagernd_erklaerung, banklage
 SELECT (SELECT COALESCE(MAX(k.blkundenr), 0) + 1 FROM blkunde k), p.NRPAR00, 1, 1, NOW(3), 0, NOW(3), 1, 0, NOW(3), 1
 FROM partner p WHERE NOT EXISTS (SELECT 1 FROM blkunde k)
 ORDER BY p.NRPAR00 LIMIT 1;
+
+-- The user is the BL customer's client adviser, as for the hit list's partners (94_trefferliste_seed.sql): the receipt
+-- frmBLDruck makes names the user as the client adviser in charge (zustaendig_kube).
+INSERT INTO edoka_etpar0 (NRPAR00, BKPAR00, DMPAREO, NRBEU01)
+SELECT k.NRPAR00, p.BKPAR00, '2010-04-01', m.mitarbeiternr FROM blkunde k JOIN partner p ON p.NRPAR00 = k.NRPAR00
+JOIN mitarbeiter m ON m.tgnummer = @edoka_user
+WHERE NOT EXISTS (SELECT 1 FROM edoka_etpar0 e WHERE e.NRPAR00 = k.NRPAR00)
+ORDER BY m.mitarbeiternr LIMIT 1;
 
 -- Column titles of the dossier, delivery, period and client-adviser function grids.
 INSERT INTO spalten (eintragnr, tabelle, tabellenspalte, spalte, Readonly, alsHacken, Breite, Reihenfolge, tiptext, aktiv,

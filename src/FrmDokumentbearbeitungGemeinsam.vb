@@ -136,6 +136,7 @@ Friend Module DokumentbearbeitungGemeinsam
                 mcb.CheckNullValue = False
             Else
                 mcb.CheckNullValue = True
+                mcb.NullValueMessage = MyTxt.gettext(18)
             End If
         Catch
         Finally

@@ -283,6 +283,8 @@ Partial Public Class frmDokumentbearbeitungED
                 statushandling.Dispose()
 
                 doka.iStatusnr = get_current_Status(doka.sDokumentid.Value)
+                doka.bBl_scan = Use_BL_Status
+                doka.bBldossier = Use_BL_Status
                 doka.Update()
 
 

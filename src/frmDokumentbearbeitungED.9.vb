@@ -434,6 +434,8 @@ Partial Public Class frmDokumentbearbeitungED
         End Try
     End Function
 
+    Private Use_BL_Status As Boolean
+
     Private Sub Banklagernd_Check()
         Dim lagernd As Integer = check_banklagernd()
         If lagernd <> 1 And lagernd <> 2 Then Exit Sub
@@ -449,6 +451,9 @@ Partial Public Class frmDokumentbearbeitungED
             bl.rbbckbldossier.Checked = True
             bl.rbbckversand.Checked = False
             bl.ShowDialog()
+            If bl.rbbckbldossier.Checked Then
+                Use_BL_Status = True
+            End If
             bl.Dispose()
         Catch
         End Try

@@ -281,6 +281,8 @@ Partial Public Class frmTrefferliste
         'Dokumentinformationen bearbeiten
         Dim dokumentid As String = DokList.Columns("dokumentid").Text
         If Not Globals.DivFnkt.Status_Dokumentbearbeitung(3, dokumentid, False, "") Then Exit Sub
+        Globals.Dokumentcoldindex_Changed = False
+        Globals.dokumentid_changed = False
         Dim b As Integer = DokList.Bookmark
         Dim f As New frmDokumentInfoEdit
         f.Profilnr = Me.Profilnr

@@ -16,6 +16,37 @@ Public Class BlTests
     End Sub
 
     <Fact>
+    Public Sub Document_made_without_editing_for_the_customer_is_kept_in_the_BL_dossier()
+        Dim profil As New DataTable
+        Using da As New SqlDataAdapter("select * from profil where mitarbeiternr = " & Globals.MitarbeiterNr & " and aktiv = 1 order by profilnr", TestDb.ConnectionString)
+            da.Fill(profil)
+        End Using
+        ' As the spooler's direct creation (direkteerstellung 1) makes it; the BL question is answered as preset.
+        Dim f As New frmDokumentbearbeitungED
+        f.Profile = profil
+        f.Profilnr = profil.Rows(0)("profilnr")
+        f.Partnernr = CStr(m_Partner)
+        f.Dokumenttypnr = 9701
+        f.CreateDocument = True
+        Ui.Dialog = Sub(d)
+                        Ui.Dialog = Sub(h) CType(h, frmHinweismeldung).btnOK.PerformClick()
+                        CType(d, frmBanklagerndverarbeitung).Button1.PerformClick()
+                    End Sub
+        Ui.Pump(0)
+        f.DoNoEdit()
+        Ui.Pump()
+        Assert.Empty(Ui.Boxes)
+        Dim id As String = CStr(TestDb.Scalar("select max(dokumentid) from dokument where nrpar00 = @p0 and dokumenttypnr = 9701", m_Partner))
+        Try
+            Assert.True(CBool(TestDb.Scalar("select bldossier from dokument where dokumentid = @p0", id)))
+            Assert.True(CBool(TestDb.Scalar("select bl_scan from dokument where dokumentid = @p0", id)))
+        Finally
+            f.Dispose()
+            Ui.Entfernen(id)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Delivery_is_created_for_a_partner_and_marked_printed()
         Dim dossier As New frmBLDossier
         Dim liste As New frmBLAuslieferungen
@@ -37,6 +68,15 @@ Public Class BlTests
                 If CInt(liste.AuslList.Columns("Nr").CellValue(i)) = alnr Then liste.AuslList.Row = i
             Next
             Assert.Equal(alnr, CInt(liste.AuslList.Columns("Nr").Value))
+            For i As Integer = 1 To 2
+                Ui.Dialog = Sub(d) CType(d, frmDokumentbearbeitung).btnWeiter.PerformClick()
+                liste.mnuQuittungBearbeiten.PerformClick()
+                Assert.Empty(Ui.Boxes)
+                For w As Integer = 1 To 100
+                    If Globals.NewFileWacher.FilesToWatch.Count = 0 Then Exit For
+                    Ui.Pump(100)
+                Next
+            Next
             liste.mnuDrucken.PerformClick()
             Assert.Equal(3, CInt(TestDb.Scalar("select status from edex_bl_auslieferung where auslieferungnr = @p0", alnr)))
             liste.mnuPrintOK.PerformClick()

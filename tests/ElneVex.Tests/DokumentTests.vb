@@ -101,6 +101,17 @@ Public Class DokumentTests
         f.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub Responsible_person_not_in_the_list_is_refused_with_the_programs_text()
+        Dim f As frmDokumentbearbeitung = Neu(Dokumenttypnr)
+        ' The user types a name over the selection and leaves the field.
+        f.cbVerantwortlich.SelectedIndex = -1
+        f.cbVerantwortlich.Text = "Niemand"
+        GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.cbVerantwortlich, {EventArgs.Empty})
+        Assert.Equal(Globals.MyTxt.gettext(18), Assert.Single(Ui.Boxes))
+        f.Dispose()
+    End Sub
+
     ''' <summary>A document of the partner as the hit list lists it, opened in frmDokumentInfoEdit as its MenuItem21 opens it.</summary>
     Private Function InfoEdit(ByVal id As String) As frmDokumentInfoEdit
         Dim f As New frmDokumentInfoEdit

@@ -95,4 +95,32 @@ Public Class TrefferlisteTests
             TestDb.Scalar("delete from message where dokumentid = @p0 and messagenr > @p1", Dokument, meldungen)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Document_information_edit_broken_off_after_an_archived_documents_edit_leaves_the_index_rows()
+        TestDb.Scalar("update dokument set ausgangsarchiviert = 1 where dokumentid = @p0; " &
+                      "insert into dokumentcoldindexwert (dokumentid, indextyp, NRPAR00, BESTA00, mandantnr, aktiv) values (@p0, 1, '10000001', 'Aktuell', 1, 1)", Dokument)
+        Try
+            Partner_Eingeben("10000001")
+            Ordner_Waehlen("10000001", 9402)
+            m_Liste.DokList.Row = Zeile(Dokument)
+            Ui.Pump()
+            ' "Dokument bearbeiten": the archived document's index is kept as "Ungültig" (Nein), then the edit is broken off.
+            Ui.Dialog = Sub(d)
+                            Ui.Dialog = Sub(b) CType(b, frmDokumentbearbeitung).btnCancel.PerformClick()
+                            CType(d, frmDieFrage).btnBestehendeVersion.PerformClick()
+                        End Sub
+            m_Liste.MenuItem3.PerformClick()
+            Ui.Pump()
+            Dim vorher As String = String.Join(";", Ui.Liste("select concat(indextyp, besta00) from dokumentcoldindexwert where dokumentid = @p0 order by indextyp", Dokument))
+            Ui.Dialog = Sub(d) CType(d, frmDokumentInfoEdit).btnCancel.PerformClick()
+            m_Liste.MenuItem21.PerformClick()
+            Ui.Pump()
+            Assert.Empty(Ui.Boxes)
+            Assert.Equal(vorher, String.Join(";", Ui.Liste("select concat(indextyp, besta00) from dokumentcoldindexwert where dokumentid = @p0 order by indextyp", Dokument)))
+        Finally
+            m_Liste.Close()
+            TestDb.Scalar("update dokument set ausgangsarchiviert = 0 where dokumentid = @p0; delete from dokumentcoldindexwert where dokumentid = @p0", Dokument)
+        End Try
+    End Sub
 End Class
