@@ -105,10 +105,10 @@ Public Class TrefferlisteTests
             Ordner_Waehlen("10000001", 9402)
             m_Liste.DokList.Row = Zeile(Dokument)
             Ui.Pump()
-            ' "Dokument bearbeiten": the archived document's index is kept as "Ungültig" (Nein), then the edit is broken off.
+            ' "Dokument bearbeiten": the archived document becomes a new version (Ja), then the edit is broken off.
             Ui.Dialog = Sub(d)
                             Ui.Dialog = Sub(b) CType(b, frmDokumentbearbeitung).btnCancel.PerformClick()
-                            CType(d, frmDieFrage).btnBestehendeVersion.PerformClick()
+                            CType(d, frmDieFrage).btnNeueVersion.PerformClick()
                         End Sub
             m_Liste.MenuItem3.PerformClick()
             Ui.Pump()
