@@ -126,7 +126,7 @@ Public Class TrefferlisteTests
         Try
             Partner_Eingeben("10000001")
             Ordner_Waehlen("10000001", 9402)
-            m_Liste.DokList.Row = Zeile(Dokument)
+            m_Liste.DokList.Row = RowOf(m_Liste.DokList, "dokumentid", Dokument)
             Ui.Pump()
             ' "Dokument bearbeiten": the archived document becomes a new version (Ja), then the edit is broken off.
             Ui.Dialog = Sub(d)
