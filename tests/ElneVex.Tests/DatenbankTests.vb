@@ -291,19 +291,6 @@ Public Class DatenbankTests
         End Try
     End Sub
 
-    ''' <summary>The modal dialogs to come, each handled by its step in turn.</summary>
-    Private Shared Sub Dialoge(ByVal ParamArray schritte() As Action(Of Form))
-        Dim i As Integer = 0
-        Dim naechster As Action(Of Form) = Nothing
-        naechster = Sub(d)
-                        Dim schritt As Action(Of Form) = schritte(i)
-                        i += 1
-                        If i < schritte.Length Then Ui.Dialog = naechster
-                        schritt(d)
-                    End Sub
-        Ui.Dialog = naechster
-    End Sub
-
     ''' <summary>In the template selection the user double-clicks the template (or package) with tag.</summary>
     Private Shared Function Vorlage(ByVal tag As String) As Action(Of Form)
         Return Sub(d)

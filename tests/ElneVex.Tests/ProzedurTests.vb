@@ -20,19 +20,6 @@ Public Class ProzedurTests
         m_Liste = Ui.Open(New frmTrefferliste)
     End Sub
 
-    ''' <summary>The user types a number into the hit list and presses Enter.</summary>
-    Private Sub Eingeben(ByVal nr As String)
-        m_Liste.txtnrpar00.Text = nr
-        GetType(Control).GetMethod("OnKeyDown", Flags).Invoke(m_Liste.txtnrpar00, {New KeyEventArgs(Keys.Enter)})
-        Ui.Pump()
-    End Sub
-
-    ''' <summary>The user clicks the folder of the partner whose number is ordner.</summary>
-    Private Sub Ordner(ByVal partner As String, ByVal ordner As Integer)
-        m_Liste.tvstruktur.SelectedNode = Knoten(m_Liste.tvstruktur.Nodes, partner & "- " & ordner)
-        Ui.Pump()
-    End Sub
-
     ''' <summary>The user clicks the document's row.</summary>
     Private Sub Zeile(ByVal dokumentid As String)
         m_Liste.DokList.Row = RowOf(m_Liste.DokList, "dokumentid", dokumentid)
@@ -62,8 +49,8 @@ Public Class ProzedurTests
             neu.Dispose()
 
             Liste()
-            Eingeben("880002")
-            Ordner("880002", 9401)
+            Eingeben(m_Liste, "880002")
+            Ordner(m_Liste, "880002", 9401)
             Zeile(id)
             Dim geoeffnet As String = ""
             Ui.Dialog = Sub(d)
@@ -123,11 +110,11 @@ Public Class ProzedurTests
                 Ui.Pump()
                 Assert.NotNull(Knoten(m_Liste.tvstruktur.Nodes, s.Partner))
             Next
-            Eingeben("999999")
+            Eingeben(m_Liste, "999999")
             Assert.Empty(Ui.Boxes)
             Assert.Equal("Keine Daten vorhanden", m_Liste.tvstruktur.Nodes(0).Text)
             Assert.Equal(0, CInt(GetType(TreeView).GetField("update_stack", Flags).GetValue(m_Liste.tvstruktur)))
-            Eingeben("CH0076543210")
+            Eingeben(m_Liste, "CH0076543210")
             Assert.NotNull(Knoten(m_Liste.tvstruktur.Nodes, "10000003"))
         Finally
             m_Liste.Close()
@@ -139,8 +126,8 @@ Public Class ProzedurTests
         Dim vorher As Integer = CInt(TestDb.Scalar("select coalesce(max(ordnernr), 0) from dokumentartfolder"))
         Try
             Liste()
-            Eingeben("10000001")
-            Ordner("10000001", 9402)
+            Eingeben(m_Liste, "10000001")
+            Ordner(m_Liste, "10000001", 9402)
             GetType(ContextMenu).GetMethod("OnPopup", Flags).Invoke(m_Liste.ContextMenu2, {EventArgs.Empty})
             Assert.Equal("Eigener Ordner erstellen", m_Liste.MnuEigenerDokumentordner.Text)
             m_Liste.MnuEigenerDokumentordner.PerformClick()
@@ -154,7 +141,7 @@ Public Class ProzedurTests
 
             m_Liste.MenuItem8.PerformClick()
             Ui.Pump()
-            Ordner("10000001", nr)
+            Ordner(m_Liste, "10000001", nr)
             Assert.Equal("Testordner", m_Liste.tvstruktur.SelectedNode.Text)
             Assert.True(m_Liste.GrpBoxDokartFolder.Visible)
             Assert.Equal("Testordner", CType(m_Liste.GrpBoxDokartFolder.Controls(0), FrmDokartFolder).txtBezeichnung.Text)
@@ -216,7 +203,7 @@ Public Class ProzedurTests
         Try
             Liste()
             Assert.True(m_Liste.PnlElektr_Dossier.Visible)
-            Eingeben("10000001")
+            Eingeben(m_Liste, "10000001")
             m_Liste.btnDossier.PerformClick()
             Ui.Pump()
             Dim dossier As frmKundendossier = Offen(Of frmKundendossier)()
@@ -231,11 +218,11 @@ Public Class ProzedurTests
     Public Sub Notes_of_a_host_document_and_of_a_document_open_in_frmHostNotiz()
         Try
             Liste()
-            Eingeben("10000001")
-            Ordner("10000001", 998)
+            Eingeben(m_Liste, "10000001")
+            Ordner(m_Liste, "10000001", 998)
             GetType(Control).GetMethod("OnDoubleClick", Flags).Invoke(m_Liste.tvstruktur, {EventArgs.Empty})
             Ui.Pump()
-            Ordner("10000001", 9301)
+            Ordner(m_Liste, "10000001", 9301)
             Zeile("HOST000000000000009301")
             Dim notiz As String = ""
             Ui.Dialog = Sub(d)
@@ -246,7 +233,7 @@ Public Class ProzedurTests
             Ui.Pump()
             Assert.Equal("10000001 Muster Hans, Privatkonto: Kauf auf Weisung des Kunden vom 14.03.2023.", notiz)
 
-            Ordner("10000001", 9402)
+            Ordner(m_Liste, "10000001", 9402)
             Zeile(Vertrag)
             Ui.Dialog = Sub(d)
                             notiz = CType(d, frmHostNotiz).txtNotiz.Text

@@ -30,19 +30,6 @@ Public Class SerienbriefTests
         TestDb.Scalar("delete from edex_sb_partnerliste where bezeichnung = @p0", Liste)
     End Sub
 
-    ''' <summary>The modal dialogs to come, each handled by its step in turn.</summary>
-    Private Shared Sub Dialoge(ByVal ParamArray schritte() As Action(Of Form))
-        Dim i As Integer = 0
-        Dim naechster As Action(Of Form) = Nothing
-        naechster = Sub(d)
-                        Dim schritt As Action(Of Form) = schritte(i)
-                        i += 1
-                        If i < schritte.Length Then Ui.Dialog = naechster
-                        schritt(d)
-                    End Sub
-        Ui.Dialog = naechster
-    End Sub
-
     ''' <summary>An input box (InputBox) answered with text.</summary>
     Private Shared Function Eingabe(ByVal text As String) As Action(Of Form)
         Return Sub(d)

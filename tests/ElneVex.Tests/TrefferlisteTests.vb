@@ -16,19 +16,6 @@ Public Class TrefferlisteTests
         m_Liste = Ui.Open(New frmTrefferliste)
     End Sub
 
-    ''' <summary>The user types a partner number into the hit list and presses Enter.</summary>
-    Private Sub Partner_Eingeben(ByVal nr As String)
-        m_Liste.txtnrpar00.Text = nr
-        GetType(Control).GetMethod("OnKeyDown", Flags).Invoke(m_Liste.txtnrpar00, {New KeyEventArgs(Keys.Enter)})
-        Ui.Pump()
-    End Sub
-
-    ''' <summary>The user clicks the folder of document type dokumentart under the partner.</summary>
-    Private Sub Ordner_Waehlen(ByVal partner As String, ByVal dokumentart As Integer)
-        m_Liste.tvstruktur.SelectedNode = Knoten(m_Liste.tvstruktur.Nodes, partner & "- " & dokumentart)
-        Ui.Pump()
-    End Sub
-
     <Fact>
     Public Sub Partner_opened_with_plus_before_one_is_selected_shows_his_accounts()
         Try
@@ -56,12 +43,12 @@ Public Class TrefferlisteTests
             m_Liste.btnPartnersuche.PerformClick()
             Assert.Equal("10000002", m_Liste.txtnrpar00.Text)
             Assert.Null(Knoten(m_Liste.tvstruktur.Nodes, "100000002"))
-            Ordner_Waehlen("10000002", 9402)
+            Ordner(m_Liste, "10000002", 9402)
             Assert.True(RowOf(m_Liste.DokList, "dokumentid", "OFFEDK0002020000009404") >= 0)
 
             TestDb.Scalar("call SP_Dokument_Cold_Index(@p0, 1)", Dokument) ' its archived version, as archiving writes it
-            Partner_Eingeben("10.000.001")
-            Ordner_Waehlen("10000001", 9402)
+            Eingeben(m_Liste, "10.000.001")
+            Ordner(m_Liste, "10000001", 9402)
             Assert.Equal(-1, RowOf(m_Liste.DokList, "dokumentid", "OFFEDK0002020000009404"))
             m_Liste.DokList.Row = RowOf(m_Liste.DokList, "dokumentid", Dokument)
             Ui.Pump()
@@ -99,8 +86,8 @@ Public Class TrefferlisteTests
         Const Kopie As String = "OFFEDK0002020000009499"
         TestDb.Scalar("drop temporary table if exists t; create temporary table t as select * from dokument where dokumentid = @p0; update t set dokumentid = @p1; insert into dokument select * from t; drop temporary table t", Dokument, Kopie)
         Try
-            Partner_Eingeben("10.000.001")
-            Ordner_Waehlen("10000001", 9402)
+            Eingeben(m_Liste, "10.000.001")
+            Ordner(m_Liste, "10000001", 9402)
             m_Liste.cbmultiselect.Checked = True
             m_Liste.DokList.SelectedRows.Add(0)
             m_Liste.DokList.SelectedRows.Add(1)
@@ -124,8 +111,8 @@ Public Class TrefferlisteTests
         TestDb.Scalar("update dokument set ausgangsarchiviert = 1 where dokumentid = @p0; " &
                       "insert into dokumentcoldindexwert (dokumentid, indextyp, NRPAR00, BESTA00, mandantnr, aktiv) values (@p0, 1, '10000001', 'Aktuell', 1, 1)", Dokument)
         Try
-            Partner_Eingeben("10000001")
-            Ordner_Waehlen("10000001", 9402)
+            Eingeben(m_Liste, "10000001")
+            Ordner(m_Liste, "10000001", 9402)
             m_Liste.DokList.Row = RowOf(m_Liste.DokList, "dokumentid", Dokument)
             Ui.Pump()
             ' "Dokument bearbeiten": the archived document becomes a new version (Ja), then the edit is broken off.

@@ -124,6 +124,32 @@ Public Module Ui
         Return Knoten(nodes).FirstOrDefault(Function(n) Trim(CStr(n.Tag)) = tag)
     End Function
 
+    ''' <summary>The user types a number into the hit list and presses Enter.</summary>
+    Public Sub Eingeben(ByVal liste As frmTrefferliste, ByVal nr As String)
+        liste.txtnrpar00.Text = nr
+        GetType(Control).GetMethod("OnKeyDown", Flags).Invoke(liste.txtnrpar00, {New KeyEventArgs(Keys.Enter)})
+        Pump()
+    End Sub
+
+    ''' <summary>The user clicks the folder of document type dokumentart under the partner in the hit list.</summary>
+    Public Sub Ordner(ByVal liste As frmTrefferliste, ByVal partner As String, ByVal dokumentart As Integer)
+        liste.tvstruktur.SelectedNode = Knoten(liste.tvstruktur.Nodes, partner & "- " & dokumentart)
+        Pump()
+    End Sub
+
+    ''' <summary>The modal dialogs to come, each handled by its step in turn.</summary>
+    Public Sub Dialoge(ByVal ParamArray schritte() As Action(Of Form))
+        Dim i As Integer = 0
+        Dim naechster As Action(Of Form) = Nothing
+        naechster = Sub(d)
+                        Dim schritt As Action(Of Form) = schritte(i)
+                        i += 1
+                        If i < schritte.Length Then Dialog = naechster
+                        schritt(d)
+                    End Sub
+        Dialog = naechster
+    End Sub
+
     ' The dialog must be closed once the test's action on it is done; if not, or if the action fails, that is noted.
     Private Sub Bedienen(ByVal d As Action(Of Form), ByVal f As Form)
         Try
