@@ -174,12 +174,14 @@ BEGIN
   SELECT p.eintragnr AS Eintragnr, p.beschreibung AS Beschreibung FROM pdfprint p WHERE IFNULL(p.aktiv, 1) = 1 ORDER BY p.eintragnr;
 END//
 
--- The document the spooler just had created: the employee's newest of the type since seit.
+-- The document the spooler (or a package instance, for its partner nrpar00) just had created: the employee's newest
+-- of the type since seit.
 DROP PROCEDURE IF EXISTS sp_avq_spooler_dokument//
-CREATE PROCEDURE sp_avq_spooler_dokument(IN mitarbeiternr INT, IN dokumenttypnr INT, IN seit DATETIME(3))
+CREATE PROCEDURE sp_avq_spooler_dokument(IN mitarbeiternr INT, IN dokumenttypnr INT, IN seit DATETIME(3), IN nrpar00 INT)
 BEGIN
   SELECT d.dokumentid FROM dokument d
   WHERE d.ersteller = mitarbeiternr AND d.dokumenttypnr = dokumenttypnr AND d.erstelltam >= seit
+    AND (nrpar00 IS NULL OR d.nrpar00 = nrpar00)
   ORDER BY d.erstelltam DESC LIMIT 1;
 END//
 

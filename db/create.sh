@@ -5,8 +5,6 @@
 # starts the program, EDOKA_DATA_DIR (default /tmp/edoka) as the folder of its files, and EDOKA_PROGRAM_DIR (default
 # src/bin/Debug/net48) as the folder of ElneVex.exe, where the archive client, the plug-in host and the mail
 # program stand beside it.
-# Each file runs at a whole second (SET timestamp): SQL Server's datetime keeps 1/300 s, so a seeded NOW(3) with other
-# milliseconds would not come back equal where the program compares a row's original values (SqlCommandBuilder).
 set -e
 cd "$(dirname "$0")"
 host=${EDOKA_DB_HOST:-127.0.0.1}
@@ -26,7 +24,7 @@ fi
 mdb -e "DROP DATABASE IF EXISTS \`$db\`; CREATE DATABASE \`$db\` CHARACTER SET latin1 COLLATE latin1_general_ci"
 mkdir -p "$datadir/temp" "$datadir/spooler" "$datadir/spooler/temp" "$datadir/dokumente" "$datadir/reports"
 for f in [0-9]*.sql; do
-  { echo "SET sql_mode = 'MSSQL'; SET innodb_strict_mode = OFF; SET timestamp = UNIX_TIMESTAMP(); SET @edoka_user = $(q "$login"); SET @edoka_dir = $(q "$datadir"); SET @edoka_program = $(q "$progdir");"
+  { echo "SET sql_mode = 'MSSQL'; SET innodb_strict_mode = OFF; SET @edoka_user = $(q "$login"); SET @edoka_dir = $(q "$datadir"); SET @edoka_program = $(q "$progdir");"
     cat "$f"; } | mdb "$db" || { echo "create.sh: $f failed" >&2; exit 1; }
 done
 echo "database $db created on $host:$port for user $login"

@@ -315,7 +315,9 @@ Class Session
             Dim p = Math.Min(Math.Max(If(c.NumericPrecision, 38), 1), 38)
             Return TdsType.Make(&H6A, 17, p, Math.Min(If(c.NumericScale, 0), p))
         End If
-        If t Is GetType(DateTime) Then Return If(pt = MySqlDbType.Date, TdsType.Make(&H28, 0), TdsType.Make(&H6F, 8))
+        ' DATETIME(3) as datetime2(3): SQL Server's datetime keeps 1/300 s, so a value with other milliseconds would not
+        ' come back equal where the program compares a row's original values (SqlCommandBuilder)
+        If t Is GetType(DateTime) Then Return If(pt = MySqlDbType.Date, TdsType.Make(&H28, 0), TdsType.Make(&H2A, 0, 0, 3))
         If t Is GetType(TimeSpan) Then Return TdsType.Make(&H29, 0, 0, 7)
         If t Is GetType(Guid) Then Return TdsType.Make(&H24, 16)
         If t Is GetType(Byte()) Then Return TdsType.Make(&HA5, If(size >= 1 AndAlso size <= 8000, size, &HFFFF))

@@ -24,6 +24,7 @@ Public Class DokumentjobsTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        Globals.Dokumentcoldindex_Changed = False ' set by the archive check; the next edit's finishing would apply it
         Aufraeumen()
     End Sub
 
@@ -96,6 +97,51 @@ Public Class DokumentjobsTests
         Assert.Equal("Erbteilung", TestDb.Scalar("select BEGSF00 from dokumentcoldindexwert where dokumentid = @p0", id))
         Assert.Equal("880002", f.txtPartnerInhaberNr.Text)
         f.Dispose()
+    End Sub
+
+    ''' <summary>Waits until the documents closed in Office are stored (NewFileCheck finishes them off the UI thread).</summary>
+    Private Shared Sub Fertig()
+        For i As Integer = 1 To 100
+            If Globals.NewFileWacher.FilesToWatch.Count = 0 Then Exit For
+            Ui.Pump(100)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The Kundenbrief, archived (its index Aktuell), is edited again from the partner's document list: "Ja" moves it to a
+    ''' new key with the index's "Alt" copy, then, archived again, "Nein" edits it under its key with an "Ungültig" copy.
+    ''' </summary>
+    <Fact>
+    Public Sub Archived_document_is_edited_again_as_a_new_version_and_in_place()
+        Dim id As String = Erstellen()
+        Dim liste As New frmDokumentListe
+        Ui.Open(liste)
+        For Each antwort As String In {"btnNeueVersion", "btnBestehendeVersion"}
+            Fertig()
+            TestDb.Scalar("update dokument set ausgangsarchiviert = 1 where dokumentid = @p0; " &
+                          "update dokumentcoldindexwert set BESTA00 = 'Aktuell', mutiert_am = '2024-05-02 10:00:00.001' where dokumentid = @p0 and indextyp <= 2", m_Dokument)
+            liste.DokList.DataSource = liste.SearchDocuments("", "880002", "9701")
+            For i As Integer = 0 To liste.DokList.Splits(0).Rows.Count - 1
+                If CStr(liste.DokList.Columns("dokumentid").CellValue(i)) = m_Dokument Then liste.DokList.Row = i
+            Next
+            Dim bearbeitet As String = ""
+            Ui.Dialog = Sub(d)
+                            Ui.Dialog = Sub(b)
+                                            bearbeitet = CType(b, frmDokumentbearbeitung).EditDokumentid
+                                            CType(b, frmDokumentbearbeitung).btnWeiter.PerformClick()
+                                        End Sub
+                            CType(d.Controls.Find(antwort, True)(0), Button).PerformClick()
+                        End Sub
+            liste.DokumentBearbeitenToolStripMenuItem.PerformClick()
+            Ui.Pump()
+            Assert.Empty(Ui.Boxes)
+            If Globals.dokumentid_changed Then m_Dokument = Globals.DokumentID_New_Copy
+            Assert.Equal(m_Dokument, bearbeitet)
+        Next
+        Fertig()
+        Assert.NotEqual(id, m_Dokument)
+        Assert.Equal({CObj("Alt"), CObj("Ungültig")}, Ui.Liste("select distinct BESTA00 from dokumentcoldindexwert where dokumentid = @p0 and indextyp > 2 order by BESTA00", m_Dokument))
+        liste.Dispose()
     End Sub
 
     ''' <summary>The node whose tag is tag, anywhere in the tree.</summary>

@@ -20,7 +20,8 @@ Public Class MeldungenTests
 
     Private Sub Aufraeumen()
         TestDb.Scalar("delete from message where titel = 'Testmeldung'; delete from partnerzusammenlegung where nrpar00_alt = 990701; " &
-                      "delete from edex_dokumentpaketvorlage where dokumentpaketnr = 990601; delete from edex_dokumentpaket where dokumentpaketnr = 990601")
+                      "delete from edex_dokumentpaketvorlage where dokumentpaketnr = 990601; delete from edex_dokumentpaket where dokumentpaketnr = 990601; " &
+                      "delete from edex_dpinstanz where Dokumentpaketnr = 990601")
         Ui.Entfernen(Testdokument)
         IO.File.Delete(Globals.Applikationsdaten.Rows(Globals.AppldataRow)("pfad_temporaer_dokumente") & Testdokument & ".docx")
     End Sub
@@ -134,5 +135,23 @@ Public Class MeldungenTests
         Ui.Entfernen(id)
         Assert.Equal("880002", Assert.Single(m_Main.MdiChildren.OfType(Of frmTrefferliste)).txtnrpar00.Text)
         Assert.True(Globals.DokumentPaket)
+    End Sub
+
+    <Fact>
+    Public Sub Open_document_package_is_continued_from_the_menu_and_leaves_the_list()
+        TestDb.Scalar("insert into edex_dpinstanz (mitarbeiternr, dokumentpaketnummern, hacken, nrpar00, erstellt_am, Dokumentpaketnr, IndividuellesDP, Profilnr) " &
+                      "select @p0, '9701', '', 880002, now(), 990601, 1, min(profilnr) from profil where mitarbeiternr = @p0", Globals.MitarbeiterNr)
+        Dim vorher As List(Of Object) = Ui.Liste("select dokumentid from dokument where nrpar00 = 880002")
+        m_Main.MenuItem5.PerformClick()
+        Dim f As frmOffeneDPInstanzen = Assert.Single(m_Main.MdiChildren.OfType(Of frmOffeneDPInstanzen))
+        Ui.Dialog = Sub(b) CType(b, frmDokumentbearbeitung).btnWeiter.PerformClick()
+        f.btnFortsetzen.PerformClick()
+        Ui.Pump()
+        Assert.Empty(Ui.Boxes)
+        Dim id As String = CStr(Assert.Single(Ui.Liste("select dokumentid from dokument where nrpar00 = 880002").Except(vorher)))
+        Assert.True(Ui.Gespeichert(id))
+        Ui.Entfernen(id)
+        Assert.Equal(0, CInt(TestDb.Scalar("select count(*) from edex_dpinstanz where Dokumentpaketnr = 990601")))
+        Assert.False(f.btnFortsetzen.Enabled)
     End Sub
 End Class
