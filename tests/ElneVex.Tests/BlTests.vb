@@ -72,10 +72,7 @@ Public Class BlTests
                 Ui.Dialog = Sub(d) CType(d, frmDokumentbearbeitung).btnWeiter.PerformClick()
                 liste.mnuQuittungBearbeiten.PerformClick()
                 Assert.Empty(Ui.Boxes)
-                For w As Integer = 1 To 100
-                    If Globals.NewFileWacher.FilesToWatch.Count = 0 Then Exit For
-                    Ui.Pump(100)
-                Next
+                Fertig()
             Next
             liste.mnuDrucken.PerformClick()
             Assert.Equal(3, CInt(TestDb.Scalar("select status from edex_bl_auslieferung where auslieferungnr = @p0", alnr)))

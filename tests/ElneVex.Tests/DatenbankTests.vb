@@ -277,10 +277,7 @@ Public Class DatenbankTests
                 Ui.Pump()
                 Assert.Empty(Ui.Boxes.Select(Function(b) id & ": " & b))
                 Assert.Equal("Bearbeitet", TestDb.Scalar("select bemerkung from dokument where dokumentid = @p0", id))
-                For w As Integer = 1 To 100
-                    If Globals.NewFileWacher.FilesToWatch.Count = 0 Then Exit For
-                    Ui.Pump(100)
-                Next
+                Fertig()
                 f.Dispose()
             Next
         Finally
@@ -400,10 +397,7 @@ Public Class DatenbankTests
             Dim id As String = CStr(Assert.Single(Ui.Liste("select dokumentid from dokument").Except(vorher)))
             Assert.Equal(10000001, CInt(TestDb.Scalar("select nrpar00 from dokument where dokumentid = @p0", id)))
             Assert.StartsWith(" 10000001 ", inhaber)
-            For i As Integer = 1 To 100 ' a document from the template would be stored once NewFileCheck finds Word closed
-                If Globals.NewFileWacher.FilesToWatch.Count = 0 Then Exit For
-                Ui.Pump(100)
-            Next
+            Fertig() ' a document from the template would be stored once NewFileCheck finds Word closed
             Assert.True(New DocMgmt().Get_From_DB(id, zurueck))
             Assert.Equal(IO.File.ReadAllBytes(pdf), IO.File.ReadAllBytes(zurueck))
         Finally

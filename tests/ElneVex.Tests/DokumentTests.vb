@@ -113,10 +113,7 @@ Public Class DokumentTests
         Assert.Equal("Zweite Fassung", TestDb.Scalar("select bemerkung from dokument where dokumentid = @p0", id))
         Assert.Equal(status, TestDb.Scalar("select statusnr from dokument where dokumentid = @p0", id))
         Assert.Equal("Neu", TestDb.Scalar("select betreff from notizen where dokumentid = @p0 and not aktiv", id))
-        For i As Integer = 1 To 100
-            If Globals.NewFileWacher.FilesToWatch.Count = 0 Then Exit For
-            Ui.Pump(100)
-        Next
+        Fertig()
         Assert.Equal(0, CInt(TestDb.Scalar("select count(*) from dokument_in_bearbeitung where dokumentid = @p0", id)))
         f.Dispose()
     End Sub
@@ -241,10 +238,7 @@ Public Class DokumentTests
         Assert.Equal(3, CInt(TestDb.Scalar("select statusnr from dokument where dokumentid = @p0", id)))
         Assert.Equal("Ihre Anfrage", TestDb.Scalar("select inhalt from dokumentinfo_wert where dokumentid = @p0", id))
         Assert.Equal("Per Post beantwortet", TestDb.Scalar("select notiz from notizen where dokumentid = @p0", id))
-        For i As Integer = 1 To 100
-            If Globals.NewFileWacher.FilesToWatch.Count = 0 Then Exit For
-            Ui.Pump(100)
-        Next
+        Fertig()
         f.Dispose()
     End Sub
 

@@ -99,14 +99,6 @@ Public Class DokumentjobsTests
         f.Dispose()
     End Sub
 
-    ''' <summary>Waits until the documents closed in Office are stored (NewFileCheck finishes them off the UI thread).</summary>
-    Private Shared Sub Fertig()
-        For i As Integer = 1 To 100
-            If Globals.NewFileWacher.FilesToWatch.Count = 0 Then Exit For
-            Ui.Pump(100)
-        Next
-    End Sub
-
     ''' <summary>
     ''' The Kundenbrief, archived (its index Aktuell), is edited again from the partner's document list: "Ja" moves it to a
     ''' new key with the index's "Alt" copy, then, archived again, "Nein" edits it under its key with an "Ungültig" copy.
@@ -215,10 +207,7 @@ Public Class DokumentjobsTests
             Ui.Pump()
             Assert.Empty(Ui.Boxes)
             Assert.Equal("Persönlich abgeholt", TestDb.Scalar("select bemerkung from dokument where dokumentid = @p0", quittung))
-            For i As Integer = 1 To 100
-                If Globals.NewFileWacher.FilesToWatch.Count = 0 Then Exit For
-                Ui.Pump(100)
-            Next
+            Fertig()
             Assert.Equal(0, CInt(TestDb.Scalar("select count(*) from dokument_in_bearbeitung where dokumentid = @p0", quittung)))
         Finally
             liste.Close()

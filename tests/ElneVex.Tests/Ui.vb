@@ -47,6 +47,14 @@ Public Module Ui
         Return False
     End Function
 
+    ''' <summary>Waits until the documents closed in Office are stored (NewFileCheck finishes them off the UI thread).</summary>
+    Public Sub Fertig()
+        For i As Integer = 1 To 100
+            If Globals.NewFileWacher.FilesToWatch.Count = 0 Then Exit For
+            Pump(100)
+        Next
+    End Sub
+
     ' The first column of the rows a query gives.
     Public Function Liste(ByVal sql As String, ParamArray values() As Object) As List(Of Object)
         Dim t As New DataTable
