@@ -1503,7 +1503,6 @@ Partial Public Class frmTrefferliste
         Me.TabPage1.Controls.Add(Me.pnlzensur2)
         Me.TabPage1.Controls.Add(Me.ColdList)
         Me.TabPage1.Controls.Add(Me.Splitter2)
-        Me.TabPage1.Controls.Add(Me.lblzensur2)
         Me.TabPage1.Controls.Add(Me.ColdListDokumente)
         Me.TabPage1.Location = New System.Drawing.Point(4, 22)
         Me.TabPage1.Name = "TabPage1"
@@ -1513,6 +1512,7 @@ Partial Public Class frmTrefferliste
         '
         'pnlzensur2
         '
+        Me.pnlzensur2.Controls.Add(Me.lblzensur2)
         Me.pnlzensur2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.pnlzensur2.Location = New System.Drawing.Point(339, 0)
         Me.pnlzensur2.Name = "pnlzensur2"

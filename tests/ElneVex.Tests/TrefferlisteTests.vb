@@ -82,6 +82,22 @@ Public Class TrefferlisteTests
         End Try
     End Sub
     <Fact>
+    Public Sub Archiving_tab_shows_no_confidentiality_label_for_a_document_that_is_not_confidential()
+        Try
+            Eingeben(m_Liste, "10000001")
+            Ordner(m_Liste, "10000001", 9402)
+            m_Liste.DokList.Row = RowOf(m_Liste.DokList, "dokumentid", Dokument)
+            m_Liste.TabControl1.SelectedTab = m_Liste.TabPageDokumentwerte
+            m_Liste.TabControl2.SelectedTab = m_Liste.TabPage1
+            Ui.Pump()
+            Assert.True(m_Liste.ColdList.Visible)
+            Assert.False(m_Liste.lblzensur2.Visible)
+        Finally
+            m_Liste.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Multiple_delete_lists_the_marked_documents_when_the_right_click_is_on_a_marked_one()
         Const Kopie As String = "OFFEDK0002020000009499"
         TestDb.Scalar("drop temporary table if exists t; create temporary table t as select * from dokument where dokumentid = @p0; update t set dokumentid = @p1; insert into dokument select * from t; drop temporary table t", Dokument, Kopie)
