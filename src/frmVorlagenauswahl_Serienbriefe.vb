@@ -478,6 +478,7 @@ Public Class frmVorlagenauswahl_Serienbriefe
             Dokumentvorlage = CType(TagValue(TVStruktur.SelectedNode.Tag), Long)
             bckdokument = False
             EinzelDokument = False
+            Globals.DokumentPaket = False
             'Barcodebehandlung
             'Es wird hier geprüft ob das Dokument aufgrund des Doktyps ein Barcodeblatt benötigt
             If Not Check_Barcode() Then

@@ -38,6 +38,22 @@ Public Class SerienbriefTests
                End Sub
     End Function
 
+    ''' <summary>The template picker: the seed template "Serienbrief Kundeninformation" created.</summary>
+    Private Shared Sub Kundeninformation(ByVal d As Form)
+        Dim va As frmVorlagenauswahl_Serienbriefe = CType(d, frmVorlagenauswahl_Serienbriefe)
+        va.TVStruktur.SelectedNode = Knoten(va.TVStruktur.Nodes, "DT_" & CInt(TestDb.Scalar("select dokumenttypnr from dokumenttyp where bezeichnung = 'Serienbrief Kundeninformation'")))
+        va.MnuDokumenterstellen.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub Serial_letter_from_a_template_right_after_a_document_package_goes_on_to_the_partner_lists()
+        Globals.DokumentPaket = True ' as a document package leaves it (MeldungenTests)
+        Dim sb As frmSerienbriefe = Ui.Open(New frmSerienbriefe(False, 0))
+        Dialoge(AddressOf Kundeninformation)
+        sb.tsbNeu.PerformClick()
+        sb.Close()
+        Assert.Equal({"frmSBPartnerlisten"}, Ui.Boxes)
+    End Sub
 
     <Fact>
     Public Sub Serial_letter_for_a_partner_list_is_generated_announced_and_printed()
@@ -53,14 +69,9 @@ Public Class SerienbriefTests
         pl.tsbSpeichern.PerformClick()
         pl.Close()
         Dim listenr As Integer = CInt(TestDb.Scalar("select partnerlistenr from edex_sb_partnerliste where bezeichnung = @p0", Liste))
-        Dim typ As Integer = CInt(TestDb.Scalar("select dokumenttypnr from dokumenttyp where bezeichnung = 'Serienbrief Kundeninformation'"))
 
         Dim sb As frmSerienbriefe = Ui.Open(New frmSerienbriefe(False, 0))
-        Dialoge(Sub(d)
-                    Dim va As frmVorlagenauswahl_Serienbriefe = CType(d, frmVorlagenauswahl_Serienbriefe)
-                    va.TVStruktur.SelectedNode = Knoten(va.TVStruktur.Nodes, "DT_" & typ)
-                    va.MnuDokumenterstellen.PerformClick()
-                End Sub,
+        Dialoge(AddressOf Kundeninformation,
                 Sub(d)
                     Dim l As frmSBPartnerlisten = CType(d, frmSBPartnerlisten)
                     l.dgListen.CurrentCell = l.dgListen.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("partnerlistenr").Value) = listenr).Cells("bezeichnung")
