@@ -261,7 +261,7 @@ Public Class frmVerbindungEditor
 
     ''' <summary>
     ''' Copies every active link of the current left row to the entered document type number,
-    ''' keeping the right key from column 3. Only runs with Fokus = 1, when the bottom grid is
+    ''' keeping the right key from column 2. Only runs with Fokus = 1, when the bottom grid is
     ''' filtered by the left row.
     ''' </summary>
     Private Sub VonDokumenttypKopierenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VonDokumenttypKopierenToolStripMenuItem.Click
@@ -294,8 +294,8 @@ Public Class frmVerbindungEditor
 
             If domaintablebottom.Tabledata.Tables(0).Rows(x).Item("Aktiv") = True Then
                 idLeft = CType(antwort, Integer)
-                idRight = CType(domaintablebottom.Tabledata.Tables(0).Rows(x).Item(3), Integer)
-                domaintablebottom.Insert_Bottom_Table(Domaintableleft.Tabledata.Tables(0).Columns(0).ColumnName, idLeft, Domaintableright.Tabledata.Tables(0).Columns(0).ColumnName, CStr(idRight))
+                idRight = CType(domaintablebottom.Tabledata.Tables(0).Rows(x).Item(2), Integer)
+                domaintablebottom.Insert_Bottom_Table(domaintablebottom.Tabledata.Tables(0).Columns(1).ColumnName, idLeft, domaintablebottom.Tabledata.Tables(0).Columns(2).ColumnName, CStr(idRight))
             End If
         Next
 

@@ -30,14 +30,6 @@ Public Class SerienbriefTests
         TestDb.Scalar("delete from edex_sb_partnerliste where bezeichnung = @p0", Liste)
     End Sub
 
-    ''' <summary>An input box (InputBox) answered with text.</summary>
-    Private Shared Function Eingabe(ByVal text As String) As Action(Of Form)
-        Return Sub(d)
-                   d.Controls.OfType(Of TextBox)().First().Text = text
-                   d.AcceptButton.PerformClick()
-               End Sub
-    End Function
-
 
     <Fact>
     Public Sub Serial_letter_for_a_partner_list_is_generated_announced_and_printed()

@@ -130,6 +130,27 @@ Public Class SysadminTests
     End Sub
 
     <Fact>
+    Public Sub Link_editor_146_copies_the_links_of_a_document_type_to_another()
+        TestDb.Scalar("delete from dokumentindexmutation where funktionnr = 990203; delete from funktionsgruppe where funktionsgruppenr = 990203")
+        TestDb.Scalar("insert into funktionsgruppe (funktionsgruppenr, bezeichnung, mandantnr, aktiv) values (990203, 'Testfunktion K', 1, 1)")
+        Dim f As New frmVerbindungEditor("Dokumenttyp", "funktionsgruppe", "dokumentindexmutation", 146)
+        Try
+            Ui.Open(f)
+            f.c1DatenLeft.Row = RowOf(f.c1DatenLeft, "dokumenttypnr", 9401)
+            f.c1DatenRight.Row = RowOf(f.c1DatenRight, "funktionsgruppenr", 990203)
+            f.BtnVerbinden.PerformClick()
+            Dialoge(Eingabe("9402"))
+            f.VonDokumenttypKopierenToolStripMenuItem.PerformClick()
+            Ui.Pump()
+            Assert.Equal({"Kopiervorgang abgeschlossen."}, Ui.Boxes)
+            Assert.Equal(1, CInt(TestDb.Scalar("select count(*) from dokumentindexmutation where dokumenttypnr = 9402 and funktionnr = 990203 and aktiv = 1")))
+        Finally
+            f.Close()
+            TestDb.Scalar("delete from dokumentindexmutation where funktionnr = 990203; delete from funktionsgruppe where funktionsgruppenr = 990203")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Employee_is_added_to_a_team_and_a_function_and_saved()
         Dim loeschen As String = "delete from teammitarbeiter where teamnr = 990301; delete from mitarbeiter_funktionsgruppe where funktionsgruppenr = 990302; " &
             "delete from mitarbeiter where tgnummer = 'TEST990'; delete from team where teamnr = 990301; delete from funktionsgruppe where funktionsgruppenr = 990302"

@@ -158,6 +158,14 @@ Public Module Ui
         Dialog = naechster
     End Sub
 
+    ''' <summary>An input box (InputBox) answered with text.</summary>
+    Public Function Eingabe(ByVal text As String) As Action(Of Form)
+        Return Sub(d)
+                   d.Controls.OfType(Of TextBox)().First().Text = text
+                   d.AcceptButton.PerformClick()
+               End Sub
+    End Function
+
     ' The dialog must be closed once the test's action on it is done; if not, or if the action fails, that is noted.
     Private Sub Bedienen(ByVal d As Action(Of Form), ByVal f As Form)
         Try
