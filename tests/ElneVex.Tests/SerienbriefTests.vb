@@ -30,14 +30,6 @@ Public Class SerienbriefTests
         TestDb.Scalar("delete from edex_sb_partnerliste where bezeichnung = @p0", Liste)
     End Sub
 
-    ''' <summary>An input box (InputBox) answered with text.</summary>
-    Private Shared Function Eingabe(ByVal text As String) As Action(Of Form)
-        Return Sub(d)
-                   d.Controls.OfType(Of TextBox)().First().Text = text
-                   d.AcceptButton.PerformClick()
-               End Sub
-    End Function
-
     ''' <summary>The template picker: the seed template "Serienbrief Kundeninformation" created.</summary>
     Private Shared Sub Kundeninformation(ByVal d As Form)
         Dim va As frmVorlagenauswahl_Serienbriefe = CType(d, frmVorlagenauswahl_Serienbriefe)
