@@ -582,7 +582,7 @@ BEGIN
 END//
 
 -- The partner's owner address (d1-d7: its address block) and delivery address (h1-h7: the address block of the
--- delivery-address partner when that is another partner, else empty: the form then shows the owner address twice).
+-- delivery-address partner NRPARAD, which is the partner itself when it has no other).
 CREATE PROCEDURE sp_partner_detail(IN nrpar00 INT)
 BEGIN
   SELECT p.NRPAR00 AS nrpar00, a.adresszeile1 AS d1, a.adresszeile2 AS d2, a.adresszeile3 AS d3, a.adresszeile4 AS d4,
@@ -590,7 +590,7 @@ BEGIN
          z.adresszeile3 AS h3, z.adresszeile4 AS h4, z.adresszeile5 AS h5, z.adresszeile6 AS h6, z.adresszeile7 AS h7
   FROM partner p
   LEFT JOIN edoka_adressen a ON a.nrpar00 = p.NRPAR00
-  LEFT JOIN edoka_adressen z ON CAST(z.nrpar00 AS CHAR) = p.NRPARAD AND z.nrpar00 <> p.NRPAR00
+  LEFT JOIN edoka_adressen z ON CAST(z.nrpar00 AS CHAR) = p.NRPARAD
   WHERE p.NRPAR00 = nrpar00;
 END//
 

@@ -129,6 +129,20 @@ Public Class DokumentTests
         f.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub Owner_changed_in_the_form_shows_the_new_partners_address_as_owner_and_delivery_address()
+        Dim f As frmDokumentbearbeitung = Neu(Dokumenttypnr)
+        Ui.Dialog = Sub(d)
+                        CType(d, FrmPartnersuche).txtSuche.Text = "880001"
+                        CType(d, FrmPartnersuche).btnSuchen.PerformClick()
+                        CType(d, FrmPartnersuche).btnOK.PerformClick()
+                    End Sub
+        f.btnPartnerInhaber.PerformClick()
+        Assert.Contains("Hans Muster", f.txtInhaber.Text)
+        Assert.Equal(f.txtInhaber.Text, f.txtZusteller.Text)
+        f.Dispose()
+    End Sub
+
     ''' <summary>A document of the partner as the hit list lists it, opened in frmDokumentInfoEdit as its MenuItem21 opens it.</summary>
     Private Function InfoEdit(ByVal id As String) As frmDokumentInfoEdit
         Dim f As New frmDokumentInfoEdit
