@@ -77,7 +77,9 @@ INSERT INTO edoka_adressen (nrpar00, adresszeile1, adresszeile2, adresszeile3, a
 SELECT v.nr, v.z1, v.z2, v.z3, '', '', '', '' FROM (
   SELECT 10000001 AS nr, 'Herr' AS z1, 'Hans Muster' AS z2, 'Bahnhofstrasse 1, 8500 Frauenfeld' AS z3
   UNION ALL SELECT 10000002, 'Herr', 'Hans Muster', 'Bahnhofstrasse 1, 8500 Frauenfeld'
-  UNION ALL SELECT 10000003, 'Firma', 'Beispiel AG', 'Industriestrasse 12, 8570 Weinfelden') v
+  UNION ALL SELECT 10000003, 'Firma', 'Beispiel AG', 'Industriestrasse 12, 8570 Weinfelden'
+  UNION ALL SELECT 100000001, 'Herr', 'Hans Muster', 'Bahnhofstrasse 1, 8500 Frauenfeld'
+  UNION ALL SELECT 100000002, 'Firma', 'Beispiel AG', 'Industriestrasse 12, 8570 Weinfelden') v
 WHERE NOT EXISTS (SELECT 1 FROM edoka_adressen a WHERE a.nrpar00 = v.nr);
 
 INSERT INTO edoka_etpar0 (NRPAR00, BKPAR00, DMPAREO, NRBEU01)
