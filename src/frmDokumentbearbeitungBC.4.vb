@@ -532,8 +532,9 @@ Partial Public Class frmDokumentbearbeitungBC
             End If
         Else
             ' When creating, nothing was stored under a document id, so only the label update with
-            ' code 2 runs.
+            ' code 2 runs, and the import file is let go.
             Update_Bclabel(2)
+            Globals.Dokument_Importfilename = ""
         End If
         Me.Close()
     End Sub

@@ -39,8 +39,9 @@ Partial Public Class clsDivFnkt
     End Sub
 
     ''' <summary>
-    ''' Writes the document's file from the database to the temporary folder, named with the extension of its
-    ''' template's application (as show_officevorlage names templates); "" when it cannot be had.
+    ''' Writes the document's file from the database to the temporary folder, named with the extension of its stored
+    ''' name, or where that has none of its template's application (as show_officevorlage names templates); "" when it
+    ''' cannot be had.
     ''' </summary>
     Private Function Office_Datei(ByVal dokumentid As String) As String
         Dim endung As String = ""
@@ -59,6 +60,7 @@ Partial Public Class clsDivFnkt
             vorlage.SelectOne()
             Dim endungen() As String = {"", ".doc", ".xls", ".pdf", ".docx", ".docm", ".dotx", ".dotm", ".xlsx", ".xlsm", ".xltx", ".xltm"}
             If vorlage.iAnwendungnr.Value > 0 And vorlage.iAnwendungnr.Value < endungen.Length Then endung = endungen(vorlage.iAnwendungnr.Value)
+            If IO.Path.HasExtension(dok.sDokumentname.Value) Then endung = IO.Path.GetExtension(dok.sDokumentname.Value)
         Catch
         Finally
             dok.Dispose()

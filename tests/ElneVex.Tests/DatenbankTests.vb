@@ -408,6 +408,39 @@ Public Class DatenbankTests
             Next
         End Try
     End Sub
+
+    ''' <summary>Notfallimport: an import with a PDF cancelled in the barcode form, then one without a file stores no PDF.</summary>
+    <Fact>
+    Public Sub Notfallimport_without_a_file_after_a_cancelled_one_stores_no_earlier_file()
+        Dim vorher As List(Of Object) = Ui.Liste("select dokumentid from dokument")
+        Dim pdf As String = IO.Path.Combine(IO.Path.GetTempPath(), "Notfallimport.pdf")
+        IO.File.WriteAllText(pdf, "%PDF-1.4" & vbLf & "%%EOF" & vbLf)
+        Try
+            Dialoge(Sub(d)
+                        Dim n = CType(d, frmNotfallimport)
+                        n.txtPartnernr.Text = "10000001"
+                        n.cbDokumenttyp.SelectedValue = 9701
+                        n.txtDatei.Text = pdf
+                        n.btnImportieren.PerformClick()
+                        n.Enabled = True ' Mono leaves the dialog disabled after the nested one
+                        n.btnImportieren.PerformClick()
+                        n.DialogResult = DialogResult.Cancel
+                    End Sub,
+                    Sub(d) CType(d, frmDokumentbearbeitungBC).btnCancel.PerformClick(),
+                    Sub(d) CType(d, frmDokumentbearbeitungBC).btnWeiter.PerformClick())
+            For Each f As Form In Oeffnen(108)
+                f.Close()
+            Next
+            Fertig()
+            Assert.Empty(Ui.Boxes)
+            Assert.Single(Ui.Liste("select dokumentid from dokument").Except(vorher))
+        Finally
+            IO.File.Delete(pdf)
+            For Each id As Object In Ui.Liste("select dokumentid from dokument").Except(vorher)
+                Ui.Entfernen(CStr(id))
+            Next
+        End Try
+    End Sub
     ''' <summary>
     ''' Sysadmin 33 (Statustypen) and 42 (Physische Archive): a row is added, changed and deleted, each saved and read back
     ''' after reopening.

@@ -85,6 +85,26 @@ Public Class ViewerTests
         Assert.Equal("COLD-Anzeige", Journal(Archivdokument))
     End Sub
 
+    ''' <summary>A PDF stored under its own name (as Notfallimport stores it) is written as .pdf, whose format the viewer names.</summary>
+    <Fact>
+    Public Sub Imported_pdf_is_written_with_its_own_extension_for_the_viewer()
+        TestDb.Scalar("create temporary table t as select * from dokument where dokumentid = @p1; update t set dokumentid = @p0, dokumentname = 'notfall.pdf'; " &
+                      "insert into dokument select * from t; drop temporary table t", Archivdokument, Partnerdokument)
+        Dim pdf As String = IO.Path.Combine(IO.Path.GetTempPath(), "notfall.pdf")
+        IO.File.WriteAllText(pdf, "%PDF-1.4" & vbLf & "%%EOF" & vbLf)
+        Assert.True(New DocMgmt().Save_To_DB(Archivdokument, pdf))
+        Globals.DivFnkt.ShowDoc(Archivdokument, m_Main)
+        Ui.Pump()
+        Dim v As frmWordViewer = Application.OpenForms.OfType(Of frmWordViewer).Single
+        Try
+            Assert.Empty(Ui.Boxes)
+            Assert.EndsWith(".pdf: dieses Format kann hier nicht angezeigt werden.", v.webOCWrapper.Controls(0).Text)
+        Finally
+            v.Close()
+            IO.File.Delete(pdf)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Plugin_entry_starts_the_plugin_host_with_its_name_and_the_employee()
         Dim ab As Long = Laenge("EDOKA_Erweiterungen.log")
