@@ -17,7 +17,9 @@ VALUES (1, 1, 1, 1, 1, NOW(3), NOW(3), 0);
 
 -- Application data of application 1 (no C:\OS folder here), tenant 1, version 6.0. The folders are on this machine
 -- (coldstart: the archive client beside the program);
--- pfad_temporaer_dokumente ends with "/" because the program appends file names to it. XSD_File is written to the
+-- pfad_temporaer_dokumente ends with "/" because the program appends file names to it; pfad_dokumente (after the
+-- empty logisches_Laufwerk) is the same folder: the editing forms write a document there, the problem documents look
+-- for it in pfad_temporaer_dokumente. XSD_File is written to the
 -- spooler folder at the start (the program writes all bytes but the last, hence the closing newline).
 INSERT INTO applikationsdaten (applikationsnr, mandantnr, version, CutoverDate, SpoolerDir, SpoolerTempDir,
   DeleteSpoolerFiles, XSD_File, showlogin, Zeitintervall_in_minuten, relNotes, pfad_temporaer_dokumente, pfad_dokumente,
@@ -26,7 +28,7 @@ INSERT INTO applikationsdaten (applikationsnr, mandantnr, version, CutoverDate, 
 VALUES (1, 1, '6.0', '2000-01-01', CONCAT(@edoka_dir, '/spooler'), CONCAT(@edoka_dir, '/spooler/temp'), 0,
   CONCAT('<?xml version="1.0" encoding="utf-8"?>', CHAR(10),
     '<xs:schema xmlns:xs="http://www.w3.org/2001/XMLSchema" elementFormDefault="qualified"/>', CHAR(10)),
-  0, 5, NULL, CONCAT(@edoka_dir, '/temp/'), CONCAT(@edoka_dir, '/dokumente/'), CONCAT(@edoka_dir, '/reports/'),
+  0, 5, NULL, CONCAT(@edoka_dir, '/temp/'), CONCAT(@edoka_dir, '/temp/'), CONCAT(@edoka_dir, '/reports/'),
   '', '', 'localhost', 'edoka', 'edoka', 'EDOKA', CONCAT(@edoka_program, '/coldstrt.exe'), 1, '', '', '', '', 1);
 
 -- Office parameters read at the start: row 1 holds Office_2010.xml (written to the temporary folder, all bytes but

@@ -22,7 +22,7 @@ if [ "$(mdb -N -e 'SELECT @@lower_case_table_names')" = "0" ]; then
   echo "create.sh: warning: server runs with lower_case_table_names=0; the program's inline SQL names tables in mixed case" >&2
 fi
 mdb -e "DROP DATABASE IF EXISTS \`$db\`; CREATE DATABASE \`$db\` CHARACTER SET latin1 COLLATE latin1_general_ci"
-mkdir -p "$datadir/temp" "$datadir/spooler" "$datadir/spooler/temp" "$datadir/dokumente" "$datadir/reports"
+mkdir -p "$datadir/temp" "$datadir/spooler" "$datadir/spooler/temp" "$datadir/reports"
 for f in [0-9]*.sql; do
   { echo "SET sql_mode = 'MSSQL'; SET innodb_strict_mode = OFF; SET @edoka_user = $(q "$login"); SET @edoka_dir = $(q "$datadir"); SET @edoka_program = $(q "$progdir");"
     cat "$f"; } | mdb "$db" || { echo "create.sh: $f failed" >&2; exit 1; }

@@ -790,13 +790,13 @@ Partial Public Class clsDivFnkt
     End Sub
 
     ''' <summary>
-    ''' Builds logical drive + document path + "\" + file name; partnernr is not used.
+    ''' Joins logical drive + document path and the file name with the system's separator; partnernr is not used.
     ''' </summary>
     Function Get_Filename(ByVal fi As String, ByVal partnernr As String) As String   'Achtung Kundenverzeichnis, wird noch nicht mitgegeben
         Dim result As String = ""
         If Not Open_Directory() Then Return result
-        Dim filename As String = Globals.Applikationsdaten.Rows(Globals.AppldataRow).Item("logisches_Laufwerk") & (Globals.Applikationsdaten.Rows(Globals.AppldataRow).Item("pfad_dokumente") + "\")
-        result = filename & fi
+        Dim filename As String = Globals.Applikationsdaten.Rows(Globals.AppldataRow).Item("logisches_Laufwerk") & (Globals.Applikationsdaten.Rows(Globals.AppldataRow).Item("pfad_dokumente"))
+        result = Path.Combine(filename, fi)
 
         Get_Filename = result
 

@@ -154,14 +154,21 @@ Public Class PlattformTests
         f.Close()
     End Sub
 
-    <Fact>
-    Public Sub Interrupted_edit_is_resumed_from_its_recovery_file()
-        ' Word stays open (the watcher does not look) until the program is killed: the watch list is gone, the .olib stays.
+    ''' <summary>A document made while Word stays open (the watcher does not look) until the program is killed: the watch list is gone, the .olib stays.</summary>
+    Private Function Abgebrochen() As String
         Dim uhr = CType(GetType(NewFileCheck).GetField("_IntTimer", Flags).GetValue(Globals.NewFileWacher), Timers.Timer)
         uhr.Interval = 3600000
-        Dim id As String = Erstellen()
-        Globals.NewFileWacher.FilesToWatch.Clear()
-        uhr.Interval = Globals.Check_Doc_Timer
+        Try
+            Return Erstellen()
+        Finally
+            Globals.NewFileWacher.FilesToWatch.Clear()
+            uhr.Interval = Globals.Check_Doc_Timer
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub Interrupted_edit_is_resumed_from_its_recovery_file()
+        Dim id As String = Abgebrochen()
         Try
             Assert.Single(IO.Directory.GetFiles(m_Temp, "*_" & id & ".olib"))
             m_Main.MenuItem33.PerformClick()
@@ -169,7 +176,28 @@ Public Class PlattformTests
             Assert.Empty(Ui.Boxes)
             Assert.True(Ui.Gespeichert(id))
         Finally
-            uhr.Interval = Globals.Check_Doc_Timer
+            Ui.Entfernen(id)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Interrupted_edit_is_saved_to_the_database_from_the_problem_documents()
+        Dim id As String = Abgebrochen()
+        Try
+            ' The user's change (new on each run: the ids start again on a fresh database), in the file the edit wrote.
+            Dim datei As String = Globals.DivFnkt.Get_Filename(CStr(TestDb.Scalar("select dokumentname from dokument where dokumentid = @p0", id)), "")
+            IO.File.AppendAllText(datei, Guid.NewGuid.ToString)
+            m_Main.MenuItem3.PerformClick()
+            Dim f As frmDefekteDokumente = m_Main.fcheckdoc
+            ' The row of its recovery file.
+            f.C1TrueDBGrid1.Row = f.t.Rows.IndexOf(f.t.Select("Dokumentid = '" & id & "' and Tempfile = '*'").Single())
+            GetType(ContextMenu).GetMethod("OnPopup", Flags).Invoke(f.ContextMenu1, {EventArgs.Empty})
+            Assert.True(f.MenuItem1.Enabled)
+            f.MenuItem1.PerformClick()
+            ' Save_To_DB stores the file with one byte more (a zero).
+            Assert.Equal(IO.File.ReadAllBytes(datei).Concat({CByte(0)}), CType(TestDb.Scalar("select dokument from doks where dokumentid = @p0", id), Byte()))
+        Finally
+            Globals.Bearbeitung_Problemdokumente = False
             Ui.Entfernen(id)
         End Try
     End Sub
