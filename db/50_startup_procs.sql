@@ -34,11 +34,11 @@ END$$
 
 -- The employee's documents still registered as open for editing (problem documents, DocMgmt.check_doc), with the
 -- columns frmDefekteDokumente also fills for a recovery file: the partner and its short name, the document's creation
--- date and type.
+-- date and type, and the document's name (its file in the temporary folder; most callers register no name).
 CREATE PROCEDURE sp_check_dok(IN mitarbeiternr INT, IN fnkt INT)
 BEGIN
   SELECT b.dokumentid AS Dokumentid, d.nrpar00 AS PartnerNr, p.BKPAR00 AS Kurzbezeichnung, d.erstelltam AS "Erstellt am",
-         t.bezeichnung AS Dokument, b.dokumentname AS Dokumentname
+         t.bezeichnung AS Dokument, d.dokumentname AS Dokumentname
   FROM dokument_in_bearbeitung b LEFT JOIN dokument d ON d.dokumentid = b.dokumentid
   LEFT JOIN partner p ON p.NRPAR00 = d.nrpar00
   LEFT JOIN dokumenttyp t ON t.dokumenttypnr = d.dokumenttypnr

@@ -180,8 +180,10 @@ Public Class PlattformTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub Interrupted_edit_is_saved_to_the_database_from_the_problem_documents()
+    <Theory>
+    <InlineData("*")>
+    <InlineData("")>
+    Public Sub Interrupted_edit_is_saved_to_the_database_from_the_problem_documents(ByVal tempfile As String)
         Dim id As String = Abgebrochen()
         Try
             ' The user's change (new on each run: the ids start again on a fresh database), in the file the edit wrote.
@@ -189,8 +191,8 @@ Public Class PlattformTests
             IO.File.AppendAllText(datei, Guid.NewGuid.ToString)
             m_Main.MenuItem3.PerformClick()
             Dim f As frmDefekteDokumente = m_Main.fcheckdoc
-            ' The row of its recovery file.
-            f.C1TrueDBGrid1.Row = f.t.Rows.IndexOf(f.t.Select("Dokumentid = '" & id & "' and Tempfile = '*'").Single())
+            ' The row of its recovery file ("*") or of its entry in dokument_in_bearbeitung ("").
+            f.C1TrueDBGrid1.Row = f.t.Rows.IndexOf(f.t.Select("Dokumentid = '" & id & "' and Tempfile = '" & tempfile & "'").Single())
             GetType(ContextMenu).GetMethod("OnPopup", Flags).Invoke(f.ContextMenu1, {EventArgs.Empty})
             Assert.True(f.MenuItem1.Enabled)
             f.MenuItem1.PerformClick()
