@@ -441,6 +441,7 @@ Public Class DatenbankTests
             Next
         End Try
     End Sub
+
     ''' <summary>
     ''' Sysadmin 33 (Statustypen) and 42 (Physische Archive): a row is added, changed and deleted, each saved and read back
     ''' after reopening.
