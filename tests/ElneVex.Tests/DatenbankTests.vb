@@ -364,6 +364,16 @@ Public Class DatenbankTests
         End Try
     End Sub
 
+    ''' <summary>Notfallimport: partner 10000001, type 9701 and the file imported.</summary>
+    Private Shared Function Importieren(ByVal d As Form, ByVal datei As String) As frmNotfallimport
+        Dim n = CType(d, frmNotfallimport)
+        n.txtPartnernr.Text = "10000001"
+        n.cbDokumenttyp.SelectedValue = 9701
+        n.txtDatei.Text = datei
+        n.btnImportieren.PerformClick()
+        Return n
+    End Function
+
     ''' <summary>
     ''' Sysadmin 108 "Notfallimport": partner, document type and the chosen PDF go to the barcode form in its emergency mode,
     ''' which loads its defaults, shows the partner and stores the PDF as his document.
@@ -377,11 +387,7 @@ Public Class DatenbankTests
         IO.File.WriteAllText(pdf, "%PDF-1.4" & vbLf & "%%EOF" & vbLf)
         Try
             Dialoge(Sub(d)
-                        Dim n = CType(d, frmNotfallimport)
-                        n.txtPartnernr.Text = "10000001"
-                        n.cbDokumenttyp.SelectedValue = 9701
-                        n.txtDatei.Text = pdf
-                        n.btnImportieren.PerformClick()
+                        Dim n = Importieren(d, pdf)
                         ' "Schliessen" (Cancel): Mono leaves the dialog disabled after the nested one, so its result is set.
                         n.DialogResult = DialogResult.Cancel
                     End Sub,
@@ -417,11 +423,7 @@ Public Class DatenbankTests
         IO.File.WriteAllText(pdf, "%PDF-1.4" & vbLf & "%%EOF" & vbLf)
         Try
             Dialoge(Sub(d)
-                        Dim n = CType(d, frmNotfallimport)
-                        n.txtPartnernr.Text = "10000001"
-                        n.cbDokumenttyp.SelectedValue = 9701
-                        n.txtDatei.Text = pdf
-                        n.btnImportieren.PerformClick()
+                        Dim n = Importieren(d, pdf)
                         n.Enabled = True ' Mono leaves the dialog disabled after the nested one
                         n.btnImportieren.PerformClick()
                         n.DialogResult = DialogResult.Cancel

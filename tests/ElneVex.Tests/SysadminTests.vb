@@ -110,7 +110,7 @@ Public Class SysadminTests
     End Sub
 
     <Fact>
-    Public Sub Link_editor_146_links_a_function_group_to_a_document_type()
+    Public Sub Link_editor_146_links_a_function_group_to_a_document_type_and_copies_the_links_to_another()
         TestDb.Scalar("delete from dokumentindexmutation where funktionnr = 990202; delete from funktionsgruppe where funktionsgruppenr = 990202")
         TestDb.Scalar("insert into funktionsgruppe (funktionsgruppenr, bezeichnung, mandantnr, aktiv) values (990202, 'Testfunktion I', 1, 1)")
         Dim f As New frmVerbindungEditor("Dokumenttyp", "funktionsgruppe", "dokumentindexmutation", 146)
@@ -123,30 +123,14 @@ Public Class SysadminTests
             Assert.Empty(Ui.Boxes)
             Assert.Equal(1, CInt(TestDb.Scalar("select count(*) from dokumentindexmutation where dokumenttypnr = 9402 and funktionnr = 990202 and aktiv = 1")))
             Assert.True(RowOf(f.c1DatenBottom, "funktionnr", 990202) >= 0)
-        Finally
-            f.Close()
-            TestDb.Scalar("delete from dokumentindexmutation where funktionnr = 990202; delete from funktionsgruppe where funktionsgruppenr = 990202")
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub Link_editor_146_copies_the_links_of_a_document_type_to_another()
-        TestDb.Scalar("delete from dokumentindexmutation where funktionnr = 990203; delete from funktionsgruppe where funktionsgruppenr = 990203")
-        TestDb.Scalar("insert into funktionsgruppe (funktionsgruppenr, bezeichnung, mandantnr, aktiv) values (990203, 'Testfunktion K', 1, 1)")
-        Dim f As New frmVerbindungEditor("Dokumenttyp", "funktionsgruppe", "dokumentindexmutation", 146)
-        Try
-            Ui.Open(f)
-            f.c1DatenLeft.Row = RowOf(f.c1DatenLeft, "dokumenttypnr", 9401)
-            f.c1DatenRight.Row = RowOf(f.c1DatenRight, "funktionsgruppenr", 990203)
-            f.BtnVerbinden.PerformClick()
-            Dialoge(Eingabe("9402"))
+            Dialoge(Eingabe("9401"))
             f.VonDokumenttypKopierenToolStripMenuItem.PerformClick()
             Ui.Pump()
             Assert.Equal({"Kopiervorgang abgeschlossen."}, Ui.Boxes)
-            Assert.Equal(1, CInt(TestDb.Scalar("select count(*) from dokumentindexmutation where dokumenttypnr = 9402 and funktionnr = 990203 and aktiv = 1")))
+            Assert.Equal(1, CInt(TestDb.Scalar("select count(*) from dokumentindexmutation where dokumenttypnr = 9401 and funktionnr = 990202 and aktiv = 1")))
         Finally
             f.Close()
-            TestDb.Scalar("delete from dokumentindexmutation where funktionnr = 990203; delete from funktionsgruppe where funktionsgruppenr = 990203")
+            TestDb.Scalar("delete from dokumentindexmutation where funktionnr = 990202; delete from funktionsgruppe where funktionsgruppenr = 990202")
         End Try
     End Sub
 

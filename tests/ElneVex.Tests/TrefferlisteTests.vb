@@ -81,6 +81,7 @@ Public Class TrefferlisteTests
             TestDb.Scalar("delete from dokumentcoldindexwert where dokumentid = @p0", Dokument)
         End Try
     End Sub
+
     <Fact>
     Public Sub Archiving_tab_shows_no_confidentiality_label_for_a_document_that_is_not_confidential()
         Try
