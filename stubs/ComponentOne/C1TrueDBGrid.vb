@@ -585,8 +585,11 @@ Namespace C1.Win.C1TrueDBGrid
             If e.Button <> MouseButtons.Left OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse RowView(e.RowIndex) Is Nothing Then Return
             Dim w = TryCast(MyBase.Columns(e.ColumnIndex).Tag, C1DataColumn)
             If w Is Nothing OrElse Not w.IsCheck() OrElse [ReadOnly] OrElse w.Col.ReadOnly Then Return
+            ' The row keeps its place (one the new value filters out as well) until its change events have run and the click is done.
+            Dim rv = RowView(e.RowIndex)
+            If rv IsNot _newRv Then rv.BeginEdit() : BeginInvoke(New MethodInvoker(AddressOf rv.EndEdit))
             SetValue(e.RowIndex, w, w.NextCheckValue(w.CellValue(e.RowIndex)))
-            If _newRv IsNot Nothing AndAlso RowView(e.RowIndex) Is _newRv Then _newEdited = True
+            If rv Is _newRv Then _newEdited = True
             RaiseEvent AfterColUpdate(Me, New ColEventArgs)
             RaiseEvent AfterColEdit(Me, New ColEventArgs)
         End Sub

@@ -110,6 +110,29 @@ Public Class SysadminTests
     End Sub
 
     <Fact>
+    Public Sub Link_editor_unticks_aktiv_of_a_link_and_stamps_that_link_only()
+        TestDb.Scalar("delete from rolle_sysadminfunktion where rollenr = 990401; delete from rolle where rollenr = 990401; " &
+                      "insert into rolle (rollenr, bezeichnung, mandantnr, aktiv) values (990401, 'Testrolle', 1, 1); " &
+                      "insert into rolle_sysadminfunktion (rolle_sysadminfnktnr, aktiv, mutiert_am, mutierer, sysadminfnktnr, rollenr, mandant) " &
+                      "values (990401, 1, '2020-01-01', 0, 145, 990401, 1), (990402, 1, '2020-01-01', 0, 146, 990401, 1), (990403, 1, '2020-01-01', 0, 148, 990401, 1)")
+        Dim f As New frmRolle_Sysadminfunktion
+        Try
+            Ui.Open(f)
+            f.TBLeft.Row = RowOf(f.TBLeft, "rollenr", 990401)
+            Ui.Click(f.TBBottom, RowOf(f.TBBottom, "rolle_sysadminfnktnr", 990402), "aktiv")
+            f.TBBottom.Row = RowOf(f.TBBottom, "rolle_sysadminfnktnr", 990403)
+            Ui.Click(f.TBBottom, f.TBBottom.Row, "aktiv")
+            Ui.Press(f.ToolBar1, 1)
+            Assert.Empty(Ui.Boxes)
+            Assert.Equal({"990401 1 0 2020", "990402 0 1 " & Now.Year, "990403 0 1 " & Now.Year},
+                         Ui.Liste("select concat(rolle_sysadminfnktnr, ' ', aktiv, ' ', mutierer, ' ', year(mutiert_am)) from rolle_sysadminfunktion where rollenr = 990401 order by 1").Cast(Of String))
+        Finally
+            f.Close()
+            TestDb.Scalar("delete from rolle_sysadminfunktion where rollenr = 990401; delete from rolle where rollenr = 990401")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Link_editor_146_links_a_function_group_to_a_document_type_and_copies_the_links_to_another()
         TestDb.Scalar("delete from dokumentindexmutation where funktionnr = 990202; delete from funktionsgruppe where funktionsgruppenr = 990202")
         TestDb.Scalar("insert into funktionsgruppe (funktionsgruppenr, bezeichnung, mandantnr, aktiv) values (990202, 'Testfunktion I', 1, 1)")

@@ -103,8 +103,10 @@ Public Module Ui
         Dim col = If(field Is Nothing, -1, grid.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.DataPropertyName = field).Index)
         Dim r = grid.GetCellDisplayRectangle(col, row, False)
         Dim e As New MouseEventArgs(button, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)
+        grid.Focus()
         GetType(Control).GetMethod("OnMouseDown", Flags).Invoke(grid, {e})
         GetType(Control).GetMethod("OnMouseUp", Flags).Invoke(grid, {e})
+        GetType(Control).GetMethod("OnMouseClick", Flags).Invoke(grid, {e})
         Pump()
     End Sub
 
