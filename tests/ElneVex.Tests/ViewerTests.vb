@@ -57,18 +57,24 @@ Public Class ViewerTests
         Return TestDb.Scalar("select zugriffsart from journal_dokumentzugriff where journalnr > @p0 and dokumentid = @p1", m_Journal, dokumentid)
     End Function
 
-    <Fact>
-    Public Sub Office_document_of_a_partner_is_shown_in_the_viewer()
-        Globals.DivFnkt.ShowDoc(Partnerdokument, m_Main)
+    ''' <summary>The text the viewer shows for the document, the viewer closed again.</summary>
+    Private Function Angezeigt(ByVal dokumentid As String) As String
+        Globals.DivFnkt.ShowDoc(dokumentid, m_Main)
         Ui.Pump()
         Dim v As frmWordViewer = Application.OpenForms.OfType(Of frmWordViewer).Single
         Try
-            Assert.Empty(Ui.Boxes)
-            Assert.Contains("Sehr geehrte Damen und Herren", v.webOCWrapper.Controls(0).Text)
-            Assert.Equal("Office-Anzeige", Journal(Partnerdokument))
+            Return v.webOCWrapper.Controls(0).Text
         Finally
             v.Close()
         End Try
+    End Function
+
+    <Fact>
+    Public Sub Office_document_of_a_partner_is_shown_in_the_viewer()
+        Dim text As String = Angezeigt(Partnerdokument)
+        Assert.Empty(Ui.Boxes)
+        Assert.Contains("Sehr geehrte Damen und Herren", text)
+        Assert.Equal("Office-Anzeige", Journal(Partnerdokument))
     End Sub
 
     <Fact>
@@ -92,15 +98,12 @@ Public Class ViewerTests
                       "insert into dokument select * from t; drop temporary table t", Archivdokument, Partnerdokument)
         Dim pdf As String = IO.Path.Combine(IO.Path.GetTempPath(), "notfall.pdf")
         IO.File.WriteAllText(pdf, "%PDF-1.4" & vbLf & "%%EOF" & vbLf)
-        Assert.True(New DocMgmt().Save_To_DB(Archivdokument, pdf))
-        Globals.DivFnkt.ShowDoc(Archivdokument, m_Main)
-        Ui.Pump()
-        Dim v As frmWordViewer = Application.OpenForms.OfType(Of frmWordViewer).Single
         Try
+            Assert.True(New DocMgmt().Save_To_DB(Archivdokument, pdf))
+            Dim text As String = Angezeigt(Archivdokument)
             Assert.Empty(Ui.Boxes)
-            Assert.EndsWith(".pdf: dieses Format kann hier nicht angezeigt werden.", v.webOCWrapper.Controls(0).Text)
+            Assert.EndsWith(".pdf: dieses Format kann hier nicht angezeigt werden.", text)
         Finally
-            v.Close()
             IO.File.Delete(pdf)
         End Try
     End Sub
