@@ -152,10 +152,13 @@ END//
 
 CREATE PROCEDURE pv_rolle_dokumenttyp_update(IN rolle_dokumenttyp_nr INT, IN anzeigen TINYINT(1), IN erstellen TINYINT(1),
     IN bearbeiten TINYINT(1), IN loeschen TINYINT(1), IN abschliessen TINYINT(1), IN aktiv TINYINT(1),
-    IN mutiert_am DATETIME(3), IN mutierer INT)
+    IN ausschluss TINYINT(1), IN normal TINYINT(1), IN vertraulich_gestattet TINYINT(1), IN mitarbeiter_gestattet TINYINT(1),
+    IN chiffre_gestattet TINYINT(1), IN mutiert_am DATETIME(3), IN mutierer INT)
 BEGIN
   UPDATE rolle_dokumenttyp rd SET rd.anzeigen = anzeigen, rd.erstellen = erstellen, rd.bearbeiten = bearbeiten,
-    rd.loeschen = loeschen, rd.abschliessen = abschliessen, rd.aktiv = aktiv, rd.mutiert_am = mutiert_am, rd.mutierer = mutierer
+    rd.loeschen = loeschen, rd.abschliessen = abschliessen, rd.aktiv = aktiv, rd.ausschluss = ausschluss, rd.normal = normal,
+    rd.vertraulich_gestattet = vertraulich_gestattet, rd.mitarbeiter_gestattet = mitarbeiter_gestattet,
+    rd.chiffre_gestattet = chiffre_gestattet, rd.mutiert_am = mutiert_am, rd.mutierer = mutierer
   WHERE rd.rolle_dokumenttyp_nr = rolle_dokumenttyp_nr;
 END//
 

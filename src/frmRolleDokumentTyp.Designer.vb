@@ -394,6 +394,11 @@ Partial Public Class frmRolleDokumentTyp
         Me.SqlUpdateCommand3.Parameters.Add(New System.Data.SqlClient.SqlParameter("@loeschen", System.Data.SqlDbType.Bit, 1, "loeschen"))
         Me.SqlUpdateCommand3.Parameters.Add(New System.Data.SqlClient.SqlParameter("@abschliessen", System.Data.SqlDbType.Bit, 1, "abschliessen"))
         Me.SqlUpdateCommand3.Parameters.Add(New System.Data.SqlClient.SqlParameter("@aktiv", System.Data.SqlDbType.Bit, 1, "aktiv"))
+        Me.SqlUpdateCommand3.Parameters.Add(New System.Data.SqlClient.SqlParameter("@ausschluss", System.Data.SqlDbType.Bit, 1, "ausschluss"))
+        Me.SqlUpdateCommand3.Parameters.Add(New System.Data.SqlClient.SqlParameter("@normal", System.Data.SqlDbType.Bit, 1, "normal"))
+        Me.SqlUpdateCommand3.Parameters.Add(New System.Data.SqlClient.SqlParameter("@vertraulich_gestattet", System.Data.SqlDbType.Bit, 1, "vertraulich_gestattet"))
+        Me.SqlUpdateCommand3.Parameters.Add(New System.Data.SqlClient.SqlParameter("@mitarbeiter_gestattet", System.Data.SqlDbType.Bit, 1, "mitarbeiter_gestattet"))
+        Me.SqlUpdateCommand3.Parameters.Add(New System.Data.SqlClient.SqlParameter("@chiffre_gestattet", System.Data.SqlDbType.Bit, 1, "chiffre_gestattet"))
         Me.SqlUpdateCommand3.Parameters.Add(New System.Data.SqlClient.SqlParameter("@mutiert_am", System.Data.SqlDbType.DateTime, 8, "mutiert_am"))
         Me.SqlUpdateCommand3.Parameters.Add(New System.Data.SqlClient.SqlParameter("@mutierer", System.Data.SqlDbType.Int, 4, "mutierer"))
         '

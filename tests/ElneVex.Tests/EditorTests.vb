@@ -53,6 +53,54 @@ Public Class EditorTests
         End Try
     End Sub
 
+    ''' <summary>The first links of a role to permissions take numbers past the seeded ones: each "Verbinden" writes its link, no message.</summary>
+    <Fact>
+    Public Sub Role_is_linked_to_three_permissions_each_with_its_own_number()
+        TestDb.Scalar("delete from rolleberechtigung where rollenr = 990601; delete from rolle where rollenr = 990601; " &
+                      "insert into rolle (rollenr, bezeichnung, mandantnr, aktiv) values (990601, 'Testrolle', 1, 1)")
+        Dim f As frmRolleBerechtigung = CType(Oeffnen(79), frmRolleBerechtigung)
+        Try
+            f.TBLeft.Row = RowOf(f.TBLeft, "rollenr", 990601)
+            For Each nr As Integer In {1, 2, 3}
+                f.TBRight.Row = RowOf(f.TBRight, "berechtigungnr", nr)
+                f.BtnConnect.PerformClick()
+                Ui.Pump()
+            Next
+            Assert.Empty(Ui.Boxes)
+            Assert.Equal({1, 2, 3}, Ui.Liste("select berechtigungnr from rolleberechtigung where rollenr = 990601 order by rolleberechtigungnr").Select(Function(o) CInt(o)))
+        Finally
+            f.Close()
+            TestDb.Scalar("delete from rolleberechtigung where rollenr = 990601; delete from rolle where rollenr = 990601")
+        End Try
+    End Sub
+
+    ''' <summary>Ausschluss and Vertraulich gestattet ticked in the link grid are saved with that link's stamp and show again after reopening.</summary>
+    <Fact>
+    Public Sub Role_document_type_link_flags_ticked_in_the_grid_are_saved()
+        TestDb.Scalar("delete from rolle_dokumenttyp where rollenr = 990602; delete from rolle where rollenr = 990602; " &
+                      "insert into rolle (rollenr, bezeichnung, mandantnr, aktiv) values (990602, 'Testrolle', 1, 1); " &
+                      "insert into rolle_dokumenttyp (rolle_dokumenttyp_nr, rollenr, dokumenttypnr, ausschluss, normal, vertraulich_gestattet, " &
+                      "mitarbeiter_gestattet, chiffre_gestattet, aktiv, mandantnr, mutiert_am, mutierer, anzeigen, erstellen, bearbeiten, loeschen, abschliessen) " &
+                      "values (990601, 990602, 9401, 0, 0, 0, 0, 0, 1, 1, '2020-01-01', 0, 1, 0, 0, 0, 0), (990602, 990602, 9402, 0, 0, 0, 0, 0, 1, 1, '2020-01-01', 0, 1, 0, 0, 0, 0)")
+        Dim f As frmRolleDokumentTyp = CType(Oeffnen(74), frmRolleDokumentTyp)
+        Try
+            f.TBLeft.Row = RowOf(f.TBLeft, "rollenr", 990602)
+            Ui.Click(f.TBBottom, RowOf(f.TBBottom, "rolle_dokumenttyp_nr", 990602), "vertraulich_gestattet")
+            Ui.Click(f.TBBottom, RowOf(f.TBBottom, "rolle_dokumenttyp_nr", 990602), "ausschluss")
+            Ui.Press(f.ToolBar1, 1)
+            Assert.Equal({"990601 0 0 0 2020", "990602 1 1 " & Globals.MitarbeiterNr & " " & Now.Year},
+                         Ui.Liste("select concat(rolle_dokumenttyp_nr, ' ', ausschluss, ' ', vertraulich_gestattet, ' ', mutierer, ' ', year(mutiert_am)) from rolle_dokumenttyp where rollenr = 990602 order by 1").Cast(Of String))
+            f.Close()
+            f = CType(Oeffnen(74), frmRolleDokumentTyp)
+            f.TBLeft.Row = RowOf(f.TBLeft, "rollenr", 990602)
+            Dim r As Integer = RowOf(f.TBBottom, "rolle_dokumenttyp_nr", 990602)
+            Assert.True(CBool(f.TBBottom.Columns("ausschluss").CellValue(r)) And CBool(f.TBBottom.Columns("vertraulich_gestattet").CellValue(r)))
+        Finally
+            f.Close()
+            TestDb.Scalar("delete from rolle_dokumenttyp where rollenr = 990602; delete from rolle where rollenr = 990602")
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Plugin_row_is_deleted_and_saved()
         TestDb.Scalar("delete from plugin where pluginnr = 990501; insert into plugin (pluginnr, bezeichnung, beschreibung, aktiv) values (990501, 'Test', 'Test', 1)")
