@@ -31,9 +31,9 @@ VALUES (1, 1, '6.0', '2000-01-01', CONCAT(@edoka_dir, '/spooler'), CONCAT(@edoka
   0, 5, NULL, CONCAT(@edoka_dir, '/temp/'), CONCAT(@edoka_dir, '/temp/'), CONCAT(@edoka_dir, '/reports/'),
   '', '', 'localhost', 'edoka', 'edoka', 'EDOKA', CONCAT(@edoka_program, '/coldstrt.exe'), 1, '', '', '', '', 1);
 
--- Office parameters read at the start: row 1 holds Office_2010.xml (written to the temporary folder, all bytes but
--- the last), rows 2..7 the switches Standard_Dokumentviewer, Word_Autoexec, Word_Start_Delay (an integer),
--- DocView_Nativ, Always_New_Word, Always_New_Excel.
+-- Office parameters read at the start: row 1 holds Office_2010.xml (written to the temporary folder), rows 2..7 the
+-- switches Standard_Dokumentviewer, Word_Autoexec, Word_Start_Delay (an integer), DocView_Nativ, Always_New_Word,
+-- Always_New_Excel.
 INSERT INTO office_2010_params (nreintrag, param, binfile) VALUES
   (1, 'Office_2010.xml', CONCAT('<?xml version="1.0" encoding="utf-8"?>', CHAR(10), '<Configuration>',
     '<Word_1>WINWORD.EXE</Word_1><Word_2>WINWORD.EXE</Word_2><Word_3>WINWORD.EXE</Word_3><Word_4>WINWORD.EXE</Word_4>',

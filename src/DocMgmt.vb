@@ -78,6 +78,7 @@ Public Class DocMgmt
             Catch ex As Exception
                 Globals.PerfMon.insert_entry(Me.DokumentID & " ---- Fehler bei der Dokumentspeicherung")
                 Globals.MyMsg.show_standardmessage(86, MsgBoxStyle.Critical)
+                Con.Close()
                 save_to_db = False
                 Exit Function
             End Try
@@ -152,6 +153,7 @@ Public Class DocMgmt
                 DA.Update(ds, "profil")
             End If
         Catch ex As Exception
+            Con.Close()
             MsgBox(ex.Message, MsgBoxStyle.OkOnly)
             Return False
         End Try
@@ -217,6 +219,7 @@ Public Class DocMgmt
                 DA.Update(ds, "profil")
             End If
         Catch ex As Exception
+            Con.Close()
             MsgBox(ex.Message, MsgBoxStyle.OkOnly)
             Return False
         End Try
@@ -260,11 +263,12 @@ Public Class DocMgmt
             ' dropped. For example, a 1001-byte blob gives UBound 1000, and 1000 bytes are written
             ' back.
             ByteCount = UBound(ReadBuf)
-            fs = New IO.FileStream(sDokumentName, IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
+            fs = New IO.FileStream(sDokumentName, IO.FileMode.Create, IO.FileAccess.Write)
             fs.Write(ReadBuf, 0, CInt(ByteCount))
             fs.Close()
             fs = Nothing
         Catch ex As Exception
+            Con.Close()
             ' Message 93 is not shown when isbck or BDR_Dokument reports the ID, though False is
             ' still returned.
             If Globals.DivFnkt.isbck(Me.DokumentID) = False And Globals.DivFnkt.BDR_Dokument(Me.DokumentID) = False Then Globals.MyMsg.show_standardmessage(93, MsgBoxStyle.Critical)
@@ -312,11 +316,12 @@ Public Class DocMgmt
             Dim ByteCount As Int64
             Dim fs As IO.FileStream
             ByteCount = UBound(ReadBuf)
-            fs = New IO.FileStream(sdokumentname, IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
+            fs = New IO.FileStream(sdokumentname, IO.FileMode.Create, IO.FileAccess.Write)
             fs.Write(ReadBuf, 0, CInt(ByteCount))
             fs.Close()
             fs = Nothing
         Catch ex As Exception
+            Con.Close()
             ' The result is the text "False" or "True", not a Boolean, so callers compare strings.
             Return CStr(False)
         End Try
@@ -360,11 +365,12 @@ Public Class DocMgmt
             Dim ByteCount As Int64
             Dim fs As IO.FileStream
             ByteCount = UBound(ReadBuf)
-            fs = New IO.FileStream(sdokumentname, IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
+            fs = New IO.FileStream(sdokumentname, IO.FileMode.Create, IO.FileAccess.Write)
             fs.Write(ReadBuf, 0, CInt(ByteCount))
             fs.Close()
             fs = Nothing
         Catch ex As Exception
+            Con.Close()
             Return CStr(False)
         End Try
 
@@ -457,12 +463,13 @@ Public Class DocMgmt
             ReadBuf = dr(2)
 
             Dim ByteCount As Int64
-            ByteCount = UBound(ReadBuf)
+            ByteCount = ReadBuf.Length
             fs = New IO.FileStream(sdokumentname, IO.FileMode.Create, IO.FileAccess.Write)
             fs.Write(ReadBuf, 0, CInt(ByteCount))
             fs.Close()
             fs = Nothing
         Catch ex As Exception
+            Con.Close()
             Return False
         End Try
 
@@ -509,6 +516,7 @@ Public Class DocMgmt
                 DA.Update(ds, "profil")
             End If
         Catch ex As Exception
+            Con.Close()
             MsgBox(ex.Message, MsgBoxStyle.OkOnly)
             Return False
         End Try
@@ -536,6 +544,7 @@ Public Class DocMgmt
 
             ' When no row exists, the method returns before any file is created or overwritten.
             If ds.Tables(0).Rows.Count < 1 Then
+                Con.Close()
                 Return False
             End If
 
@@ -545,11 +554,12 @@ Public Class DocMgmt
             Dim ByteCount As Int64
             Dim fs As IO.FileStream
             ByteCount = UBound(ReadBuf)
-            fs = New IO.FileStream(filename, IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
+            fs = New IO.FileStream(filename, IO.FileMode.Create, IO.FileAccess.Write)
             fs.Write(ReadBuf, 0, CInt(ByteCount))
             fs.Close()
             fs = Nothing
         Catch ex As Exception
+            Con.Close()
             Return False
         End Try
 
@@ -640,6 +650,7 @@ Public Class DocMgmt
                     Globals.PerfMon.insert_entry(Me.DokumentID & " ---- Bestehendes Dokument ersetzt")
                 End If
             Catch ex As Exception
+                Con.Close()
                 save_pdf_to_db = False
                 Exit Function
             End Try
@@ -680,6 +691,7 @@ Public Class DocMgmt
             fs.Close()
             fs = Nothing
         Catch ex As Exception
+            Con.Close()
             ' Message 93 is not shown when isbck or BDR_Dokument reports the ID, though False is
             ' still returned.
             If Globals.DivFnkt.isbck(Me.DokumentID) = False And Globals.DivFnkt.BDR_Dokument(Me.DokumentID) = False Then Globals.MyMsg.show_standardmessage(93, MsgBoxStyle.Critical)

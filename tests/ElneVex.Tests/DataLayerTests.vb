@@ -46,4 +46,15 @@ Public Class DataLayerTests
         Assert.True(dm.Get_From_DB("TESTDOK0000000000001", back))
         Assert.Equal(bytes, IO.File.ReadAllBytes(back))
     End Sub
+
+    <Fact>
+    Public Sub Document_written_back_over_a_longer_file_keeps_only_its_own_bytes()
+        Dim src As String = IO.Path.GetTempFileName(), back As String = IO.Path.GetTempFileName()
+        IO.File.WriteAllBytes(src, New Byte() {1, 2, 3})
+        IO.File.WriteAllBytes(back, New Byte() {9, 9, 9, 9, 9, 9})
+        Dim dm As New DocMgmt
+        Assert.True(dm.Save_To_DB("TESTDOK0000000000002", src))
+        Assert.True(dm.Get_From_DB("TESTDOK0000000000002", back))
+        Assert.Equal(New Byte() {1, 2, 3}, IO.File.ReadAllBytes(back))
+    End Sub
 End Class
