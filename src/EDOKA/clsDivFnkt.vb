@@ -231,9 +231,8 @@ Partial Public Class clsDivFnkt
             For Each tn In selectedNode.Nodes
                 tn.Text = tn.Text
 
-                ' A node with a Nothing Tag raises here; the empty Catch then ends the scan of
-                ' this level without a match.
-                If tn.Tag.ToString = SearchObject.ToString Then
+                ' A node with a Nothing Tag is not compared, but its children are still searched.
+                If tn.Tag IsNot Nothing AndAlso tn.Tag.ToString = SearchObject.ToString Then
                     tn.Expand()
                     tv.SelectedNode = tn
                     FoundNode = tv.SelectedNode
@@ -249,9 +248,8 @@ Partial Public Class clsDivFnkt
                     Exit Function
                 End If
 
-                ' The result of the recursive call is not checked, so after a match deep inside,
-                ' the scan goes on with the next siblings and found stays True.
-                Call TranverseNodes(tv, tn, SearchObject, imageindex)
+                ' A match deep inside ends the scan, so FoundNode keeps the first match.
+                If TranverseNodes(tv, tn, SearchObject, imageindex) Then Return True
             Next
         Catch eAllg As Exception
         End Try
@@ -283,7 +281,7 @@ Partial Public Class clsDivFnkt
                     TranverseNodes1 = True
                     Exit Function
                 Else
-                    TranverseNodes1(tv, tn, SearchObject, imageindex)
+                    If TranverseNodes1(tv, tn, SearchObject, imageindex) Then Return True
                 End If
             Catch
                 ' Str puts a leading space before non-negative numbers, and Trim removes it so the
@@ -295,7 +293,7 @@ Partial Public Class clsDivFnkt
                     TranverseNodes1 = True
                     Exit Function
                 Else
-                    TranverseNodes1(tv, tn, SearchObject, imageindex)
+                    If TranverseNodes1(tv, tn, SearchObject, imageindex) Then Return True
                 End If
 
             End Try
@@ -327,7 +325,7 @@ Partial Public Class clsDivFnkt
                 TranverseNodes2 = True
                 Exit Function
             Else
-                TranverseNodes2(tv, tn, SearchObject, imageindex)
+                If TranverseNodes2(tv, tn, SearchObject, imageindex) Then Return True
             End If
         Next
     End Function
@@ -357,7 +355,7 @@ Partial Public Class clsDivFnkt
                 TranverseNodes3 = True
                 Exit Function
             Else
-                TranverseNodes3(tv, tn, SearchObject, imageindex)
+                If TranverseNodes3(tv, tn, SearchObject, imageindex) Then Return True
             End If
         Next
     End Function
@@ -568,7 +566,7 @@ Partial Public Class clsDivFnkt
         mycommand.CommandType = CommandType.StoredProcedure
         mycommand.Connection = ElneVex.Globals.conn.scoDBConnection
         Try
-            mycommand.Parameters.Add(New SqlClient.SqlParameter("@mitarbeiternr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, Globals.MitarbeiterNr))
+            mycommand.Parameters.Add(New SqlClient.SqlParameter("@mitarbeiternr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, mitarbeiternr))
 
             mycommand.Parameters.Add(New SqlClient.SqlParameter("@issysadmin", SqlDbType.Int, 4, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, 0))
 
@@ -606,6 +604,7 @@ Partial Public Class clsDivFnkt
                 Check_NoEdit = False
             End If
         Catch oExc As Exception
+            Check_NoEdit = True
 
         Finally
             mycommand.Dispose()
@@ -823,8 +822,7 @@ Partial Public Class clsDivFnkt
     ''' </summary>
     Function Create_Folders(ByVal s As String) As Boolean
 
-        ' f2 holds 11 segments (indices 0 to 10). A path with more than 10 backslashes raises
-        ' IndexOutOfRangeException.
+        ' f2 starts with 11 segments (indices 0 to 10) and grows when a path has more.
         Dim f2(10) As String
         Dim a As Integer
 
@@ -838,6 +836,7 @@ Partial Public Class clsDivFnkt
         Do While a <> 0
             f2(i) = Microsoft.VisualBasic.Left(s, a - 1)
             i = i + 1
+            If i > UBound(f2) Then ReDim Preserve f2(i)
             s = Microsoft.VisualBasic.Right(s, Len(s) - a)
             a = InStr(s, "\")
         Loop
@@ -878,6 +877,7 @@ Partial Public Class clsDivFnkt
 
         Try
             System.IO.Directory.CreateDirectory(dn)
+            Create_Folder = True
         Catch
             Create_Folder = False
         End Try
@@ -1303,6 +1303,7 @@ Partial Public Class clsDivFnkt
             If mycoldform.DocNotFound Then
                 Call Journal_Dokumentzugriff(dokumentid, "COLD-Print-Fehler", 0, 0, "", "")
                 Globals.MyMsg.show_standardmessage(92, MsgBoxStyle.Critical)
+                mycoldform.Dispose()
             Else
 
                 mycoldform.PRINTdOC()
@@ -1311,6 +1312,7 @@ Partial Public Class clsDivFnkt
                 If showmsg Then Globals.MyMsg.show_standardmessage(91, MsgBoxStyle.Information)
                 mycoldform.Close()
                 mycoldform.Dispose()
+                printcolddoc = True
 
             End If
         Catch
@@ -1696,13 +1698,13 @@ Partial Public Class clsDivFnkt
 
             Globals.conn.OpenConnection()
             mycommand.ExecuteNonQuery()
-            Globals.conn.CloseConnection(True)
 
             Saldierung = mycommand.Parameters("@gesetzt").Value
             If Saldierung > 0 Then Return True Else Return False
         Catch oExc As Exception
             Throw New Exception("Dokument_Information_Wert::" & mycommand.CommandText & "::Error occured." & oExc.Message, oExc)
         Finally
+            Globals.conn.CloseConnection(True)
             mycommand.Dispose()
             mydataadapter.Dispose()
         End Try
@@ -2081,6 +2083,7 @@ Partial Public Class clsDivFnkt
         Dim mycommand As New SqlClient.SqlCommand
         Dim myadapter As New SqlClient.SqlDataAdapter(mycommand)
 
+        Dim opened As Boolean = False
         mycommand.CommandText = "dbo.sp_Dokumentfeldwert_Aufbereitung"
         mycommand.CommandType = CommandType.StoredProcedure
         mycommand.Connection = ElneVex.Globals.conn.scoDBConnection
@@ -2089,12 +2092,14 @@ Partial Public Class clsDivFnkt
             mycommand.Parameters.Add(New SqlClient.SqlParameter("@FeldwertOut", SqlDbType.VarChar, 255, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, ""))
 
             mycommand.Connection.Open()
+            opened = True
             mycommand.ExecuteNonQuery()
             mycommand.Connection.Close()
             Feldwert_Aufbereitung = mycommand.Parameters("@FeldwertOut").Value
         Catch oExc As Exception
             Throw New Exception("sp_check_dokumentreaktivierung::" & mycommand.CommandText & "::Error occured." & oExc.Message, oExc)
         Finally
+            If opened Then mycommand.Connection.Close()
             mycommand.Dispose()
             myadapter.Dispose()
         End Try
@@ -3269,7 +3274,7 @@ Partial Public Class clsDivFnkt
             Globals.conn.CloseConnection(True)
         End Try
 
-        Return 0
+        Return Check_Dokumenterstellung
     End Function
     ''' <summary>
     ''' Reads plugin parameter 2; returns "" on any error, including no row.
@@ -3295,6 +3300,9 @@ Partial Public Class clsDivFnkt
 
         Catch ex As Exception
             Return ""
+        Finally
+            myconnection.Close()
+            myconnection.Dispose()
         End Try
 
 
