@@ -812,7 +812,7 @@ Namespace EDOKA
             Else
                 ' Neuer Kuchen // Suche alle Alten bei DMSTA01
                 For i = 0 To dt.Rows.Count - 1
-                    alterwert = dt.Rows(i).Item("NRDOC00")
+                    alterwert = dt.Rows(i).Item("NRDOC00").ToString()
                     If dt.Rows(i).Item("indextyp") <> spanzahl Then
                         insert_coldupdate("BESTA00", alterwert, dokumentid, "Aktuell", neuerstatus)
                         spanzahl = dt.Rows(i).Item("indextyp")
