@@ -29,7 +29,7 @@ Public Class MyMessage
         Return Text
     End Function
     Public Function show_standardmessage(ByVal i As Integer, ByVal typ As MsgBoxStyle) As Integer
-        MsgBox(Get_Meldungstext(i), typ)
+        Return MsgBox(Get_Meldungstext(i), typ)
     End Function
     Public Function Show_MessageYesNo(ByVal i As Integer) As MsgBoxResult
         Return MsgBox(Get_Meldungstext(i), MsgBoxStyle.YesNo Or MsgBoxStyle.Question)
@@ -184,7 +184,7 @@ Public Class MyMessage
         Text = Text.Replace("#2", Text2)
 
 
-        MsgBox(Text, typ)
+        Return MsgBox(Text, typ)
     End Function
     Public Function show_bcmessage(ByVal dokumentid As String)
         ' Text 88 is expected to contain the &Archiv& and &ArchivKZ& placeholders that parstext
