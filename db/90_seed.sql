@@ -20,7 +20,7 @@ VALUES (1, 1, 1, 1, 1, NOW(3), NOW(3), 0);
 -- pfad_temporaer_dokumente ends with "/" because the program appends file names to it; pfad_dokumente (after the
 -- empty logisches_Laufwerk) is the same folder: the editing forms write a document there, the problem documents look
 -- for it in pfad_temporaer_dokumente. XSD_File is written to the
--- spooler folder at the start (the program writes all bytes but the last, hence the closing newline).
+-- spooler folder at the start.
 INSERT INTO applikationsdaten (applikationsnr, mandantnr, version, CutoverDate, SpoolerDir, SpoolerTempDir,
   DeleteSpoolerFiles, XSD_File, showlogin, Zeitintervall_in_minuten, relNotes, pfad_temporaer_dokumente, pfad_dokumente,
   pfad_reportdateien, logisches_Laufwerk, net_use, coldsystem, colduser, coldpassword, coldgui, coldstart,

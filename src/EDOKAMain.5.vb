@@ -223,6 +223,7 @@ Partial Public Class EDOKAMain
         ' milliseconds: 5 becomes 300000.
         MyTimer.Interval = Applikationsdaten.Rows(0).Item("Zeitintervall_in_minuten") * 60 * 1000 'millisekunden...
         ' AddHandler runs on every call of init_system, including the call made from MnuNewLogin.
+        RemoveHandler MyTimer.Elapsed, AddressOf TimerFired
         AddHandler MyTimer.Elapsed, AddressOf TimerFired
         MyTimer.Start()
         mytimerstopped = False
@@ -295,7 +296,7 @@ Partial Public Class EDOKAMain
 
         Dim h As Long
         Dim Fileout As IO.FileStream
-        h = UBound(xsd)
+        h = xsd.Length
         Fileout = New IO.FileStream(Globals.SpoolerDir & "\EdokaActionInterface.xsd", IO.FileMode.Create, IO.FileAccess.Write)
         Fileout.Write(xsd, 0, h)
         Fileout.Close()
@@ -305,7 +306,7 @@ Partial Public Class EDOKAMain
     Private Sub getRelNotes(ByVal relNotes() As Byte)
         Dim h As Long
         Dim Fileout As IO.FileStream
-        h = UBound(relNotes)
+        h = relNotes.Length
         Try
             Fileout = New IO.FileStream(Applikationsdaten.Rows(AppldataRow).Item("pfad_temporaer_dokumente") & "relNotes.docx", IO.FileMode.Create, IO.FileAccess.Write)
             Fileout.Write(relNotes, 0, h)
@@ -556,7 +557,7 @@ Partial Public Class EDOKAMain
         ' OpenOrCreate creates an empty file when the path does not exist, and that empty file is
         ' then stored.
         edk_file = New IO.FileStream(datei.FullName, IO.FileMode.OpenOrCreate, IO.FileAccess.Read)
-        Dim rawdata(edk_file.Length) As Byte
+        Dim rawdata(edk_file.Length - 1) As Byte
         edk_file.Read(rawdata, 0, edk_file.Length)
         edk_file.Close()
 
