@@ -21,12 +21,12 @@ Public Class EdokaUpd
         Dim Daten As New DataSet
         Dim fs1 As IO.FileStream
         Dim fs2 As IO.FileStream
-        fs1 = New IO.FileStream(filename1, IO.FileMode.OpenOrCreate, IO.FileAccess.Read)
-        fs2 = New IO.FileStream(filename2, IO.FileMode.OpenOrCreate, IO.FileAccess.Read)
+        fs1 = New IO.FileStream(filename1, IO.FileMode.Open, IO.FileAccess.Read)
         Dim Bytes1(fs1.Length) As Byte
-        Dim Bytes2(fs2.Length) As Byte
         fs1.Read(Bytes1, 0, fs1.Length)
         fs1.Close()
+        fs2 = New IO.FileStream(filename2, IO.FileMode.Open, IO.FileAccess.Read)
+        Dim Bytes2(fs2.Length) As Byte
         fs2.Read(Bytes2, 0, fs2.Length)
         fs2.Close()
         Dim dbRow As DataRow
@@ -47,6 +47,7 @@ Public Class EdokaUpd
         Catch ex As Exception
             MsgBox("Automatischer Update von EDOKA kann nicht ausgeführt werden." + ControlChars.NewLine + ex.Message)
             Save_To_DB = False
+            DBConnection.Close()
             Exit Function
         End Try
         fs1 = Nothing
@@ -105,11 +106,11 @@ Public Class EdokaUpd
             lng2 = UBound(ByteDaten2)
             Dim fs1 As IO.FileStream
             Dim fs2 As IO.FileStream
-            fs1 = New IO.FileStream(filename1, IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
+            fs1 = New IO.FileStream(filename1, IO.FileMode.Create, IO.FileAccess.Write)
             fs1.Write(ByteDaten1, 0, lng1)
             fs1.Close()
             fs1 = Nothing
-            fs2 = New IO.FileStream(filename2, IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
+            fs2 = New IO.FileStream(filename2, IO.FileMode.Create, IO.FileAccess.Write)
             fs2.Write(ByteDaten2, 0, lng2)
             fs2.Close()
             fs2 = Nothing
@@ -117,8 +118,10 @@ Public Class EdokaUpd
             Get_From_DB = Me.FileToRun
         Catch ex As Exception
             Get_From_DB = False
+            DBConnection.Close()
             Exit Function
         End Try
+        DBConnection.Close()
 
     End Function
     ''' <summary>
