@@ -329,6 +329,12 @@ Partial Public Class FolderSelect
         End Select
     End Sub
 
+    Private Sub FolderSelect_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
+        ' The flags only apply to the key press just handled by the tree.
+        SelectedNodeAlreadyExpanded = False
+        SelectedNodeAlreadyCollapsed = False
+    End Sub
+
 #End Region
 
 #End Region
