@@ -234,6 +234,7 @@ Public Class FrmDokartFolder
                 Try
                     Dokartfolder.Show_Doc(AdvTree2.SelectedNode.Tag)
                 Catch ex As Exception
+                    MsgBox(ex.Message, MsgBoxStyle.Exclamation)
                 End Try
             Else
                 Globals.DivFnkt.ShowDoc(AdvTree2.SelectedNode.Tag, Me)
@@ -398,7 +399,7 @@ Public Class FrmDokartFolder
         End If
 
 
-        Dim dlg As New frmDokartFolder_Folderselect()
+        Using dlg As New frmDokartFolder_Folderselect()
         dlg.ListBox1.Items.Clear()
         For Each row As DataRow In dt.Rows
 
@@ -417,6 +418,7 @@ Public Class FrmDokartFolder
             Dokartfolder.CopyDoc(dlg.ListBox1.SelectedItem, Partnernr, OrdnerNr, Globals.MitarbeiterNr)
             Refresh_Folderdoks(2)
         End If
+        End Using
 
 
     End Sub
