@@ -285,7 +285,7 @@ Add_Properties:
             check_other_adresses(Partnernr)
 
             ' A result of 1 closes the form after the partner is set.
-            If DivFnkt.Check_Dokumenterstellung(1, Dokumenttypnr, CInt(Partnernr)) = 1 Then
+            If Partnernr <> "" AndAlso DivFnkt.Check_Dokumenterstellung(1, Dokumenttypnr, CInt(Partnernr)) = 1 Then
                 Me.Close()
             End If
         End If
@@ -542,7 +542,7 @@ Add_Properties:
             End Try
 
         End If
-        newnotizen.Hide()
+        newnotizen.Dispose()
     End Sub
 
     Private Sub MnuEditNotiz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuEditNotiz.Click
