@@ -58,11 +58,11 @@ Public Class FrmFunktionsgruppe_Reportgruppe
 
         If DataSet3.HasChanges Then
 
-            If MyMsg.Show_MessageYesNo(2) = MsgBoxResult.Yes Then
-                ' The save result is ignored here. The caller's Refresh_TBBottom then clears
-                ' DataSet3, so edits that failed to save are lost.
-                Save_Data()
-            End If
+            ' If the save fails, the question is asked again, so edits are only dropped when the
+            ' user answers No before the caller's Refresh_TBBottom clears DataSet3.
+            Do While MyMsg.Show_MessageYesNo(2) = MsgBoxResult.Yes
+                If Save_Data() Then Exit Do
+            Loop
         End If
 
     End Sub
@@ -162,7 +162,8 @@ Public Class FrmFunktionsgruppe_Reportgruppe
             SqlDataAdapter3.Fill(DataSet3)
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
 
         TBBottom.DataSource = DataSet3
@@ -240,6 +241,7 @@ Public Class FrmFunktionsgruppe_Reportgruppe
         End If
 
 
+        Try
         For iCounter = 0 To iMaxAnzahlQuerys - 1
 
             ' The same object is reused on every pass. Every field is set again each time, so no
@@ -275,13 +277,18 @@ Public Class FrmFunktionsgruppe_Reportgruppe
             pcAktuelleVerknuepfung.iFunktionsgruppeReportgruppeNr = New SqlInt32(CInt(lKey))
             pcAktuelleVerknuepfung.cpMainConnectionProvider = conn
             conn.OpenConnection()
-            pcAktuelleVerknuepfung.Insert()
-            conn.CloseConnection(True)
+            Try
+                pcAktuelleVerknuepfung.Insert()
+            Finally
+                conn.CloseConnection(True)
+            End Try
         Next
-
+        Finally
         pcAktuelleVerknuepfung.Dispose()
-        ' This reloads DataSet3 from the database, so the new links appear and any unsaved edits
-        ' in the bottom grid are dropped.
+        End Try
+        check_changes()
+        ' This reloads DataSet3 from the database, so the new links appear. Unsaved edits in the
+        ' bottom grid are offered for saving first and are dropped only if the user declines.
         Refresh_TBBottom()
 
     End Sub
