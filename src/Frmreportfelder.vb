@@ -60,7 +60,9 @@ Partial Public Class frmReportFelder
         check_changes()
 
         ' Refresh 
-        Refresh_TBBottom()
+        If Not DataSet3.HasChanges Then
+            Refresh_TBBottom()
+        End If
 
         Me.ResumeLayout(True)
     End Sub
@@ -77,7 +79,9 @@ Partial Public Class frmReportFelder
         check_changes()
 
         ' Refresh 
-        Refresh_TBBottom()
+        If Not DataSet3.HasChanges Then
+            Refresh_TBBottom()
+        End If
 
         Me.ResumeLayout(True)
 
@@ -100,13 +104,14 @@ Partial Public Class frmReportFelder
             SqlDataAdapter3.SelectCommand.Parameters.AddWithValue("@Fokus", 2)
             SqlDataAdapter3.SelectCommand.Parameters.AddWithValue("@Key", TBRight.Columns(0).Value)
         End If
-        ' If Fill fails, no message is shown and the grid shows an empty link list.
+        ' If Fill fails, the error message is shown and the grid shows an empty link list.
         Try
             ' Clear drops any unsaved edits in DataSet3, which is why the row change handlers run
             ' check_changes first.
             DataSet3.Clear()
             SqlDataAdapter3.Fill(DataSet3)
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
         'Setzt die Datenquelle der bindings der Untern TBL
@@ -183,6 +188,7 @@ Partial Public Class frmReportFelder
             iRows = iRows + 1
         End If
         Dim iKey As Int64
+        Try
         For i = 0 To iRows - 1
             cReportFeldTabelle.bAktiv = New System.Data.SqlTypes.SqlBoolean(True)
             cReportFeldTabelle.daErstellt_am = New System.Data.SqlTypes.SqlDateTime(Now)
@@ -222,15 +228,19 @@ Partial Public Class frmReportFelder
             ' Each link is inserted on its own; links inserted before a failing one stay in the
             ' database.
             Globals.conn.OpenConnection()
-
+            Try
 
             cReportFeldTabelle.Insert()
 
+            Finally
             Globals.conn.CloseConnection(True)
+            End Try
 
         Next i
+        Finally
         cReportFeldTabelle.Dispose()
-        ' The reload clears DataSet3 without asking, so unsaved edits in the bottom grid are lost.
+        End Try
+        ' The reload clears DataSet3; the Connect button offers to save pending edits before this runs.
         Refresh_TBBottom()
 
     End Sub
@@ -294,7 +304,10 @@ Partial Public Class frmReportFelder
     End Sub
 
     Private Sub BtnConnect_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnConnect.Click
-        Insert_TBBottom()
+        check_changes()
+        If Not DataSet3.HasChanges Then
+            Insert_TBBottom()
+        End If
     End Sub
 
     Private Sub frmClose(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
@@ -314,11 +327,13 @@ Partial Public Class frmReportFelder
 
     Private Sub check_changes()
         If DataSet3.HasChanges Then
-            ' Only Yes or No is offered; a failed save does not stop the row change, and the
-            ' following reload discards the edits.
+            ' Only Yes or No is offered; No discards the edits, and after a failed save the edits
+            ' stay and the callers skip the following reload.
             Select Case Globals.MyMsg.Show_MessageYesNo(2)
                 Case MsgBoxResult.Yes
                     Save_Data()
+                Case Else
+                    DataSet3.RejectChanges()
             End Select
         End If
     End Sub
