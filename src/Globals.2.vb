@@ -33,6 +33,8 @@ Imports EDOKALib.BusinessFacade.DB.DbDokument
 Public Class NewFileCheck
     Public FilesToWatch As New Collection
     Dim ts As String
+    Private ReadOnly WatchLock As New Object
+    Private ReadOnly CheckLock As New Object
     ''' <summary>
     ''' Interval is Check_Doc_Timer in milliseconds. Elapsed runs off the UI thread.
     ''' </summary>
@@ -48,7 +50,7 @@ Public Class NewFileCheck
     Function AddToCollection(ByVal Apptype As Integer, ByVal dokumentid As String, ByVal wlib As WordLib) As Long
         ' Timestamp to the millisecond. FFF drops trailing zeros, so 120 ms gives "12" and 0 ms
         ' gives nothing, and the length varies.
-        Dim ts As String = Now.ToString("yyyyMMddHHmmssFFF")
+        ts = Now.ToString("yyyyMMddHHmmssFFF")
         ' File name is "<timestamp>_<DokumentID>.olib" in the temp folder. It is kept in a shared
         ' field that Save_Wordlibdata writes to.
         Filename = IO.Path.Combine(Applikationsdaten.Rows(AppldataRow)!pfad_temporaer_dokumente, ts + "_" + wlib.DokumentID + ".olib")
@@ -62,7 +64,9 @@ Public Class NewFileCheck
         ' The program is found by its main window title containing the document ID. GetHandle
         ' returns "0" when nothing matched, and that converts to 0 here.
         Dim p As Long = GetHandle(dokumentid, Apptype, dokumentid)
-        FilesToWatch.Add(New Wachfile(Apptype, dokumentid, p, wlib, ts, Filename))
+        SyncLock WatchLock
+            FilesToWatch.Add(New Wachfile(Apptype, dokumentid, p, wlib, ts, Filename))
+        End SyncLock
         ' Restarts polling if the timer is off.
         If Not IntTimer.Enabled Then
             IntTimer.Enabled = True
@@ -235,9 +239,9 @@ Public Class NewFileCheck
 
         End Try
         ' Runs before the new file is written, so only one .olib file per document is left. The
-        ' pattern also matches IDs that end in this one, e.g. ID 12 also matches files ending
+        ' pattern includes the underscore before the ID, so ID 12 does not match files ending
         ' "_112.olib".
-        Dim flist() As String = IO.Directory.GetFiles(Applikationsdaten.Rows(AppldataRow)!pfad_temporaer_dokumente, "*" & wlib.DokumentID & ".olib", IO.SearchOption.TopDirectoryOnly)
+        Dim flist() As String = IO.Directory.GetFiles(Applikationsdaten.Rows(AppldataRow)!pfad_temporaer_dokumente, "*_" & wlib.DokumentID & ".olib", IO.SearchOption.TopDirectoryOnly)
         If flist.Length > 0 Then
             For Each fl As String In flist
                 IO.File.Delete(fl)
@@ -256,12 +260,12 @@ Public Class NewFileCheck
                 For Each column As DataColumn In dtt.Columns
                     Dim line As String = ""
                     Try
-                        If dtr(column.ColumnName) = System.DBNull.Value Then
+                        If dtr(column.ColumnName) Is System.DBNull.Value Then
                             ' DBNull is written as this literal text so that a reader can tell
                             ' null from an empty string.
                             line = "<" & column.ColumnName & ">" & "System.DBNull.Value" & "</" & column.ColumnName & ">"
                         Else
-                            line = "<" & column.ColumnName & ">" & dtr(column.ColumnName).ToString & "</" & column.ColumnName & ">"
+                            line = "<" & column.ColumnName & ">" & System.Security.SecurityElement.Escape(dtr(column.ColumnName).ToString) & "</" & column.ColumnName & ">"
 
                         End If
                     Catch
@@ -289,9 +293,20 @@ Public Class NewFileCheck
     ''' For example, 5 tries wait about half a second.
     ''' </summary>
     Sub Check_Doks() Handles IntTimer.Elapsed
-        Dim dokcount As Integer = FilesToWatch.Count
+        ' A tick that starts while another one is still running returns at once.
+        If Not System.Threading.Monitor.TryEnter(CheckLock) Then
+            Exit Sub
+        End If
+        Try
+        Dim dokcount As Integer
+        SyncLock WatchLock
+            dokcount = FilesToWatch.Count
+        End SyncLock
         For i As Integer = 1 To dokcount
-            Dim w As Wachfile = FilesToWatch.Item(i)
+            Dim w As Wachfile
+            SyncLock WatchLock
+                w = FilesToWatch.Item(i)
+            End SyncLock
             Dim p As Long = -1
 
 
@@ -342,13 +357,18 @@ Weiter:
                         End If
 
                     End Try
-                    FilesToWatch.Remove(i)
+                    SyncLock WatchLock
+                        FilesToWatch.Remove(i)
+                    End SyncLock
                     IntTimer.Start()
                     Exit For
                 End With
             End If
 
         Next
+        Finally
+            System.Threading.Monitor.Exit(CheckLock)
+        End Try
     End Sub
 
     ''' <summary>
@@ -379,7 +399,7 @@ Weiter:
                 If Applicationtype = 1 Then
                     Dim tasks() As Process = Process.GetProcessesByName("winword")
                     For Each i_Process As Process In tasks
-                        If i_Process.MainWindowTitle.IndexOf(caption) > -1 Then
+                        If TitleContains(i_Process, caption) Then
                             Return i_Process.Id.ToString
                         End If
                     Next
@@ -388,7 +408,7 @@ Weiter:
                 If Applicationtype = 2 Then
                     Dim tasks() As Process = Process.GetProcessesByName("excel")
                     For Each i_Process As Process In tasks
-                        If i_Process.MainWindowTitle.IndexOf(caption) > -1 Then
+                        If TitleContains(i_Process, caption) Then
                             Return i_Process.Id.ToString
                         End If
                     Next
@@ -398,7 +418,7 @@ Weiter:
                 If Not Applicationtype = 1 And Not Applicationtype = 2 Then
                     Dim tasks() As Process = Process.GetProcesses
                     For Each i_Process As Process In tasks
-                        If i_Process.MainWindowTitle.IndexOf(caption) > -1 Then
+                        If TitleContains(i_Process, caption) Then
                             Return i_Process.Id.ToString
                         End If
                     Next
@@ -414,6 +434,15 @@ Weiter:
             PerfMon.force_insert_entry(dokumentid & ": Prozess-ID konnte nicht ermittelt werden: " & exc.Message)
         End Try
 
+    End Function
+
+    ' A process whose title cannot be read is treated as not matching.
+    Private Function TitleContains(ByVal proc As Process, ByVal caption As String) As Boolean
+        Try
+            Return proc.MainWindowTitle.IndexOf(caption) > -1
+        Catch
+            Return False
+        End Try
     End Function
 
 End Class
@@ -469,6 +498,8 @@ Public Class OwnerMenu
     Private Const SEPITEMHEIGHT = 12            'Used to define a menu sep hight
     Private Const EXTRAWIDTH = 30               'Used to define extra width
     Private Const ICONSIZE16 = 16               'Used to define a 16 x 16 icon
+    <DllImport("user32.dll")> Private Shared Function DestroyIcon(ByVal hIcon As IntPtr) As Boolean
+    End Function
     Private LocalMenuItemY, LocalMenuItemX As Integer
     Private _MenuItems As ArrayList = New ArrayList
     Private _Font As Font = System.Windows.Forms.SystemInformation.MenuFont
@@ -535,7 +566,13 @@ Public Class OwnerMenu
         Dim MyIcon As Icon
 
         iconHandle = 1    '0 is also a valid value, but would not become a handle but rather a default icon handle
-        MyIcon = Icon.FromHandle(Bitmap.GetHicon())
+        Dim hIcon As IntPtr = Bitmap.GetHicon()
+        MyIcon = CType(Icon.FromHandle(hIcon).Clone(), Icon)
+        Try
+            DestroyIcon(hIcon)
+        Catch ex As TypeLoadException
+            ' No user32 (Mono): the handle is not a native icon there.
+        End Try
 
         Add(MenuItem, MyIcon, MenuItemNumber, IsSeperator, _Font, _TextColor)
 
@@ -624,14 +661,18 @@ Public Class OwnerMenu
 
         If LI.Icon Is Nothing = False Then       'An Icon exists so draw it
 
-            g.DrawIcon(New Icon(LI.Icon, ICONSIZE16, ICONSIZE16), LI.IconRectangle)
+            Using drawIcon As New Icon(LI.Icon, ICONSIZE16, ICONSIZE16)
+                g.DrawIcon(drawIcon, LI.IconRectangle)
+            End Using
 
         Else
 
             'Check and see if it is a seperator and no icon exists
             If LI.IsSeperator = True Then
 
-                g.DrawLine(New Pen(LI.TextColor, 1), DrawPoint.X, DrawPoint.Y + 11, DrawPoint.X + LI.Width + 30, DrawPoint.Y + 11)
+                Using sepPen As New Pen(LI.TextColor, 1)
+                    g.DrawLine(sepPen, DrawPoint.X, DrawPoint.Y + 11, DrawPoint.X + LI.Width + 30, DrawPoint.Y + 11)
+                End Using
                 IsSep = True
 
             End If
@@ -643,9 +684,13 @@ Public Class OwnerMenu
             If LI.MenuItem.Enabled = True Then    'If it is enabled, draw color text
                 ' All ampersands are removed because DrawString would show the mnemonic marker. A
                 ' doubled "&&" disappears as well.
-                g.DrawString(Replace(LI.MenuItem.Text, "&", ""), LI.Font, New SolidBrush(LI.TextColor), DrawPoint)
+                Using textBrush As New SolidBrush(LI.TextColor)
+                    g.DrawString(Replace(LI.MenuItem.Text, "&", ""), LI.Font, textBrush, DrawPoint)
+                End Using
             Else                                  'Else draw the text in gray
-                g.DrawString(Replace(LI.MenuItem.Text, "&", ""), LI.Font, New SolidBrush(SystemColors.GrayText), DrawPoint)
+                Using grayBrush As New SolidBrush(SystemColors.GrayText)
+                    g.DrawString(Replace(LI.MenuItem.Text, "&", ""), LI.Font, grayBrush, DrawPoint)
+                End Using
             End If
 
 
@@ -679,6 +724,14 @@ Public Class OwnerMenu
 
         LI.Height = e.ItemHeight
         LI.Width = e.ItemWidth
+
+        'Store the sizes back, since LI is a copy of the list entry
+        For idx As Integer = 0 To _MenuItems.Count - 1
+            If CType(_MenuItems(idx), LocalMenuItem).MenuItem Is LI.MenuItem Then
+                _MenuItems(idx) = LI
+                Exit For
+            End If
+        Next
 
     End Sub
 

@@ -36,8 +36,8 @@ Public Class PlattformTests
         Aufraeumen()
     End Sub
 
-    ''' <summary>A document of type 9701 for partner 880002, made through Extras "Dokument erstellen" (MenuItem70); returns its id.</summary>
-    Private Function Erstellen() As String
+    ''' <summary>A document of type 9701 for partner 880002, made through Extras "Dokument erstellen" (MenuItem70), with the given remark; returns its id.</summary>
+    Private Function Erstellen(Optional ByVal bemerkung As String = "") As String
         Dim vorher As List(Of Object) = Ui.Liste("select dokumentid from dokument where nrpar00 = 880002")
         Ui.Dialog = Sub(v)
                         Dim va = CType(v, frmVorlagenauswahl)
@@ -49,7 +49,10 @@ Public Class PlattformTests
                                         Dim ps = CType(p, FrmPartnersuche)
                                         ps.txtSuche.Text = "880002"
                                         ps.btnSuchen.PerformClick()
-                                        Ui.Dialog = Sub(d) CType(d, frmDokumentbearbeitung).btnWeiter.PerformClick()
+                                        Ui.Dialog = Sub(d)
+                                                        If bemerkung <> "" Then CType(d, frmDokumentbearbeitung).txtBemerkung.Text = bemerkung
+                                                        CType(d, frmDokumentbearbeitung).btnWeiter.PerformClick()
+                                                    End Sub
                                         ps.btnOK.PerformClick()
                                     End Sub
                         va.MnuDokumenterstellen.PerformClick()
@@ -154,12 +157,13 @@ Public Class PlattformTests
         f.Close()
     End Sub
 
-    ''' <summary>A document made while Word stays open (the watcher does not look) until the program is killed: the watch list is gone, the .olib stays.</summary>
+    ''' <summary>A document made while Word stays open (the watcher does not look) until the program is killed: the watch list is gone, the .olib stays.
+    ''' Its remark has an ampersand, which the .olib must carry as XML.</summary>
     Private Function Abgebrochen() As String
         Dim uhr = CType(GetType(NewFileCheck).GetField("_IntTimer", Flags).GetValue(Globals.NewFileWacher), Timers.Timer)
         uhr.Interval = 3600000
         Try
-            Return Erstellen()
+            Return Erstellen("Müller & Co")
         Finally
             Globals.NewFileWacher.FilesToWatch.Clear()
             uhr.Interval = Globals.Check_Doc_Timer
