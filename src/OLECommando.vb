@@ -2,8 +2,8 @@ Imports System.Runtime.InteropServices
 
 <StructLayout(LayoutKind.Sequential)> _
 Public Structure OLECMD
-	Public cmdID As Long
-	Public cmdf As UInt64
+	Public cmdID As UInt32
+	Public cmdf As UInt32
 End Structure
 
 
@@ -29,8 +29,8 @@ End Structure
 	   ByRef pCmdText As OLECMDTEXT)
 
 	Sub Exec(ByRef pguidCmdGroup As Guid, _
-		 ByVal nCmdId As Long, _
-		 ByVal nCmdExecOpt As Long, _
+		 ByVal nCmdId As UInt32, _
+		 ByVal nCmdExecOpt As UInt32, _
 		 ByRef pvaIn As Object, _
 		 ByRef pvaOut As Object)
 End Interface
