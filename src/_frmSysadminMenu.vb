@@ -27,7 +27,7 @@ Public Class _frmSysadminMenu
     ''' <summary>
     ''' Tags of nodes removed with "Eintrag löschen", waiting for deletion on the next save. Slots
     ''' are filled from index 1 because itodelete is incremented before each store, so index 0 stays
-    ''' unused and at most 50 removals fit.
+    ''' unused. The array grows when more slots are needed.
     ''' </summary>
     Dim todelete(50) As Integer
     ''' <summary>
@@ -793,26 +793,28 @@ Public Class _frmSysadminMenu
 
     ''' <summary>
     ''' Removes the selected node from the tree only. The database row is deleted on the next menu
-    ''' save through todelete. Only the selected node's own Tag is queued. Its child nodes leave the
-    ''' tree with it, but their tags are not queued.
+    ''' save through todelete. The selected node's own Tag is queued, and so are the tags of all its
+    ''' child nodes, which leave the tree with it.
     ''' </summary>
     Private Sub MnuKnotenLoeschen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuKnotenLoeschen.Click
         Dim NodeToDelete As New TreeNode
         Dim ParentNode As New TreeNode
 
         NodeToDelete = SysMenu.SelectedNode
-        ParentNode = NodeToDelete.Parent
 
         If Not SysMenu.SelectedNode Is Nothing Then
+            ParentNode = NodeToDelete.Parent
             If MyMsg.Show_MessageYesNo(3) = MsgBoxResult.Yes Then
                 itodelete = itodelete + 1
+                If itodelete > UBound(todelete) Then ReDim Preserve todelete(itodelete)
                 todelete(itodelete) = NodeToDelete.Tag
+                QueueChildTags(NodeToDelete)
                 NodeToDelete.Remove()
             End If
 
             ' When a parent has no children left, it switches to the leaf icon (index 3), matching
             ' what MnuNeuerKnoten gives new entries.
-            If ParentNode.GetNodeCount(True) = 0 Then
+            If Not ParentNode Is Nothing AndAlso ParentNode.GetNodeCount(True) = 0 Then
                 ParentNode.ImageIndex = 3
                 ParentNode.SelectedImageIndex = 3
             End If
@@ -820,6 +822,19 @@ Public Class _frmSysadminMenu
         End If
 
 
+    End Sub
+
+    ''' <summary>
+    ''' Queues the tags of all descendants of tn for deletion on the next save.
+    ''' </summary>
+    Private Sub QueueChildTags(ByVal tn As TreeNode)
+        Dim child As TreeNode
+        For Each child In tn.Nodes
+            itodelete = itodelete + 1
+            If itodelete > UBound(todelete) Then ReDim Preserve todelete(itodelete)
+            todelete(itodelete) = child.Tag
+            QueueChildTags(child)
+        Next
     End Sub
 #Region "Drag and Drop"
     ''' <summary>
@@ -839,6 +854,8 @@ Public Class _frmSysadminMenu
             ' The mouse coordinates are relative to the control.
             Dim TargetPoint As Point = CType(sender, TreeView).PointToClient(New Point(e.X, e.Y))
             Dim TargetNode As TreeNode = CType(sender, TreeView).GetNodeAt(TargetPoint)
+            If TargetNode Is Nothing Then Exit Sub
+            If Not (e.KeyState And CtrlMask) = CtrlMask AndAlso IsInSubtree(TargetNode, DraggedNode) Then Exit Sub
 
             ' The clone is added before the original is removed. On a move, the subtree therefore
             ' exists in exactly one place once the drop completes.
@@ -854,6 +871,17 @@ Public Class _frmSysadminMenu
         End If
     End Sub
 
+
+    ''' <summary>
+    ''' True when node is root itself or lies below root.
+    ''' </summary>
+    Private Function IsInSubtree(ByVal node As TreeNode, ByVal root As TreeNode) As Boolean
+        While Not node Is Nothing
+            If node Is root Then Return True
+            node = node.Parent
+        End While
+        Return False
+    End Function
 
     Private Sub TreeView_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles SysMenu.DragEnter
 
@@ -957,8 +985,8 @@ Public Class _frmSysadminMenu
             iheight = dbsysadmin.iFheight.Value
         End If  
 
-        ' Both the creation and the change timestamps are set to now on every save, updates
-        ' included.
+        ' The change timestamp is set to now on every save, updates included. The creation
+        ' timestamp is set only for new entries.
         dbsysadmin.daMutiert_am = Now()
         dbsysadmin.iMutierer = CInt(Globals.MitarbeiterNr)
         dbsysadmin.sBezeichnung = tn.Text
@@ -968,7 +996,7 @@ Public Class _frmSysadminMenu
         dbsysadmin.iImageIndex = tn.ImageIndex
         dbsysadmin.iImageIndexOpen = tn.SelectedImageIndex
         dbsysadmin.iSort = isort
-        dbsysadmin.daErstellt_am = Now()
+        If tn.Tag = 0 Then dbsysadmin.daErstellt_am = Now()
 
         dbsysadmin.bAktiv = True
         dbsysadmin.iSprache = CInt(Sprache)

@@ -200,6 +200,7 @@ Public Class DatenbankTests
             liste.Close()
             Assert.Empty(Ui.Boxes)
 
+            TestDb.Scalar("update sysadminfunktion set erstellt_am = '2020-01-01' where sysadminfnktnr = 4")
             Menu().SysMenu.SelectedNode = Knoten(Menu().SysMenu.Nodes, 4)
             Ui.Dialog = Sub(d)
                             d.Controls.OfType(Of TextBox)().First().Text = "Testknoten 29"
@@ -212,8 +213,26 @@ Public Class DatenbankTests
             Assert.Empty(Ui.Boxes)
             Assert.Equal(4, CInt(TestDb.Scalar("select ParentID from sysadminfunktion where bezeichnung = 'Testknoten 29'")))
             Assert.NotNull(TestDb.Scalar("select Sort from sysadminfunktion where bezeichnung = 'Testfunktion 35'"))
+            Assert.Equal(2020, CInt(TestDb.Scalar("select year(erstellt_am) from sysadminfunktion where sysadminfnktnr = 4")))
+
+            ' A node deleted with its child takes the child's row with it on the next save.
+            Dim knoten29 As TreeNode = Knoten(Menu().SysMenu.Nodes).Single(Function(n) n.Text = "Testknoten 29")
+            Menu().SysMenu.SelectedNode = knoten29
+            Ui.Dialog = Eingabe("Testknoten 30")
+            Menu().MnuNeuerKnoten.PerformClick()
+            Ui.Pump()
+            Menu().MnuSave.PerformClick()
+            Ui.Pump()
+            Assert.NotNull(TestDb.Scalar("select ParentID from sysadminfunktion where bezeichnung = 'Testknoten 30'"))
+            Menu().SysMenu.SelectedNode = knoten29
+            Ui.Answer = DialogResult.Yes
+            Menu().MnuKnotenLoeschen.PerformClick()
+            Ui.Pump()
+            Menu().MnuSave.PerformClick()
+            Ui.Pump()
+            Assert.Equal(0, CInt(TestDb.Scalar("select count(*) from sysadminfunktion where bezeichnung in ('Testknoten 29', 'Testknoten 30')")))
         Finally
-            TestDb.Scalar("delete from sysadminfunktion where bezeichnung in ('Testknoten 29', 'Testfunktion 35'); delete from barcodeetikette where barcodenr > @p0; " &
+            TestDb.Scalar("delete from sysadminfunktion where bezeichnung in ('Testknoten 29', 'Testknoten 30', 'Testfunktion 35'); delete from barcodeetikette where barcodenr > @p0; " &
                           "delete from rolle_sysadminfunktion where rolle_sysadminfnktnr = 990351", etiketten)
         End Try
     End Sub
