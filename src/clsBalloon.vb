@@ -29,8 +29,8 @@ Public Class clsBalloon
     ' field name existing.
     tt = CType(GetType(ToolTip).GetField("window", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(tip), NativeWindow)
     style = Win32.GetWindowLong(tt.Handle, Win32.GWL_STYLE)
-    ' Xor toggles the border bit: it removes the border if set and adds one if not.
-    style = style Xor ToolTipStyle.WS_BORDER
+    ' And Not clears the border bit, whether or not it was set.
+    style = style And Not ToolTipStyle.WS_BORDER
     style = style Or ToolTipStyle.TTS_BALLOON Or ToolTipStyle.TTS_NOPREFIX
     Win32.SetWindowLong(tt.Handle, Win32.GWL_STYLE, style)
     'Title Setzen
