@@ -14,7 +14,7 @@ Public Class clsDokArtFolder
     Public Sub Load_Treeview(ByRef tree As System.Windows.Forms.TreeView, ByVal Keyvalue As Integer, ByVal typ As Integer, ByVal dokumentartnr As Integer)
         tree.Nodes.Clear()
         Load_Treedata(Keyvalue, typ, dokumentartnr)
-        If treedata Is Nothing = False Then
+        If treedata.Tables.Count > 0 Then
             Dim dv As New DataView
             dv = treedata.Tables(0).DefaultView
             Dim dt As DataTable
@@ -24,12 +24,12 @@ Public Class clsDokArtFolder
             ' relation is built on a copy.
             ds.Tables.Add(dt.Copy)
             ' The relation name must match the one used by GetChildRows in the recursive loaders.
-            ' Adding the relation puts a unique constraint on id.
+            ' The relation is added without constraints, so root rows need no parent row.
             If ds.Relations.Contains("SelfRefenceRelation") = False Then
                 'setup a relationship between DataRows
                 ds.Relations.Add("SelfRefenceRelation", _
               ds.Tables(0).Columns("id"), _
-              ds.Tables(0).Columns("Parentid"))
+              ds.Tables(0).Columns("Parentid"), False)
             End If
             dt.Dispose()
             dt = Nothing
@@ -56,7 +56,7 @@ Public Class clsDokArtFolder
         tree.Columns.Add(Column2)
         ' Result columns from index 6 on are extra data columns. Each gets its own header,
         ' labelled with the column caption, which after a fill is the column name.
-        If treedata.Tables(0).Columns.Count > 6 Then
+        If treedata.Tables.Count > 0 AndAlso treedata.Tables(0).Columns.Count > 6 Then
             Dim j As Integer
             For j = 6 To treedata.Tables(0).Columns.Count - 1
                 Dim Column As New DevComponents.AdvTree.ColumnHeader
@@ -66,7 +66,7 @@ Public Class clsDokArtFolder
                 tree.Columns.Add(Column)
             Next
         End If
-        If treedata Is Nothing = False Then
+        If treedata.Tables.Count > 0 Then
             Dim dv As New DataView
             dv = treedata.Tables(0).DefaultView
             Dim dt As DataTable
@@ -78,7 +78,7 @@ Public Class clsDokArtFolder
                 'setup a relationship between DataRows
                 ds.Relations.Add("SelfRefenceRelation", _
               ds.Tables(0).Columns("id"), _
-              ds.Tables(0).Columns("Parentid"))
+              ds.Tables(0).Columns("Parentid"), False)
             End If
             dt.Dispose()
             dt = Nothing
@@ -215,6 +215,7 @@ Public Class clsDokArtFolder
             cnn.Open()
             da.SelectCommand = cmd
             da.Fill(treedata, "Tree")
+            dt = treedata.Tables("Tree")
         Catch ex As Exception
             MsgBox(ex.Message)
         Finally
@@ -560,6 +561,9 @@ Public Class clsDokArtFolder
                 End If
             Catch ex As Exception
                 Return False
+            Finally
+                inStream.Close()
+                cnn.Close()
             End Try
             inStream = Nothing
             scb = Nothing
@@ -603,12 +607,17 @@ Public Class clsDokArtFolder
             'Erweiterung des Dokumentes ermitteln (Extension)
             per = per + "_TEMP" + dr(8)
             Dim fstream As New FileStream(per, FileMode.OpenOrCreate, FileAccess.Write)
-            fstream.Write(imgByteArray, 0, longThumbLength)
-            fstream.Close()
+            Try
+                fstream.Write(imgByteArray, 0, longThumbLength)
+            Finally
+                fstream.Close()
+            End Try
             fstream = Nothing
             ShellExecute(per)
         Catch ex As Exception
             Return False
+        Finally
+            cnn.Close()
         End Try
         scb = Nothing
         ds = Nothing
