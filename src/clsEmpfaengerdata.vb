@@ -223,6 +223,7 @@ Public Class clsEmpfaengerdata
         selconndrop = New SqlConnection
         selconndrop.ConnectionString = sConnectionString
         selconndrop.Open()
+        Try
 
         Dim selcmddrop As SqlCommand
         selcmddrop = New SqlCommand(sqlstringDrop, selconndrop)
@@ -236,7 +237,9 @@ Public Class clsEmpfaengerdata
         Dim selcmd As SqlCommand
         selcmd = New SqlCommand(sqlstringCreate, selconndrop)
         selcmd.ExecuteNonQuery()
-        selconndrop.Close()
+        Finally
+            selconndrop.Close()
+        End Try
     End Sub
 
     Private Sub Save_Data_To_Temptable(ByRef dt As DataTable)
@@ -256,9 +259,14 @@ Public Class clsEmpfaengerdata
 
         selconn.ConnectionString = sConnectionString
 
-        selconn.Open()
-        da.Update(sqldatatableDataToSave)
-        selconn.Close()
+        Try
+            selconn.Open()
+            da.Update(sqldatatableDataToSave)
+        Finally
+            selconn.Close()
+            scomarcbuilder.Dispose()
+            da.Dispose()
+        End Try
     End Sub
 
     Private Sub Load_Empfaenger()
