@@ -198,7 +198,11 @@ Public Class clsPDFHandling
     startinfo.WindowStyle = ProcessWindowStyle.Normal
 
     myProcess.StartInfo = startinfo
-    myProcess.Start()
+    Try
+      myProcess.Start()
+    Finally
+      myProcess.Dispose()
+    End Try
 
   End Function
 
@@ -222,7 +226,11 @@ Public Class clsPDFHandling
     startinfo.WindowStyle = ProcessWindowStyle.Normal
 
     myProcess.StartInfo = startinfo
-    myProcess.Start()
+    Try
+      myProcess.Start()
+    Finally
+      myProcess.Dispose()
+    End Try
 
   End Function
 
@@ -234,6 +242,7 @@ Public Class clsPDFHandling
     ' Refresh paints the dialog before the synchronous print call takes over the thread.
     frm.Refresh()
 
+    Try
     If Druckjobname = "" Then
       Exit Function
     End If
@@ -262,7 +271,9 @@ Public Class clsPDFHandling
     Else
       printer.Print(Druckjobname)
     End If
-    frm.Close()
+    Finally
+      frm.Close()
+    End Try
   End Function
 #End Region
 
