@@ -32,23 +32,23 @@ Public Class clsPDF_print_show
 
 
             'Begin printing the PDF doc
-            myProcess.Start()
+            Dim bStarted As Boolean = myProcess.Start()
 
             ' Waits at most 10000 ms (10 s) for the viewer to become idle, then returns without
             ' waiting for the job.
-            If Not myProcess.HasExited Then ' Nur wenn der Prozess noch nicht ot ist
+            If bStarted AndAlso Not myProcess.HasExited Then ' Nur wenn der Prozess noch nicht ot ist
                 ' Paint/Refresh 
                 myProcess.WaitForInputIdle(10000)
             End If
-
-            'End printing process
-            myProcess.Dispose()
 
         Catch ex As System.ComponentModel.Win32Exception
             bOK = False
         Catch ex As Exception
             ' Any other failure also returns False, and the exception details are dropped.
             bOK = False
+        Finally
+            'End printing process
+            myProcess.Dispose()
         End Try
         Return bOK
     End Function
