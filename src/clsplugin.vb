@@ -25,11 +25,16 @@ Public Class clsPlugin
             get_path = CStr(ds_params.Tables(0).Rows(0).Item(0))
         Catch ex As Exception
             get_path = ""
+        Finally
+            conn1.Close()
         End Try
     End Function
     Public Function Check_Berechtigungen(ByVal pluginname As String) As Boolean
         If Not rechte_gelesen Then
             get_pluginrechte()
+        End If
+        If PluginRechte Is Nothing Then
+            Return False
         End If
         ' Compares the first selected column, Plugin.Beschreibung, with the given name.
         For Each dr As DataRow In PluginRechte.Rows
@@ -59,6 +64,8 @@ Public Class clsPlugin
             get_pluginrechte = "Rechte vorhanden"
         Catch ex As Exception
             get_pluginrechte = ""
+        Finally
+            conn1.Close()
         End Try
     End Function
 End Class
