@@ -348,13 +348,13 @@ Namespace edokaDB
                                 End If
                                 ' Single quotes are doubled so a word cannot end the filter's
                                 ' string literal.
-                                tmpfilter += "dt_bezeichnung like '%" + Replace(tmpsearchstring(i), "'", "''") + "%'"
+                                tmpfilter += "dt_bezeichnung like '%" + EscapeLikeWord(tmpsearchstring(i)) + "%'"
                             Next
                         Catch ex As Exception
                             tmpfilter = Left(tmpfilter, tmpfilter.Length - 5)
                         End Try
                     Else
-                        tmpfilter = "dt_bezeichnung like '%" + Replace(searchstring, "'", "''") + "%'"
+                        tmpfilter = "dt_bezeichnung like '%" + EscapeLikeWord(searchstring) + "%'"
                     End If
                     Dim dv As DataView = New DataView(Vorlagendata_Vollstaendig, tmpfilter, "sort, dt_bezeichnung", DataViewRowState.CurrentRows)
                     Dim Table1 As DataTable = New DataTable
@@ -875,7 +875,7 @@ Namespace edokaDB
             cmdToExecute.Connection = Me.m_scoMainConnection
 
             Try
-                cmdToExecute.Parameters.Add(New SqlClient.SqlParameter("@mitarbeiternr", SqlDbType.Int, 4, ParameterDirection.Input, True, CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, Globals.MitarbeiterNr))
+                cmdToExecute.Parameters.Add(New SqlClient.SqlParameter("@mitarbeiternr", SqlDbType.Int, 4, ParameterDirection.Input, True, CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, Mitarbeiternr))
                 cmdToExecute.Parameters.Add(New SqlClient.SqlParameter("@iErrorCode", SqlDbType.Int, 4, ParameterDirection.Output, True, CType(10, Byte), CType(0, Byte), "", DataRowVersion.Proposed, Me.m_iErrorCode))
 
                 If (Me.m_bMainConnectionIsCreatedLocal = True) Then
@@ -1184,6 +1184,10 @@ Namespace edokaDB
             Do Until parentid = "DA_0"
 
                 dv = New DataView(Vorlagendata, "dokumentartnr= '" + Trim(parentid) + "'", "Parentid, sort", DataViewRowState.CurrentRows)
+                If dv.Count = 0 Then
+                    dv.Dispose()
+                    Exit Do
+                End If
                 Dim dv2 As DataView
                 For Each drv_inner As DataRowView In dv
                     ' Counting the matches tells whether dt already has this id. A duplicate would
@@ -1221,6 +1225,10 @@ Namespace edokaDB
             Do Until parentid = "DA_0"
 
                 dv = New DataView(Vorlagendata_Vollstaendig, "dokumentartnr= '" + Trim(parentid) + "'", "Parentid, sort", DataViewRowState.CurrentRows)
+                If dv.Count = 0 Then
+                    dv.Dispose()
+                    Exit Do
+                End If
                 Dim dv2 As DataView
                 For Each drv_inner As DataRowView In dv
                     ' Same duplicate test as in read_to_root.
@@ -1242,6 +1250,20 @@ Namespace edokaDB
                     dv.Dispose()
                 Next
             Loop
+        End Function
+        ' Escapes a word for use inside a like pattern of a row filter.
+        Private Function EscapeLikeWord(ByVal word As String) As String
+            Dim sb As New System.Text.StringBuilder
+            For Each c As Char In word
+                If c = "["c OrElse c = "]"c OrElse c = "*"c OrElse c = "%"c Then
+                    sb.Append("[").Append(c).Append("]")
+                ElseIf c = "'"c Then
+                    sb.Append("''")
+                Else
+                    sb.Append(c)
+                End If
+            Next
+            Return sb.ToString()
         End Function
         ''' <summary>
         ''' Same flow as Load_Neue_Dokumente_Vollstaendig, but cached in Vorlagendata, loaded
@@ -1281,13 +1303,13 @@ Namespace edokaDB
                                 End If
                                 ' Same word splitting and quote doubling as in
                                 ' Load_Neue_Dokumente_Vollstaendig.
-                                tmpfilter += "dt_bezeichnung like '%" + Replace(tmpsearchstring(i), "'", "''") + "%'"
+                                tmpfilter += "dt_bezeichnung like '%" + EscapeLikeWord(tmpsearchstring(i)) + "%'"
                             Next
                         Catch ex As Exception
                             tmpfilter = Left(tmpfilter, tmpfilter.Length - 5)
                         End Try
                     Else
-                        tmpfilter = "dt_bezeichnung like '%" + Replace(searchstring, "'", "''") + "%'"
+                        tmpfilter = "dt_bezeichnung like '%" + EscapeLikeWord(searchstring) + "%'"
                     End If
                     Dim dv As DataView = New DataView(Vorlagendata, tmpfilter, "sort,dt_bezeichnung", DataViewRowState.CurrentRows)
                     Dim Table1 As DataTable = New DataTable
@@ -1565,6 +1587,8 @@ vorhanden:
                     ' Fallback: one top node per row, with Tag Str(nrpar00) including its leading
                     ' space. A duplicate nrpar00 makes the collection Add throw, which is shown in
                     ' a message box, and that row then gets no placeholder child.
+                    otv.Nodes.Clear()
+                    mycollection = New Collection
                     For i = 0 To datatable.Rows.Count - 1
                         parentnode = otv.Nodes.Add(datatable.Rows(i)!partner)
                         parentnode.Tag = Str(datatable.Rows(i)!nrpar00)
