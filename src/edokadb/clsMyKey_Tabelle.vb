@@ -53,8 +53,10 @@ Public Class clsMyKey_Tabelle
 
       ' Opening an already open connection throws, and the empty Catch lets execution go on in
       ' either case.
+      Dim bOpenedHere As Boolean = False
       Try
         scoCommand.Connection.Open()
+        bOpenedHere = True
       Catch ex As Exception
       Finally
       End Try
@@ -64,7 +66,9 @@ Public Class clsMyKey_Tabelle
       ' throwing.
       intReturnValue = CLng(scoCommand.Parameters("@dbkey").Value)
       m_iErrorCode = New SqlTypes.SqlInt32(CType(scoCommand.Parameters("@iErrorCode").Value, SqlTypes.SqlInt32))
-      scoCommand.Connection.Close()
+      If bOpenedHere Then
+        scoCommand.Connection.Close()
+      End If
 
       If Not m_iErrorCode.Equals(New SqlTypes.SqlInt32(0)) Then
 
