@@ -175,6 +175,7 @@ Public Class clsReporting_Dokumenttyp
                     PerfMon.insert_entry(DokumentID + " ---- Bestehendes Dokument ersetzt")
                 End If
             Catch ex As Exception
+                cn.Close()
                 PerfMon.insert_entry(DokumentID + " ---- Fehler bei der Dokumentspeicherung")
                 MyMsg.show_standardmessage(86, MsgBoxStyle.Critical)
                 Return False
@@ -242,7 +243,7 @@ Public Class clsReporting_Dokumenttyp
             Dim Dokument As Byte() = myRow.Item(DokumentSpaltenname)
 
             Dim intLength As Integer = UBound(Dokument)
-            fs = New IO.FileStream(DokumentePfad & DokumentenName, IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
+            fs = New IO.FileStream(DokumentePfad & DokumentenName, IO.FileMode.Create, IO.FileAccess.Write)
 
             'Write contents of ds.Tables.Item("Dokument")
             'to the disk file.
@@ -250,6 +251,8 @@ Public Class clsReporting_Dokumenttyp
             fs.Close()
             fs = Nothing
         Catch ex As Exception
+            If fs IsNot Nothing Then fs.Close()
+            cn.Close()
             MsgBox(ex.Message)
             Return False
         End Try
@@ -288,13 +291,15 @@ Public Class clsReporting_Dokumenttyp
 
             Dim Dokument As Byte() = myRow.Item(1)
             intLength = UBound(Dokument)
-            fs = New IO.FileStream((sDokumentName), IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
+            fs = New IO.FileStream((sDokumentName), IO.FileMode.Create, IO.FileAccess.Write)
             'Write contents of ds.Tables.Item("docs")
             'to the disk file.
             fs.Write(Dokument, 0, intLength)
             fs.Close()
             fs = Nothing
         Catch ex As Exception
+            If fs IsNot Nothing Then fs.Close()
+            cn.Close()
 
             ' The standard message 93 is skipped when DivFnkt.isbck returns True for this ID.
             ' False is returned either way.
@@ -348,12 +353,14 @@ Public Class clsReporting_Dokumenttyp
             End If
 
             intLength = UBound(Dokument)
-            fs = New IO.FileStream((sdokumentname), IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
+            fs = New IO.FileStream((sdokumentname), IO.FileMode.Create, IO.FileAccess.Write)
             'Write contents of ds.Tables.Item("docs") to the disk file.
             fs.Write(Dokument, 0, intLength)
             fs.Close()
             fs = Nothing
         Catch ex As Exception
+            If fs IsNot Nothing Then fs.Close()
+            cn.Close()
             Return False
         End Try
 
