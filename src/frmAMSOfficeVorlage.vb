@@ -156,12 +156,12 @@ Public Class frmAMSOfficeVorlage
                 End Try
                 ElneVex.Globals.conn.CloseConnection(True)
             Next
-
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
             tbd_vorlagenfeld.Dispose()
             dttab.Dispose()
             my_key.Dispose()
-        Catch ex As Exception
-            MsgBox(ex.Message)
         End Try
         Me.Close()
     End Sub
