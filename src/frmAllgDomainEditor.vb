@@ -83,10 +83,12 @@ Public Class frmAllgDomainEditor
                 Exit Sub
             ElseIf box = MsgBoxResult.Yes Then
                 Try
-                    ' A failed save is only reported here; closing still goes on.
+                    ' A failed save is reported and the form stays open.
                     da.Update(ds, "ExtTable")
                 Catch exp As Exception
                     MsgBox(exp.Message)
+                    e.Cancel = True
+                    Exit Sub
                 End Try
 
             End If
