@@ -89,7 +89,7 @@ Public Class frmBLDossier
             Dim myNode1 As TreeNode = New TreeNode
             Dim myNode2 As TreeNode = New TreeNode
 
-            Searchnode1(tvdossier, Auslieferungnr, 0)
+            Searchnode1(tvdossier, Auslieferungnr & ":", 0)
             If found = True Then
                 Me.tvdossier.SelectedNode = foundnode
             End If
@@ -238,6 +238,8 @@ Public Class frmBLDossier
             myAdapter.Fill(myDT)
             Return myDT
         Catch ex As Exception
+            TraceHelper.Msg("EDOKALib.ElneVex.frmBLDossier.get_auslieferungen_des_partners", ex.Message & " " & ex.StackTrace, System.Diagnostics.TraceLevel.Error)
+            Return New DataTable
 
         Finally
             objCommand.Dispose()
@@ -449,7 +451,7 @@ Public Class frmBLDossier
     End Function
     Private Sub mnuPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrint.Click
         Try
-            Dim BlDruck As Object = New frmBLDruck
+            Dim BlDruck As Object
             BlDruck = New frmBLDruck
             With BlDruck
                 .NRPAR00 = Me.NRPar00
@@ -457,6 +459,7 @@ Public Class frmBLDossier
                 .Profilnr = Me.Profilnr
                 .BLDossier = IntDT
                 .ShowDialog()
+                .Dispose()
             End With
             ' The data is reloaded after the dialog closes, so new or changed hand-overs appear in
             ' the tree.
@@ -729,11 +732,13 @@ Public Class frmBLDossier
                         DokList.Enabled = True
                         Exit Sub
                     End If
+                    Dim berechtigt As Boolean = False
                     'krz für nur DEL
                     Try
                         ' Without mutation rights only viewing remains possible. If the check
                         ' throws, all hand-over actions are disabled.
-                        If Not frmbla.Mutationsberechtigung(Me.NRPar00, Me.tndokid) Then
+                        berechtigt = frmbla.Mutationsberechtigung(Me.NRPar00, Me.tndokid)
+                        If Not berechtigt Then
                             Me.mnuEdit.Enabled = False
                             Me.mnuDruckArchiv.Enabled = False
                             Me.mnuAgain.Enabled = False
@@ -759,7 +764,7 @@ Public Class frmBLDossier
                     ' print, 3 confirm the printout, 4 reset, 5 no delete.
                     Select Case tnstatus
                         Case 0
-                            mnuAgain.Enabled = True
+                            mnuAgain.Enabled = berechtigt
                         Case 1
                             mnuDruckAbbruch.Enabled = True
                         Case 2
@@ -1102,7 +1107,7 @@ Public Class frmBLDossier
                         End If
 
                     Catch
-
+                        Throw
                     End Try
 
                 Else
@@ -1113,7 +1118,7 @@ Public Class frmBLDossier
                     Return
                 End If
             Catch ex As Exception
-
+                MsgBox("Das Dokument konnte nicht in den Druckauftrag aufgenommen werden.")
 
             End Try
 
@@ -1157,7 +1162,7 @@ Public Class frmBLDossier
                             End If
 
                         Catch
-
+                            Throw
                         End Try
 
                     Else
@@ -1165,7 +1170,7 @@ Public Class frmBLDossier
 
                     End If
                 Catch
-
+                    MsgBox("Ein markiertes Dokument konnte nicht in den Druckauftrag aufgenommen werden.")
                 End Try
             Next
 

@@ -47,6 +47,24 @@ Public Class BlTests
     End Sub
 
     <Fact>
+    Public Sub Dossier_opened_for_a_delivery_selects_that_delivery_not_one_whose_number_starts_alike()
+        ' The newer delivery is listed first and its number begins with the older one's.
+        Dim alt As Integer = m_Vorher + 1, neu As Integer = alt * 10 + 1
+        TestDb.Scalar("insert into edex_bl_auslieferung (auslieferungnr, nrpar00, status, aktiv, erstellt_am) values " &
+                      "(@p0, @p2, 4, 1, '2020-01-01'), (@p1, @p2, 4, 1, '2021-01-01')", alt, neu, m_Partner)
+        Dim dossier As New frmBLDossier
+        Try
+            dossier.NRPar00 = m_Partner
+            dossier.Auslieferungnr = alt
+            Ui.Open(dossier)
+            Assert.StartsWith(alt & ":", CStr(dossier.tvdossier.SelectedNode.Tag))
+        Finally
+            dossier.Close()
+            TestDb.Scalar("delete from edex_bl_auslieferung where auslieferungnr in (@p0, @p1)", alt, neu)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Delivery_is_created_for_a_partner_and_marked_printed()
         Dim dossier As New frmBLDossier
         Dim liste As New frmBLAuslieferungen
