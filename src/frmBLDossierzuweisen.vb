@@ -79,6 +79,7 @@ Public Class frmBLDossierzuweisen
             da.Fill(ds)
             Return ds
         Catch ex As Exception
+            Throw
 
         Finally
             cmd.Dispose()
@@ -103,6 +104,7 @@ Public Class frmBLDossierzuweisen
             da.Fill(ds)
             Return ds
         Catch ex As Exception
+            Throw
 
         Finally
             cmd.Dispose()
