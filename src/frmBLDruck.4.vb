@@ -213,6 +213,7 @@ Partial Public Class frmBLDruck
                     doc.Insert()
                 Catch ex As Exception
                     MsgBox(ex.Message)
+                    Throw
                 End Try
                 dt1.Dispose()
                 Dim st As New elneVex.Statushandling
