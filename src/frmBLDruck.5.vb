@@ -236,7 +236,7 @@ Partial Public Class frmBLDruck
         Select Case cb.Name
             Case "cbgrundlage1"
                 If cb.Checked Then
-                    dtgrundlage1.Enabled = False
+                    dtgrundlage1.Enabled = True
                 Else
                     dtgrundlage1.Enabled = False
                 End If
@@ -400,7 +400,7 @@ Partial Public Class frmBLDruck
             Catch
             End Try
         End If
-        notizfrm.Hide()
+        notizfrm.Dispose()
     End Sub
 
     Private Sub MnuEditNotiz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuEditNotiz.Click
