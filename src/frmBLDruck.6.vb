@@ -84,8 +84,8 @@ Partial Public Class frmBLDruck
 #Region "Profil auslesen von Userprofilestabelle"
 
     Private Function Get_Profile() As DataTable
-        ' Any failure, including the exception rethrown below, ends in the empty outer Catch, so
-        ' the caller gets Nothing instead of a table.
+        ' Any failure, including the exception rethrown below, is passed on by the outer Catch, so
+        ' the caller sees the error instead of a table.
         Try
             Dim scmSelect As New SqlClient.SqlCommand
             scmSelect.CommandText = "dbo.pv_profil_select"
@@ -108,6 +108,7 @@ Partial Public Class frmBLDruck
                 adpSelect.Dispose()
             End Try
         Catch
+            Throw
         End Try
 
 
