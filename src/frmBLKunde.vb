@@ -13,7 +13,11 @@ Public Class frmBLKunde
         ' client's value.
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
-        SqlDataAdapter1.Fill(DataSet1)
+        Try
+            SqlDataAdapter1.Fill(DataSet1)
+        Finally
+            SqlConnection1.Close()
+        End Try
         DomainList.DataSource = DataSet1.Tables(0)
         DomainList.DataMember = TableName
         SpaltenTitel_Aktualisieren(DataSet1)
@@ -101,15 +105,20 @@ Public Class frmBLKunde
             ' first edit.
             If DomainList.Columns(0).Value Is System.DBNull.Value Then
                 Dim MyKey As New edokadb.clsMyKey_Tabelle
-                MyKey.cpMainConnectionProvider = conn
-                Dim mykeyvalue As Long = MyKey.get_dbkey(TableName)
-                DomainList.Columns(0).Value = mykeyvalue
-                For Ind1 As Integer = 0 To DomainList.Columns.Count - 1
-                    If DomainList.Columns(Ind1).DataField = "mandantnr" Then
-                        DomainList.Columns(Ind1).Value = MandantNr
-                    End If
-                Next
-                MyKey.Dispose()
+                Try
+                    MyKey.cpMainConnectionProvider = conn
+                    Dim mykeyvalue As Long = MyKey.get_dbkey(TableName)
+                    DomainList.Columns(0).Value = mykeyvalue
+                    For Ind1 As Integer = 0 To DomainList.Columns.Count - 1
+                        If DomainList.Columns(Ind1).DataField = "mandantnr" Then
+                            DomainList.Columns(Ind1).Value = MandantNr
+                        End If
+                    Next
+                Catch ex As Exception
+                    MsgBox(ex.Message)
+                Finally
+                    MyKey.Dispose()
+                End Try
             End If
         Catch
         End Try
