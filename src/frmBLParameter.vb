@@ -140,7 +140,7 @@ Public Class frmBLParameter
             ' Return the DataTable
             Return dt
         Catch excError As Exception
-            'Do nothing
+            MsgBox(excError.Message, MsgBoxStyle.Critical)
         Finally
             cmd.Dispose()
             dap.Dispose()
@@ -162,7 +162,11 @@ Public Class frmBLParameter
 
         ' The adapter's table mapping renames "Table" to "funktionsgruppe". That is the name
         ' DataMember uses below.
-        SqlDataAdapter1.Fill(DataSet1)
+        Try
+            SqlDataAdapter1.Fill(DataSet1)
+        Finally
+            SqlConnection1.Close()
+        End Try
 
 
         DomainList.DataSource = DataSet1
@@ -208,6 +212,7 @@ Public Class frmBLParameter
             ' Return the DataTable
             Return dt
         Catch excError As Exception
+            MsgBox(excError.Message, MsgBoxStyle.Critical)
         Finally
             cmd.Dispose()
             dap.Dispose()
@@ -239,6 +244,7 @@ Public Class frmBLParameter
             ' Return the DataTable
             Return dt
         Catch excError As Exception
+            MsgBox(excError.Message, MsgBoxStyle.Critical)
         Finally
             cmd.Dispose()
             dap.Dispose()
@@ -270,6 +276,7 @@ Public Class frmBLParameter
             ' Return the DataTable
             Return dt
         Catch excError As Exception
+            MsgBox(excError.Message, MsgBoxStyle.Critical)
         Finally
             cmd.Dispose()
             dap.Dispose()
