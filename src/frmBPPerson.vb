@@ -95,7 +95,7 @@ Public Class frmBPPerson
         End Try
     End Sub
 
-    Private Sub PartnerList_FetchRowStyle(ByVal sender As Object, ByVal e As C1.Win.C1TrueDBGrid.FetchRowStyleEventArgs)
+    Private Sub PartnerList_FetchRowStyle(ByVal sender As Object, ByVal e As C1.Win.C1TrueDBGrid.FetchRowStyleEventArgs) Handles PartnerList.FetchRowStyle
 
         ' Rows whose first column starts with "9" are tinted.
         If Strings.Left(PartnerList.Columns(0).CellValue(e.Row), 1) = "9" Then
@@ -104,7 +104,7 @@ Public Class frmBPPerson
         End If
     End Sub
 
-    Private Sub PartnerList_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub PartnerList_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles PartnerList.KeyDown
         If e.KeyCode = Keys.Enter Then
 
             ' Enter only accepts when the first split has at least one row.
