@@ -68,6 +68,7 @@ Public Class frmBarcodeKleber
                 ' lokales Objekt erzeugen
                 obj = New edokadb.clsBarcodeetikette
                 obj.cpMainConnectionProvider = conn
+                Dim bConnOpen As Boolean = False
                 Try
                     obj.iBarcodenr = TextBox1.Text
                     obj.SelectOne()
@@ -90,6 +91,7 @@ Public Class frmBarcodeKleber
                     ' The connection is held open only for the update, which stamps the time and
                     ' MitarbeiterNr.
                     conn.OpenConnection()
+                    bConnOpen = True
                     obj.daMutiert_am = Now
                     obj.iMutierer = MitarbeiterNr
                     obj.Update()
@@ -97,11 +99,15 @@ Public Class frmBarcodeKleber
                     ' Str(123) is " 123", giving "123".
                     BarcodeID = LTrim(Str(nBarcodeNr))
                     conn.CloseConnection(True)
+                    bConnOpen = False
                     DialogResult = Windows.Forms.DialogResult.OK
                     Me.Close()
 
                 Catch ex As Exception
                     ' Any failure leaves the dialog open for another entry.
+                    If bConnOpen Then
+                        conn.CloseConnection(False)
+                    End If
                     MyMsg.show_standardmessage(38, MsgBoxStyle.Critical)
                     TextBox1.SelectAll()
                     TextBox1.Focus()
