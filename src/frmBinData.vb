@@ -96,16 +96,18 @@ Public Class frmBinData
                             Dim myfile As FileStream
                             ' FileMode.Create overwrites an existing file of the same name.
                             myfile = New FileStream(txtFilename.Text, FileMode.Create, FileAccess.Write)
-                            myfile.Write(bytarr, 0, bytlen)
-                            myfile.Close()
+                            Try
+                                myfile.Write(bytarr, 0, bytlen)
+                            Finally
+                                myfile.Close()
+                            End Try
                             myfile = Nothing
+                            MsgBox("Auslesen der Daten erfolgreich beendet.")
                         Else
                             MsgBox("Bin-Datenfeld in der Tabelle nicht vorhanden", MsgBoxStyle.Exclamation)
                         End If
                     End If
                 End If
-
-                MsgBox("Auslesen der Daten erfolgreich beendet.")
 
             Catch ex As Exception
                 MsgBox("Ein Fehler ist aufgetreten" & ex.Message)
@@ -144,8 +146,7 @@ Public Class frmBinData
 
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        OpenFileDialog1.ShowDialog()
-        If OpenFileDialog1.FileName <> "" Then
+        If OpenFileDialog1.ShowDialog() = DialogResult.OK AndAlso OpenFileDialog1.FileName <> "" Then
             txtFilename.Text = OpenFileDialog1.FileName
         End If
     End Sub
@@ -188,36 +189,50 @@ Public Class frmBinData
             ' The buffer is exactly the file size: a 1024-byte file gives indices 0 to 1023, and
             ' an empty file gives an empty array. CInt throws OverflowException for files of 2 GB
             ' or more.
-            Dim mybuf() As Byte = New Byte(CInt(myfile.Length) - 1) {}
-            myfile.Read(mybuf, 0, myfile.Length)
-            myfile.Close()
+            Dim mybuf() As Byte = Nothing
+            Try
+                mybuf = New Byte(CInt(myfile.Length) - 1) {}
+                myfile.Read(mybuf, 0, myfile.Length)
+            Finally
+                myfile.Close()
+            End Try
             myconn.ConnectionString = txtConnstring.Text
-            myconn.Open()
-            myadp.Fill(myds2, "empf")
+            Try
+                myconn.Open()
+                myadp.Fill(myds2, "empf")
 
-            If myds2.Tables(0).Rows.Count = 0 Then
-                MsgBox("Es wurde kein Daten für den Update selektiert.")
-            Else
-                If myds2.Tables(0).Rows.Count > 1 Then
-                    MsgBox("Es wurden mehr als 1 Datensatz für den Update selektiert.")
+                If myds2.Tables(0).Rows.Count = 0 Then
+                    MsgBox("Es wurde kein Daten für den Update selektiert.")
                 Else
-                    Dim column_nr As Integer
-                    Dim i As Integer
-                    column_nr = -1
-                    For i = 0 To myds2.Tables(0).Columns.Count - 1
-                        If UCase(myds2.Tables(0).Columns(i).Caption) = UCase(txtBindDatafeld.Text) Then
-                            column_nr = i
+                    If myds2.Tables(0).Rows.Count > 1 Then
+                        MsgBox("Es wurden mehr als 1 Datensatz für den Update selektiert.")
+                    Else
+                        Dim column_nr As Integer
+                        Dim i As Integer
+                        column_nr = -1
+                        For i = 0 To myds2.Tables(0).Columns.Count - 1
+                            If UCase(myds2.Tables(0).Columns(i).Caption) = UCase(txtBindDatafeld.Text) Then
+                                column_nr = i
+                            End If
+                        Next
+
+                        If column_nr > -1 Then
+                            Dim mydrow As DataRow = Nothing
+
+                            mydrow = myds2.Tables(0).Rows(0)
+                            mydrow.Item(column_nr) = mybuf
+                            ' Only the one changed row is sent back, through the generated UPDATE.
+                            myadp.Update(myds2, "empf")
+
+                            MsgBox("Speichern der Daten erfolgreich beendet.")
+                        Else
+                            MsgBox("Bin-Datenfeld in der Tabelle nicht vorhanden", MsgBoxStyle.Exclamation)
                         End If
-                    Next
-
-                    Dim mydrow As DataRow = Nothing
-
-                    mydrow = myds2.Tables(0).Rows(0)
-                    mydrow.Item(column_nr) = mybuf
-                    ' Only the one changed row is sent back, through the generated UPDATE.
-                    myadp.Update(myds2, "empf")
+                    End If
                 End If
-            End If
+            Finally
+                myconn.Close()
+            End Try
 
             myfile = Nothing
             mycmd = Nothing
@@ -226,8 +241,6 @@ Public Class frmBinData
 
             myconn.Close()
             myconn = Nothing
-
-            MsgBox("Speichern der Daten erfolgreich beendet.")
 
         Catch ex As Exception
             MsgBox("Es ist ein Fehler aufgetreten." & ex.Message)
@@ -281,8 +294,7 @@ Public Class frmBinData
 
 
     Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
-        OpenFileDialog1.ShowDialog()
-        If OpenFileDialog1.FileName <> "" Then
+        If OpenFileDialog1.ShowDialog() = DialogResult.OK AndAlso OpenFileDialog1.FileName <> "" Then
             get_args(OpenFileDialog1.FileName)
         End If
     End Sub
