@@ -314,6 +314,7 @@ Partial Public Class frmDefekteDokumente
         frmsearchdoc.MdiParent = Me.MdiParent
         frmsearchdoc.Show_Doc()
         frmsearchdoc.Hide()
+        frmsearchdoc.Dispose()
 
 
     End Sub
@@ -363,12 +364,6 @@ Partial Public Class frmDefekteDokumente
                 For Each dir In dirs
                     IO.File.Delete(dir)
                 Next dir
-
-            Catch ex As Exception
-                Throw New Exception("Dokument löschen::" + cmddoc.CommandText + "::Error occured." + ex.Message, ex)
-            Finally
-                cmddoc.Dispose()
-                Call conn.CloseConnection(True)
                 Dim row As DataRow
                 row = t.Rows(C1TrueDBGrid1.Row)
                 t.Rows.Remove(row)
@@ -377,6 +372,12 @@ Partial Public Class frmDefekteDokumente
                 For i = 0 To C1TrueDBGrid1.Columns.Count - 1
                     C1TrueDBGrid1.Splits(0).DisplayColumns(i).AutoSize()
                 Next i
+
+            Catch ex As Exception
+                Throw New Exception("Dokument löschen::" + cmddoc.CommandText + "::Error occured." + ex.Message, ex)
+            Finally
+                cmddoc.Dispose()
+                Call conn.CloseConnection(True)
             End Try
         End If
 
