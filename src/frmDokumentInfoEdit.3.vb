@@ -335,6 +335,7 @@ Partial Public Class frmDokumentInfoEdit
         ' selections, replaced documents, notes, document values and the w.Save_* snapshots are
         ' then never filled, so code after this point must not be needed to lock or view the form.
         If Dokument_Ist_Abgeschlossen Or NurDokinfo Then 'Dokument ist abgeschlossen Daten zuweisen
+            dok2.Dispose()
             Exit Sub
         End If
 
