@@ -242,7 +242,7 @@ Partial Public Class frmDokumentInfoEdit
         Dim ds As DataSet = New DataSet
         adpt.Fill(ds, "dd")
 
-        Dim vl(100) As Object
+        Dim vl(ds.Tables(0).Rows.Count) As Object
 
         For i = 0 To ds.Tables(0).Rows.Count - 1
             vl(i) = New C1.Win.C1TrueDBGrid.ValueItem
