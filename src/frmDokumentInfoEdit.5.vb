@@ -19,6 +19,7 @@ Partial Public Class frmDokumentInfoEdit
         objBarcodeetikette.iBarcodenr = New SqlInt32(CInt(BarcodeID))
         objBarcodeetikette.SelectOne()
         ElneVex.Globals.conn.OpenConnection()
+        Try
         ' The label's document id is cleared only when typ is 2 and a new document is being
         ' created. In every other case the label is linked to this document.
         If typ = 2 And CreateDocument Then
@@ -30,7 +31,9 @@ Partial Public Class frmDokumentInfoEdit
         objBarcodeetikette.iMutierer = New SqlInt32(CInt(ElneVex.Globals.MitarbeiterNr))
         objBarcodeetikette.daMutiert_am = New SqlDateTime(Now)
         objBarcodeetikette.Update()
+        Finally
         ElneVex.Globals.conn.CloseConnection(True)
+        End Try
 
     End Sub
 
@@ -355,11 +358,13 @@ Partial Public Class frmDokumentInfoEdit
     ''' Saves the per-function-group display, edit, delete and close flags for this document.
     ''' </summary>
     Public Sub Dokumentfunktionen_sichern()
+        ' DokumentFunktionen stays unset when the permission panel is hidden: nothing to save.
+        If DokumentFunktionen Is Nothing Then Exit Sub
         Try
 
 
-            ' An exception from any row ends the loop, and the outer Catch keeps it from reaching
-            ' the caller. Later rows are then not written, and the caller is not told.
+            ' An exception from any row ends the loop, and the outer Catch passes it on to the
+            ' caller. Later rows are then not written.
             For i = 0 To DokumentFunktionen.Rows.Count - 1
                 Dim Cmd As New SqlCommand
 
@@ -396,6 +401,7 @@ Partial Public Class frmDokumentInfoEdit
                 End With
             Next
         Catch ex As Exception
+            Throw
         End Try
 
 
