@@ -39,8 +39,11 @@ Public Class frmDokumentListe
 
         cmd_para.Connection = Globals.conn.scoDBConnection
         cmd_para.Connection.Open()
-        da_profil.Fill(dsProfil)
-        cmd_para.Connection.Close()
+        Try
+            da_profil.Fill(dsProfil)
+        Finally
+            cmd_para.Connection.Close()
+        End Try
         Dim bedingetretournierung As Boolean = False
 
         Dim doknr_bedingteRetournierung As String
@@ -82,6 +85,7 @@ Public Class frmDokumentListe
         Globals.Archivfnkt.bck = bckversion
         ' A False result cancels opening before the wait cursor is shown.
         If Not Globals.DivFnkt.Status_Dokumentbearbeitung(3, dokumentid, False, "") Then
+            objDok.Dispose()
             Exit Sub
         End If
         Me.Cursor = Cursors.WaitCursor
@@ -112,11 +116,15 @@ Public Class frmDokumentListe
             End If
             objDok.sBedRDokumentid = Globals.DokumentID_New_CopyBR
             Globals.conn.OpenConnection()
-            objDok.Update()
-            Globals.conn.CloseConnection(True)
+            Try
+                objDok.Update()
+            Finally
+                Globals.conn.CloseConnection(True)
+            End Try
             objDok.Dispose()
             Globals.DivFnkt.Status_Dokumentbearbeitung(1, Globals.DokumentID_New_CopyBR, False, "")
         Else
+            objDok.Dispose()
             Globals.DivFnkt.Status_Dokumentbearbeitung(1, doknr_bedingteRetournierung, False, "")
         End If
         Dim z As Integer = 0
@@ -151,6 +159,7 @@ Public Class frmDokumentListe
 
             frm.CreateDocument = False
             frm.ShowDialog()
+            frm.Dispose()
         Else
             Dim frmbc As New frmDokumentbearbeitungBC
             frmbc.Profilnr = profilnr
@@ -169,6 +178,7 @@ Public Class frmDokumentListe
 
             frmbc.CreateDocument = False
             frmbc.ShowDialog()
+            frmbc.Dispose()
         End If
 
         Me.Cursor = Cursors.Default
@@ -197,8 +207,11 @@ Public Class frmDokumentListe
 
         cmd_para.Connection = Globals.conn.scoDBConnection
         cmd_para.Connection.Open()
-        da.Fill(documentdata)
-        cmd_para.Connection.Close()
+        Try
+            da.Fill(documentdata)
+        Finally
+            cmd_para.Connection.Close()
+        End Try
         Dim z As Integer = 0
         Dim x As Integer = documentdata.Rows.Count - 1
 
