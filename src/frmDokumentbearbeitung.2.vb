@@ -291,10 +291,10 @@ Partial Public Class frmDokumentbearbeitung
                             Next
                         End If
                     Catch ex As Exception
-
+                        If Not avqwerte Is Nothing Then MsgBox(ex.Message, MsgBoxStyle.Exclamation)
                     End Try
                 Catch ex As Exception
-
+                    Throw
                 End Try
 
                 new_folder_ds.Dispose()
@@ -441,7 +441,7 @@ Partial Public Class frmDokumentbearbeitung
                     Dim MyMgmt As New DocMgmt
                     Dim err As String = ""
 
-                    MyMgmt.Get_From_DB(DokumentID, sfileName, err)
+                    If Not MyMgmt.Get_From_DB(DokumentID, sfileName, err) Then Throw New Exception("Dokument " & DokumentID & " konnte nicht gelesen werden.")
                     w.Open_Document(sfileName, worddaten, doc.iDokumenttypnr.Value)
 
                 End If
