@@ -337,10 +337,11 @@ Partial Public Class frmDokumentbearbeitung
     ''' Saves the function rights per function group for DokumentID.
     ''' </summary>
     Public Sub Dokumentfunktionen_sichern()
+        ' DokumentFunktionen stays unset when the permission panel is hidden: nothing to save.
+        If DokumentFunktionen Is Nothing Then Exit Sub
         Try
-            ' The outer Try has an empty Catch. Any error, including DokumentFunktionen being
-            ' Nothing, ends the loop silently and the caller is not told. Rows saved before the
-            ' error stay saved.
+            ' The outer Try rethrows any error, so the loop ends and the caller is told. Rows
+            ' saved before the error stay saved.
             For Me.i = 0 To DokumentFunktionen.Rows.Count - 1
                 Dim SQLCommand_Toexecute As New SqlClient.SqlCommand
                 SQLCommand_Toexecute.CommandText = "dbo.SP_Dokumentfunktionen_Sichern"
@@ -367,6 +368,7 @@ Partial Public Class frmDokumentbearbeitung
                 End Try
             Next
         Catch
+            Throw
         End Try
     End Sub
     Private Function Dokumentwerte(ByVal dokumentid As String) As DataTable
