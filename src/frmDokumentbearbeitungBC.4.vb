@@ -216,8 +216,8 @@ Partial Public Class frmDokumentbearbeitungBC
                 mcbunterschriftrechts.Enabled = True
             End If
         Else
-            mcbunterschriftlinks.Visible = False
-            mcbunterschriftrechts.Visible = False
+            cbUnterschriftlinks.Visible = False
+            cbUnterschriftrechts.Visible = False
         End If
         zu_retournieren = dokumenttyp.bZu_retournieren.Value
         dokumenttyp.Dispose()
@@ -357,11 +357,10 @@ Partial Public Class frmDokumentbearbeitungBC
                     If Not avqwerte.USLinks = "" Then
                         For i = 0 To Me.mcbunterschriftlinks.Items.Count - 1
                             Combomultiitem = mcbunterschriftlinks.Items(i)
-                            ' IndexOf must be greater than 0, so the core-banking text has to
-                            ' occur after the first character of the display text. A display text
-                            ' that starts with the value gives 0 and is skipped. The comparison
+                            ' IndexOf must be 0 or greater, so the core-banking text may occur
+                            ' anywhere in the display text, including at its start. The comparison
                             ' ignores case, and the first hit wins.
-                            If UCase(Combomultiitem.Display).IndexOf(UCase(avqwerte.USLinks)) > 0 Then
+                            If UCase(Combomultiitem.Display).IndexOf(UCase(avqwerte.USLinks)) >= 0 Then
                                 Me.mcbunterschriftlinks.SelectedIndex = Combomultiitem.Index
                                 Exit For
                             End If
@@ -375,7 +374,7 @@ Partial Public Class frmDokumentbearbeitungBC
                     If Not avqwerte.USRechts = "" Then
                         For i = 0 To Me.mcbunterschriftrechts.Items.Count - 1
                             Combomultiitem = mcbunterschriftrechts.Items(i)
-                            If UCase(Combomultiitem.Display).IndexOf(UCase(avqwerte.USRechts)) > 0 Then
+                            If UCase(Combomultiitem.Display).IndexOf(UCase(avqwerte.USRechts)) >= 0 Then
                                 Me.mcbunterschriftrechts.SelectedIndex = Combomultiitem.Index
                                 Exit For
                             End If
@@ -388,7 +387,7 @@ Partial Public Class frmDokumentbearbeitungBC
                     If Not avqwerte.Zustaendig = "" Then
                         For i = 0 To Me.mcbzust.Items.Count - 1
                             Combomultiitem = mcbzust.Items(i)
-                            If UCase(Combomultiitem.Display).IndexOf(UCase(avqwerte.Zustaendig)) > 0 Then
+                            If UCase(Combomultiitem.Display).IndexOf(UCase(avqwerte.Zustaendig)) >= 0 Then
                                 Me.mcbzust.SelectedIndex = Combomultiitem.Index
                                 Exit For
                             End If
@@ -401,7 +400,7 @@ Partial Public Class frmDokumentbearbeitungBC
                     If Not avqwerte.Verantwortlich = "" Then
                         For i = 0 To Me.mcbverantwortlich.Items.Count - 1
                             Combomultiitem = mcbverantwortlich.Items(i)
-                            If UCase(Combomultiitem.Display).IndexOf(UCase(avqwerte.Verantwortlich)) > 0 Then
+                            If UCase(Combomultiitem.Display).IndexOf(UCase(avqwerte.Verantwortlich)) >= 0 Then
                                 Me.mcbverantwortlich.SelectedIndex = Combomultiitem.Index
                                 Exit For
                             End If

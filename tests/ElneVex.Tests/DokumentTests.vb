@@ -316,4 +316,28 @@ Public Class DokumentTests
             Globals.bckdokument = False
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Signatory_named_by_the_spooler_with_the_employees_name_is_stored()
+        TestDb.Scalar("insert into mitarbeiter (mitarbeiternr, name, vorname, tgnummer, mandantnr, aktiv) values (990801, 'Muster', 'Hans', 'MU990', 1, 1)")
+        Try
+            ' As the Avaloq spooler opens it for an action file whose left signatory is "Muster".
+            Dim f As New frmDokumentbearbeitungBC
+            f.Profile = m_Profile
+            f.Profilnr = 990401
+            f.Partnernr = "880002"
+            f.Dokumenttypnr = Dokumenttypnr
+            f.avqwerte = New AvaloqDokumentWerte With {.USLinks = "Muster"}
+            f.CreateDocument = True
+            Ui.Open(f)
+            f.btnWeiter.PerformClick()
+            Ui.Pump()
+            Dim id As String = Assert.Single(Neue_Dokumente())
+            Assert.Equal(990801, CInt(TestDb.Scalar("select unterschriftlinks from dokument where dokumentid = @p0", id)))
+            f.Dispose()
+        Finally
+            Globals.bckdokument = False
+            TestDb.Scalar("delete from mitarbeiter where mitarbeiternr = 990801")
+        End Try
+    End Sub
 End Class
