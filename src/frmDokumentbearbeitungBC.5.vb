@@ -241,8 +241,8 @@ Partial Public Class frmDokumentbearbeitungBC
                 clsdoc.iAnzeigeStatus = New SqlInt32(0)
                 clsdoc.Insert()
 
-                ' Any error while assigning AVQ references is caught and not rethrown, so the
-                ' insert and status steps still run.
+                ' Any error while assigning AVQ references is shown (without Avaloq values there is
+                ' nothing to assign) and not rethrown, so the insert and status steps still run.
                 Try
                     Dim wert_zugeordnet As Boolean = False
 
@@ -272,7 +272,7 @@ Partial Public Class frmDokumentbearbeitungBC
                     End If
 
                 Catch ex As Exception
-
+                    If Not Me.avqwerte Is Nothing Then MsgBox(ex.Message, MsgBoxStyle.Exclamation)
                 End Try
 
 
