@@ -295,9 +295,10 @@ Partial Public Class frmDokumentbearbeitungBC
     End Sub
 
     Public Sub Dokumentfunktionen_sichern()
-        ' Any exception ends the loop and is discarded here, including the wrapped one from the
-        ' inner Catch. Rows written before the failing one stay saved, and the caller gets no sign
-        ' of the failure.
+        ' DokumentFunktionen stays unset when the permission panel is hidden: nothing to save.
+        If DokumentFunktionen Is Nothing Then Exit Sub
+        ' Any exception ends the loop and is passed on to the caller, including the wrapped one
+        ' from the inner Catch. Rows written before the failing one stay saved.
         Try
             For i = 0 To DokumentFunktionen.Rows.Count - 1
 
@@ -344,7 +345,7 @@ Partial Public Class frmDokumentbearbeitungBC
             Next
 
         Catch
-
+            Throw
         End Try
     End Sub
 
