@@ -265,7 +265,7 @@ Partial Public Class frmDokumentbearbeitungBC
             Return m_verantwortlicherwechsel
         End Get
         Set(ByVal value As Boolean)
-            m_verantwortlicherwechsel = False
+            m_verantwortlicherwechsel = value
         End Set
     End Property
 
