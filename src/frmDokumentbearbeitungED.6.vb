@@ -271,6 +271,8 @@ Partial Public Class frmDokumentbearbeitungED
     ''' </summary>
     ''' <remarks></remarks>
     Public Sub Dokumentfunktionen_sichern()
+        ' DokumentFunktionen stays unset when the permission panel is hidden: nothing to save.
+        If DokumentFunktionen Is Nothing Then Exit Sub
         Try
             For Me.i = 0 To DokumentFunktionen.Rows.Count - 1
 
@@ -305,6 +307,7 @@ Partial Public Class frmDokumentbearbeitungED
 
             Next
         Catch
+            Throw
         End Try
 
     End Sub
@@ -480,6 +483,7 @@ Partial Public Class frmDokumentbearbeitungED
             Me.DokWertList.Columns("feldwert").Value = ps.PartnerNr
 
         End If
+        ps.Dispose()
     End Sub
 
 
