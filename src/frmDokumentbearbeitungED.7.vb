@@ -100,7 +100,7 @@ Partial Public Class frmDokumentbearbeitungED
 
     Public Property Verantwortlicherwechsel() As Boolean
         Set(ByVal Value As Boolean)
-            m_verantwortlicherwechsel = False
+            m_verantwortlicherwechsel = Value
         End Set
         Get
             Return m_verantwortlicherwechsel
@@ -364,9 +364,9 @@ Partial Public Class frmDokumentbearbeitungED
                     1})
                 InfoMeldungList.Refresh()
 
-                empfaenger.Dispose()
             End With
         End If
+        empfaenger.Dispose()
     End Sub
 
     ''' <summary>
