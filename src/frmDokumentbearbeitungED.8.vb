@@ -54,9 +54,9 @@ Partial Public Class frmDokumentbearbeitungED
         SW.Flush()
         SW.Close()
 
-        ' The command is the viewer parameter, then a space, then the path. If the parameter
+        ' The command is the viewer parameter, then a space, then the path in quotes. If the parameter
         ' failed to load, only the path is left.
-        Shell(Get_Viewer_Param() + " " + Applikationsdaten.Rows(ElneVex.Globals.AppldataRow).Item("pfad_temporaer_dokumente") + dokumentname, AppWinStyle.NormalFocus)
+        Shell(Get_Viewer_Param() + " """ + Applikationsdaten.Rows(ElneVex.Globals.AppldataRow).Item("pfad_temporaer_dokumente") + dokumentname + """", AppWinStyle.NormalFocus)
 
 
     End Sub
@@ -135,6 +135,7 @@ Partial Public Class frmDokumentbearbeitungED
         Catch ex As Exception
             ' The procedure name is added to the error. When this is thrown, the address block
             ' below does not run.
+            conn.CloseConnection(True)
             Throw New Exception("SP_Check_Other_Addr" + "::" + cmd.CommandText + "::" + "Error occured." + ex.Message, ex)
         Finally
             cmd.Dispose()
