@@ -235,6 +235,7 @@ Public Class frmDokumentberechtigung
             Funktionsgruppebezeichnung = berechtigunglist.Columns(0).Value
             Me.Close()
         Catch
+            Me.DialogResult = Windows.Forms.DialogResult.None
         End Try
 
     End Sub
@@ -246,7 +247,7 @@ Public Class frmDokumentberechtigung
     Private Sub CheckedListBox1_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles CheckedListBox1.ItemCheck
 
         'Ablegen in der Gruppe
-        Select Case CheckedListBox1.SelectedValue
+        Select Case DirectCast(CheckedListBox1.Items(e.Index), DataRowView)("berechtigungnr")
             Case 1
                 'Nur aktivieren, wenn die Berechtigung im Grid aktiviert
                 If e.NewValue = CheckState.Checked And berechtigunglist.Columns(2).Value <> 1 Then
