@@ -546,6 +546,7 @@ Public Class frmDokumentpaketdefinition
         If antword = "" Then
             Exit Sub
         End If
+        Dim altername As String = TreeStruktur.SelectedNode.Text
         TreeStruktur.SelectedNode.Text = antword
         Dim clsfavor As New edokadb.clsEDEX_Favoriten
 
@@ -564,8 +565,11 @@ Public Class frmDokumentpaketdefinition
         clsfavor.iMandantnr = MandantNr
         Try
             clsfavor.Update()
+        Catch ex As Exception
+            TreeStruktur.SelectedNode.Text = altername
+            MsgBox(ex.Message)
+        Finally
             Globals.conn.CloseConnection(True)
-        Catch
         End Try
     End Sub
 
@@ -746,14 +750,14 @@ Public Class frmDokumentpaketdefinition
             SQLConnection1.Open()
             SQLDataAdapter1.Fill(DataSet1, "docbeschreibung")
             ' If no row or a null column is found, the exception is caught and the description box
-            ' keeps its current content.
+            ' is cleared.
             Dim DataRow1 As DataRow = DataSet1.Tables(0).Rows(0)
             Dim Barray As Byte() = DataRow1(5)
             ' UBound is the last index, one less than the array length. Save_Beschreibung stores
             ' one extra trailing byte, so this writes back exactly the original file. Example: a
             ' 100-byte RTF is stored as 101 bytes, UBound is 100, and 100 bytes are written.
             Dim X As Long = UBound(CType(Barray, Array))  'eof and length value determined
-            Dim OFile As New System.IO.FileStream(tmpfilename, IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
+            Dim OFile As New System.IO.FileStream(tmpfilename, IO.FileMode.Create, IO.FileAccess.Write)
 
             OFile.Write(Barray, 0, X) 'changed to send all bytes read, not just
             'those written to Data
@@ -761,6 +765,7 @@ Public Class frmDokumentpaketdefinition
             OFile = Nothing
             RichTextBoxHS1.LoadFile(tmpfilename)
         Catch ex As Exception
+            RichTextBoxHS1.Clear()
         Finally
             SQLCommandBuilder1 = Nothing
             DataSet1 = Nothing
@@ -891,20 +896,23 @@ Public Class frmDokumentpaketdefinition
                     'Dabei ABER wird der erste Node korrekt ausgewählt und resp. StrukturNr wird korrekt gesetzt dennoch auch
                     'bei vorhandendem Mitarbeitererstelltem DP
                     'hier im catch wo der Fehler beobachtet wurde wird dann einfach noch der Code nach gebaut um der Fehler nicht zu provozieren 
+                    Dim ersterKnoten As Boolean = False
                     Try
                         If TreeStruktur.Nodes(0).Tag = StrukturNr Then
                             Node.ImageIndex = 2
                             Node.SelectedImageIndex = 2
                             TreeStruktur.SelectedNode = TreeStruktur.Nodes(0)
                             DivFnkt.Searchnode(TreeSelektion, selnode.Tag, 0)
-                            Exit Function
+                            ersterKnoten = True
                         End If
                     Catch
                     End Try
-                    Node.ImageIndex = 1
-                    Node.SelectedImageIndex = 1
-                    result = False
-                    If ShowErrors Then errormessage += vbCrLf & "- Die Zuordnung zur Struktur fehlt"
+                    If Not ersterKnoten Then
+                        Node.ImageIndex = 1
+                        Node.SelectedImageIndex = 1
+                        result = False
+                        If ShowErrors Then errormessage += vbCrLf & "- Die Zuordnung zur Struktur fehlt"
+                    End If
                 End Try
             End If
         Else
@@ -1215,7 +1223,7 @@ Public Class frmDokumentpaketdefinition
         End If
     End Sub
     Private Sub treeStruktur_dragenter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles TreeStruktur.DragEnter
-        If e.Data.GetDataPresent("System.Windows.Forms.TreeNode") Then
+        If e.Data.GetDataPresent("System.Windows.Forms.TreeNode") AndAlso CType(e.Data.GetData("System.Windows.Forms.TreeNode"), TreeNode).TreeView Is TreeStruktur Then
             TreeStruktur.AllowDrop = True
             e.Effect = DragDropEffects.Copy
         Else
@@ -1256,6 +1264,7 @@ Public Class frmDokumentpaketdefinition
 
         Dim MyTreeView As TreeView = CType(sender, TreeView)
         Dim MyNode As TreeNode = e.Data.GetData("System.Windows.Forms.TreeNode")
+        If Not MyNode.TreeView Is MyTreeView Then Return
         ' The target node should be selected from the DragOver event.
         Dim targetNode As TreeNode = MyTreeView.SelectedNode
 

@@ -174,6 +174,22 @@ Public Class DokumentjobsTests
         auswahl.Dispose()
     End Sub
 
+    ''' <summary>A package's description is shown alone after a longer one was shown before (both go through tmp.rtf).</summary>
+    <Fact>
+    Public Sub Package_description_is_shown_without_the_rest_of_a_longer_one()
+        Dim rtf As Byte() = Text.Encoding.ASCII.GetBytes("{\rtf1\ansi Kurz}" & vbLf & Chr(0))
+        TestDb.Scalar("insert into edex_dokumentpaket (dokumentpaketnr, bezeichnung, owner, individuelles_dp, dokumentartnr, erstellt_am, mutiert_am, mutierer, wichtigehinweise, mandantnr, aktiv, sort, dpbeschreibung) " &
+                      "values (990313, 'Paket 31 Beschreibung', @p1, 1, 9401, now(), now(), @p1, '', 1, 1, 0, @p0)", rtf, Globals.MitarbeiterNr)
+        IO.File.WriteAllText(CStr(Globals.Applikationsdaten.Rows(0)("pfad_temporaer_dokumente")) & "tmp.rtf", "{\rtf1\ansi Eine viel laengere Beschreibung des vorigen Pakets}" & vbLf)
+        Dim f As New frmDokumentpaketdefinition(False, 990313, True)
+        Try
+            Ui.Open(f)
+            Assert.Equal("Kurz", f.RichTextBoxHS1.Text.Trim)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     ''' <summary>A delivery made from the BL dossier of the first BL customer (as BlTests makes it); its receipt is edited from the deliveries list.</summary>
     <Fact>
     Public Sub Delivery_receipt_is_edited_and_saved()
