@@ -104,8 +104,8 @@ Partial Public Class frmDokumenttypOptions
 
     ''' <summary>
     ''' Loads column 1 of the description row into the editor through the same temporary RTF file
-    ''' that Save_To_DB uses. Any error, including a missing row, returns False and leaves the
-    ''' editor unchanged.
+    ''' that Save_To_DB uses. Any error returns False and leaves the editor unchanged; all but a
+    ''' missing row are shown.
     ''' </summary>
     Public Function Get_From_DB()
         Dim mycon As New SqlClient.SqlConnection
@@ -121,13 +121,16 @@ Partial Public Class frmDokumenttypOptions
             Dim myrow As DataRow = mytable.Tables(0).Rows(0)
             Dim Mem() As Byte = myrow(1)
             Dim myUbound As Long = UBound(Mem, 1)
-            Dim stream As New System.IO.FileStream(tmpfilename, System.IO.FileMode.OpenOrCreate, System.IO.FileAccess.Write)
+            Dim stream As New System.IO.FileStream(tmpfilename, System.IO.FileMode.Create, System.IO.FileAccess.Write)
             stream.Write(Mem, 0, myUbound)
             stream.Close()
             stream = Nothing
             RichTextBoxHS1.LoadFile(tmpfilename)
             Me.ToolBar1.Buttons(2).Enabled = True
+        Catch ex As IndexOutOfRangeException
+            Return False
         Catch ex As Exception
+            MsgBox(ex.Message)
             Return False
         Finally
             cb = Nothing
@@ -210,7 +213,7 @@ Partial Public Class frmDokumenttypOptions
         FontDialog1.ShowApply = True
         FontDialog1.ShowEffects = True
 
-        FontDialog1.ShowDialog()   ' Open the FontDialog
+        If FontDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Return ' Open the FontDialog
 
         ' Set the font and color of the insertion point to match the font and
         ' color specified in the dialog box
