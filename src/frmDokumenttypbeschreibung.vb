@@ -27,7 +27,7 @@ Public Class frmDokumenttypbeschreibung
 		Me.FontDialog1.ShowColor = True
 		Me.FontDialog1.ShowApply = True
 		Me.FontDialog1.ShowEffects = True
-		Me.FontDialog1.ShowDialog()
+		If Me.FontDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
 		Me.RichTextBoxHS1.SelectionFont = Me.FontDialog1.Font
 		Me.RichTextBoxHS1.SelectionColor = Me.FontDialog1.Color
 	End Sub
@@ -97,14 +97,17 @@ Public Class frmDokumenttypbeschreibung
 				' Save_To_DB writes them.
 				byteData = .Item(1)
 				bytelen = UBound(byteData)
-                stream = New FileStream(tmpfile, FileMode.OpenOrCreate, FileAccess.Write)
+                stream = New FileStream(tmpfile, FileMode.Create, FileAccess.Write)
                 stream.Write(byteData, 0, bytelen)
 				stream.Close()
 				stream = Nothing
                 Me.RichTextBoxHS1.LoadFile(tmpfile)
                 Me.ToolBar1.Buttons.Item(2).Enabled = True
 			End With
+		Catch ex As IndexOutOfRangeException
+			Return False
 		Catch ex As Exception
+			MsgBox(ex.Message)
 			Return False
 		Finally
 			objCommand = Nothing
