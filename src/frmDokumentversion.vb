@@ -85,6 +85,7 @@ Public Class frmDokumentversion
 
             conn.CloseConnection(True)
         Catch ex As Exception
+            conn.CloseConnection(True)
             ' The procedure name is prefixed and the original exception is kept as InnerException.
             Throw New Exception("Dokument_Version::" & cmdSP.CommandText & "::Error occured." _
                                     & ex.Message, ex)
