@@ -10,7 +10,7 @@ Partial Class frmDomainAnwendung
     End Sub
 
     'Form overrides dispose to clean up the component list.
-    Protected Overloads Sub Dispose(ByVal disposing As Boolean)
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
         If disposing Then
             If Not (components Is Nothing) Then
                 components.Dispose()
