@@ -20,6 +20,7 @@ Public Class frmDomainAuswertungsgruppe
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
 
         SqlDataAdapter1.Fill(DataSet1)
+        SqlConnection1.Close()
         DomainList.DataSource = DataSet1
         ' Fill names the table through the adapter mapping, so TableName must stay "reportgruppe"
         ' for the grid to bind.
