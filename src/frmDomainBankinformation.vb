@@ -16,6 +16,7 @@ Public Class frmDomainBankinformation
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
         SqlDataAdapter1.Fill(DataSet1)
+        SqlConnection1.Close()
         DomainList.DataSource = DataSet1
         ' Must match the adapter's table mapping name, or the grid binds to no table.
         DomainList.DataMember = TableName
