@@ -57,10 +57,11 @@ Public Class frmDomainDokumenttyp
             Cursor.Current = Cursors.Default
 
 
-            SqlConnection1.Close()
             Return
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            SqlConnection1.Close()
         End Try
     End Sub
 
@@ -115,6 +116,7 @@ Public Class frmDomainDokumenttyp
         Dim dialog As frmDomainDokumenttypDetail = New frmDomainDokumenttypDetail
         dialog.NeuerEintrag = True
         dialog.ShowDialog()
+        dialog.Dispose()
         ' Reloads whatever the dialog result, so rows saved in the dialog show up.
         Me.load_data()
 
@@ -142,6 +144,8 @@ Public Class frmDomainDokumenttyp
             ' grid can land on a different record.
             Me.DomainList.Bookmark = lastRecord
         Catch
+        Finally
+            dialog.Dispose()
         End Try
 
     End Sub
@@ -179,9 +183,12 @@ Public Class frmDomainDokumenttyp
             dt.iDokumenttypnr = CInt(key)
             dt.sBezeichnung = dt.sBezeichnung.Value & " (Kopie)"
             Globals.conn.OpenConnection()
-            dt.Insert()
-            dt.Dispose()
-            Globals.conn.CloseConnection(True)
+            Try
+                dt.Insert()
+            Finally
+                dt.Dispose()
+                Globals.conn.CloseConnection(True)
+            End Try
 
             ' Runs only after the new row is inserted, and passes both the source number and the
             ' new number.
@@ -248,6 +255,7 @@ Public Class frmDomainDokumenttyp
         Dim dialog As frmDokumenttypbeschreibung = New frmDokumenttypbeschreibung
         dialog.key = Me.DomainList.Columns(0).Text
         dialog.ShowDialog()
+        dialog.Dispose()
     End Sub
 
     Private Sub ContextMenu1_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu1.Popup
