@@ -101,6 +101,7 @@ Partial Public Class frmDomainDokumenttypDetail
                 SqlDataAdapter3.Update(DataSet3)
 
             Catch
+                Throw
             End Try
         End If
         DataSet3.Clear()
@@ -108,7 +109,7 @@ Partial Public Class frmDomainDokumenttypDetail
         Try
             ' Labels are loaded only for fields shown in the user interface. For other fields the
             ' grid stays on the emptied table.
-            If vorlagenfeldlist.Columns("userinterface").Value = True Then
+            If Not IsDBNull(vorlagenfeldlist.Columns("userinterface").Value) AndAlso vorlagenfeldlist.Columns("userinterface").Value = True Then
                 SqlDataAdapter3.SelectCommand.Parameters("@vorlagenfeld").Value = vorlagenfeldlist.Columns.Item(0).Value
                 SqlDataAdapter3.Fill(DataSet3)
 
@@ -130,6 +131,7 @@ Partial Public Class frmDomainDokumenttypDetail
                 'nur für dieses feld anzeigen.
             End If
         Catch ex
+            Throw
         End Try
     End Sub
     Private Sub insert_german()
@@ -148,11 +150,14 @@ Partial Public Class frmDomainDokumenttypDetail
         ma_vert.iMutierer = MitarbeiterNr
         ma_vert.iSprache = 1 'deutsch
 
-        conn.OpenConnection()
-        ma_vert.Insert()
-        conn.CloseConnection(True)
-        ma_vert.Dispose()
-        dbkey.Dispose()
+        Try
+            conn.OpenConnection()
+            ma_vert.Insert()
+        Finally
+            conn.CloseConnection(True)
+            ma_vert.Dispose()
+            dbkey.Dispose()
+        End Try
 
 
         DataSet3.Tables.Clear()
@@ -214,7 +219,7 @@ Partial Public Class frmDomainDokumenttypDetail
             If vorlagenfeldbezeichnunglist.Columns(0).Value Is DBNull.Value Then
                 Dim dbkey As New clsMyKey_Tabelle
                 dbkey.cpMainConnectionProvider = conn
-                Dim keyvalue As Int64 = dbkey.get_dbkey("vorlagenfeldbezeichnunglist")
+                Dim keyvalue As Int64 = dbkey.get_dbkey("vorlagenfeldbezeichnung")
                 vorlagenfeldbezeichnunglist.Columns(0).Value = keyvalue
 
 
@@ -240,7 +245,11 @@ Partial Public Class frmDomainDokumenttypDetail
     Private Sub vorlagenfeldlist_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles vorlagenfeldlist.MouseUp
         ' Clicking a field row reloads its labels. Pending label edits are saved first by
         ' vorlagenfeldbezeichnunglist_update.
-        vorlagenfeldbezeichnunglist_update()
+        Try
+            vorlagenfeldbezeichnunglist_update()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
     End Sub
 
     Private Sub btnsavevorlagenfeldlist_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsavevorlagenfeldlist.Click
@@ -314,6 +323,7 @@ Partial Public Class frmDomainDokumenttypDetail
         For i = 1 To dssubserv.cTransferkey.Count
             Insert_Vorlagenfeld(dssubserv.cTransferkey(i))
         Next
+        dssubserv.Dispose()
         save_vorlagenfeldlist()
         ' After saving, the cursor moves to the row whose key in column 0 is largest. CellText is
         ' converted to Long, so a non-numeric key cell throws here.
