@@ -213,8 +213,8 @@ Partial Public Class frmDomainDokumenttypDetail
                     InfomeldungenDialog.Statustext, 1})
 
             InfomeldungList.Refresh()
-            InfomeldungenDialog.Dispose()
         End If
+        InfomeldungenDialog.Dispose()
 
     End Sub
 
@@ -369,6 +369,7 @@ Partial Public Class frmDomainDokumenttypDetail
 
         ' One Dokumentindexmutation object is reused for every selected function. Each pass
         ' overwrites all fields and takes a fresh key from get_dbkey before the insert.
+        Try
         For i = 0 To selectedFunktionen.Count - 1
             MyKey_Tabelle.cpMainConnectionProvider = conn
             lngneueID = MyKey_Tabelle.get_dbkey("dokumentindexmutation")
@@ -382,14 +383,18 @@ Partial Public Class frmDomainDokumenttypDetail
             Dokumentindexmutation.iMutierer = MitarbeiterNr
             Dokumentindexmutation.bAktiv = True
             conn.OpenConnection()
-            Dokumentindexmutation.Insert()
-            conn.CloseConnection(True)
+            Try
+                Dokumentindexmutation.Insert()
+            Finally
+                conn.CloseConnection(True)
+            End Try
             IndexMutationNachAbschluss = True
 
         Next
-
-        Dokumentindexmutation.Dispose()
-        Funktionen.Dispose()
+        Finally
+            Dokumentindexmutation.Dispose()
+            Funktionen.Dispose()
+        End Try
         update_indexmutation() 'DataAdapter neu laden und den Dataview zurücksetzen
 
 
@@ -414,6 +419,7 @@ Partial Public Class frmDomainDokumenttypDetail
 
         ' Works the same as Button6_Click, but inserts deletion functions through
         ' clsDokumentaufhebung and sets LoeschungNachAbschluss.
+        Try
         For i = 0 To selectedFunktionen.Count - 1
             MyKey_Tabelle.cpMainConnectionProvider = conn
             lngneueID = MyKey_Tabelle.get_dbkey("dokumentindexmutation")
@@ -426,14 +432,18 @@ Partial Public Class frmDomainDokumenttypDetail
             Dokumentaufhebung.iMutierer = MitarbeiterNr
             Dokumentaufhebung.bAktiv = True
             conn.OpenConnection()
-            Dokumentaufhebung.Insert()
-            conn.CloseConnection(True)
+            Try
+                Dokumentaufhebung.Insert()
+            Finally
+                conn.CloseConnection(True)
+            End Try
             LoeschungNachAbschluss = True
 
         Next
-
-        Dokumentaufhebung.Dispose()
-        Funktionen.Dispose()
+        Finally
+            Dokumentaufhebung.Dispose()
+            Funktionen.Dispose()
+        End Try
         Update_Aufhebungliste() ' Datadapter neu laden und den Dataview zurücksetzen
 
 
@@ -499,6 +509,7 @@ Partial Public Class frmDomainDokumenttypDetail
         ' is reloaded whatever the dialog result.
         vorlagenfeldform.Dokumenttypnr = DokumentTypkey
         vorlagenfeldform.ShowDialog()
+        vorlagenfeldform.Dispose()
 
         update_vorlagenfelder()
 
