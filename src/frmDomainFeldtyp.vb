@@ -104,4 +104,8 @@ Public Class frmDomainFeldtyp
         End If
     End Sub
 
+    Private Sub frmDomainFeldtyp_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        SqlConnection1.Close()
+    End Sub
+
 End Class
