@@ -10,7 +10,11 @@ Public Class frmDomainMandant
         ' Replaces the designer's connection string and must be set before Open.
         SqlConnection1.ConnectionString = sConnectionString
         SqlConnection1.Open()
-        SqlDataAdapter1.Fill(DataSet1)
+        Try
+            SqlDataAdapter1.Fill(DataSet1)
+        Finally
+            SqlConnection1.Close()
+        End Try
         DomainList.DataSource = DataSet1
         DomainList.DataMember = TableName
         'Titeldefinition Zuordnungstabelle--
