@@ -30,6 +30,7 @@ Public Class frmDomainObjektbezeichnung
 
 
         Me.SqlDataAdapter1.Fill(Me.DataSet1)
+        Me.SqlConnection1.Close()
         Me.DomainList.DataSource = Me.DataSet1
         Me.DomainList.DataMember = Me.TableName
         Me.SpaltenTitel_Aktualisieren(Me.DataSet1)
