@@ -107,7 +107,11 @@ Public Class frmDomainSpalten
         If tablename = "" Then
             Exit Sub
         End If
-        Generate_Data(tablename)
+        Try
+            Generate_Data(tablename)
+        Catch exp As Exception
+            MsgBox(exp.Message)
+        End Try
     End Sub
 
     Private Sub Generate_Data(ByVal tablename As String)
