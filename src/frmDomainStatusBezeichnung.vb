@@ -26,6 +26,7 @@ Public Class frmDomainStatusBezeichnung
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
 
         SqlDataAdapter1.Fill(DataSet1)
+        SqlConnection1.Close()
 
         DomainList.DataSource = DataSet1
         DomainList.DataMember = TableName
