@@ -18,7 +18,11 @@ Partial Public Class frmDomainStatusTyp
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
 
-        SqlDataAdapter1.Fill(DataSet1)
+        Try
+            SqlDataAdapter1.Fill(DataSet1)
+        Finally
+            SqlConnection1.Close()
+        End Try
 
         DomainList.DataSource = DataSet1
         DomainList.DataMember = TableName
