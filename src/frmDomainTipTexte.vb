@@ -27,7 +27,11 @@ Public Class frmDomainTipTexte
         ' only @mandantnr.
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
-        SqlDataAdapter1.Fill(DataSet1)
+        Try
+            SqlDataAdapter1.Fill(DataSet1)
+        Finally
+            SqlConnection1.Close()
+        End Try
 
         DomainList.DataSource = DataSet1
         ' TableName must match the adapter's table mapping "tiptexte", or the grid binds to no
