@@ -66,9 +66,14 @@ Public Class frmDruckabschluss
 
 
         Call SetProgress(0, "Empfänger prüfen", False)
-        ' The options are narrowed down only when the recipient list loaded.
+        ' The options are narrowed down from the letter's counts when the recipient list loaded;
+        ' otherwise only "keine Aktion" stays available.
         If Load_empfaenger() Then
             check_data()
+        Else
+            rbabschliessen.Enabled = False
+            rbgeneriertedokumentebestätigen.Enabled = False
+            rbweiteregenerieren.Enabled = False
         End If
 
         Call SetProgress(0, "", True)
@@ -91,6 +96,7 @@ Public Class frmDruckabschluss
             DA.SelectCommand.Parameters.AddWithValue("@serienbriefnr", serienbriefnr)
             Dim SQL_COMMANDBuilder As New SqlCommandBuilder(DA)
             Dim ds As New DataSet
+            Dim fs As FileStream = Nothing
             Try
                 conn.ConnectionString = sConnectionString
                 conn.Open()
@@ -106,7 +112,7 @@ Public Class frmDruckabschluss
                     Dim ma() As Byte = CType(drow.Item(2), Byte())
                     Dim x As Long
                     x = UBound(ma)
-                    Dim fs As New FileStream(f, FileMode.OpenOrCreate, FileAccess.Write)
+                    fs = New FileStream(f, FileMode.Create, FileAccess.Write)
                     fs.Write(ma, 0, x)
                     fs.Close()
                     fs = Nothing
@@ -116,6 +122,9 @@ Public Class frmDruckabschluss
 
                 MyMsg.show_standardmessage(701, MsgBoxStyle.Critical)
                 Return False
+            Finally
+                If fs IsNot Nothing Then fs.Close()
+                conn.Close()
             End Try
             SQL_COMMANDBuilder = Nothing
             ds = Nothing
@@ -175,6 +184,9 @@ Public Class frmDruckabschluss
 
                 MyMsg.show_standardmessage(700, MsgBoxStyle.Critical)
                 Return False
+            Finally
+                fs.Close()
+                conn.Close()
             End Try
             fs = Nothing
             SQL_COMMANDBuilder = Nothing
@@ -235,8 +247,7 @@ Public Class frmDruckabschluss
         End If
         If rbgeneriertedokumentebestätigen.Checked = True Then
             Call Dokumente_bestaetigen()
-            save_empfaenger()
-            datasaved = True
+            datasaved = save_empfaenger()
             Me.Close()
         End If
         If rbabschliessen.Checked = True Then
@@ -257,8 +268,7 @@ Public Class frmDruckabschluss
                 .Dispose()
 
             End With
-            save_empfaenger()
-            datasaved = True
+            datasaved = save_empfaenger()
             Me.Close()
         End If
         If rbweiteregenerieren.Checked = True Then
@@ -274,9 +284,8 @@ Public Class frmDruckabschluss
                 conn.CloseConnection(True)
                 .Dispose()
             End With
-            save_empfaenger()
+            datasaved = save_empfaenger()
             Me.Close()
-            datasaved = True
         End If
 
     End Sub

@@ -102,4 +102,34 @@ Public Class SerienbriefTests
             f.Close()
         Next
     End Sub
+
+    <Fact>
+    Public Sub Print_completion_reads_the_recipients_over_a_longer_temp_file_of_an_earlier_run()
+        Dim xml = Function(n As Integer) As Byte()
+                      Dim ds As New DataSet
+                      ds.Tables.Add("empf").Columns.Add("nrpar00")
+                      For i As Integer = 1 To n
+                          ds.Tables(0).Rows.Add(880000 + i)
+                      Next
+                      Using m As New IO.MemoryStream
+                          ds.WriteXml(m)
+                          Return m.ToArray()
+                      End Using
+                  End Function
+        TestDb.Scalar("insert into edex_sb_serienbrief (serienbriefnr, bezeichnung, status, ausgeloest, erstellt, gedruckt, fehlerhaft, inbearbeitung) " &
+                      "values (990801, @p0, 0, 0, 1, 0, 0, 0)", Brief)
+        ' Stored one byte longer, as save_empfaenger writes it.
+        TestDb.Scalar("insert into edex_sb_empfaenger (serienbriefnr, empfaenger) values (990801, @p0)", xml(1).Concat({CByte(0)}).ToArray())
+        Dim datei As String = Globals.Applikationsdaten.Rows(0)("pfad_temporaer_dokumente") & "990801_empfaenger.xml"
+        IO.File.WriteAllBytes(datei, xml(5))
+        Dim f As New frmDruckabschluss(990801)
+        Try
+            Ui.Open(f)
+            Assert.Empty(Ui.Boxes)
+            Assert.True(f.rbgeneriertedokumentebestätigen.Enabled)
+        Finally
+            f.Close()
+            IO.File.Delete(datei)
+        End Try
+    End Sub
 End Class
