@@ -12,10 +12,12 @@ Public Class frmEdokaAdresse
         edokaAdresse.cpMainConnectionProvider = conn
 
         conn.OpenConnection()
+        Dim returnTable As DataTable = Nothing
+        Try
 
         'Eintrag für den Partner vorhanden
         edokaAdresse.iNrpar00 = Partnernr
-        Dim returnTable As DataTable = edokaAdresse.SelectOne
+        returnTable = edokaAdresse.SelectOne
         ' No row for the partner means no stored address yet, so a new row is inserted; otherwise
         ' the existing row is updated with all seven lines.
         If returnTable.Rows.Count = 0 Then
@@ -40,7 +42,9 @@ Public Class frmEdokaAdresse
             edokaAdresse.sAdresszeile7 = txtAdresse7.Text
             edokaAdresse.Update()
         End If
-        conn.CloseConnection(True)
+        Finally
+            conn.CloseConnection(True)
+        End Try
         returnTable.Dispose()
         edokaAdresse.Dispose()
         ' The form closes only after the write and the connection close have finished.
