@@ -25,18 +25,22 @@ Public Class frmExcelSheets
     ''' </summary>
     Private Sub frmExcelSheets_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim ExcApp As New Microsoft.Office.Interop.Excel.ApplicationClass
-        ExcApp.Workbooks.Open(Me.ExcelFile)
-        For Each xlSheet As Microsoft.Office.Interop.Excel.Worksheet In ExcApp.ActiveWorkbook.Sheets
-            Me.lstSheets.Items.Add(xlSheet.Name)
-        Next
-        ' Closing with False discards changes, so Excel shows no save prompt before Quit.
-        ExcApp.ActiveWorkbook.Close(False)
-        ExcApp.Quit()
-        ExcApp = Nothing
+        Try
+            ExcApp.Workbooks.Open(Me.ExcelFile)
+            For Each xlSheet As Microsoft.Office.Interop.Excel.Worksheet In ExcApp.ActiveWorkbook.Sheets
+                Me.lstSheets.Items.Add(xlSheet.Name)
+            Next
+        Finally
+            ' Closing with False discards changes, so Excel shows no save prompt before Quit.
+            If ExcApp.ActiveWorkbook IsNot Nothing Then ExcApp.ActiveWorkbook.Close(False)
+            ExcApp.Quit()
+            ExcApp = Nothing
+        End Try
     End Sub
 
     Private Sub BtnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOK.Click
-        ' A sheet named Tabelle1 becomes "[Tabelle1$]". With no selection this gives "[$]".
+        ' A sheet named Tabelle1 becomes "[Tabelle1$]". With no selection the dialog stays open.
+        If Me.lstSheets.SelectedItem Is Nothing Then Exit Sub
         Me.ExcelSheet = "[" & Me.lstSheets.SelectedItem & "$]"
         DialogResult = DialogResult.OK
         Me.Close()
