@@ -163,6 +163,7 @@ Public Class frmFunktionsgruppeRolle
 
         ' The new links are written straight to the database, not through DataSet3, so the bottom
         ' list must be reloaded to show them.
+        check_changes()
         Refresh_TBBottom()
     End Sub
 
@@ -236,12 +237,12 @@ Public Class frmFunktionsgruppeRolle
     End Sub
 
     Private Sub check_changes()
-        If DataSet3.HasChanges Then
+        Do While DataSet3.HasChanges
             Dim s As MsgBoxResult = MyMsg.Show_MessageYesNo(2)
-            If s = MsgBoxResult.Yes Then
-                Save_Data()
+            If s <> MsgBoxResult.Yes OrElse Save_Data() Then
+                Exit Do
             End If
-        End If
+        Loop
     End Sub
 
     Private Sub MenuItem2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
