@@ -46,13 +46,13 @@ Public Class frmIDVMakroOfficeVorlage
     Private Sub TBLeft_Click(ByVal sender As Object, ByVal e As C1.Win.C1TrueDBGrid.RowColChangeEventArgs) Handles TBLeft.RowColChange
         ' Abgleichen, ob Daten im Sub-Grid geändert wurden 
         check_changes()
-        Refresh_TBBottom()
+        If Not DataSet3.HasChanges Then Refresh_TBBottom()
     End Sub
 
     Private Sub TBRight_Click(ByVal sender As Object, ByVal e As C1.Win.C1TrueDBGrid.RowColChangeEventArgs) Handles TBRight.RowColChange
         ' Abgleichen, ob Daten im Sub-Grid geändert wurden 
         check_changes()
-        Refresh_TBBottom()
+        If Not DataSet3.HasChanges Then Refresh_TBBottom()
     End Sub
 
     Sub Refresh_TBBottom()
@@ -214,13 +214,17 @@ Public Class frmIDVMakroOfficeVorlage
             ' Inserts go straight to the database and not through DataSet3, so they never count as
             ' pending changes. Refresh_TBBottom reloads them afterwards.
             conn.OpenConnection()
-            xObj.Insert()
-            conn.CloseConnection(True)
+            Try
+                xObj.Insert()
+            Finally
+                conn.CloseConnection(True)
+            End Try
 
         Next
 
         xObj.Dispose()
-        Refresh_TBBottom()
+        check_changes()
+        If Not DataSet3.HasChanges Then Refresh_TBBottom()
 
     End Sub
 
@@ -311,6 +315,8 @@ Public Class frmIDVMakroOfficeVorlage
 
             If ergebnis = MsgBoxResult.Yes Then
                 Save_Data()
+            Else
+                DataSet3.RejectChanges()
             End If
 
         End If
