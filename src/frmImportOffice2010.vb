@@ -47,6 +47,7 @@ Public Class frmImportOffice2010
 
     Private Sub frmImportOffice2010_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Get_Doktypes()
+        If ds.Tables.Count = 0 Then Exit Sub
         ' Relies on Get_Doktypes having added the Anwendung table to ds.
         cboxAnwendung.DataSource = ds.Tables(0)
         cboxAnwendung.DisplayMember = "Bezeichnung"
@@ -152,6 +153,8 @@ Public Class frmImportOffice2010
             Catch ex As Exception
                 Globals.MyMsg.show_standardmessage(86, MsgBoxStyle.Critical)
                 MsgBox(ex.Message)
+                cnt.Close()
+                Return False
             End Try
             fs = Nothing
             cbl = Nothing
@@ -188,7 +191,7 @@ Public Class frmImportOffice2010
                 Dim b() As Byte
                 b = CType(dr(2), Byte())
                 Dim l As Long = UBound(b)
-                Dim fs As New IO.FileStream(SaveFileDialog1.FileName, IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
+                Dim fs As New IO.FileStream(SaveFileDialog1.FileName, IO.FileMode.Create, IO.FileAccess.Write)
                 ' UBound is one less than the array length, so a 101-element blob writes 100
                 ' bytes, which undoes the extra byte added on import.
                 fs.Write(b, 0, l)
@@ -197,6 +200,7 @@ Public Class frmImportOffice2010
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try
+            cnt.Close()
 
 
         End If
@@ -217,6 +221,7 @@ Public Class frmImportOffice2010
                 cnt.ConnectionString = Globals.sConnectionString
                 cnt.Open()
                 da.Fill(ds, "docs")
+                cnt.Close()
                 If ds.Tables.Item(0).Rows.Count > 0 Then
                     Dim applvorl As Object = ds.Tables.Item(0).Rows(0).Item(3)
                     Return applvorl
