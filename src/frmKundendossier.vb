@@ -59,6 +59,7 @@ Public Class frmKundendossier
         Dim dt As New DataTable
         dt = Get_Dossierdata(1)
         ListBoxAdv1.Items.Clear()
+        If dt Is Nothing Then Exit Sub
         For Each dr As DataRow In dt.Rows
             Dim lbi As New DevComponents.DotNetBar.ListBoxItem
             ' Column 0 is the dossier number kept in Tag. Columns 1 and 3 form the text, for
@@ -157,6 +158,10 @@ Public Class frmKundendossier
 
                 Dim c1s As New C1TrueDBGrid
                 c1s = e.Data.GetData(GetType(c1.Win.C1TrueDBGrid.C1TrueDBGrid))
+                If c1s Is Nothing Then
+                    e.Effect = DragDropEffects.None
+                    Exit Sub
+                End If
                 Dim rowcoll As SelectedRowCollection = c1s.SelectedRows
 
                 ' Each check throws when the source grid lacks that column, and the empty Catch
@@ -201,9 +206,19 @@ Public Class frmKundendossier
                 c1s = e.Data.GetData(GetType(c1.Win.C1TrueDBGrid.C1TrueDBGrid))
                 Dim rowcoll As SelectedRowCollection = c1s.SelectedRows
 
-                ' Every selected row is taken, although DragEnter only checked the partner of the
-                ' first selected row.
+                ' Every selected row of this partner is taken, because DragEnter only checked the
+                ' partner of the first selected row.
                 For i As Integer = 0 To rowcoll.Count - 1
+                    Dim fremd As Boolean = False
+                    Try
+                        fremd = c1s.Columns("PARTNER-NR").CellValue(rowcoll(i)) <> Parnternr
+                    Catch
+                    End Try
+                    Try
+                        fremd = c1s.Columns("Partnernr. Inhaber").CellValue(rowcoll(i)) <> Parnternr
+                    Catch
+                    End Try
+                    If fremd Then Continue For
                     Dim dr As DataRow = dokdt.NewRow
                     dr(0) = c1s.Columns("dokumentid").CellValue(rowcoll(i)).ToString
                     ' When the source grid has no "bezeichnung" column, the name falls back to
@@ -256,7 +271,9 @@ Public Class frmKundendossier
             lbi = ListBoxAdv1.SelectedItem
             Dim uid As Integer = lbi.Tag
             Dim Dokumentstatus As String
-            Insert_Dokument(dr(0), dr(1), Dokumentstatus, uid)
+            If Insert_Dokument(dr(0), dr(1), Dokumentstatus, uid) IsNot Nothing Then
+                Throw New Exception("Das Dokument " & dr(0).ToString & " konnte nicht in das Dossier eingefügt werden.")
+            End If
         Next
     End Sub
     Private Sub DossierAufbereitenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DossierAufbereitenToolStripMenuItem.Click
@@ -276,6 +293,7 @@ Public Class frmKundendossier
             command.ExecuteNonQuery()
 
         Catch ex As Exception
+            MsgBox(ex.Message)
 
         Finally
             Globals.conn.CloseConnection(True)
@@ -367,7 +385,7 @@ Public Class frmKundendossier
         Try
             Dim erg As Integer
             command.ExecuteNonQuery()
-            erg = command.Parameters("@Dossiernr").ToString
+            erg = Dossiernr
             Return erg
 
         Catch ex As Exception
@@ -457,7 +475,7 @@ Public Class frmKundendossier
         Try
             Dim erg As Integer
             command.ExecuteNonQuery()
-            erg = command.Parameters("@Dossiernr").ToString
+            erg = Dossiernr
             Return erg
         Catch ex As Exception
             Return 0
@@ -560,8 +578,11 @@ Public Class frmKundendossier
             Dim nFileNumber As FileStream
             ' FileMode.Create overwrites any existing file of that name.
             nFileNumber = New FileStream(Dateiname, System.IO.FileMode.Create, System.IO.FileAccess.Write)
-            nFileNumber.Write(values, 0, MaxSize)
-            nFileNumber.Close()
+            Try
+                nFileNumber.Write(values, 0, MaxSize)
+            Finally
+                nFileNumber.Close()
+            End Try
             nFileNumber = Nothing
 
         Catch ex As Exception
@@ -585,7 +606,7 @@ Public Class frmKundendossier
         End If
     End Sub
     ''' <summary>
-    ''' fnkt 10 takes the staff number, then the ZIP number. Errors are ignored, and the list is
+    ''' fnkt 10 takes the staff number, then the ZIP number. Errors are shown, and the list is
     ''' reloaded afterwards.
     ''' </summary>
     Sub Delete_Zip_File(ByVal ZipFileNr As Integer)
@@ -603,6 +624,7 @@ Public Class frmKundendossier
         Try
             command.ExecuteNonQuery()
         Catch ex As Exception
+            MsgBox(ex.Message)
 
         Finally
             command.Connection.Close()
@@ -772,6 +794,7 @@ Public Class frmKundendossier
             Globals.conn.OpenConnection()
             command.ExecuteNonQuery()
         Catch ex As Exception
+            MsgBox(ex.Message)
 
         Finally
             Globals.conn.CloseConnection(True)

@@ -215,6 +215,33 @@ Public Class ProzedurTests
     End Sub
 
     <Fact>
+    Public Sub Documents_dropped_on_the_dossier_go_in_only_when_they_are_the_partners()
+        Dim dossier As New frmKundendossier
+        dossier.Parnternr = 10000001
+        Dim quelle As New C1.Win.C1TrueDBGrid.C1TrueDBGrid
+        Dim dt As New DataTable
+        dt.Columns.Add("dokumentid") : dt.Columns.Add("bezeichnung") : dt.Columns.Add("PARTNER-NR")
+        dt.Rows.Add("OFFEDK0002020000990911", "Eigenes", "10000001")
+        dt.Rows.Add("OFFEDK0002020000990912", "Fremdes", "10000002")
+        Try
+            Ui.Open(dossier)
+            dossier.Neues_Dossier_Erstellen()
+            dossier.Refresh_Dossiers()
+            quelle.DataSource = dt
+            quelle.SelectedRows.Add(0) : quelle.SelectedRows.Add(1)
+            ' The user drags both marked rows of a document grid onto the dossier's documents.
+            GetType(frmKundendossier).GetMethod("C1TrueDBGrid2_DragDrop", Flags).Invoke(dossier,
+                {dossier.DokList, New DragEventArgs(New DataObject(quelle), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
+            Ui.Pump()
+            Assert.Equal({"OFFEDK0002020000990911"}, Ui.Liste("select x.dokumentid from elektr_dossier_dokument x join elektr_dossier e on e.dossiernr = x.dossiernr where e.partnernr = 10000001").Select(Function(o) CStr(o)))
+        Finally
+            dossier.Close()
+            quelle.Dispose()
+            TestDb.Scalar("delete from elektr_dossier_dokument where dokumentid like 'OFFEDK000202000099091_'; delete from elektr_dossier where partnernr = 10000001")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Notes_of_a_host_document_and_of_a_document_open_in_frmHostNotiz()
         Try
             Liste()
