@@ -180,13 +180,16 @@ Public Class frmMD
                 sqlDat.Fill(dataTable)
 
                 ' Cold takes precedence over office, and documents with neither flag are counted
-                ' but not printed. Arguments are evaluated left to right, so get_colddokumentid
-                ' runs and sets NOVA_Partnernr before that field is read as the next argument.
+                ' but not printed. get_colddokumentid runs and sets NOVA_Partnernr before that
+                ' field is read, and a failed lookup queues nothing.
                 ' Cold documents are only queued in aBlank, while office documents are printed at
                 ' once by print_office.
                 If oCmd.Parameters("@cold").Value > 0 Then
                     'anfordruck
-                    aBlank.Add(New clsMehrfachdruck_Data(get_colddokumentid(DokList.Columns("dokumentid").CellValue(DokList.SelectedRows(i)), 0), NOVA_Partnernr, clsMehrfachdruck_Data.Enum_Typ.EDOKA, False, "", "", "", ""))
+                    Dim colddokumentid As String = get_colddokumentid(DokList.Columns("dokumentid").CellValue(DokList.SelectedRows(i)), 0)
+                    If colddokumentid IsNot Nothing Then
+                        aBlank.Add(New clsMehrfachdruck_Data(colddokumentid, NOVA_Partnernr, clsMehrfachdruck_Data.Enum_Typ.EDOKA, False, "", "", "", ""))
+                    End If
                 Else
                     If oCmd.Parameters("@office").Value > 0 Then
                         print_office(DokList.Columns("dokumentid").CellValue(DokList.SelectedRows(i)), Me, True)
@@ -197,11 +200,12 @@ Public Class frmMD
                 'Bug 719
                 DokumenteAnderDatenbankzaehler += 1
             Catch outerException As Exception
+                MsgBox(outerException.Message)
             End Try
 
             ' A batch closes once Packagegroesse documents have been counted, e.g. with "50" after
             ' the 50th document. Office and unflagged documents count toward the batch too. A
-            ' document whose check throws is skipped silently and not counted.
+            ' document whose check throws is skipped with a message and not counted.
             If DokumenteAnderDatenbankzaehler > (Packagegroesse - 1) Then
                 FrmDokMDSA_Fortschritt1.ProgressBar1.Value = (FrmDokMDSA_Fortschritt1.ProgressBar1.Value + 1)
                 FrmDokMDSA_Fortschritt1.Label5.Text = "Druckauftrag " & FrmDokMDSA_Fortschritt1.ProgressBar1.Value.ToString & " von " & FrmDokMDSA_Fortschritt1.ProgressBar1.Maximum.ToString
@@ -216,7 +220,11 @@ Public Class frmMD
                 ' The counter is reset before the print request, so a failing DruckAnfrage leaves
                 ' the next batch counting from zero.
                 DokumenteAnderDatenbankzaehler = 0
-                Globals.fMehrfachdruck.DruckAnfrage(aBlank, bBlank)
+                Try
+                    Globals.fMehrfachdruck.DruckAnfrage(aBlank, bBlank)
+                Catch ex As Exception
+                    MsgBox(ex.Message)
+                End Try
                 FrmDokMDSA_Fortschritt1.Refresh()
                 System.Windows.Forms.Application.DoEvents()
                 aBlank.Clear()
@@ -229,7 +237,7 @@ Public Class frmMD
             End If
 
         Next
-        ' This sends the remainder after the last full batch. Errors here are swallowed, and the
+        ' This sends the remainder after the last full batch. Errors here are reported, and the
         ' cursor is restored either way.
         Try
             If aBlank.Count > 0 Then
@@ -237,6 +245,7 @@ Public Class frmMD
             End If
             System.Windows.Forms.Application.DoEvents()
         Catch ex As Exception
+            MsgBox(ex.Message)
         Finally
             Me.Cursor = System.Windows.Forms.Cursors.Default
         End Try
@@ -296,8 +305,8 @@ Public Class frmMD
 
     ''' <summary>
     ''' This runs both on Enter and on Leave, so one entry can trigger two lookups. An empty short
-    ''' name means the partner was not found. Exceptions are swallowed, leaving the label and
-    ''' buttons unchanged.
+    ''' name means the partner was not found. Exceptions are reported and clear the label and
+    ''' buttons as for a missing partner.
     ''' </summary>
     Private Sub Update_BP()
         Try
@@ -317,7 +326,11 @@ Public Class frmMD
             End If
 
 
-        Catch
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            Label5.Text = "[Kein Partner ausgwählt]"
+            Button1.Enabled = False
+            Button2.Enabled = False
         End Try
     End Sub
 
