@@ -105,7 +105,7 @@ Partial Public Class frmMeldungen
                     ' Without a chosen deputy the user's own inbox is read, otherwise the inbox of
                     ' the employee picked in MCBSTV. MCBSTV must exist before typ 1 runs, which is
                     ' why frmMeldungen_Load creates it before the first refresh.
-                    If MCBSTV.SelectedValue Is DBNull.Value Or MCBSTV.SelectedValue = Nothing Then
+                    If MCBSTV.SelectedValue Is DBNull.Value OrElse MCBSTV.SelectedValue = Nothing Then
                         scom.Parameters.Add(New SqlClient.SqlParameter("@mitarbeiternr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, MitarbeiterNr))
                     Else
                         scom.Parameters.Add(New SqlClient.SqlParameter("@mitarbeiternr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, MCBSTV.SelectedValue))
@@ -295,7 +295,7 @@ Partial Public Class frmMeldungen
                         ' 10th, a reminder on the 10th or earlier proposes the 13th (now plus
                         ' three days), and one on the 12th keeps the 12th. Any error while reading
                         ' the date falls back to now plus three days.
-                        If IsDate(dok.daErinnerungam.Value) And dok.daErinnerungam.Value.ToString() <> "01.01.1900 00:00:00" Then
+                        If IsDate(dok.daErinnerungam.Value) And dok.daErinnerungam.Value <> New DateTime(1900, 1, 1) Then
                             LblDatumDokInfo.Text = dok.daErinnerungam.Value.ToShortDateString()
                             If CDate(dok.daErinnerungam.Value.ToShortDateString()) <= CDate(Now.ToShortDateString) Then
                                 DateTimePicker1.Value = datum3TageSpaeter
@@ -461,8 +461,8 @@ Partial Public Class frmMeldungen
             empfaenger = Weiterleitung.Empfaenger
             betreff = Weiterleitung.TextBox2.Text
             Generic_Select(5)
-            Weiterleitung.Dispose()
         End If
+        Weiterleitung.Dispose()
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -491,6 +491,7 @@ Partial Public Class frmMeldungen
             betreff = Weiterleitung_oP.TextBox2.Text
             Generic_Select(5)
         End If
+        Weiterleitung_oP.Dispose()
     End Sub
     Public Sub TimerFired(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles MyTimer.Elapsed
         Check_NewMessage()
@@ -567,15 +568,19 @@ Partial Public Class frmMeldungen
             dok.daErinnerungam = New SqlTypes.SqlDateTime(Me.DateTimePicker1.Value)
             ' Update runs on an explicitly opened connection, which is closed again afterwards.
             ElneVex.Globals.conn.OpenConnection()
-            dok.Update()
-            ElneVex.Globals.conn.CloseConnection(True)
+            Try
+                dok.Update()
+            Finally
+                ElneVex.Globals.conn.CloseConnection(True)
+            End Try
             Dim vDatum As DateTime = Me.DateTimePicker1.Value
             LblDatumDokInfo.Text = vDatum.ToShortDateString()
 
             dok.Dispose()
             ' Save stays disabled until the date changes again.
             Me.Button3.Enabled = False
-        Catch
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
             dok.Dispose()
         End Try
@@ -631,7 +636,7 @@ Partial Public Class frmMeldungen
                     Dim datum3TageSpaeter As DateTime
                     datum3TageSpaeter = DateAdd(DateInterval.Day, 3, Now)
                     Try
-                        If IsDate(dok.daErinnerungam.Value) And dok.daErinnerungam.Value.ToString() <> "01.01.1900 00:00:00" Then
+                        If IsDate(dok.daErinnerungam.Value) And dok.daErinnerungam.Value <> New DateTime(1900, 1, 1) Then
                             LblDatumDokInfo.Text = dok.daErinnerungam.Value.ToShortDateString()
                             If CDate(dok.daErinnerungam.Value.ToShortDateString()) <= CDate(Now.ToShortDateString) Then
                                 DateTimePicker1.Value = datum3TageSpaeter
