@@ -103,6 +103,7 @@ Public Class frmMessageWeiterleitung
         ' be chosen.
         If (ChechMeldungEmpfang(m_empfaenger)) = 0 Then
             Globals.MyMsg.show_standardmessage(259, MsgBoxStyle.Information)
+            Me.m_empfaenger = 0
         Else
             ' The details are appended when any one of them is non-empty.
             If (m_Bezeichnung <> "" Or m_PartnerNR <> "" Or m_INFO <> "") Then
