@@ -63,7 +63,7 @@ Public Class frmMitarbeiterFunktionsgruppe
         Call check_changes()
 
         ' Daten für die untere Tabelle anfordern
-        Call Refresh_TBBottom()
+        If Not DataSet3.HasChanges Then Call Refresh_TBBottom()
     End Sub
     ' Beim Klicken auf eine Zeile eine Tabelle soll die zweite Tabelle mit SQl Select neu geladen werden
     Private Sub TBRight_Click(ByVal sender As Object, ByVal e As C1.Win.C1TrueDBGrid.RowColChangeEventArgs) Handles TBRight.RowColChange
@@ -71,7 +71,7 @@ Public Class frmMitarbeiterFunktionsgruppe
         Call check_changes()
 
         ' Daten für die untere Tabelle anfordern
-        Call Refresh_TBBottom()
+        If Not DataSet3.HasChanges Then Call Refresh_TBBottom()
     End Sub
 
 
@@ -99,7 +99,7 @@ Public Class frmMitarbeiterFunktionsgruppe
             DataSet3.Clear()
             SqlDataAdapter3.Fill(DataSet3)
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
         TBBottom.DataSource = DataSet3
@@ -218,8 +218,14 @@ Public Class frmMitarbeiterFunktionsgruppe
             conn.OpenConnection()
             ' The insert goes straight to the database rather than through DataSet3, so it never
             ' counts as a pending change; the refresh at the end is what shows the new links.
-            mfg.Insert()
-            conn.CloseConnection(True)
+            Try
+                mfg.Insert()
+            Catch
+                mfg.Dispose()
+                Throw
+            Finally
+                conn.CloseConnection(True)
+            End Try
 
         Next
 
@@ -282,7 +288,8 @@ Public Class frmMitarbeiterFunktionsgruppe
     End Sub
 
     Private Sub BtnConnect_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnConnect.Click
-        Call Insert_TBBottom()
+        Call check_changes()
+        If Not DataSet3.HasChanges Then Call Insert_TBBottom()
     End Sub
 
 
@@ -316,8 +323,8 @@ Public Class frmMitarbeiterFunktionsgruppe
         End If
     End Sub
     ''' <summary>
-    ''' Whatever the answer, the caller reloads the bottom grid next, so edits are discarded when
-    ''' the user answers No.
+    ''' Edits are discarded when the user answers No; if saving fails the pending changes remain
+    ''' and the caller skips reloading the bottom grid.
     ''' </summary>
     Private Sub check_changes()
         If DataSet3.HasChanges Then
@@ -325,6 +332,7 @@ Public Class frmMitarbeiterFunktionsgruppe
             Select Case MyMsg.Show_MessageYesNo(2)
 
                 Case MsgBoxResult.No 'nicht sichern
+                    DataSet3.RejectChanges()
                     Exit Sub
                 Case MsgBoxResult.Yes
 

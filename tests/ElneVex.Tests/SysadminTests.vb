@@ -109,6 +109,33 @@ Public Class SysadminTests
         End Try
     End Sub
 
+    ''' <summary>A link edit whose save fails on a row change stays in the grid; answered No on the next row change, it is dropped.</summary>
+    <Fact>
+    Public Sub Link_editor_keeps_a_link_edit_it_cannot_save_until_the_user_discards_it()
+        TestDb.Scalar("delete from mitarbeiter_funktionsgruppe where funktionsgruppenr = 990204; delete from funktionsgruppe where funktionsgruppenr = 990204; " &
+                      "insert into funktionsgruppe (funktionsgruppenr, bezeichnung, mandantnr, aktiv) values (990204, 'Testfunktion L', 1, 1); " &
+                      "insert into mitarbeiter_funktionsgruppe (mitarbeiter_funktionsgruppenr, mitarbeiternr, funktionsgruppenr, aktiv, mandantnr) values (990204, @p0, 990204, 1, 1)", Globals.MitarbeiterNr)
+        Dim f As New frmMitarbeiterFunktionsgruppe
+        Try
+            Ui.Open(f)
+            f.FokusRight.Checked = True
+            Ui.Click(f.TBRight, RowOf(f.TBRight, "funktionsgruppenr", 990204))
+            Ui.Click(f.TBBottom, RowOf(f.TBBottom, "mitarbeiter_funktionsgruppenr", 990204), "aktiv")
+            TestDb.Scalar("delete from mitarbeiter_funktionsgruppe where mitarbeiter_funktionsgruppenr = 990204")
+            Ui.Answer = DialogResult.Yes
+            Ui.Click(f.TBRight, RowOf(f.TBRight, "funktionsgruppenr", 990204) Xor 1) ' the row beside it
+            Assert.Equal(2, Ui.Boxes.Count)
+            Assert.True(f.DataSet3.HasChanges)
+            Ui.Answer = DialogResult.No
+            Ui.Click(f.TBRight, RowOf(f.TBRight, "funktionsgruppenr", 990204))
+            Assert.Equal(3, Ui.Boxes.Count)
+            Assert.False(f.DataSet3.HasChanges)
+        Finally
+            f.Close()
+            TestDb.Scalar("delete from mitarbeiter_funktionsgruppe where funktionsgruppenr = 990204; delete from funktionsgruppe where funktionsgruppenr = 990204")
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Link_editor_unticks_aktiv_of_a_link_and_stamps_that_link_only()
         TestDb.Scalar("delete from rolle_sysadminfunktion where rollenr = 990401; delete from rolle where rollenr = 990401; " &
