@@ -24,6 +24,7 @@ Public Class frmMitarbeiterRolle
         Me.SqlDataAdapter2.SelectCommand.Parameters.Clear()
         Me.SqlDataAdapter2.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
         Me.SqlDataAdapter2.Fill(Me.DataSet2)
+        Me.SqlConnection1.Close()
         Me.TBRight.DataSource = Me.DataSet2
         Me.TBRight.DataMember = Me.TableNameRight
         Call Me.SpaltenTitel_Aktualisieren(1, Me.TableNameLeft, Me.DataSet1)
@@ -58,10 +59,11 @@ Public Class frmMitarbeiterRolle
 
         Try
             ' The table is cleared first so repeated fills do not stack rows. If Fill throws, the
-            ' error is ignored and the bottom grid shows no rows.
+            ' error is shown and the bottom grid shows no rows.
             Me.DataSet3.Clear()
             Me.SqlDataAdapter3.Fill(Me.DataSet3)
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
         Me.TBBottom.DataSource = Me.DataSet3
@@ -114,6 +116,7 @@ Public Class frmMitarbeiterRolle
             bvalue_null = True
             l = l + 1
         End If
+        Try
         For i = 0 To l - 1
 
             clsMitarbeiterrolle.bAktiv = True
@@ -147,10 +150,16 @@ Public Class frmMitarbeiterRolle
             Globals.conn.OpenConnection()
             ' Links are written straight to the database, not through DataSet3. The refresh
             ' afterwards is what makes them visible.
-            clsMitarbeiterrolle.Insert()
-            Globals.conn.CloseConnection(True)
+            Try
+                clsMitarbeiterrolle.Insert()
+            Finally
+                Globals.conn.CloseConnection(True)
+            End Try
         Next i
-        clsMitarbeiterrolle.Dispose()
+        Finally
+            clsMitarbeiterrolle.Dispose()
+        End Try
+        Call check_changes()
         Call Refresh_TBBottom()
     End Sub
     Private Function Save_Data() As Boolean
