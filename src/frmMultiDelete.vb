@@ -96,7 +96,8 @@ Public Class frmMultiDelete
             row(3) = dlist.Columns("partnernr").CellValue(ColRows.Item(i))
             row(4) = dlist.Columns("vertraulich").CellValue(ColRows.Item(i))
             row(5) = dlist.Columns("bezeichnung").CellValue(ColRows.Item(i))
-            row(6) = dlist.Columns("aktivesdokument").CellValue(ColRows.Item(i))
+            row(6) = dlist.Columns("verantwortlich").CellValue(ColRows.Item(i))
+            row(7) = dlist.Columns("aktivesdokument").CellValue(ColRows.Item(i))
             ' The action label decides everything later: btnOK acts only on "Aufhebung",
             ' "Löschung" and "Löschen", and FetchRowStyle colours rows by it. An empty label or
             ' "Fehler" means the row is shown pink and skipped.
@@ -143,7 +144,8 @@ Public Class frmMultiDelete
 
             returnstring = ""
             ' "Löschen" needs the delete right and needs the current user to be the responsible
-            ' employee. A later closed-status check may overwrite this value.
+            ' employee. For a closed document the later closed-status check replaces this value,
+            ' except for a sysadmin.
             If dtb.Rows(0).Item("loeschen") = 1 Then
                 If verantwortlich = Globals.MitarbeiterNr Then
                     returnstring = "Löschen"
@@ -151,6 +153,9 @@ Public Class frmMultiDelete
             End If
             dtctm = get_contextmenu_ber(dokumentid)
             If dtctm.Rows(0)("abschlussstatus") <> 0 Then
+                ' As in the hit list's menu, only a sysadmin keeps the general delete right on a
+                ' closed document.
+                If dtctm.Rows(0)("issysadmin") = 0 Then returnstring = ""
                 Call set_abgeschlossen_menu(CBool(vertraulich), dtctm, aktivesdokument)
             End If
 
@@ -203,6 +208,8 @@ Public Class frmMultiDelete
 
             Return dtaResult
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            Throw
         Finally
             cmd.Dispose()
             da.Dispose()

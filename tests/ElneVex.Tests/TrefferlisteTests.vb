@@ -124,6 +124,33 @@ Public Class TrefferlisteTests
     End Sub
 
     <Fact>
+    Public Sub Multiple_delete_leaves_a_closed_document_to_a_user_with_only_the_delete_right()
+        Const Kopie As String = "OFFEDK0002020000009499"
+        ' The user is responsible for the archived (closed) copy and may delete documents of its type, but is no sysadmin.
+        TestDb.Scalar("drop temporary table if exists t; create temporary table t as select * from dokument where dokumentid = @p0; update t set dokumentid = @p1, statusnr = 4; insert into dokument select * from t; drop temporary table t; " &
+                      "update rolle set sysadminrolle = 0 where rollenr = 1; " &
+                      "insert into rolle_dokumenttyp (rolle_dokumenttyp_nr, rollenr, dokumenttypnr, aktiv, anzeigen, erstellen, bearbeiten, loeschen) values (990901, 1, 9402, 1, 1, 1, 1, 1)", Dokument, Kopie)
+        Try
+            Eingeben(m_Liste, "10.000.001")
+            Ordner(m_Liste, "10000001", 9402)
+            m_Liste.cbmultiselect.Checked = True
+            Dim zeile As Integer = RowOf(m_Liste.DokList, "dokumentid", Kopie)
+            m_Liste.DokList.SelectedRows.Add(zeile)
+            Ui.Click(m_Liste.DokList, zeile, "dokumentid", MouseButtons.Right)
+            Ui.Dialog = Sub(d)
+                            CType(d, frmMultiDelete).txtGrund.Text = "Test"
+                            CType(d, frmMultiDelete).btnOK.PerformClick()
+                        End Sub
+            m_Liste.mnuDokumenteAufhebenLoeschen.PerformClick()
+            Assert.NotEqual(0, CInt(TestDb.Scalar("select aktiv from dokument where dokumentid = @p0", Kopie)))
+        Finally
+            m_Liste.Close()
+            Ui.Entfernen(Kopie)
+            TestDb.Scalar("update rolle set sysadminrolle = 1 where rollenr = 1; delete from rolle_dokumenttyp where rolle_dokumenttyp_nr = 990901")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Document_information_edit_broken_off_after_an_archived_documents_edit_leaves_the_index_rows()
         TestDb.Scalar("update dokument set ausgangsarchiviert = 1 where dokumentid = @p0; " &
                       "insert into dokumentcoldindexwert (dokumentid, indextyp, NRPAR00, BESTA00, mandantnr, aktiv) values (@p0, 1, '10000001', 'Aktuell', 1, 1)", Dokument)
