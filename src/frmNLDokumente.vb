@@ -45,12 +45,12 @@ Public Class frmNLDokumente
         ' Runs before the refresh because Refresh_TBBottom clears DataSet3, and any unsaved edits
         ' would otherwise be lost.
         check_changes()
-        Refresh_TBBottom()
+        If Not blnKeepChanges Then Refresh_TBBottom()
     End Sub
 
     Private Sub TBRight_Click(ByVal sender As Object, ByVal e As C1.Win.C1TrueDBGrid.RowColChangeEventArgs) Handles TBRight.RowColChange
         check_changes()
-        Refresh_TBBottom()
+        If Not blnKeepChanges Then Refresh_TBBottom()
     End Sub
 
     Sub Refresh_TBBottom()
@@ -73,7 +73,7 @@ Public Class frmNLDokumente
             DataSet3.Clear()
             SqlDataAdapter3.Fill(DataSet3)
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
         TBBottom.DataSource = DataSet3
         TBBottom.DataMember = TableNameBottom
@@ -168,13 +168,20 @@ Public Class frmNLDokumente
 
             ' The connection is opened and closed around each single insert.
             conn.OpenConnection()
-            objDB.Insert()
-            conn.CloseConnection(True)
+            Try
+                objDB.Insert()
+            Catch
+                objDB.Dispose()
+                Throw
+            Finally
+                conn.CloseConnection(True)
+            End Try
         Next
         objDB.Dispose()
 
         ' Reloads the bottom grid so the links just inserted appear.
-        Refresh_TBBottom()
+        check_changes()
+        If Not blnKeepChanges Then Refresh_TBBottom()
 
     End Sub
 
@@ -241,13 +248,16 @@ Public Class frmNLDokumente
         End If
     End Sub
 
+    Private blnKeepChanges As Boolean
+
     Private Sub check_changes()
         ' Wenn Änderungen noch nicht gespeichert wurden, erfolgt die Frage, was zu machen ist.
+        blnKeepChanges = False
         If DataSet3.HasChanges() Then
             ' There is no cancel here: on No, the next refresh drops the edits.
             Dim ret As MsgBoxResult = MyMsg.Show_MessageYesNo(2)
             If ret = MsgBoxResult.Yes Then
-                Save_Data()
+                blnKeepChanges = Not Save_Data()
             End If
         End If
     End Sub
