@@ -84,15 +84,18 @@ Public Class frmNotfallDataGenerate
 
         oProgress.Show()
 
-        For Each dr As DataRow In dtDaten.Rows
-            oProgress.Info.Text = dr("Bezeichnung")
-            GenXMLDataTable(Exportpfad, dr("Prozedur"), dr("Dateiname"))
-            oProgress.Bar1a.PerformStep()
-        Next
+        Try
+            For Each dr As DataRow In dtDaten.Rows
+                oProgress.Info.Text = dr("Bezeichnung")
+                GenXMLDataTable(Exportpfad, dr("Prozedur"), dr("Dateiname"))
+                oProgress.Bar1a.PerformStep()
+            Next
 
-        ' Fills the bar even when the rounded steps do not add up to 100.
-        oProgress.Bar1a.Value = 100
-        oProgress.Dispose()
+            ' Fills the bar even when the rounded steps do not add up to 100.
+            oProgress.Bar1a.Value = 100
+        Finally
+            oProgress.Dispose()
+        End Try
 
         MsgBox(MyMsg.Get_Meldungstext(260), MsgBoxStyle.Information)
 
@@ -160,6 +163,7 @@ Public Class frmNotfallDataGenerate
         ' search and the parent lookup then use the same newly loaded tree.
         DataTableSearch = FilDokBerechtDataSet()
         oldDokArtNr = 1
+        sPfad = ""
         col1 = Nothing
         col1 = New Collection
 
@@ -190,6 +194,7 @@ Public Class frmNotfallDataGenerate
                                 Exit For
                             End If
                         Catch
+                            MsgBox(Err.Description, MsgBoxStyle.Exclamation)
                             bCheck = True
                             Exit For
                         End Try
@@ -205,11 +210,11 @@ Public Class frmNotfallDataGenerate
 
                     Else
                         Try
-                            ' oldDokArtNr starts at 1, and the folder path is only rebuilt when
-                            ' the document-art number differs from the previous row. Rows of one
-                            ' art must therefore come together, or the same folder is rebuilt for
-                            ' each run of rows.
-                            If oldDokArtNr <> DataTableSearch.Rows(i)("dokumentartnr") Then
+                            ' The folder path is built for the first template row and then only
+                            ' rebuilt when the document-art number differs from the previous row.
+                            ' Rows of one art must therefore come together, or the same folder is
+                            ' rebuilt for each run of rows.
+                            If sPfad = "" OrElse oldDokArtNr <> DataTableSearch.Rows(i)("dokumentartnr") Then
                                 sPfad = ""
 
                                 read_to_root(DataTableSearch.Rows(i)("dokumentartnr"), DataTableOriginal)
@@ -273,6 +278,11 @@ Public Class frmNotfallDataGenerate
             "dokumentartnr= " & Trim(Str(OldNr)), _
             "Parentid, sort", _
             DataViewRowState.CurrentRows)
+
+            If myView.Count = 0 Then
+                myView.Dispose()
+                Throw New Exception("read_to_root::dokumentartnr " & OldNr & "::not found.")
+            End If
 
             For Each dRow As DataRowView In myView
                 ' Each segment is put in front of what is already there, so climbing from leaf to
@@ -372,10 +382,13 @@ Public Class frmNotfallDataGenerate
     Private Sub btnNotfallData_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNotfallData.Click
         GetPfad()
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
-        If Not _mExportPfad = "" Then
-            ExportData(_mExportPfad)
-        End If
-        Me.Cursor = System.Windows.Forms.Cursors.Default
+        Try
+            If Not _mExportPfad = "" Then
+                ExportData(_mExportPfad)
+            End If
+        Finally
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+        End Try
     End Sub
 
     Private Sub btnNotfallExpVorlagen_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNotfallExpVorlagen.Click
