@@ -64,8 +64,9 @@ Public Class frmNotizen
     End Property
 
     Private Sub frmNotizen_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim ma As edokadb.clsMitarbeiter = Nothing
         Try
-            Dim ma As New edokadb.clsMitarbeiter
+            ma = New edokadb.clsMitarbeiter
             ma.cpMainConnectionProvider = conn
             ' Mutierer must hold an employee number when the form loads. If it does not parse or
             ' the lookup fails, the catch leaves the raw value to be shown.
@@ -74,9 +75,10 @@ Public Class frmNotizen
             ' This overwrites Mutierer with "Name Vorname , Tgnummer", so the property no longer
             ' returns the number after load.
             Mutierer = ma.sName.ToString & " " & ma.sVorname.ToString & " , " & ma.sTgnummer.ToString
-            ma.Dispose()
         Catch
 
+        Finally
+            If ma IsNot Nothing Then ma.Dispose()
         End Try
 
         TextBox1.Text = Betreff
