@@ -38,8 +38,8 @@ Partial Public Class frmOfficePreview
 
             webOCWrapper.Navigate(CStr(ListBox1.SelectedItem))
 
-        Catch
-
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
