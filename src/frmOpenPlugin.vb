@@ -17,6 +17,7 @@ Public Class frmOpenPlugin
         p.StartInfo.Arguments = "/Plugin=" & PluginName & " " & "/MA=" & MitarbeiterNr.ToString
         p.StartInfo.WindowStyle = ProcessWindowStyle.Minimized
         p.Start()
+        p.Dispose()
         Dim HandleOffice1 As IntPtr
         Me.Close()
     End Sub
