@@ -10,8 +10,8 @@ Partial Public Class frmPluginWindow
     Public Sub Get_Plugins()
         Dim p As System.Diagnostics.Process = New System.Diagnostics.Process()
         p.StartInfo.FileName = "E:\Software-Projekte\EDOKA\client\EDOKA_Erweiterungen\bin\Debug\EDOKA_Erweiterungen.exe"
-        ' Gives the host the handle of the parent form as its argument.
-        p.StartInfo.Arguments = Me.ParentForm.Handle
+        ' Gives the host the handle of the parent form (or of this form when it has none) as its argument.
+        p.StartInfo.Arguments = If(Me.ParentForm, CType(Me, Form)).Handle.ToString()
         p.StartInfo.WindowStyle = ProcessWindowStyle.Minimized
         p.Start()
         Dim HandleOffice1 As IntPtr
@@ -29,6 +29,7 @@ Partial Public Class frmPluginWindow
         p.WaitForInputIdle()
         'Maximieren
         Win32API.ShowWindow(CInt(p.MainWindowHandle), 3)
+        p.Dispose()
     End Sub
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
     End Sub
