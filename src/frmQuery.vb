@@ -19,8 +19,7 @@ Partial Public Class frmQuery
 			Case 0 'verlassen
 				Me.Close()
 			Case 1 'Datei laden
-				OpenFileDialog1.ShowDialog()
-				If OpenFileDialog1.FileName <> "" Then
+				If OpenFileDialog1.ShowDialog() = DialogResult.OK AndAlso OpenFileDialog1.FileName <> "" Then
 					Load_File(OpenFileDialog1.FileName)
 				End If
 			Case 2 'Abfrage ausführen
@@ -87,7 +86,9 @@ Partial Public Class frmQuery
 			Try
 				DokList.DataSource = oDS.Tables(0)
 				DokList.DataMember = oDS.Tables(0).TableName
-			Catch
+			Catch bindEx As Exception
+				' A query without a result set (an update, say) has no table to show.
+				If oDS.Tables.Count > 0 Then MsgBox(bindEx.Message)
 			End Try
 
 			Cursor = System.Windows.Forms.Cursors.Default
