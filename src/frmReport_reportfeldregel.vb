@@ -51,7 +51,9 @@ Partial Public Class frmReport_reportfeldregel
         'Änderungen überprüfen
         check_changes()
         'Unteres grid aktualisieren
-        Refresh_TBBottom()
+        If Not DataSet3.HasChanges Then
+            Refresh_TBBottom()
+        End If
         ResumeLayout(True)
     End Sub
 
@@ -60,7 +62,9 @@ Partial Public Class frmReport_reportfeldregel
         'Änderungen überprüfen
         check_changes()
         'Unteres grid aktualisieren
-        Refresh_TBBottom()
+        If Not DataSet3.HasChanges Then
+            Refresh_TBBottom()
+        End If
         ResumeLayout(True)
     End Sub
 
@@ -213,7 +217,13 @@ Partial Public Class frmReport_reportfeldregel
             'Speichern in DB
             obj_reportfeldregel.cpMainConnectionProvider = Globals.conn
             Globals.conn.OpenConnection()
-            obj_reportfeldregel.Insert()
+            Try
+                obj_reportfeldregel.Insert()
+            Catch
+                Globals.conn.CloseConnection(True)
+                obj_reportfeldregel.Dispose()
+                Throw
+            End Try
             Globals.conn.CloseConnection(True)
 
         Next
@@ -221,7 +231,10 @@ Partial Public Class frmReport_reportfeldregel
         obj_reportfeldregel.Dispose()
 
         'Grid-Refresch
-        Refresh_TBBottom()
+        check_changes()
+        If Not DataSet3.HasChanges Then
+            Refresh_TBBottom()
+        End If
 
     End Sub
 
@@ -313,6 +326,8 @@ Partial Public Class frmReport_reportfeldregel
             ' DataSet3, so the changes are lost.
             If lRes = MsgBoxResult.Yes Then
                 Save_Data()
+            Else
+                DataSet3.RejectChanges()
             End If
 
         End If
