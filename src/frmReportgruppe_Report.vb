@@ -29,6 +29,7 @@ Public Class frmReportgruppe_Report
         SqlDataAdapter2.SelectCommand.Parameters.Clear()
         SqlDataAdapter2.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
         SqlDataAdapter2.Fill(DataSet2)
+        SqlConnection1.Close()
         TBRight.DataSource = DataSet2
         TBRight.DataMember = DataSet2.Tables(0).TableName
         SpaltenTitel_Aktualisieren(1, TableNameLeft, DataSet1)
@@ -64,6 +65,8 @@ Public Class frmReportgruppe_Report
             DataSet3.Clear()
             SqlDataAdapter3.Fill(DataSet3)
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
         End Try
         TBBottom.DataSource = DataSet3
         TBBottom.DataMember = DataSet3.Tables(0).TableName
@@ -134,12 +137,16 @@ Public Class frmReportgruppe_Report
                 RGleR.iReportgruppeReportNr = rgr_nr
                 RGleR.cpMainConnectionProvider = conn
                 conn.OpenConnection()
-                RGleR.Insert()
-                conn.CloseConnection(True)
+                Try
+                    RGleR.Insert()
+                Finally
+                    conn.CloseConnection(True)
+                End Try
 
             Next
             RGleR.Dispose()
             ' The inserts bypass DataSet3, so the bottom grid is refilled to show the new links.
+            check_changes()
             Refresh_TBBottom()
         End If
     End Sub
