@@ -1,5 +1,4 @@
--- Serial-letter seed: the permission "Serienbriefe" for the roles of the user who runs the program (@edoka_user), with
--- the counter frmRolleBerechtigung numbers its links by (key_tabelle "idvmakro_office_vorlage") past those rows, the
+-- Serial-letter seed: the permission "Serienbriefe" for the roles of the user who runs the program (@edoka_user), the
 -- rules of the serial-letter standard fields (numbers as frmtextmarken reads them: 10 address, 20 salutation,
 -- 89 name, 111 first name, 98 street, 96 postcode, 93 place), a serial-letter template (document type "Serienbrief
 -- Kundeninformation" of the standard status type, owned by the user, a Word file whose bookmarks hold address and
@@ -14,9 +13,6 @@ SELECT (SELECT COALESCE(MAX(x.rolleberechtigungnr), 0) FROM rolleberechtigung x)
 FROM mitarbeiter m JOIN mitarbeiterrolle mr ON mr.mitarbeiternr = m.mitarbeiternr
 JOIN berechtigung b ON b.bezeichnung = 'Serienbriefe'
 WHERE m.tgnummer = @edoka_user AND NOT EXISTS (SELECT 1 FROM rolleberechtigung x WHERE x.rollenr = mr.rollenr AND x.berechtigungnr = b.berechtigungnr);
-INSERT INTO key_tabelle (beschreibung, key_wert, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer)
-SELECT 'idvmakro_office_vorlage', MAX(x.rolleberechtigungnr), 1, 1, NOW(3), NOW(3), 0 FROM rolleberechtigung x
-HAVING NOT EXISTS (SELECT 1 FROM key_tabelle k WHERE k.beschreibung = 'idvmakro_office_vorlage');
 
 INSERT INTO vorlagenfeldregel (vorlagenfeldregelnr, bezeichnung, beschreibung, datenherkunft, feldtyp, zwingend, cold_indexfeld,
   eingabeformat, validierungsregel, readonly, userinterface, mandantnr, aktiv, erstellt_am, mutiert_am, mutierer)

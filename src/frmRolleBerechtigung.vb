@@ -170,6 +170,7 @@ Public Class frmRolleBerechtigung
 
         ' One link per selected row, e.g. a focused role with three selected permissions gives
         ' three inserts, each with its own new key.
+        Try
         For ir = 0 To i - 1
             ' The same object is reused for every row, so all fields are set again on each pass.
             obj.bAktiv = True
@@ -201,18 +202,24 @@ Public Class frmRolleBerechtigung
 
             Dim neuKey As Long
             mykey.cpMainConnectionProvider = Globals.conn
-            neuKey = mykey.get_dbkey("idvmakro_office_vorlage")
+            neuKey = mykey.get_dbkey(TableNameBottom)
             obj.iRolleberechtigungnr = neuKey
 
             obj.cpMainConnectionProvider = Globals.conn
             Globals.conn.OpenConnection()
-            obj.Insert()
-            Globals.conn.CloseConnection(True)
+            Try
+                obj.Insert()
+            Finally
+                Globals.conn.CloseConnection(True)
+            End Try
 
         Next
-        obj.Dispose()
-        ' The refresh reloads the links from the database and discards any unsaved edits in the
-        ' bottom grid.
+        Finally
+            obj.Dispose()
+        End Try
+        ' Unsaved link edits are offered for saving first, because the refresh reloads the links
+        ' from the database.
+        check_changes()
         Refresh_TBBottom()
 
 
