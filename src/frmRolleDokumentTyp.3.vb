@@ -489,10 +489,9 @@ Partial Public Class frmRolleDokumentTyp
 
 		If DataSet3.HasChanges Then
 			Dim iAnswer As MsgBoxResult
-			iAnswer = MyMsg.Show_MessageYesNo(2)
-			If iAnswer = vbYes Then
-				Save_Data()
-			End If
+			Do
+				iAnswer = MyMsg.Show_MessageYesNo(2)
+			Loop While iAnswer = vbYes AndAlso Not Save_Data()
 		End If
 	End Sub
 
@@ -745,6 +744,7 @@ Partial Public Class frmRolleDokumentTyp
 
 			Dim iKey As Long
 			Dim i As Integer
+			Try
 			For i = 0 To anzahl - 1
 
 				obj_mappingtable.bAktiv = New SqlBoolean(True)
@@ -802,16 +802,20 @@ Partial Public Class frmRolleDokumentTyp
 				' part way through leaves the rows already inserted in place.
 				conn.OpenConnection()
 
-				obj_mappingtable.Insert()
-
-				conn.CloseConnection(True)
+				Try
+					obj_mappingtable.Insert()
+				Finally
+					conn.CloseConnection(True)
+				End Try
 
 			Next
-
-			obj_mappingtable.Dispose()
+			Finally
+				obj_mappingtable.Dispose()
+			End Try
 
 			' The reload shows the new links and resets the permission list to the new current
 			' row.
+			check_changes()
 			Refresh_TBBottom()
 
 		End If
