@@ -75,21 +75,20 @@ Partial Public Class frmRolleDokumentTyp
 
             For iRow = 0 To TBBottom.Columns.Count - 1
                 If TBBottom.Columns(iRow).DataField = "anzeigen" Then
-                    ' Text that does not convert to Boolean throws, ending the loop and leaving
-                    ' later items unchecked.
-                    CheckedListBox1.SetItemChecked(0, TBBottom.Columns(iRow).Text)
+                    ' Text that does not convert to Boolean leaves only that item unchecked.
+                    CheckedListBox1.SetItemChecked(0, ToChecked(TBBottom.Columns(iRow).Text))
                 End If
                 If TBBottom.Columns(iRow).DataField = "erstellen" Then
-                    CheckedListBox1.SetItemChecked(1, TBBottom.Columns(iRow).Text)
+                    CheckedListBox1.SetItemChecked(1, ToChecked(TBBottom.Columns(iRow).Text))
                 End If
                 If TBBottom.Columns(iRow).DataField = "bearbeiten" Then
-                    CheckedListBox1.SetItemChecked(2, TBBottom.Columns(iRow).Text)
+                    CheckedListBox1.SetItemChecked(2, ToChecked(TBBottom.Columns(iRow).Text))
                 End If
                 If TBBottom.Columns(iRow).DataField = "loeschen" Then
-                    CheckedListBox1.SetItemChecked(3, TBBottom.Columns(iRow).Text)
+                    CheckedListBox1.SetItemChecked(3, ToChecked(TBBottom.Columns(iRow).Text))
                 End If
                 If TBBottom.Columns(iRow).DataField = "abschliessen" Then
-                    CheckedListBox1.SetItemChecked(4, TBBottom.Columns(iRow).Text)
+                    CheckedListBox1.SetItemChecked(4, ToChecked(TBBottom.Columns(iRow).Text))
                 End If
             Next
         Catch
@@ -98,5 +97,13 @@ Partial Public Class frmRolleDokumentTyp
         ' Reached even after a swallowed error, so the handler is never left disabled.
         Set_Selected_Values = False
     End Sub
+
+    Private Function ToChecked(ByVal s As String) As Boolean
+        Try
+            Return CBool(s)
+        Catch
+            Return False
+        End Try
+    End Function
 
 End Class
