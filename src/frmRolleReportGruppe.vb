@@ -81,12 +81,13 @@ Partial Public Class frmRolleReportGruppe
 
             SqlDataAdapter3.Fill(DataSet3)
         Catch ex As System.Exception
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
 
 
         TBBottom.DataSource = DataSet3
 
-        MsgBox(DataSet3.Tables(0).Rows.Count)
         TBBottom.DataMember = DataSet3.Tables(0).TableName
 
         SpaltenTitel_Aktualisieren(3, TableNameBottom, DataSet3)
@@ -146,6 +147,7 @@ Partial Public Class frmRolleReportGruppe
             first_insert = True
         End If
 
+        Try
         For i = 0 To anzKopieren - 1
 
             obj_Rolle_Report.bAktiv = True
@@ -181,12 +183,18 @@ Partial Public Class frmRolleReportGruppe
             Globals.conn.OpenConnection()
             ' Links are written straight to the database, not through DataSet3, so HasChanges
             ' stays false after inserting.
-            obj_Rolle_Report.Insert()
-            Globals.conn.CloseConnection(True)
+            Try
+                obj_Rolle_Report.Insert()
+            Finally
+                Globals.conn.CloseConnection(True)
+            End Try
         Next
-        obj_Rolle_Report.Dispose()
+        Finally
+            obj_Rolle_Report.Dispose()
+        End Try
 
         ' Reloads the links so the new rows appear.
+        check_changes()
         Refresh_TBBottom()
 
     End Sub
