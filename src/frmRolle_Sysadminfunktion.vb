@@ -123,6 +123,7 @@ Partial Public Class frmRolle_Sysadminfunktion
                 Sourcerows = Sourcerows + 1
                 NoSelectedRows = True
             End If
+            Try
             For i = 0 To Sourcerows - 1
                 'bevor man einfuegt sind alle Komponenten initialisiert
                 clsIns.bAktiv = True
@@ -154,12 +155,18 @@ Partial Public Class frmRolle_Sysadminfunktion
                 clsIns.iRolle_sysadminfnktnr = CInt(keydata)
                 clsIns.cpMainConnectionProvider = conn
                 conn.OpenConnection()
-                clsIns.Insert()
-                conn.CloseConnection(True)
+                Try
+                    clsIns.Insert()
+                Finally
+                    conn.CloseConnection(True)
+                End Try
             Next
-            clsIns.Dispose()
+            Finally
+                clsIns.Dispose()
+            End Try
             ' The links went straight to the database, bypassing DataSet3, so the grid must reload
             ' to show them.
+            check_changes()
             Refresh_TBBottom()
         End If
     End Sub
