@@ -103,9 +103,10 @@ Public Class frmSA
         FmDokDr.ProgressBar1.Maximum = Gang
         Dim IPackagegroesse As Integer = 0
 
+        Try
         For Row = 0 To Selected.Count - 1
-            ' A row whose values fail to build a print entry is skipped silently and does not
-            ' count toward the batch.
+            ' A row whose values fail to build a print entry is skipped with a message and does
+            ' not count toward the batch.
             Try
                 Dim c As New clsMehrfachdruck_Data(DokList.Columns.Item("dokumentid").CellValue(Selected.Item(Row)), _
                                                     DokList.Columns.Item("partnernr_inhaber").CellValue(Selected.Item(Row)), _
@@ -115,6 +116,7 @@ Public Class frmSA
                 col.Add(c)
                 IPackagegroesse = IPackagegroesse + 1
             Catch ex As Exception
+                MsgBox("Dokument " & (Row + 1).ToString & " konnte nicht gedruckt werden: " & ex.Message)
             End Try
             ' A batch is sent once it reaches Packagegroesse documents. For example, with "10" it
             ' is sent after the tenth document is added.
@@ -141,7 +143,6 @@ Public Class frmSA
                 col.Clear()
             End If
         Next
-        Try
             ' The remaining partial batch is sent here with no wait after it.
             If col.Count > 0 Then
                 Globals.fMehrfachdruck.DruckAnfrage(col, NColl)
@@ -149,12 +150,12 @@ Public Class frmSA
 
             System.Windows.Forms.Application.DoEvents()
         Catch emp As Exception
+            MsgBox(emp.Message)
         Finally
             Me.Cursor = Cursors.Default
+            FmDokDr.Close()
+            FmDokDr.Dispose()
         End Try
-
-        FmDokDr.Close()
-        FmDokDr.Dispose()
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
