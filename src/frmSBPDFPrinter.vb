@@ -111,7 +111,7 @@ Public Class frmSBPDFPrinter
                 ' UBound 1023 and writes 1024 bytes.
                 t = UBound(b)
                 Dim f2 As IO.FileStream
-                f2 = New FileStream(temp, FileMode.OpenOrCreate, FileAccess.Write)
+                f2 = New FileStream(temp, FileMode.Create, FileAccess.Write)
                 f2.Write(b, 0, t + 1)
                 f2.Close()
                 f2 = Nothing
@@ -119,6 +119,8 @@ Public Class frmSBPDFPrinter
             Catch ex As Exception
                 MyMsg.show_standardmessage(716, MsgBoxStyle.Critical)
                 Return False
+            Finally
+                con.Close()
             End Try
             cb = Nothing
             ds = Nothing

@@ -30,6 +30,24 @@ Public Class SerienbriefTests
         TestDb.Scalar("delete from edex_sb_partnerliste where bezeichnung = @p0", Liste)
     End Sub
 
+    ''' <summary>A print job's PDF is written over a longer file of the same job number left in the temp folder.</summary>
+    <Fact>
+    Public Sub Print_job_pdf_replaces_a_longer_file_left_in_the_temp_folder()
+        Dim pdf As Byte() = Text.Encoding.ASCII.GetBytes("%PDF-1.4" & vbLf & "%%EOF" & vbLf)
+        Dim nr As Integer = CInt(TestDb.Scalar("insert into edex_sb_druckjob (serienbriefnr, pdfdokument, status, aktiv) values (0, @p0, 1, 1); select last_insert_id()", pdf))
+        Dim datei As String = CStr(Globals.Applikationsdaten.Rows(0)("pfad_temporaer_dokumente")) & nr & "_empfaenger.pdf"
+        IO.File.WriteAllText(datei, New String("x"c, 1000))
+        Try
+            Using f As New frmSBPDFPrinter(nr, False)
+                Assert.True(CBool(f.Get_Druckjob()))
+            End Using
+            Assert.Equal(pdf, IO.File.ReadAllBytes(datei))
+        Finally
+            IO.File.Delete(datei)
+            TestDb.Scalar("delete from edex_sb_druckjob where druckjobnr = @p0", nr)
+        End Try
+    End Sub
+
     ''' <summary>The template picker: the seed template "Serienbrief Kundeninformation" created.</summary>
     Private Shared Sub Kundeninformation(ByVal d As Form)
         Dim va As frmVorlagenauswahl_Serienbriefe = CType(d, frmVorlagenauswahl_Serienbriefe)
