@@ -100,11 +100,14 @@ Public Class frmSetDokVerantwortlicher
                 MsgBox("Ein Dokument mit der ID '" & Me.TextBox1.Text & "' existiert nicht")
             Else
                 Dim Statushandling As New Statushandling
-                currentstatus = cmd.Parameters("@currentstatus").Value
-                ' The history entry reuses the typed ID and the selected employee. CInt throws if
-                ' no employee is selected, and that error is wrapped below.
-                Statushandling.insert_history_status(currentstatus, Me.TextBox1.Text, CInt(Me.mcbmitarbeiter.SelectedValue))
-                Statushandling.Dispose()
+                Try
+                    currentstatus = cmd.Parameters("@currentstatus").Value
+                    ' The history entry reuses the typed ID and the selected employee. CInt throws if
+                    ' no employee is selected, and that error is wrapped below.
+                    Statushandling.insert_history_status(currentstatus, Me.TextBox1.Text, CInt(Me.mcbmitarbeiter.SelectedValue))
+                Finally
+                    Statushandling.Dispose()
+                End Try
                 MsgBox("Der Wechsel des Verantwortlichen wurde erfolgreich durchgeführt.")
             End If
         Catch ex As Exception
