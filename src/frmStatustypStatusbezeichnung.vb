@@ -80,7 +80,7 @@ Partial Class frmStatustypStatusbezeichnung
             DataSet3.Clear()
             SqlDataAdapter3.Fill(DataSet3)
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
 
@@ -255,11 +255,18 @@ Partial Class frmStatustypStatusbezeichnung
 
             cStatus.cpMainConnectionProvider = conn
             conn.OpenConnection()
-            cStatus.Insert()
-            conn.CloseConnection(True)
+            Try
+                cStatus.Insert()
+            Catch
+                cStatus.Dispose()
+                Throw
+            Finally
+                conn.CloseConnection(True)
+            End Try
         Next
 
         cStatus.Dispose()
+        check_changes()
         Refresh_TBBottom()
 
         'Insert_TBBottom
