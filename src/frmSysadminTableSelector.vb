@@ -6,11 +6,14 @@ Public Class frmSysadminTableSelector
         SqlConnection1.ConnectionString = Globals.sConnectionString
         ' Fill leaves an already open connection open, so the Close below is needed.
         SqlConnection1.Open()
-        SqlDataAdapter1.Fill(DataSet1)
-        For i = 0 To DataSet1.Tables(0).Rows.Count - 1
-            ListBox1.Items.Add(DataSet1.Tables(0).Rows(i)(0))
-        Next
-        SqlConnection1.Close()
+        Try
+            SqlDataAdapter1.Fill(DataSet1)
+            For i = 0 To DataSet1.Tables(0).Rows.Count - 1
+                ListBox1.Items.Add(DataSet1.Tables(0).Rows(i)(0))
+            Next
+        Finally
+            SqlConnection1.Close()
+        End Try
     End Sub
 
     Private Sub listbox1_dblclick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.DoubleClick
