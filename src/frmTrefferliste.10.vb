@@ -186,6 +186,7 @@ Partial Public Class frmTrefferliste
                 Update_Doklist()
                 objSta.Dispose()
             End If
+            f_Loeschgrund.Dispose()
         Else
             Dim objSta As New Statushandling
             If Globals.MyMsg.Show_MessageYesNo(70) = MsgBoxResult.Yes Then
@@ -404,7 +405,12 @@ Partial Public Class frmTrefferliste
                 dd2.MenuStrip1.Visible = False
                 ' Only one embedded folder form is kept; the previous one is removed before the
                 ' new one is added.
+                Dim ctlAlt(Me.GrpBoxDokartFolder.Controls.Count - 1) As Control
+                Me.GrpBoxDokartFolder.Controls.CopyTo(ctlAlt, 0)
                 Me.GrpBoxDokartFolder.Controls.Clear()
+                For Each ctlAltItem As Control In ctlAlt
+                    ctlAltItem.Dispose()
+                Next
                 Me.GrpBoxDokartFolder.Controls.Add(dd2)
                 Me.GrpBoxDokartFolder.Dock = DockStyle.Fill
 
@@ -676,7 +682,7 @@ Partial Public Class frmTrefferliste
                 End If
 
                 If checkdok.Parameters("@cold").Value > 0 Then
-                    Me.MenuItem35.Enabled = False 'coldausdruck
+                    Me.MenuItem35.Enabled = True 'coldausdruck
                 Else
                     Me.MenuItem35.Enabled = False
                 End If
