@@ -410,6 +410,7 @@ Partial Public Class frmTrefferliste
         SearchDoc.MdiParent = Me.MdiParent
         SearchDoc.Show_Doc()
         SearchDoc.Hide()
+        SearchDoc.Dispose()
 
     End Sub
 
