@@ -104,8 +104,9 @@ Partial Public Class frmTrefferliste
             Meldungen.propEmpfaenger = SendMessage.Empfaenger
             Meldungen.propMeldungText = SendMessage.TextBox1.Text
             Meldungen.Generic_Select(5)
-            SendMessage.Dispose()
         End If
+        SendMessage.Dispose()
+        Meldungen.Dispose()
     End Sub
 
 #End Region
@@ -169,8 +170,8 @@ Partial Public Class frmTrefferliste
     ''' </summary>
     Private Function DruckMetaDaten(ByVal iTyp As EnumMetaDatenDruckTyp)
 
+        Dim frmReport As New frmMetaDatenSelector
         Try
-            Dim frmReport As New frmMetaDatenSelector
 
             Select Case iTyp
                 Case EnumMetaDatenDruckTyp.AllgemeineInformationen
@@ -200,12 +201,11 @@ Partial Public Class frmTrefferliste
             If frmReport.DialogResult = DialogResult.OK Then
                 frmReport.genReport(frmReport.Prop_DruckParameter, Me.ParentForm)
             End If
-            frmReport.Dispose()
 
         Catch E As Exception
-
+            MsgBox(E.Message)
         Finally
-
+            frmReport.Dispose()
         End Try
 
     End Function
@@ -374,6 +374,8 @@ Partial Public Class frmTrefferliste
 
         Catch
 
+        Finally
+            notizfrm.Dispose()
         End Try
 
     End Sub
@@ -513,6 +515,7 @@ Partial Public Class frmTrefferliste
         Dim arguments As String
         Dim pfadformat As String
 
+        If tvstruktur.SelectedNode Is Nothing Then Exit Sub
         pfadformat = tvstruktur.SelectedNode.Tag.ToString
         ' Spaces become @@@ because the called program splits its command line on spaces; a path
         ' with spaces would otherwise arrive as several arguments. The receiver turns @@@ back
@@ -535,6 +538,7 @@ Partial Public Class frmTrefferliste
         Dim arguments As String
         Dim pfadformat As String
 
+        If tvstruktur.SelectedNode Is Nothing Then Exit Sub
         pfadformat = tvstruktur.SelectedNode.Tag.ToString
         pfadformat = pfadformat.Replace(" ", "@@@")
 
@@ -557,6 +561,7 @@ Partial Public Class frmTrefferliste
         Dim arguments As String
         Dim pfadformat As String
 
+        If tvstruktur.SelectedNode Is Nothing Then Exit Sub
         pfadformat = tvstruktur.SelectedNode.Tag.ToString
         pfadformat = pfadformat.Replace(" ", "@@@")
 
@@ -590,6 +595,7 @@ Partial Public Class frmTrefferliste
 
         sortcolumn = 0
         sortdir = ""
+        Dim sortfield As String = ""
 
         ' Filters and sort are captured before the delete dialog because Update_Doklist reloads
         ' the grid and would otherwise lose them.
@@ -599,6 +605,7 @@ Partial Public Class frmTrefferliste
 
             If DokList.Columns(i).SortDirection <> C1.Win.C1TrueDBGrid.SortDirEnum.None Then
                 sortcolumn = DokList.Columns(i).Caption
+                sortfield = DokList.Columns(i).DataField.ToString
                 sortdir = DokList.Columns(i).SortDirection
             End If
 
@@ -620,6 +627,7 @@ Partial Public Class frmTrefferliste
         mfrm.ColRows = wirows
         mfrm.dlist = DokList
         mfrm.ShowDialog()
+        mfrm.Dispose()
 
         Try
 
@@ -654,19 +662,19 @@ Partial Public Class frmTrefferliste
 
 
             'Sortdirection neu setzen (alter code gekürzt und geändert)
-            If sortdir <> "" And sortcolumn <> "" Then
+            If sortdir <> "" And sortcolumn <> "" And Not DokList.DataSource Is Nothing Then
 
                 ' The sort direction was kept as the enum's number in a string, so CDbl turns it
                 ' back into a number to compare with the enum values; the data view is then sorted
-                ' by the saved caption.
+                ' by the saved data field.
                 If CDbl(sortdir) = C1.Win.C1TrueDBGrid.SortDirEnum.Ascending Then
-                    DokList.DataSource.defaultview.sort = sortcolumn & " asc"
+                    DokList.DataSource.defaultview.sort = sortfield & " asc"
                 End If
                 If CDbl(sortdir) = C1.Win.C1TrueDBGrid.SortDirEnum.Descending Then
-                    DokList.DataSource.defaultview.sort = sortcolumn & " desc"
+                    DokList.DataSource.defaultview.sort = sortfield & " desc"
                 End If
 
-                DokList.Columns(sortcolumn).SortDirection = C1.Win.C1TrueDBGrid.SortDirEnum.Ascending
+                DokList.Columns(sortcolumn).SortDirection = CType(CInt(CDbl(sortdir)), C1.Win.C1TrueDBGrid.SortDirEnum)
             End If
 
             DokList.ContextMenu = ContextMenu1
@@ -676,6 +684,7 @@ Partial Public Class frmTrefferliste
 
         Catch ex As System.Exception
             Cursor = Cursors.Default
+            MsgBox(ex.Message)
         End Try
 
     End Sub
