@@ -111,7 +111,7 @@ Partial Public Class frmTrefferliste
             Return m_onlyselect
         End Get
         Set(ByVal Value As Boolean)
-            m_onlyselect = False
+            m_onlyselect = Value
         End Set
     End Property
     Public Property SelectedDokumentid() As String
@@ -505,6 +505,7 @@ Partial Public Class frmTrefferliste
                 If dlgPR.Profile_Geaendert Then
                     Me.Cursor = Cursors.Default
                     Globals.MyMsg.show_standardmessage(50, MsgBoxStyle.Information)
+                    dlgPR.Dispose()
                     Exit Sub
                 End If
 
@@ -530,6 +531,7 @@ Partial Public Class frmTrefferliste
                     imgcombo_SelectedIndexChanged_1(sender, e)
                 End If
                 Load_Layout()
+                dlgPR.Dispose()
 
             Case 5 'Aktualisieren Trefferliste
                 'Profil selektiert ?
@@ -611,6 +613,7 @@ Partial Public Class frmTrefferliste
         Globals.PerfMon.insert_entry("Start Partner ausgewählt")
         Me.Cursor = Cursors.WaitCursor
         Partner_Eingegeben = True
+        Try
         refresh_list(0)
 
         Me.Cursor = Cursors.Default
@@ -661,7 +664,9 @@ Partial Public Class frmTrefferliste
         Catch
         End Try
 
+        Finally
         tvstruktur.EndUpdate()
+        End Try
 
     End Sub
 
