@@ -355,7 +355,7 @@ Partial Public Class frmTrefferliste
                     MenuItem21.Enabled = True
                     MenuItem6.Enabled = True
 
-                    If dt_berechtigung.Rows(0).Item("loeschen") = 1 Then
+                    If mayread AndAlso dt_berechtigung.Rows(0).Item("loeschen") = 1 Then
                         '-- löschen soll geklickt werden können
                         MenuItem16.Enabled = True
                     End If
@@ -408,6 +408,7 @@ Partial Public Class frmTrefferliste
 
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
         End Try
 
         Try
@@ -478,13 +479,13 @@ Partial Public Class frmTrefferliste
         If MenuItem4.Enabled = True And maycreate = True Then
             mnuDokKopieren.Enabled = True
             '-- Dokument kopieren soll nur bei Officedokumenten geklickt werden können
-            If dtCTM.Rows(0).Item("officedokument") = 0 Then
+            If Not dtCTM Is Nothing AndAlso dtCTM.Rows.Count > 0 AndAlso dtCTM.Rows(0).Item("officedokument") = 0 Then
                 MenuItem44.Enabled = False
                 MenuItem3.Enabled = False
                 mnuDokKopieren.Enabled = False
             End If
 
-            If dtCTM.Rows(0).Item("dlldokument") <> 0 Then mnuDokKopieren.Enabled = False
+            If Not dtCTM Is Nothing AndAlso dtCTM.Rows.Count > 0 AndAlso dtCTM.Rows(0).Item("dlldokument") <> 0 Then mnuDokKopieren.Enabled = False
 
         Else
             mnuDokKopieren.Enabled = False
@@ -492,7 +493,7 @@ Partial Public Class frmTrefferliste
 
         ' This runs after the sysadmin block, so a receipt document keeps edit, delete, forward,
         ' index and copy disabled even for a sysadmin.
-        If dtCTM.Rows(0).Item("blquittung") <> 0 Then
+        If Not dtCTM Is Nothing AndAlso dtCTM.Rows.Count > 0 AndAlso dtCTM.Rows(0).Item("blquittung") <> 0 Then
             MenuItem3.Enabled = False
             MenuItem16.Enabled = False
 
@@ -511,7 +512,7 @@ Partial Public Class frmTrefferliste
         Catch ex As Exception
         End Try
 
-        dtCTM.Dispose()
+        If Not dtCTM Is Nothing Then dtCTM.Dispose()
 
     End Sub
 
