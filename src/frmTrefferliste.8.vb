@@ -292,6 +292,7 @@ Partial Public Class frmTrefferliste
         Globals.Archivfnkt.bck = b_isbcklistdoc
 
         If Not Globals.DivFnkt.Status_Dokumentbearbeitung(3, CStr(Me.DokList.Columns("dokumentid").Value), False, "") Then
+            obkdoc.Dispose()
             Exit Sub
         End If
         Cursor = Cursors.WaitCursor
@@ -321,11 +322,15 @@ Partial Public Class frmTrefferliste
             End If
             obkdoc.sBedRDokumentid = New SqlTypes.SqlString(Globals.DokumentID_New_CopyBR)
             conn.OpenConnection()
-            obkdoc.Update()
-            conn.CloseConnection(True)
+            Try
+                obkdoc.Update()
+            Finally
+                conn.CloseConnection(True)
+            End Try
             obkdoc.Dispose()
             Globals.DivFnkt.Status_Dokumentbearbeitung(1, Globals.DokumentID_New_CopyBR, False, "")
         Else
+            obkdoc.Dispose()
             Globals.DivFnkt.Status_Dokumentbearbeitung(1, bedrdokid, False, "")
         End If
         Dim b As Object
@@ -522,7 +527,9 @@ Partial Public Class frmTrefferliste
             Catch
                 MyMsg.show_standardmessage(809, MsgBoxStyle.Information)
             End Try
-        Catch
+        Catch ex As Exception
+            Cursor = Cursors.Default
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub
