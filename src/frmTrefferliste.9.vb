@@ -475,7 +475,14 @@ Partial Public Class frmTrefferliste
             Me.Cursor = Cursors.WaitCursor
 
             Dim I As Integer
-            Dim DT As DataTable = Dokumente_lesen()
+            Dim DT As DataTable
+            Try
+                DT = Dokumente_lesen()
+            Catch ex As Exception
+                ' A failed read is reported; the grid stays disabled.
+                MsgBox(ex.Message)
+                Exit Sub
+            End Try
 
             doklistrowcount = DT.Rows.Count
             DokList.DataSource = DT
@@ -620,16 +627,19 @@ Partial Public Class frmTrefferliste
 
     Private Sub Mitarbeiter_Laden()
         conn.OpenConnection()
-        ' The staff table is read once per form instance and reused afterwards.
-        If m_DTMitarbeiter Is Nothing Then m_DTMitarbeiter = Generic_Select(17)
-        drpMiatarbeiter.DataSource = m_DTMitarbeiter
-        drpMiatarbeiter.ListField = "FullName"
-        drpMiatarbeiter.DataField = "mitarbeiternr"
-        ' The stored staff number in the mutierer column is shown as the FullName from the
-        ' dropdown.
-        drpMiatarbeiter.ValueTranslate = True
-        Notizlist.Columns("mutierer").DropDown = drpMiatarbeiter
-        conn.CloseConnection(True)
+        Try
+            ' The staff table is read once per form instance and reused afterwards.
+            If m_DTMitarbeiter Is Nothing Then m_DTMitarbeiter = Generic_Select(17)
+            drpMiatarbeiter.DataSource = m_DTMitarbeiter
+            drpMiatarbeiter.ListField = "FullName"
+            drpMiatarbeiter.DataField = "mitarbeiternr"
+            ' The stored staff number in the mutierer column is shown as the FullName from the
+            ' dropdown.
+            drpMiatarbeiter.ValueTranslate = True
+            Notizlist.Columns("mutierer").DropDown = drpMiatarbeiter
+        Finally
+            conn.CloseConnection(True)
+        End Try
     End Sub
 
     Private Function Generic_Select(ByVal typ As Integer) As DataTable
