@@ -23,10 +23,9 @@ Public Class frmUMVDokumente
 
             Case 1   'Excel
                 SaveFileDialog1.AddExtension = True
-                SaveFileDialog1.DefaultExt.Insert(0, "*.xls")
+                SaveFileDialog1.DefaultExt = "xls"
                 SaveFileDialog1.Filter = "Excel-Dateien|*.xls"
-                SaveFileDialog1.ShowDialog()
-                If SaveFileDialog1.FileName <> "" Then
+                If SaveFileDialog1.ShowDialog() = DialogResult.OK AndAlso SaveFileDialog1.FileName <> "" Then
                     ' Only file names ending in "xls" are exported; any other name is skipped
                     ' without a message.
                     If SaveFileDialog1.FileName.EndsWith("xls") Then
@@ -47,6 +46,8 @@ Public Class frmUMVDokumente
             da.Fill(dt)
             Return dt
         Catch ex As Exception
+            MsgBox(ex.Message)
+            Return dt
         Finally
             command.Dispose()
             da.Dispose()
@@ -164,7 +165,7 @@ Public Class frmUMVDokumente
     Public Shared Function DatatableToExcel(ByVal aDataTable As DataTable, ByVal aOutputFilename As String) As Boolean
         Application.DoEvents()
         Dim myForm As New FrmFortschritt
-        Dim excelApp = New Object 'Excel.Application
+        Dim excelApp As Object = Nothing 'Excel.Application
         Dim oBook = New Object
         Dim oSheet = New Object
         Try
@@ -228,6 +229,16 @@ Public Class frmUMVDokumente
             Return True
         Catch ex As Exception
             myForm.Close()
+            If excelApp IsNot Nothing Then
+                Try
+                    excelApp.DisplayAlerts = False
+                    excelApp.Quit()
+                Catch
+                End Try
+                oSheet = Nothing
+                oBook = Nothing
+                excelApp = Nothing
+            End If
             MsgBox(ex.Message)
         End Try
     End Function
