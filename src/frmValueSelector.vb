@@ -14,6 +14,8 @@ Public Class frmValueSelector
     Dim m_value As String
     Dim m_partnernr As String
     Dim m_datenvorhanden As Boolean
+    Dim m_strikeBase As Font
+    Dim m_strikeFont As Font
 
     Property Datenherkunft() As String
         Get
@@ -163,10 +165,22 @@ Public Class frmValueSelector
             If C1TrueDBGrid1.Columns("sarec00").CellValue(e.Row) <> 2 Then
                 Dim f As Font
                 f = e.CellStyle.Font
-                e.CellStyle.Font = New Font(f, FontStyle.Strikeout)
+                If m_strikeFont Is Nothing OrElse Not f.Equals(m_strikeBase) Then
+                    If Not m_strikeFont Is Nothing Then m_strikeFont.Dispose()
+                    m_strikeFont = New Font(f, FontStyle.Strikeout)
+                    m_strikeBase = f
+                End If
+                e.CellStyle.Font = m_strikeFont
             End If
         Catch
         End Try
 
+    End Sub
+
+    Private Sub frmValueSelector_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        If Not m_strikeFont Is Nothing Then
+            m_strikeFont.Dispose()
+            m_strikeFont = Nothing
+        End If
     End Sub
 End Class
