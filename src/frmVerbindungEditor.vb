@@ -77,13 +77,14 @@ Public Class frmVerbindungEditor
     End Sub
 
     ''' <summary>
-    ''' Offers to save, releases the old bottom table and reloads it for the focused row. On the
-    ''' first call no bottom table exists yet; that exception is ignored and the reload proceeds.
+    ''' Offers to save, releases the old bottom table and reloads it for the focused row; a failed
+    ''' save keeps the table and its edits. On the first call no bottom table exists yet; that
+    ''' exception is ignored and the reload proceeds.
     ''' </summary>
     Private Sub Refresh_Bottomtable()
 
+        If Not check_changes() Then Exit Sub
         Try
-            check_changes()
             domaintablebottom.dispose()
         Catch ex As Exception
 
@@ -117,17 +118,19 @@ Public Class frmVerbindungEditor
 
     ''' <summary>
     ''' OkCancel (1) Or AbortRetryIgnore (2) gives 3, the YesNoCancel style, so Yes is a possible
-    ''' result. No and Cancel both continue without saving.
+    ''' result. No and Cancel both continue without saving. False when Yes was answered and the
+    ''' save failed.
     ''' </summary>
-    Private Sub check_changes()
-        If first = True Then Exit Sub ' wir haben noch keine Daten um welche es geht
+    Private Function check_changes() As Boolean
+        check_changes = True
+        If first = True Then Exit Function ' wir haben noch keine Daten um welche es geht
         If domaintablebottom.Tabledata.HasChanges Then
             Dim mb As MsgBoxResult = MsgBox("Daten wurden verändert.Speichern?", MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Question)
             If mb = MsgBoxResult.Yes Then
-                domaintablebottom.Save_Data()
+                check_changes = domaintablebottom.Save_Data()
             End If
         End If
-    End Sub
+    End Function
 
     Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BeendenToolStripMenuItem.Click
         check_changes()
@@ -186,7 +189,6 @@ Public Class frmVerbindungEditor
 
     Private Sub TBLeft_Click(ByVal sender As Object, ByVal e As C1.Win.C1TrueDBGrid.RowColChangeEventArgs) Handles c1DatenLeft.RowColChange
         Try
-            check_changes()
             Refresh_Bottomtable()
         Catch
         End Try
@@ -201,7 +203,6 @@ Public Class frmVerbindungEditor
     End Sub
 
     Private Sub TBRight_Click(ByVal sender As Object, ByVal e As C1.Win.C1TrueDBGrid.RowColChangeEventArgs) Handles c1DatenRight.RowColChange
-        check_changes()
         Refresh_Bottomtable()
     End Sub
 
@@ -274,6 +275,7 @@ Public Class frmVerbindungEditor
 
         Dim antwort As String = InputBox("Bitte geben Sie die Dokumenttyp-Nr. ein, zu welcher die Daten kopiert werden sollen." + Chr(13) + Chr(10) + "Von Dokumenttyp: " + Me.c1DatenLeft.Columns(0).Value.ToString() + " nach...")
         If antwort = "" Then Exit Sub
+        If Not IsNumeric(antwort) Then Exit Sub
         Dim AnzSelectedRowsleft As Integer = Me.c1DatenLeft.SelectedRows.Count
         Dim AnzSelectedRowsright As Integer = Me.c1DatenRight.Splits(0).Rows.Count
         Dim AnzahlRows As Integer = 0

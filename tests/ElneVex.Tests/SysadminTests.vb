@@ -184,6 +184,33 @@ Public Class SysadminTests
         End Try
     End Sub
 
+    ''' <summary>A link edit whose save fails on a row change stays in the grid; answered No on the next row change, it is dropped.</summary>
+    <Fact>
+    Public Sub Link_editor_146_keeps_a_link_edit_it_cannot_save_until_the_user_discards_it()
+        TestDb.Scalar("delete from dokumentindexmutation where funktionnr = 990203; delete from funktionsgruppe where funktionsgruppenr = 990203; " &
+                      "insert into funktionsgruppe (funktionsgruppenr, bezeichnung, mandantnr, aktiv) values (990203, 'Testfunktion K', 1, 1); " &
+                      "insert into dokumentindexmutation (indexmutationnr, dokumenttypnr, funktionnr, aktiv) values (990203, 9402, 990203, 1)")
+        Dim f As New frmVerbindungEditor("Dokumenttyp", "funktionsgruppe", "dokumentindexmutation", 146)
+        Try
+            Ui.Open(f)
+            f.c1DatenLeft.Row = RowOf(f.c1DatenLeft, "dokumenttypnr", 9402)
+            f.c1DatenBottom.Row = RowOf(f.c1DatenBottom, "indexmutationnr", 990203)
+            Ui.Type(f.c1DatenBottom, "funktionnr", "990202")
+            TestDb.Scalar("delete from dokumentindexmutation where indexmutationnr = 990203")
+            Ui.Answer = DialogResult.Yes
+            Ui.Click(f.c1DatenLeft, RowOf(f.c1DatenLeft, "dokumenttypnr", 9401))
+            Assert.Equal(2, Ui.Boxes.Count)
+            Assert.True(RowOf(f.c1DatenBottom, "indexmutationnr", 990203) >= 0)
+            Ui.Answer = DialogResult.No
+            Ui.Click(f.c1DatenLeft, RowOf(f.c1DatenLeft, "dokumenttypnr", 9402))
+            Assert.Equal(3, Ui.Boxes.Count)
+            Assert.True(RowOf(f.c1DatenBottom, "indexmutationnr", 990203) < 0)
+        Finally
+            f.Close()
+            TestDb.Scalar("delete from dokumentindexmutation where funktionnr = 990203; delete from funktionsgruppe where funktionsgruppenr = 990203")
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Employee_is_added_to_a_team_and_a_function_and_saved()
         Dim loeschen As String = "delete from teammitarbeiter where teamnr = 990301; delete from mitarbeiter_funktionsgruppe where funktionsgruppenr = 990302; " &
