@@ -186,7 +186,7 @@ Public Class frmVorlagenauswahl_Serienbriefe
                     TVStruktur.SelectedNode = DivFnkt.FoundNode
                     TVStruktur.SelectedNode.ExpandAll()
                     TVStruktur.SelectedNode = DivFnkt.FoundNode
-                    If TVStruktur.Nodes.Count > 0 Then
+                    If TVStruktur.SelectedNode Is Nothing AndAlso TVStruktur.Nodes.Count > 0 Then
                         TVStruktur.SelectedNode = TVStruktur.Nodes.Item(0)
                     End If
                 End If
@@ -1064,9 +1064,12 @@ Public Class frmVorlagenauswahl_Serienbriefe
             .Parameters.Add(New SqlClient.SqlParameter("@nreintrag", SqlDbType.Int, 4, ParameterDirection.Input, False, 10, 0, "", DataRowVersion.Default, nreintrag))
             .Parameters.Add(New SqlClient.SqlParameter("@key", SqlDbType.Int, 4, ParameterDirection.Output, True, 10, 0, "", DataRowVersion.Proposed, 0))
             .Connection = sqlconn
-            .ExecuteNonQuery()
-            sqlcomm.Dispose()
-            sqlconn.Close()
+            Try
+                .ExecuteNonQuery()
+            Finally
+                sqlcomm.Dispose()
+                sqlconn.Close()
+            End Try
             ' Output parameters are filled once ExecuteNonQuery returns, so @key can still be read
             ' after Close.
             Return CInt(.Parameters.Item("@key").Value)
@@ -1402,7 +1405,7 @@ Public Class frmVorlagenauswahl_Serienbriefe
         Else
             '
             'Prüfen ob Node 1 oder Node 2 ein Child des anderen Nodes ist, dann nicht kopieren
-            If Not oTV.SelectedNode Is oDropNode Then
+            If Not oDropNode Is Nothing Then
                 oTV.SelectedNode = oDropNode
                 Dim oDragChildsNode As TreeNode = CType(e.Data.GetData("System.Windows.Forms.TreeNode"), TreeNode)
                 While Not oDropNode Is Nothing
@@ -1583,7 +1586,9 @@ Public Class frmVorlagenauswahl_Serienbriefe
             ' from Str removed.
             oNewNode.Tag = TagArt(oParentNode.Tag) & LTrim(Str(imyIDValue))
             oParentNode.ExpandAll()
-        Catch
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            oNewNode.Remove()
         Finally
 
             conn.CloseConnection(True)
