@@ -125,6 +125,9 @@ Partial Public Class frmWatchJob
 
 
         Catch Connection_exception As Exception
+            MessageBox.Show(Connection_exception.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Returnstatus = 7
+            Return True
         Finally
             oCommand.Dispose()
 
