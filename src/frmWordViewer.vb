@@ -66,6 +66,8 @@ End Property
 
         Private wasUrlTyped As Boolean = False
 
+        Private m_docPath As String
+
 #End Region
 
 #Region " Windows Form Designer generated code "
@@ -135,6 +137,8 @@ End Property
 
         ' The caller must set addressBar.Text to the document path before the form loads, because
         ' this navigation is the only one that opens the document.
+        m_docPath = addressBar.Text
+
         webOCWrapper.Navigate(addressBar.Text)
 
     End Sub
@@ -231,9 +235,8 @@ End Property
 
     Private Sub webOCWrapper_TopLevelNavigateComplete2(ByVal sender As Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_NavigateComplete2Event) Handles webOCWrapper.TopLevelNavigateComplete2
 
-        ' The address bar always holds the URL of the last top-level navigation, and the closing
-        ' handler deletes exactly this path, so navigating elsewhere changes which file is
-        ' removed.
+        ' The address bar always holds the URL of the last top-level navigation, while the closing
+        ' handler deletes the path that was opened at load.
         addressBar.Text = Convert.ToString(e.uRL)
 
         ' Only URLs entered with Enter go into the drop-down list. The flag is cleared here so
@@ -288,7 +291,9 @@ End Property
 
             webOCWrapper.Print(True)
 
-        Catch
+        Catch ex As Exception
+
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
 
@@ -338,7 +343,9 @@ End Property
             End If
 
 
-        Catch
+        Catch ex As Exception
+
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
 
@@ -375,7 +382,9 @@ End Property
 
                     webOCWrapper.Print(True)
 
-                Catch
+                Catch ex As Exception
+
+                    MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                 End Try
 
@@ -396,7 +405,7 @@ End Property
 
             ' Any exception, such as a locked file or a URL that is not a file path, is swallowed
             ' so that closing the window never fails.
-            File.Delete(addressBar.Text)
+            File.Delete(m_docPath)
 
         Catch
 

@@ -77,6 +77,25 @@ Public Class ViewerTests
         Assert.Equal("Office-Anzeige", Journal(Partnerdokument))
     End Sub
 
+    ''' <summary>Closing the viewer deletes its temporary copy of the document, not a file the user went on to.</summary>
+    <Fact>
+    Public Sub Closing_the_viewer_deletes_its_copy_and_not_the_file_navigated_to()
+        Dim andere As String = IO.Path.Combine(IO.Path.GetTempPath(), "ViewerTests.txt")
+        IO.File.WriteAllText(andere, "eigene Datei")
+        Try
+            Globals.DivFnkt.ShowDoc(Partnerdokument, m_Main)
+            Ui.Pump()
+            Dim v As frmWordViewer = Application.OpenForms.OfType(Of frmWordViewer).Single
+            Dim kopie As String = v.PrintFilename
+            v.webOCWrapper.Navigate(andere)
+            v.Close()
+            Assert.True(IO.File.Exists(andere))
+            Assert.False(IO.File.Exists(kopie))
+        Finally
+            IO.File.Delete(andere)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Archived_document_is_asked_of_the_archive_and_shown()
         TestDb.Scalar("create temporary table t as select * from dokument where dokumentid = 'OFFEDK0002020000009405'; " &
