@@ -26,7 +26,11 @@ Public Class frmblkundeMA
         ' only this branch's rows are loaded.
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
 
-        SqlDataAdapter1.Fill(Me.DataSet1)
+        Try
+            SqlDataAdapter1.Fill(Me.DataSet1)
+        Finally
+            SqlConnection1.Close()
+        End Try
 
         'Tabelle Füllen Ende
 
