@@ -23,7 +23,11 @@ Partial Public Class frmBLKundeVIP
         ' passed.
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
-        SqlDataAdapter1.Fill(Me.DataSet1)
+        Try
+            SqlDataAdapter1.Fill(Me.DataSet1)
+        Finally
+            SqlConnection1.Close()
+        End Try
         Me.DomainList.DataSource = Me.DataSet1.Tables(0)
         Me.DomainList.DataMember = TableName
         SpaltenTitel_Aktualisieren(Me.DataSet1)
