@@ -359,7 +359,7 @@ Public Class frmtextmarken
                     Dim imgstream() As Byte = DirectCast(dr(1), Byte())
                     Dim imgsize As Long = UBound(imgstream, 1)
                     dateiname2 = Globals.Applikationsdaten.Rows(0).Item("pfad_temporaer_dokumente") + serienbriefnr.ToString + "_vorlage" + dr(2)
-                    Dim fs As New IO.FileStream(dateiname2, IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
+                    Dim fs As New IO.FileStream(dateiname2, IO.FileMode.Create, IO.FileAccess.Write)
                     fs.Write(imgstream, 0, imgsize)
                     fs.Close()
 
