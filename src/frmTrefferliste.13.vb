@@ -263,8 +263,11 @@ Partial Public Class frmTrefferliste
             dok.iMa_eingangsarchivierung = New SqlTypes.SqlInt32(CInt(MitarbeiterNr))
         End If
         conn.OpenConnection()
-        dok.Update()
-        conn.CloseConnection(True)
+        Try
+            dok.Update()
+        Finally
+            conn.CloseConnection(True)
+        End Try
         dok.Dispose()
         Update_Doklist()
     End Sub
