@@ -26,6 +26,7 @@ Partial Public Class frmDomainIDVMakros
         Me.SqlDataAdapter1.SelectCommand.Parameters.Clear()
         Me.SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
         Me.SqlDataAdapter1.Fill(DataSet1)
+        Me.SqlConnection1.Close()
 
         Me.DomainList.DataSource = DataSet1
         ' Matches the "Table" to "idv_makros" mapping, so the grid binds to the filled table.
