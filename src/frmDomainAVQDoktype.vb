@@ -20,6 +20,7 @@ Partial Public Class frmDomainAVQDoktype
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
         SqlDataAdapter1.Fill(DataSet1)
+        SqlConnection1.Close()
 
         DomainList.DataSource = DataSet1
         DomainList.DataMember = TableName
