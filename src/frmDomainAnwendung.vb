@@ -23,6 +23,7 @@ Public Class frmDomainAnwendung
 
         ' Daten holen
         Me.SqlDataAdapter1.Fill(Me.DataSet1)
+        Me.SqlConnection1.Close()
 
         ' Datenquelle aufbauen
         Me.DomainList.DataSource = Me.DataSet1
