@@ -31,6 +31,7 @@ Public Class frmDomainAuswertungen
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
         SqlDataAdapter1.Fill(DataSet1)
+        SqlConnection1.Close()
 
         DomainList.DataSource = DataSet1
         DomainList.DataMember = TableName
