@@ -24,6 +24,7 @@ Public Class frmDomainColdFolder
 
         ' Datenbanktabelle in Dataset eintragen
         Me.SqlDataAdapter1.Fill(Me.DataSet1)
+        Me.SqlConnection1.Close()
 
         ' Dataset Daten an Grid übergeben
         Me.DomainList.DataSource = Me.DataSet1
