@@ -19,6 +19,7 @@ Partial Public Class frmDomainColdIndexFeld
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
 
         SqlDataAdapter1.Fill(DataSet1)
+        SqlConnection1.Close()
 
         Me.DomainList.DataSource = Me.DataSet1
         Me.DomainList.DataMember = TableName
