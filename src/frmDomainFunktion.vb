@@ -24,6 +24,7 @@ Public Class frmDomainFunktion
         Me.SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
 
         Me.SqlDataAdapter1.Fill(Me.DataSet1)
+        Me.SqlConnection1.Close()
         Me.DomainList.DataSource = Me.DataSet1
         ' Must match the table mapping name "funktion".
         Me.DomainList.DataMember = Me.TableName
