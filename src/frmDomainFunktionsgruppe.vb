@@ -18,6 +18,7 @@ Public Class frmDomainFunktionsgruppe
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
 
         SqlDataAdapter1.Fill(DataSet1)
+        SqlConnection1.Close()
 
         DomainList.DataSource = DataSet1
         DomainList.DataMember = TableName
