@@ -26,6 +26,7 @@ Partial Public Class frmDomainGrund
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
         ' *********************************************************************
         SqlDataAdapter1.Fill(DataSet1)
+        SqlConnection1.Close()
 
         DomainList.DataSource = DataSet1
         ' The adapter maps the result table to "Grund".
