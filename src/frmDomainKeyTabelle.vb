@@ -28,6 +28,7 @@ Public Class frmDomainKeyTabelle
         SqlConnection1.Open()
 
         SqlDataAdapter1.Fill(DataSet1)
+        SqlConnection1.Close()
         DomainList.DataSource = DataSet1
         ' Must equal the adapter's table mapping name, or Fill and the grid address different
         ' tables.
