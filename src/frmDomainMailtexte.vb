@@ -18,6 +18,7 @@ Public Class frmDomainMailtexte
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
         SqlDataAdapter1.Fill(DataSet1)
+        SqlConnection1.Close()
         Me.DomainList.DataSource = DataSet1
         ' Must match the table mapping name "mailtexte", or the grid shows nothing.
         Me.DomainList.DataMember = Me.TableName
