@@ -23,6 +23,7 @@ Public Class frmDomainMarktbereich
 		SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
 		' ...und Daten auslesen.
 		SqlDataAdapter1.Fill(DataSet1)
+		SqlConnection1.Close()
 
 		DomainList.DataSource = DataSet1
 		' This must match the "marktbereich" table mapping that Fill creates.
