@@ -16,6 +16,7 @@ Public Class frmDomainMeldungstexte
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
 
         SqlDataAdapter1.Fill(DataSet1)
+        SqlConnection1.Close()
 
         DomainList.DataSource = DataSet1
         ' Fill names the table "meldungstexte" through the adapter's table mapping, so this member
