@@ -27,6 +27,7 @@ Public Class frmDomainPhsischesArchiv
 
         '' Fill Data
         Me.SqlDataAdapter1.Fill(Me.DataSet1)
+        Me.SqlConnection1.Close()
 
         ''## Bind Data to Grid
         Me.DomainList.DataSource = Me.DataSet1
