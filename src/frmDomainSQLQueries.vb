@@ -33,6 +33,7 @@ Public Class frmDomainSQLQueries
         Me.SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
         '
         Me.SqlDataAdapter1.Fill(Me.DataSet1)
+        Me.SqlConnection1.Close()
         '
         Me.DomainList.DataSource = Me.DataSet1
         ' Must match the table mapping name "sqlqueries", or the grid shows nothing.
