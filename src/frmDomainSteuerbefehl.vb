@@ -19,6 +19,7 @@ Public Class frmDomainSteuerbefehl
         ' The "Table" mapping puts the rows into "Steuerbefehle", which must match TableName for
         ' the grid's DataMember.
         SqlDataAdapter1.Fill(DataSet1)
+        SqlConnection1.Close()
 
         DomainList.DataSource = DataSet1
         DomainList.DataMember = TableName
