@@ -26,6 +26,7 @@ Partial Public Class frmDomainSysadminfuntkion
         ' ------------------------------------------------
         SqlConnection1.Open()
         SqlDataAdapter1.Fill(DataSet1)
+        SqlConnection1.Close()
         DomainList.DataSource = DataSet1
         DomainList.DataMember = TableName
 
