@@ -31,6 +31,7 @@ Public Class frmDomainZuordnungen
         Me.SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", ElneVex.Globals.MandantNr)
 
         Me.SqlDataAdapter1.Fill(Me.DataSet1)
+        Me.SqlConnection1.Close()
         Me.DomainList.DataSource = Me.DataSet1
         Me.DomainList.DataMember = Me.TableName
         Me.SpaltenTitel_Aktualisieren(Me.DataSet1)
