@@ -17,6 +17,7 @@ Public Class frmDomainBerechtigung
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
 
         SqlDataAdapter1.Fill(DataSet1)
+        SqlConnection1.Close()
 
         DomainList.DataSource = DataSet1
         ' Must match the "berechtigung" table mapping of the adapter, or the grid shows no rows.
