@@ -14,6 +14,7 @@ Public Class frmdomainloeschgrund
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
         SqlDataAdapter1.Fill(DataSet1)
+        SqlConnection1.Close()
 
         DomainList.DataSource = DataSet1
         ' Must match the table name in the adapter's table mapping that Fill created.
