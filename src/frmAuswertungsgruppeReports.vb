@@ -63,13 +63,12 @@ Public Class frmAuswertungsgruppeReports
     'Check for changes
     '
     Private Sub check_changes()
-        ' Offers only Yes/No. The save result is ignored, so the grid is reloaded even after a
-        ' failed save.
+        ' Offers only Yes/No. If the save fails, the question is asked again, so edits are only
+        ' dropped when the user answers No before the caller's reload.
         If DataSet3.HasChanges = True Then
-            Dim retval As MsgBoxResult = Globals.MyMsg.Show_MessageYesNo(2)
-            If retval = MsgBoxResult.Yes Then
-                Save_Data()
-            End If
+            Do While Globals.MyMsg.Show_MessageYesNo(2) = MsgBoxResult.Yes
+                If Save_Data() Then Exit Do
+            Loop
         End If
 
     End Sub
@@ -303,7 +302,8 @@ Public Class frmAuswertungsgruppeReports
         e.Dispose()
 
         ' Inserts go straight to the database rather than through DataSet3, so they are not
-        ' pending changes. A reload is needed to show them.
+        ' pending changes. A reload is needed to show them; pending edits are offered for saving first.
+        check_changes()
         Refresh_TBBottom()
 
     End Sub
