@@ -36,8 +36,8 @@ Public Class frmcoldindx
 
     End Sub
     Private Sub TBLeft_Click(ByVal sender As Object, ByVal e As C1.Win.C1TrueDBGrid.RowColChangeEventArgs) Handles TBLeft.RowColChange
-        ' Pending edits are offered for saving before Refresh_TBBottom clears DataSet3; a No
-        ' answer or a failed save loses them.
+        ' Pending edits are offered for saving before Refresh_TBBottom clears DataSet3; only a No
+        ' answer loses them.
         check_changes()
         Refresh_TBBottom()
 
@@ -151,8 +151,9 @@ Public Class frmcoldindx
             conn.CloseConnection(True)
         Next
         cldidx.Dispose()
-        ' Inserts bypass DataSet3 and are stored at once. Reloading shows them but also discards
-        ' unsaved edits in DataSet3.
+        ' Inserts bypass DataSet3 and are stored at once. Reloading shows them; unsaved edits in
+        ' DataSet3 are offered for saving first.
+        check_changes()
         Refresh_TBBottom()
 
 
@@ -229,12 +230,11 @@ Public Class frmcoldindx
         End If
     End Sub
     Private Sub check_changes()
-        Dim dbresult As MsgBoxResult
         If DataSet3.HasChanges() Then
-            dbresult = MyMsg.Show_MessageYesNo(2)
-            If dbresult = MsgBoxResult.Yes Then
-                Save_Data()
-            End If
+            ' A failed save asks again, so the edits are only dropped after a No.
+            Do While MyMsg.Show_MessageYesNo(2) = MsgBoxResult.Yes
+                If Save_Data() Then Exit Do
+            Loop
         End If
     End Sub
 
