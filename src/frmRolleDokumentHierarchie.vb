@@ -61,7 +61,9 @@ Public Class frmRolleDokumentHierarchie
     Private Sub check_changes()
         If DomainBottom Is Nothing Then Exit Sub
         If DomainBottom.Tabledata.HasChanges Then
-            If MyMsg.Show_MessageYesNo(2) = MsgBoxResult.Yes Then DomainBottom.Save_Data()
+            Do While MyMsg.Show_MessageYesNo(2) = MsgBoxResult.Yes
+                If DomainBottom.Save_Data() Then Exit Do
+            Loop
         End If
     End Sub
 
