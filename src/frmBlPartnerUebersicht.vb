@@ -27,7 +27,7 @@ Public Class frmBlPartnerUebersicht
                 SchliessenToolStripMenuItem_Click(sender, e)
             Case 1
                 SaveFileDialog1.AddExtension = True
-                SaveFileDialog1.DefaultExt.Insert(0, "*.xls")
+                SaveFileDialog1.DefaultExt = "xls"
                 SaveFileDialog1.Filter = "Excel-Dateien|*.xls"
                 ' Cleared first so that a cancelled dialog leaves an empty name and nothing is
                 ' exported.
@@ -41,7 +41,7 @@ Public Class frmBlPartnerUebersicht
                 End If
             Case 2
                 SaveFileDialog1.AddExtension = True
-                SaveFileDialog1.DefaultExt.Insert(0, "*.xls")
+                SaveFileDialog1.DefaultExt = "xls"
                 SaveFileDialog1.Filter = "Excel-Dateien|*.xls"
                 SaveFileDialog1.FileName = ""
                 SaveFileDialog1.ShowDialog()
@@ -125,7 +125,7 @@ Public Class frmBlPartnerUebersicht
         Dim FrmFort As New FrmFortschritt
         Dim i As Integer
         Dim j As Integer
-        Dim objExcel = New Object
+        Dim objExcel As Object = Nothing
         Dim objWorkBook = New Object
         Dim objWorkSheet = New Object
 
@@ -176,6 +176,16 @@ Public Class frmBlPartnerUebersicht
             Return True
         Catch ex As Exception
             FrmFort.Close()
+            If objExcel IsNot Nothing Then
+                Try
+                    objExcel.DisplayAlerts = False
+                    objExcel.Quit()
+                Catch
+                End Try
+                objWorkSheet = Nothing
+                objWorkBook = Nothing
+                objExcel = Nothing
+            End If
             MsgBox(ex.Message)
         End Try
 
