@@ -19,8 +19,21 @@ Module EdokaErweiterungen
         Next
         Dim plugin As String = If(werte.ContainsKey("Plugin"), werte("Plugin"), "")
         Dim ma As String = If(werte.ContainsKey("MA"), werte("MA"), "")
-        IO.File.AppendAllText(IO.Path.Combine(IO.Path.GetTempPath(), "EDOKA_Erweiterungen.log"),
-            Now.ToString("yyyy-MM-dd HH:mm:ss") & " PID: " & Diagnostics.Process.GetCurrentProcess().Id & " | Plugin=" & plugin & " | MA=" & ma & " | " & String.Join(" ", args) & Environment.NewLine)
+        Dim zeile As Byte() = Text.Encoding.UTF8.GetBytes(Now.ToString("yyyy-MM-dd HH:mm:ss") & " PID: " & Diagnostics.Process.GetCurrentProcess().Id &
+            " | Plugin=" & plugin & " | MA=" & ma & " | " & String.Join(" ", args) & Environment.NewLine)
+        ' Hosts started at the same moment take turns (a lock on the log), so none writes over another's line.
+        Using s As New IO.FileStream(IO.Path.Combine(IO.Path.GetTempPath(), "EDOKA_Erweiterungen.log"), IO.FileMode.OpenOrCreate, IO.FileAccess.Write, IO.FileShare.ReadWrite)
+            For i As Integer = 1 To 100
+                Try
+                    s.Lock(0, 1)
+                    Exit For
+                Catch ex As IO.IOException
+                    Threading.Thread.Sleep(20)
+                End Try
+            Next
+            s.Seek(0, IO.SeekOrigin.End)
+            s.Write(zeile, 0, zeile.Length)
+        End Using
 
         Application.EnableVisualStyles()
         Dim f As New Form With {.Text = "EDOKA-Erweiterungen - " & plugin, .Size = New Size(480, 240),
