@@ -125,6 +125,9 @@ Public Class frmblkundenparameter
             da.Fill(dtSelect)
             Return dtSelect
         Catch ex As Exception
+            TraceHelper.Msg("ElneVex.frmblkundenparameter.get_peridata: ", ex.Message & " StackTrance: " & ex.StackTrace, TraceLevel.Error)
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Return New DataTable
         Finally
             cmdLoad.Dispose()
             da.Dispose()
@@ -274,6 +277,8 @@ Public Class frmblkundenparameter
 
             Return dtSelect
         Catch ex As Exception
+            TraceHelper.Msg("ElneVex.frmblkundenparameter.save_bldata: ", ex.Message & " StackTrance: " & ex.StackTrace, TraceLevel.Error)
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
             cmdLoad.Dispose()
             da.Dispose()
@@ -298,6 +303,7 @@ Public Class frmblkundenparameter
                 ' without saving.
                 If IsInputValid() Then
                     save_bldata()
+                    If has_changes Then e.Cancel = True
                 Else
                     e.Cancel = True
                 End If
@@ -313,7 +319,7 @@ Public Class frmblkundenparameter
         Try
             Dim _ErrorString As String = ""
             If cbhatPeriodischeAuslieferung.Checked = True Then
-                If Not IsNothing(_naechsteAusfuehrung) Then
+                If _naechsteAusfuehrung = DateTime.MinValue Then
                     ' Uses .Date, so the first date must be tomorrow or later whatever its time of
                     ' day.
                     If Not (DateTime.Compare(Me.dterstmalsam.Value.Date, DateTime.Today) > 0) Then
