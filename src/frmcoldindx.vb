@@ -61,11 +61,11 @@ Public Class frmcoldindx
         End If
         Try
             ' Clearing first keeps Fill from adding the new key's rows to the previous ones. If
-            ' the fill throws, the grid shows an empty table.
+            ' the fill throws, the error is shown and the grid shows an empty table.
             DataSet3.Clear()
             SqlDataAdapter3.Fill(DataSet3)
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
         TBBottom.DataSource = DataSet3
@@ -147,8 +147,14 @@ Public Class frmcoldindx
             cldidx.iColdindexnr = New Data.SqlTypes.SqlInt32(id)
             cldidx.cpMainConnectionProvider = conn
             conn.OpenConnection()
-            cldidx.insert()
-            conn.CloseConnection(True)
+            Try
+                cldidx.insert()
+            Catch
+                cldidx.Dispose()
+                Throw
+            Finally
+                conn.CloseConnection(True)
+            End Try
         Next
         cldidx.Dispose()
         ' Inserts bypass DataSet3 and are stored at once. Reloading shows them; unsaved edits in

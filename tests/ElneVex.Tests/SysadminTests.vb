@@ -136,6 +136,21 @@ Public Class SysadminTests
         End Try
     End Sub
 
+    ''' <summary>Links that cannot be read (here the database is gone after the form opened) are not shown as no links without a word.</summary>
+    <Fact>
+    Public Sub Link_editor_tells_the_user_when_it_cannot_read_the_links()
+        Dim f As New frmcoldindx
+        Try
+            Ui.Open(f)
+            f.SqlConnection1.Close()
+            f.SqlConnection1.ConnectionString = New SqlConnectionStringBuilder(TestDb.ConnectionString) With {.InitialCatalog = "edoka_weg"}.ConnectionString
+            Ui.Click(f.TBRight, 1, "bezeichnung")
+            Assert.Contains("edoka_weg", Assert.Single(Ui.Boxes))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Link_editor_unticks_aktiv_of_a_link_and_stamps_that_link_only()
         TestDb.Scalar("delete from rolle_sysadminfunktion where rollenr = 990401; delete from rolle where rollenr = 990401; " &
