@@ -185,7 +185,7 @@ Partial Class frmcoldview
 
 
             afGetColdFolderData.Fill(dtColdfolder)
-            If Colddokumentid = "" Then
+            If Colddokumentid = "" AndAlso dtColdfolder.Rows.Count > 0 Then
                 m_colddokumentid = dtColdfolder.Rows(0)(1)
             Else
                 m_colddokumentid = Colddokumentid
@@ -219,7 +219,9 @@ Partial Class frmcoldview
 
 
             afGetColdFolderData.Fill(dtColdfolder)
-            m_coldfolder = dtColdfolder.Rows(0)(0)
+            If dtColdfolder.Rows.Count > 0 Then
+                m_coldfolder = dtColdfolder.Rows(0)(0)
+            End If
         Catch ex As Exception
             Throw New Exception("Get_Cold_Folder :" + cmdGetAdressID.CommandText + "::Error occured." + ex.Message, ex)
         Finally
@@ -709,7 +711,7 @@ Partial Class frmcoldview
                     End If
 
                     If setsuchfeldstring("Auftrag-Nr.", suchdaten.Rows(i).Item("nrauf00")) = False Then
-                        Exit For
+                        Exit Function
                     End If
 
                     If setsuchfeldstring("Paginator", suchdaten.Rows(i).Item("dokumentid")) = False Then
