@@ -435,14 +435,6 @@ End Sub
                 Me.Close()
             Case 1
                 OnDemand.PrintDoc(-1, 0, PrintDocument1.PrinterSettings.PrinterName, -1, 1, 3, 0.5, 0.5, 0.5, 0.5, 0)
-                ' CurrentPage is moved first and moved back when SetDocCurrentPage returns
-                ' non-zero, so at the first or last page it stays equal to the page the control
-                ' shows.
-                Me.CurrentPage -= 1
-                ret = OnDemand.SetDocCurrentPage(Me.CurrentPage)
-                If ret <> 0 Then
-                    Me.CurrentPage += 1
-                End If
             Case 2
                 Me.CurrentPage -= 1
                 ret = OnDemand.SetDocCurrentPage(Me.CurrentPage)
@@ -588,11 +580,14 @@ End Sub
             MsgBox(ondemandarray(pos))
         Next
         Dim dt As DataTable = New DataTable
+        For fieldpos = 0 To xnumfields - 1
+            dt.Columns.Add()
+        Next
         Dim rows As DataRowCollection = dt.Rows
-        Dim arr(xnumfields) As Object
+        Dim arr(xnumfields - 1) As Object
 
-        For pos = 0 To xnumdocs
-            For fieldpos = 0 To xnumfields
+        For pos = 0 To xnumdocs - 1
+            For fieldpos = 0 To xnumfields - 1
                 ret = OnDemand.GetDocDisplayValue(pos, fieldpos, e)
                 If ret = 0 Then
                     arr(fieldpos) = e
