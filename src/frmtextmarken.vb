@@ -371,6 +371,7 @@ Public Class frmtextmarken
 
             Catch ex As Exception
                 MyMsg.show_standardmessage(717, MsgBoxStyle.Critical)
+                conn.Close()
                 Return False
             End Try
             cb = Nothing
