@@ -25,8 +25,11 @@ Partial Public Class frmDomainIDVMakros
         ' just this client's rows.
         Me.SqlDataAdapter1.SelectCommand.Parameters.Clear()
         Me.SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
-        Me.SqlDataAdapter1.Fill(DataSet1)
-        Me.SqlConnection1.Close()
+        Try
+            Me.SqlDataAdapter1.Fill(DataSet1)
+        Finally
+            Me.SqlConnection1.Close()
+        End Try
 
         Me.DomainList.DataSource = DataSet1
         ' Matches the "Table" to "idv_makros" mapping, so the grid binds to the filled table.

@@ -22,8 +22,11 @@ Public Class frmDomainAnwendung
         Me.SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
 
         ' Daten holen
-        Me.SqlDataAdapter1.Fill(Me.DataSet1)
-        Me.SqlConnection1.Close()
+        Try
+            Me.SqlDataAdapter1.Fill(Me.DataSet1)
+        Finally
+            Me.SqlConnection1.Close()
+        End Try
 
         ' Datenquelle aufbauen
         Me.DomainList.DataSource = Me.DataSet1

@@ -30,8 +30,11 @@ Public Class frmDomainAuswertungen
         ' only that client's reports.
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
-        SqlDataAdapter1.Fill(DataSet1)
-        SqlConnection1.Close()
+        Try
+            SqlDataAdapter1.Fill(DataSet1)
+        Finally
+            SqlConnection1.Close()
+        End Try
 
         DomainList.DataSource = DataSet1
         DomainList.DataMember = TableName

@@ -19,8 +19,11 @@ Public Class frmDomainAuswertungsgruppe
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
 
-        SqlDataAdapter1.Fill(DataSet1)
-        SqlConnection1.Close()
+        Try
+            SqlDataAdapter1.Fill(DataSet1)
+        Finally
+            SqlConnection1.Close()
+        End Try
         DomainList.DataSource = DataSet1
         ' Fill names the table through the adapter mapping, so TableName must stay "reportgruppe"
         ' for the grid to bind.

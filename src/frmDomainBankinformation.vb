@@ -15,8 +15,11 @@ Public Class frmDomainBankinformation
         ' one client filter.
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
-        SqlDataAdapter1.Fill(DataSet1)
-        SqlConnection1.Close()
+        Try
+            SqlDataAdapter1.Fill(DataSet1)
+        Finally
+            SqlConnection1.Close()
+        End Try
         DomainList.DataSource = DataSet1
         ' Must match the adapter's table mapping name, or the grid binds to no table.
         DomainList.DataMember = TableName

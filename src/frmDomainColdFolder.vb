@@ -23,8 +23,11 @@ Public Class frmDomainColdFolder
         Me.SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
 
         ' Datenbanktabelle in Dataset eintragen
-        Me.SqlDataAdapter1.Fill(Me.DataSet1)
-        Me.SqlConnection1.Close()
+        Try
+            Me.SqlDataAdapter1.Fill(Me.DataSet1)
+        Finally
+            Me.SqlConnection1.Close()
+        End Try
 
         ' Dataset Daten an Grid übergeben
         Me.DomainList.DataSource = Me.DataSet1

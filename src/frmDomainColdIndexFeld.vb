@@ -18,8 +18,11 @@ Partial Public Class frmDomainColdIndexFeld
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
 
-        SqlDataAdapter1.Fill(DataSet1)
-        SqlConnection1.Close()
+        Try
+            SqlDataAdapter1.Fill(DataSet1)
+        Finally
+            SqlConnection1.Close()
+        End Try
 
         Me.DomainList.DataSource = Me.DataSet1
         Me.DomainList.DataMember = TableName

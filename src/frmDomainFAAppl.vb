@@ -25,7 +25,11 @@ Public Class frmDomainFAAppl
 
         Me.SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
 
-        Me.SqlDataAdapter1.Fill(Me.DataSet1)
+        Try
+            Me.SqlDataAdapter1.Fill(Me.DataSet1)
+        Finally
+            Me.SqlConnection1.Close()
+        End Try
         Me.DomainList.DataSource = Me.DataSet1
         Me.DomainList.DataMember = Me.TableName
 

@@ -23,8 +23,11 @@ Public Class frmDomainFunktion
         Me.SqlDataAdapter1.SelectCommand.Parameters.Clear()
         Me.SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
 
-        Me.SqlDataAdapter1.Fill(Me.DataSet1)
-        Me.SqlConnection1.Close()
+        Try
+            Me.SqlDataAdapter1.Fill(Me.DataSet1)
+        Finally
+            Me.SqlConnection1.Close()
+        End Try
         Me.DomainList.DataSource = Me.DataSet1
         ' Must match the table mapping name "funktion".
         Me.DomainList.DataMember = Me.TableName

@@ -17,8 +17,11 @@ Public Class frmDomainFunktionsgruppe
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
 
-        SqlDataAdapter1.Fill(DataSet1)
-        SqlConnection1.Close()
+        Try
+            SqlDataAdapter1.Fill(DataSet1)
+        Finally
+            SqlConnection1.Close()
+        End Try
 
         DomainList.DataSource = DataSet1
         DomainList.DataMember = TableName

@@ -27,8 +27,11 @@ Public Class frmDomainKeyTabelle
 
         SqlConnection1.Open()
 
-        SqlDataAdapter1.Fill(DataSet1)
-        SqlConnection1.Close()
+        Try
+            SqlDataAdapter1.Fill(DataSet1)
+        Finally
+            SqlConnection1.Close()
+        End Try
         DomainList.DataSource = DataSet1
         ' Must equal the adapter's table mapping name, or Fill and the grid address different
         ' tables.

@@ -17,8 +17,11 @@ Public Class frmDomainMailtexte
         ' only @mandantnr and returns just this client's mail texts.
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
-        SqlDataAdapter1.Fill(DataSet1)
-        SqlConnection1.Close()
+        Try
+            SqlDataAdapter1.Fill(DataSet1)
+        Finally
+            SqlConnection1.Close()
+        End Try
         Me.DomainList.DataSource = DataSet1
         ' Must match the table mapping name "mailtexte", or the grid shows nothing.
         Me.DomainList.DataMember = Me.TableName

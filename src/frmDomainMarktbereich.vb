@@ -22,8 +22,11 @@ Public Class frmDomainMarktbereich
 		' adding a second @mandantnr. Only the current client's rows are loaded.
 		SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
 		' ...und Daten auslesen.
-		SqlDataAdapter1.Fill(DataSet1)
-		SqlConnection1.Close()
+		Try
+			SqlDataAdapter1.Fill(DataSet1)
+		Finally
+			SqlConnection1.Close()
+		End Try
 
 		DomainList.DataSource = DataSet1
 		' This must match the "marktbereich" table mapping that Fill creates.

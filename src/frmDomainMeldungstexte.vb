@@ -15,8 +15,11 @@ Public Class frmDomainMeldungstexte
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
 
-        SqlDataAdapter1.Fill(DataSet1)
-        SqlConnection1.Close()
+        Try
+            SqlDataAdapter1.Fill(DataSet1)
+        Finally
+            SqlConnection1.Close()
+        End Try
 
         DomainList.DataSource = DataSet1
         ' Fill names the table "meldungstexte" through the adapter's table mapping, so this member

@@ -29,8 +29,11 @@ Public Class frmDomainObjektbezeichnung
         Me.SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
 
 
-        Me.SqlDataAdapter1.Fill(Me.DataSet1)
-        Me.SqlConnection1.Close()
+        Try
+            Me.SqlDataAdapter1.Fill(Me.DataSet1)
+        Finally
+            Me.SqlConnection1.Close()
+        End Try
         Me.DomainList.DataSource = Me.DataSet1
         Me.DomainList.DataMember = Me.TableName
         Me.SpaltenTitel_Aktualisieren(Me.DataSet1)

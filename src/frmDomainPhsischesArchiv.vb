@@ -26,8 +26,11 @@ Public Class frmDomainPhsischesArchiv
         Me.SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
 
         '' Fill Data
-        Me.SqlDataAdapter1.Fill(Me.DataSet1)
-        Me.SqlConnection1.Close()
+        Try
+            Me.SqlDataAdapter1.Fill(Me.DataSet1)
+        Finally
+            Me.SqlConnection1.Close()
+        End Try
 
         ''## Bind Data to Grid
         Me.DomainList.DataSource = Me.DataSet1

@@ -32,8 +32,11 @@ Public Class frmDomainSQLQueries
         ' so it is replaced by one holding MandantNr, which limits the list to the current client.
         Me.SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
         '
-        Me.SqlDataAdapter1.Fill(Me.DataSet1)
-        Me.SqlConnection1.Close()
+        Try
+            Me.SqlDataAdapter1.Fill(Me.DataSet1)
+        Finally
+            Me.SqlConnection1.Close()
+        End Try
         '
         Me.DomainList.DataSource = Me.DataSet1
         ' Must match the table mapping name "sqlqueries", or the grid shows nothing.

@@ -26,7 +26,11 @@ Public Class frmDomainSpalten
         Me.SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
 
         ' Grid mit Daten füllen
-        Me.SqlDataAdapter1.Fill(Me.DataSet1)
+        Try
+            Me.SqlDataAdapter1.Fill(Me.DataSet1)
+        Finally
+            Me.SqlConnection1.Close()
+        End Try
 
 
         '-------------------------------------------+

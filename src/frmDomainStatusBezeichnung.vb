@@ -25,8 +25,11 @@ Public Class frmDomainStatusBezeichnung
 
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
 
-        SqlDataAdapter1.Fill(DataSet1)
-        SqlConnection1.Close()
+        Try
+            SqlDataAdapter1.Fill(DataSet1)
+        Finally
+            SqlConnection1.Close()
+        End Try
 
         DomainList.DataSource = DataSet1
         DomainList.DataMember = TableName

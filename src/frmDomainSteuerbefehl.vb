@@ -18,8 +18,11 @@ Public Class frmDomainSteuerbefehl
 
         ' The "Table" mapping puts the rows into "Steuerbefehle", which must match TableName for
         ' the grid's DataMember.
-        SqlDataAdapter1.Fill(DataSet1)
-        SqlConnection1.Close()
+        Try
+            SqlDataAdapter1.Fill(DataSet1)
+        Finally
+            SqlConnection1.Close()
+        End Try
 
         DomainList.DataSource = DataSet1
         DomainList.DataMember = TableName

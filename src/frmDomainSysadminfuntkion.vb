@@ -25,8 +25,11 @@ Partial Public Class frmDomainSysadminfuntkion
         ' 1. Domain in der Editor(Domain) - Box einlesen
         ' ------------------------------------------------
         SqlConnection1.Open()
-        SqlDataAdapter1.Fill(DataSet1)
-        SqlConnection1.Close()
+        Try
+            SqlDataAdapter1.Fill(DataSet1)
+        Finally
+            SqlConnection1.Close()
+        End Try
         DomainList.DataSource = DataSet1
         DomainList.DataMember = TableName
 

@@ -30,8 +30,11 @@ Public Class frmDomainZuordnungen
 
         Me.SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", ElneVex.Globals.MandantNr)
 
-        Me.SqlDataAdapter1.Fill(Me.DataSet1)
-        Me.SqlConnection1.Close()
+        Try
+            Me.SqlDataAdapter1.Fill(Me.DataSet1)
+        Finally
+            Me.SqlConnection1.Close()
+        End Try
         Me.DomainList.DataSource = Me.DataSet1
         Me.DomainList.DataMember = Me.TableName
         Me.SpaltenTitel_Aktualisieren(Me.DataSet1)
