@@ -109,17 +109,19 @@ Public Class frmcoldviewer
             cmd.Parameters.Add(New SqlClient.SqlParameter("@dokumentid", SqlDbType.VarChar, 255, ParameterDirection.Input, True, 10, Nothing, "", DataRowVersion.Proposed, DokumentId))
             da.Fill(dt)
             ' A Colddokumentid set from outside wins; only when it is empty is the second column
-            ' of the first row used. The folder always comes from the first column.
-            If Colddokumentid = "" Then
+            ' of the first row used. The folder comes from the first column.
+            If Colddokumentid = "" AndAlso dt.Rows.Count > 0 Then
                 m_colddokumentid = dt.Rows(0).Item(1)
             Else
                 m_colddokumentid = Colddokumentid
             End If
 
-            m_coldfolder = dt.Rows(0).Item(0)
+            If dt.Rows.Count > 0 Then
+                m_coldfolder = dt.Rows(0).Item(0)
+            End If
         Catch ex As Exception
-            ' An empty result makes Rows(0) throw; it is rethrown with the procedure name, and the
-            ' original stays as the inner exception.
+            ' An error is rethrown with the procedure name, and the original stays as the inner
+            ' exception.
             Throw New Exception("Get_Cold_Folder :" + cmd.CommandText + "::Error occured." + ex.Message, ex)
         Finally
             cmd.Dispose()
@@ -139,7 +141,9 @@ Public Class frmcoldviewer
             cmd.Connection = conn.scoDBConnection
             cmd.Parameters.Add(New SqlClient.SqlParameter("@dokumenttyp", SqlDbType.VarChar, 255, ParameterDirection.Input, True, 10, Nothing, "", DataRowVersion.Proposed, Dokumenttyp))
             da.Fill(dt)
-            m_coldfolder = dt.Rows(0).Item(0)
+            If dt.Rows.Count > 0 Then
+                m_coldfolder = dt.Rows(0).Item(0)
+            End If
 
         Catch ex As Exception
             Throw New Exception("Get_Cold_Folder :" + cmd.CommandText + "::Error occured." + ex.Message, ex)
