@@ -65,6 +65,34 @@ Public Class BlTests
     End Sub
 
     <Fact>
+    Public Sub Periodic_delivery_that_started_in_the_past_is_saved_with_a_new_end()
+        ' A monthly delivery that began a month ago; the user only moves its end, in the dossier's parameters.
+        TestDb.Scalar("insert into edex_bl_periodische_auslieferung (nrpar00, auftragsdatum, intervall, intervall1, periodizitaet, " &
+                      "erstmals_am, ende, naechstes_ereignis, aktiv) values (@p0, @p1, 2, 1, 'monatlich', @p1, @p2, @p3, 1)",
+                      m_Partner, Today.AddMonths(-1), Today.AddYears(1), Today.AddDays(1))
+        Dim dossier As New frmBLDossier
+        Dim ende As Date
+        Try
+            dossier.NRPar00 = m_Partner
+            Ui.Open(dossier)
+            Ui.Dialog = Sub(d)
+                            Dim f = CType(d, frmblkundenparameter)
+                            ende = f.dtgueltigbis.Value.AddYears(1)
+                            f.dtgueltigbis.Value = ende
+                            Ui.Press(f.ToolBar1, 1)
+                            Ui.Press(f.ToolBar1, 0)
+                        End Sub
+            Ui.Press(dossier.ToolBar1, 2)
+            Assert.Empty(Ui.Boxes)
+            Assert.Equal(ende.Date, CDate(TestDb.Scalar("select ende from edex_bl_periodische_auslieferung where nrpar00 = @p0", m_Partner)).Date)
+        Finally
+            dossier.Close()
+            TestDb.Scalar("delete from edex_bl_periodische_auslieferung where nrpar00 = @p0; " &
+                          "update blkunde set bl_periodische_auslieferung = 0 where nrpar00 = @p0", m_Partner)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Delivery_is_created_for_a_partner_and_marked_printed()
         Dim dossier As New frmBLDossier
         Dim liste As New frmBLAuslieferungen
