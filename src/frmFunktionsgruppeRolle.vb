@@ -57,12 +57,12 @@ Public Class frmFunktionsgruppeRolle
         Try
 
             ' The clear comes before the fill so rows are not appended to the previous selection's
-            ' rows. If the fill fails, the list stays empty.
+            ' rows. If the fill fails, the error is shown and the list stays empty.
             DataSet3.Clear()
             SqlDataAdapter3.Fill(DataSet3)
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
         TBBottom.DataSource = DataSet3

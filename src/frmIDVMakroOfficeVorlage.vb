@@ -76,7 +76,7 @@ Public Class frmIDVMakroOfficeVorlage
             DataSet3.Clear()
             SqlDataAdapter3.Fill(DataSet3)
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
         ' Untere Tabelle 

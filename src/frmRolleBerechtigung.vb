@@ -90,7 +90,7 @@ Public Class frmRolleBerechtigung
             DataSet3.Clear()
             SqlDataAdapter3.Fill(DataSet3)
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
 

@@ -660,10 +660,11 @@ Partial Public Class frmRolleDokumentTyp
 		Try
 
 			' Clearing first stops links of the previous row from staying visible. A failed
-			' fill is ignored and leaves the grid empty.
+			' fill is shown and leaves the grid empty.
 			DataSet3.Clear()
 			SqlDataAdapter3.Fill(DataSet3)
 		Catch ex As Exception
+			MsgBox(ex.Message)
 		End Try
 
 		TBBottom.DataSource = DataSet3
