@@ -156,8 +156,14 @@ Public Class frmFunktionsgruppeRolle
             Mapping1.iFunktionsgrupperollenr = myKeyInt
             Mapping1.cpMainConnectionProvider = conn
             conn.OpenConnection()
-            Mapping1.Insert()
-            conn.CloseConnection(True)
+            Try
+                Mapping1.Insert()
+            Catch
+                Mapping1.Dispose()
+                Throw
+            Finally
+                conn.CloseConnection(True)
+            End Try
         Next i
         Mapping1.Dispose()
 
