@@ -20,16 +20,11 @@ Partial Public Class frmDomainIDVMakros
 
         Dim DB As New EDOKA.DB_Connection
         Me.SqlConnection1.ConnectionString = sConnectionString
-        Me.SqlConnection1.Open()
         ' Drops the return-value parameter so the select procedure gets only @mandantnr and loads
         ' just this client's rows.
         Me.SqlDataAdapter1.SelectCommand.Parameters.Clear()
         Me.SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
-        Try
-            Me.SqlDataAdapter1.Fill(DataSet1)
-        Finally
-            Me.SqlConnection1.Close()
-        End Try
+        Me.SqlDataAdapter1.Fill(DataSet1)
 
         Me.DomainList.DataSource = DataSet1
         ' Matches the "Table" to "idv_makros" mapping, so the grid binds to the filled table.

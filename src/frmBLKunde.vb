@@ -8,16 +8,11 @@ Public Class frmBLKunde
         ' The connection string is set here at run time, replacing the one set when the form is
         ' built.
         SqlConnection1.ConnectionString = sConnectionString
-        SqlConnection1.Open()
         ' Clear first so the select procedure gets exactly one @mandantnr, carrying the current
         ' client's value.
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
-        Try
-            SqlDataAdapter1.Fill(DataSet1)
-        Finally
-            SqlConnection1.Close()
-        End Try
+        SqlDataAdapter1.Fill(DataSet1)
         DomainList.DataSource = DataSet1.Tables(0)
         DomainList.DataMember = TableName
         SpaltenTitel_Aktualisieren(DataSet1)

@@ -18,16 +18,11 @@ Partial Public Class frmBLKundeVIP
         Dim cConn As EDOKA.DB_Connection
         cConn = New EDOKA.DB_Connection
         SqlConnection1.ConnectionString = Globals.sConnectionString
-        SqlConnection1.Open()
         ' Clearing drops the designer's parameters, so only the client institution filter is
         ' passed.
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
-        Try
-            SqlDataAdapter1.Fill(Me.DataSet1)
-        Finally
-            SqlConnection1.Close()
-        End Try
+        SqlDataAdapter1.Fill(Me.DataSet1)
         Me.DomainList.DataSource = Me.DataSet1.Tables(0)
         Me.DomainList.DataMember = TableName
         SpaltenTitel_Aktualisieren(Me.DataSet1)

@@ -154,7 +154,6 @@ Public Class frmBLParameter
         ' The connection string set in the designer is replaced before the connection is opened.
         SqlConnection1.ConnectionString = sConnectionString
 
-        SqlConnection1.Open()
         ' The designer parameters are dropped. The current client number is then passed as a plain
         ' value, not taken from a row column.
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
@@ -162,11 +161,7 @@ Public Class frmBLParameter
 
         ' The adapter's table mapping renames "Table" to "funktionsgruppe". That is the name
         ' DataMember uses below.
-        Try
-            SqlDataAdapter1.Fill(DataSet1)
-        Finally
-            SqlConnection1.Close()
-        End Try
+        SqlDataAdapter1.Fill(DataSet1)
 
 
         DomainList.DataSource = DataSet1

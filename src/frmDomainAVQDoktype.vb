@@ -13,17 +13,12 @@ Partial Public Class frmDomainAVQDoktype
         ' Daten einlesen
         Dim c As New EDOKA.DB_Connection
         SqlConnection1.ConnectionString = Globals.sConnectionString
-        SqlConnection1.Open()
 
         ' The designer parameters, including the column-bound @mandantnr, are replaced so the
         ' select gets a fixed client number.
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
-        Try
-            SqlDataAdapter1.Fill(DataSet1)
-        Finally
-            SqlConnection1.Close()
-        End Try
+        SqlDataAdapter1.Fill(DataSet1)
 
         DomainList.DataSource = DataSet1
         DomainList.DataMember = TableName

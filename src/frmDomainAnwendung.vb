@@ -13,7 +13,6 @@ Public Class frmDomainAnwendung
 
         ' DB-Connection
         Me.SqlConnection1.ConnectionString = sConnectionString
-        Me.SqlConnection1.Open()
 
         ' SelectCommand
         Me.SqlDataAdapter1.SelectCommand.Parameters.Clear()
@@ -22,11 +21,7 @@ Public Class frmDomainAnwendung
         Me.SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
 
         ' Daten holen
-        Try
-            Me.SqlDataAdapter1.Fill(Me.DataSet1)
-        Finally
-            Me.SqlConnection1.Close()
-        End Try
+        Me.SqlDataAdapter1.Fill(Me.DataSet1)
 
         ' Datenquelle aufbauen
         Me.DomainList.DataSource = Me.DataSet1

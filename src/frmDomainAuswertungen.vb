@@ -23,18 +23,13 @@ Public Class frmDomainAuswertungen
         db = New DB_Connection
 
         SqlConnection1.ConnectionString = sConnectionString
-        ' Opening the connection here means Fill and Update leave it open.
-        SqlConnection1.Open()
+        ' Fill and Update open the connection and close it again.
 
         ' The designer's parameters are replaced by the current client number, so the select loads
         ' only that client's reports.
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
-        Try
-            SqlDataAdapter1.Fill(DataSet1)
-        Finally
-            SqlConnection1.Close()
-        End Try
+        SqlDataAdapter1.Fill(DataSet1)
 
         DomainList.DataSource = DataSet1
         DomainList.DataMember = TableName

@@ -13,17 +13,12 @@ Public Class frmDomainAuswertungsgruppe
 
         SqlConnection1.ConnectionString = Globals.sConnectionString
 
-        SqlConnection1.Open()
         ' The designer parameter is replaced by one carrying the current client unit, so only that
         ' unit's groups are loaded.
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
 
-        Try
-            SqlDataAdapter1.Fill(DataSet1)
-        Finally
-            SqlConnection1.Close()
-        End Try
+        SqlDataAdapter1.Fill(DataSet1)
         DomainList.DataSource = DataSet1
         ' Fill names the table through the adapter mapping, so TableName must stay "reportgruppe"
         ' for the grid to bind.

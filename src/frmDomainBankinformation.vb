@@ -10,16 +10,11 @@ Public Class frmDomainBankinformation
         TableName = "bankinformation"
 
         SqlConnection1.ConnectionString = sConnectionString
-        SqlConnection1.Open()
         ' Clearing drops the designer's @RETURN_VALUE and any earlier @mandantnr, leaving exactly
         ' one client filter.
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
-        Try
-            SqlDataAdapter1.Fill(DataSet1)
-        Finally
-            SqlConnection1.Close()
-        End Try
+        SqlDataAdapter1.Fill(DataSet1)
         DomainList.DataSource = DataSet1
         ' Must match the adapter's table mapping name, or the grid binds to no table.
         DomainList.DataMember = TableName

@@ -15,7 +15,6 @@ Public Class frmDomainColdFolder
         Me.SqlConnection1.ConnectionString = sConnectionString
 
         ' Verbindung öffnen
-        Me.SqlConnection1.Open()
 
         ' Clearing drops the designer's @RETURN_VALUE parameter, so @mandantnr is the only one
         ' sent and the grid holds only this client's folders.
@@ -23,11 +22,7 @@ Public Class frmDomainColdFolder
         Me.SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
 
         ' Datenbanktabelle in Dataset eintragen
-        Try
-            Me.SqlDataAdapter1.Fill(Me.DataSet1)
-        Finally
-            Me.SqlConnection1.Close()
-        End Try
+        Me.SqlDataAdapter1.Fill(Me.DataSet1)
 
         ' Dataset Daten an Grid übergeben
         Me.DomainList.DataSource = Me.DataSet1

@@ -11,18 +11,13 @@ Partial Public Class frmDomainColdIndexFeld
         Dim connection As New ElneVex.EDOKA.DB_Connection()
 
         SqlConnection1.ConnectionString = sConnectionString
-        SqlConnection1.Open()
 
         ' Clears the designer's parameters so @mandantnr is not added twice; only the client
         ' number is sent.
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
 
-        Try
-            SqlDataAdapter1.Fill(DataSet1)
-        Finally
-            SqlConnection1.Close()
-        End Try
+        SqlDataAdapter1.Fill(DataSet1)
 
         Me.DomainList.DataSource = Me.DataSet1
         Me.DomainList.DataMember = TableName

@@ -14,10 +14,9 @@ Public Class frmDomainFAAppl
         Me.TableName = "fa_appl"
 
         Dim conn As ElneVex.EDOKA.DB_Connection = New ElneVex.EDOKA.DB_Connection
-        ' This replaces the designer's connection string. The connection is opened here and left
-        ' open, so Fill and the later Update find it open and do not close it.
+        ' This replaces the designer's connection string. Fill and the later Update open the
+        ' connection and close it again.
         Me.SqlConnection1.ConnectionString = Globals.sConnectionString
-        Me.SqlConnection1.Open()
 
         ' The designer already put @RETURN_VALUE and @mandantnr on this command; clearing them
         ' first stops a second @mandantnr being added and leaves only the client number set here.
@@ -25,11 +24,7 @@ Public Class frmDomainFAAppl
 
         Me.SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
 
-        Try
-            Me.SqlDataAdapter1.Fill(Me.DataSet1)
-        Finally
-            Me.SqlConnection1.Close()
-        End Try
+        Me.SqlDataAdapter1.Fill(Me.DataSet1)
         Me.DomainList.DataSource = Me.DataSet1
         Me.DomainList.DataMember = Me.TableName
 

@@ -17,7 +17,6 @@ Public Class frmDomainFeldtyp
         TableName = "Feldtyp"
         Dim oConnection = New DB_Connection
         SqlConnection1.ConnectionString = sConnectionString
-        SqlConnection1.Open()
         ' Clears the designer's @RETURN_VALUE and @mandantnr parameters so that adding @mandantnr
         ' again does not create a duplicate.
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
@@ -102,10 +101,6 @@ Public Class frmDomainFeldtyp
                     e.Cancel = True
             End Select
         End If
-    End Sub
-
-    Private Sub frmDomainFeldtyp_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
-        SqlConnection1.Close()
     End Sub
 
 End Class

@@ -16,18 +16,13 @@ Public Class frmDomainFunktion
 
         Me.TableName = "funktion"
         Me.SqlConnection1.ConnectionString = Globals.sConnectionString
-        Me.SqlConnection1.Open()
 
         ' Clearing drops the designer's return-value parameter, so the select procedure receives
         ' only the current client number.
         Me.SqlDataAdapter1.SelectCommand.Parameters.Clear()
         Me.SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
 
-        Try
-            Me.SqlDataAdapter1.Fill(Me.DataSet1)
-        Finally
-            Me.SqlConnection1.Close()
-        End Try
+        Me.SqlDataAdapter1.Fill(Me.DataSet1)
         Me.DomainList.DataSource = Me.DataSet1
         ' Must match the table mapping name "funktion".
         Me.DomainList.DataMember = Me.TableName

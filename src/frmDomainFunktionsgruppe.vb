@@ -10,18 +10,13 @@ Public Class frmDomainFunktionsgruppe
 
         ' Replaces the designer's connection string before opening.
         SqlConnection1.ConnectionString = sConnectionString
-        SqlConnection1.Open()
 
         ' Clearing drops the designer's parameters, including the return value, so the select runs
         ' with @mandantnr alone and loads only this client's groups.
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
 
-        Try
-            SqlDataAdapter1.Fill(DataSet1)
-        Finally
-            SqlConnection1.Close()
-        End Try
+        SqlDataAdapter1.Fill(DataSet1)
 
         DomainList.DataSource = DataSet1
         DomainList.DataMember = TableName

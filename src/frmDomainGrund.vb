@@ -12,8 +12,7 @@ Partial Public Class frmDomainGrund
 
         SqlConnection1.ConnectionString = Globals.sConnectionString
 
-        ' Fill leaves an already open connection open, so it stays open after loading.
-        SqlConnection1.Open()
+        ' Fill opens the connection and closes it again after loading.
 
         '****************************Daten mit Adapter laden
 
@@ -25,11 +24,7 @@ Partial Public Class frmDomainGrund
         ' loaded.
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
         ' *********************************************************************
-        Try
-            SqlDataAdapter1.Fill(DataSet1)
-        Finally
-            SqlConnection1.Close()
-        End Try
+        SqlDataAdapter1.Fill(DataSet1)
 
         DomainList.DataSource = DataSet1
         ' The adapter maps the result table to "Grund".

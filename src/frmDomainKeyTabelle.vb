@@ -22,16 +22,10 @@ Public Class frmDomainKeyTabelle
         Dim DB As New EDOKA.DB_Connection
 
 
-        ' Replaces the designer connection string at runtime; this must happen before Open.
+        ' Replaces the designer connection string at runtime; this must happen before Fill.
         SqlConnection1.ConnectionString = Globals.sConnectionString
 
-        SqlConnection1.Open()
-
-        Try
-            SqlDataAdapter1.Fill(DataSet1)
-        Finally
-            SqlConnection1.Close()
-        End Try
+        SqlDataAdapter1.Fill(DataSet1)
         DomainList.DataSource = DataSet1
         ' Must equal the adapter's table mapping name, or Fill and the grid address different
         ' tables.

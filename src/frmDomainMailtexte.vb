@@ -12,16 +12,11 @@ Public Class frmDomainMailtexte
         ' This replaces the designer's connection string; all four adapter commands use this
         ' connection.
         SqlConnection1.ConnectionString = Globals.sConnectionString
-        SqlConnection1.Open()
         ' Clearing drops the designer's return-value parameter, so the select procedure receives
         ' only @mandantnr and returns just this client's mail texts.
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
-        Try
-            SqlDataAdapter1.Fill(DataSet1)
-        Finally
-            SqlConnection1.Close()
-        End Try
+        SqlDataAdapter1.Fill(DataSet1)
         Me.DomainList.DataSource = DataSet1
         ' Must match the table mapping name "mailtexte", or the grid shows nothing.
         Me.DomainList.DataMember = Me.TableName

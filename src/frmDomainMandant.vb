@@ -7,14 +7,9 @@ Public Class frmDomainMandant
 
         TableName = "Mandant"
         Dim oDBConnection As New DB_Connection
-        ' Replaces the designer's connection string and must be set before Open.
+        ' Replaces the designer's connection string and must be set before Fill.
         SqlConnection1.ConnectionString = sConnectionString
-        SqlConnection1.Open()
-        Try
-            SqlDataAdapter1.Fill(DataSet1)
-        Finally
-            SqlConnection1.Close()
-        End Try
+        SqlDataAdapter1.Fill(DataSet1)
         DomainList.DataSource = DataSet1
         DomainList.DataMember = TableName
         'Titeldefinition Zuordnungstabelle--

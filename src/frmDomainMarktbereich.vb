@@ -14,7 +14,6 @@ Public Class frmDomainMarktbereich
 		TableName = "marktbereich"
 		Dim dbCon As New ElneVex.EDOKA.DB_Connection
 		SqlConnection1.ConnectionString = sConnectionString
-		SqlConnection1.Open()
 
 		' SQL-Syntax setzen...
 		SqlDataAdapter1.SelectCommand.Parameters.Clear()
@@ -22,11 +21,7 @@ Public Class frmDomainMarktbereich
 		' adding a second @mandantnr. Only the current client's rows are loaded.
 		SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
 		' ...und Daten auslesen.
-		Try
-			SqlDataAdapter1.Fill(DataSet1)
-		Finally
-			SqlConnection1.Close()
-		End Try
+		SqlDataAdapter1.Fill(DataSet1)
 
 		DomainList.DataSource = DataSet1
 		' This must match the "marktbereich" table mapping that Fill creates.

@@ -8,18 +8,13 @@ Public Class frmDomainMeldungstexte
         Dim conAP As New EDOKA.DB_Connection
 
         SqlConnection1.ConnectionString = sConnectionString
-        SqlConnection1.Open()
 
         ' Clearing drops the designer's return-value parameter; only this client's texts are
         ' loaded.
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
 
-        Try
-            SqlDataAdapter1.Fill(DataSet1)
-        Finally
-            SqlConnection1.Close()
-        End Try
+        SqlDataAdapter1.Fill(DataSet1)
 
         DomainList.DataSource = DataSet1
         ' Fill names the table "meldungstexte" through the adapter's table mapping, so this member

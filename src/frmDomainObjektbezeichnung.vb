@@ -21,7 +21,6 @@ Public Class frmDomainObjektbezeichnung
 
         ' The global connection string replaces the one set in the designer.
         Me.SqlConnection1.ConnectionString = Globals.sConnectionString
-        Me.SqlConnection1.Open()
 
         ' Clearing removes the designer's parameters, including @RETURN_VALUE, so @mandantnr is
         ' sent only once and the grid holds only the current client's rows.
@@ -29,11 +28,7 @@ Public Class frmDomainObjektbezeichnung
         Me.SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
 
 
-        Try
-            Me.SqlDataAdapter1.Fill(Me.DataSet1)
-        Finally
-            Me.SqlConnection1.Close()
-        End Try
+        Me.SqlDataAdapter1.Fill(Me.DataSet1)
         Me.DomainList.DataSource = Me.DataSet1
         Me.DomainList.DataMember = Me.TableName
         Me.SpaltenTitel_Aktualisieren(Me.DataSet1)

@@ -14,11 +14,9 @@ Public Class frmDomainPhsischesArchiv
         '' Open DB Connection 
         Dim edoka_dbc = New DB_Connection
 
-        ' Must be set before Open so the global connection string is used.
+        ' Must be set before Fill so the global connection string is used.
         Me.SqlConnection1.ConnectionString = Globals.sConnectionString
 
-
-        Me.SqlConnection1.Open()
 
         ' Replaces the designer parameters so the select procedure receives only the current
         ' client number.
@@ -26,11 +24,7 @@ Public Class frmDomainPhsischesArchiv
         Me.SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
 
         '' Fill Data
-        Try
-            Me.SqlDataAdapter1.Fill(Me.DataSet1)
-        Finally
-            Me.SqlConnection1.Close()
-        End Try
+        Me.SqlDataAdapter1.Fill(Me.DataSet1)
 
         ''## Bind Data to Grid
         Me.DomainList.DataSource = Me.DataSet1

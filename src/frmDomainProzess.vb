@@ -15,17 +15,12 @@ Partial Public Class frmDomainProzess
         Dim DB As New EDOKA.DB_Connection
 
         SqlConnection1.ConnectionString = Globals.sConnectionString
-        SqlConnection1.Open()
 
         ' Clear also drops the designer's @RETURN_VALUE, so only the client filter is passed.
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
 
-        Try
-            SqlDataAdapter1.Fill(DataSet1)
-        Finally
-            SqlConnection1.Close()
-        End Try
+        SqlDataAdapter1.Fill(DataSet1)
 
         DomainList.DataSource = DataSet1
         DomainList.DataMember = TableName

@@ -23,7 +23,6 @@ Public Class frmDomainSQLQueries
         ' Verbindung öffnen
         '
         Me.SqlConnection1.ConnectionString = sConnectionString
-        Me.SqlConnection1.Open()
         '
         ' falls Mandant gewählt, nur die entsp. Teilnehmer anzeigen
         '
@@ -32,11 +31,7 @@ Public Class frmDomainSQLQueries
         ' so it is replaced by one holding MandantNr, which limits the list to the current client.
         Me.SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
         '
-        Try
-            Me.SqlDataAdapter1.Fill(Me.DataSet1)
-        Finally
-            Me.SqlConnection1.Close()
-        End Try
+        Me.SqlDataAdapter1.Fill(Me.DataSet1)
         '
         Me.DomainList.DataSource = Me.DataSet1
         ' Must match the table mapping name "sqlqueries", or the grid shows nothing.

@@ -17,7 +17,6 @@ Public Class frmDomainSpalten
         ' über den Zweck dieses Aufrufes wird die Verbindung bestimmt
         Dim DBCon As New EDOKA.DB_Connection
         Me.SqlConnection1.ConnectionString = sConnectionString
-        Me.SqlConnection1.Open()
 
         ' Interne Parameter ergänzen
         Me.SqlDataAdapter1.SelectCommand.Parameters.Clear()
@@ -26,11 +25,7 @@ Public Class frmDomainSpalten
         Me.SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
 
         ' Grid mit Daten füllen
-        Try
-            Me.SqlDataAdapter1.Fill(Me.DataSet1)
-        Finally
-            Me.SqlConnection1.Close()
-        End Try
+        Me.SqlDataAdapter1.Fill(Me.DataSet1)
 
 
         '-------------------------------------------+

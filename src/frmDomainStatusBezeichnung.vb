@@ -17,7 +17,6 @@ Public Class frmDomainStatusBezeichnung
         Dim DBC As New EDOKA.DB_Connection
 
         SqlConnection1.ConnectionString = Globals.sConnectionString
-        SqlConnection1.Open()
 
         ' Replaces the designer's return-value parameter, so the select procedure receives only
         ' the current client number.
@@ -25,11 +24,7 @@ Public Class frmDomainStatusBezeichnung
 
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
 
-        Try
-            SqlDataAdapter1.Fill(DataSet1)
-        Finally
-            SqlConnection1.Close()
-        End Try
+        SqlDataAdapter1.Fill(DataSet1)
 
         DomainList.DataSource = DataSet1
         DomainList.DataMember = TableName

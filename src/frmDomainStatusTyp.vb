@@ -11,18 +11,13 @@ Partial Public Class frmDomainStatusTyp
 
         Dim c As New DB_Connection 'DB-Connection-Klasse fr DB-Funktionalitt
         SqlConnection1.ConnectionString = Globals.sConnectionString
-        SqlConnection1.Open()
 
         ' Clearing drops the designer's return-value parameter, so only the client filter is sent
         ' and only this MandantNr's entries load.
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
 
-        Try
-            SqlDataAdapter1.Fill(DataSet1)
-        Finally
-            SqlConnection1.Close()
-        End Try
+        SqlDataAdapter1.Fill(DataSet1)
 
         DomainList.DataSource = DataSet1
         DomainList.DataMember = TableName

@@ -9,7 +9,6 @@ Public Class frmDomainSteuerbefehl
         Dim DB As New EDOKA.DB_Connection
         'muss noch geöffnet werden, sonst gibts fehler
         SqlConnection1.ConnectionString = sConnectionString
-        SqlConnection1.Open()
 
         ' The designer binds @mandantnr to a column, so it is replaced here by a fixed value; only
         ' commands of the current client are loaded.
@@ -18,11 +17,7 @@ Public Class frmDomainSteuerbefehl
 
         ' The "Table" mapping puts the rows into "Steuerbefehle", which must match TableName for
         ' the grid's DataMember.
-        Try
-            SqlDataAdapter1.Fill(DataSet1)
-        Finally
-            SqlConnection1.Close()
-        End Try
+        SqlDataAdapter1.Fill(DataSet1)
 
         DomainList.DataSource = DataSet1
         DomainList.DataMember = TableName

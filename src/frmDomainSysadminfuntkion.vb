@@ -24,12 +24,7 @@ Partial Public Class frmDomainSysadminfuntkion
         ' ------------------------------------------------
         ' 1. Domain in der Editor(Domain) - Box einlesen
         ' ------------------------------------------------
-        SqlConnection1.Open()
-        Try
-            SqlDataAdapter1.Fill(DataSet1)
-        Finally
-            SqlConnection1.Close()
-        End Try
+        SqlDataAdapter1.Fill(DataSet1)
         DomainList.DataSource = DataSet1
         DomainList.DataMember = TableName
 

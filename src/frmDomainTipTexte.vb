@@ -22,16 +22,11 @@ Public Class frmDomainTipTexte
         Dim DBConnection As New EDOKA.DB_Connection()
 
         SqlConnection1.ConnectionString = sConnectionString
-        SqlConnection1.Open()
         ' Clear also drops the designer's @RETURN_VALUE parameter, so the select procedure gets
         ' only @mandantnr.
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
-        Try
-            SqlDataAdapter1.Fill(DataSet1)
-        Finally
-            SqlConnection1.Close()
-        End Try
+        SqlDataAdapter1.Fill(DataSet1)
 
         DomainList.DataSource = DataSet1
         ' TableName must match the adapter's table mapping "tiptexte", or the grid binds to no

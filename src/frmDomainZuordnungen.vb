@@ -23,18 +23,13 @@ Public Class frmDomainZuordnungen
         Me.SqlConnection1.ConnectionString = ElneVex.Globals.sConnectionString
         Me.SqlConnection2.ConnectionString = ElneVex.Globals.sConnectionString
 
-        Me.SqlConnection1.Open()
         ' Clears the designer-added parameters so the client number is not added as a second
         ' @mandantnr.
         Me.SqlDataAdapter1.SelectCommand.Parameters.Clear()
 
         Me.SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", ElneVex.Globals.MandantNr)
 
-        Try
-            Me.SqlDataAdapter1.Fill(Me.DataSet1)
-        Finally
-            Me.SqlConnection1.Close()
-        End Try
+        Me.SqlDataAdapter1.Fill(Me.DataSet1)
         Me.DomainList.DataSource = Me.DataSet1
         Me.DomainList.DataMember = Me.TableName
         Me.SpaltenTitel_Aktualisieren(Me.DataSet1)

@@ -18,7 +18,6 @@ Public Class frmblkundeMA
         Dim conn As New ElneVex.EDOKA.DB_Connection
 
         SqlConnection1.ConnectionString = sConnectionString
-        SqlConnection1.Open()
 
         'SELECT COMMAND
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
@@ -26,11 +25,7 @@ Public Class frmblkundeMA
         ' only this branch's rows are loaded.
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
 
-        Try
-            SqlDataAdapter1.Fill(Me.DataSet1)
-        Finally
-            SqlConnection1.Close()
-        End Try
+        SqlDataAdapter1.Fill(Me.DataSet1)
 
         'Tabelle Füllen Ende
 

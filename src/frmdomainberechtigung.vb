@@ -9,18 +9,13 @@ Public Class frmDomainBerechtigung
 
         Dim oDB As New DB_Connection
         SqlConnection1.ConnectionString = Globals.sConnectionString
-        SqlConnection1.Open()
-        Try
 
-            ' Replaces the designer parameters so the select procedure receives only the current
-            ' client number.
-            SqlDataAdapter1.SelectCommand.Parameters.Clear()
-            SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
+        ' Replaces the designer parameters so the select procedure receives only the current
+        ' client number.
+        SqlDataAdapter1.SelectCommand.Parameters.Clear()
+        SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
 
-            SqlDataAdapter1.Fill(DataSet1)
-        Finally
-            SqlConnection1.Close()
-        End Try
+        SqlDataAdapter1.Fill(DataSet1)
 
         DomainList.DataSource = DataSet1
         ' Must match the "berechtigung" table mapping of the adapter, or the grid shows no rows.

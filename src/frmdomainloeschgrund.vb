@@ -7,17 +7,12 @@ Public Class frmdomainloeschgrund
 
         SqlConnection1.ConnectionString = sConnectionString
         SqlConnection2.ConnectionString = sConnectionString
-        SqlConnection1.Open()
 
         ' Replaces the designer's column-bound parameter with the current MandantNr value, so only
         ' this client's reasons are loaded.
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
-        Try
-            SqlDataAdapter1.Fill(DataSet1)
-        Finally
-            SqlConnection1.Close()
-        End Try
+        SqlDataAdapter1.Fill(DataSet1)
 
         DomainList.DataSource = DataSet1
         ' Must match the table name in the adapter's table mapping that Fill created.
