@@ -805,10 +805,7 @@ Public Class _frmSysadminMenu
         If Not SysMenu.SelectedNode Is Nothing Then
             ParentNode = NodeToDelete.Parent
             If MyMsg.Show_MessageYesNo(3) = MsgBoxResult.Yes Then
-                itodelete = itodelete + 1
-                If itodelete > UBound(todelete) Then ReDim Preserve todelete(itodelete)
-                todelete(itodelete) = NodeToDelete.Tag
-                QueueChildTags(NodeToDelete)
+                QueueTags(NodeToDelete)
                 NodeToDelete.Remove()
             End If
 
@@ -825,15 +822,15 @@ Public Class _frmSysadminMenu
     End Sub
 
     ''' <summary>
-    ''' Queues the tags of all descendants of tn for deletion on the next save.
+    ''' Queues the tags of tn and all its descendants for deletion on the next save.
     ''' </summary>
-    Private Sub QueueChildTags(ByVal tn As TreeNode)
+    Private Sub QueueTags(ByVal tn As TreeNode)
+        itodelete = itodelete + 1
+        If itodelete > UBound(todelete) Then ReDim Preserve todelete(itodelete)
+        todelete(itodelete) = tn.Tag
         Dim child As TreeNode
         For Each child In tn.Nodes
-            itodelete = itodelete + 1
-            If itodelete > UBound(todelete) Then ReDim Preserve todelete(itodelete)
-            todelete(itodelete) = child.Tag
-            QueueChildTags(child)
+            QueueTags(child)
         Next
     End Sub
 #Region "Drag and Drop"
