@@ -569,7 +569,6 @@ Public Class clsDokArtFolder
             scb = Nothing
             ds = Nothing
             da = Nothing
-            cnn.Close()
             cnn = Nothing
             Return True
         Catch ex As Exception
@@ -622,7 +621,6 @@ Public Class clsDokArtFolder
         scb = Nothing
         ds = Nothing
         da = Nothing
-        cnn.Close()
         cnn = Nothing
         Return True
     End Function

@@ -239,7 +239,6 @@ Public Class frmBinData
             myds2 = Nothing
             myadp = Nothing
 
-            myconn.Close()
             myconn = Nothing
 
         Catch ex As Exception

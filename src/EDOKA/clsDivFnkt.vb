@@ -2094,7 +2094,6 @@ Partial Public Class clsDivFnkt
             mycommand.Connection.Open()
             opened = True
             mycommand.ExecuteNonQuery()
-            mycommand.Connection.Close()
             Feldwert_Aufbereitung = mycommand.Parameters("@FeldwertOut").Value
         Catch oExc As Exception
             Throw New Exception("sp_check_dokumentreaktivierung::" & mycommand.CommandText & "::Error occured." & oExc.Message, oExc)
