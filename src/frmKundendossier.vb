@@ -164,25 +164,9 @@ Public Class frmKundendossier
                 End If
                 Dim rowcoll As SelectedRowCollection = c1s.SelectedRows
 
-                ' Each check throws when the source grid lacks that column, and the empty Catch
-                ' then skips it. A check therefore applies only to grids that have the column.
-                Try
-                    If c1s.Columns("PARTNER-NR").CellValue(rowcoll(0)) <> Parnternr Then
-                        e.Effect = DragDropEffects.None
-                    End If
-                Catch ex As Exception
-                End Try
-                ' This runs after the PARTNER-NR check and can set the effect back to Copy. When a
-                ' "Partnernr. Inhaber" column exists, its value decides.
-                Try
-                    If c1s.Columns("Partnernr. Inhaber").CellValue(rowcoll(0)) <> Parnternr Then
-                        e.Effect = DragDropEffects.None
-                    End If
-                    If c1s.Columns("Partnernr. Inhaber").CellValue(rowcoll(0)) = Parnternr Then
-                        e.Effect = DragDropEffects.Copy
-                    End If
-                Catch
-                End Try
+                If Fremder_Partner(c1s, rowcoll(0)) Then
+                    e.Effect = DragDropEffects.None
+                End If
 
                 ' This comes last so that a non-empty Auftragsnummer refuses the drop whatever the
                 ' partner checks decided.
@@ -196,6 +180,23 @@ Public Class frmKundendossier
             End If
         End If
     End Sub
+    ''' <summary>
+    ''' True when the source grid's row belongs to another partner. Each check throws when the grid
+    ''' lacks that column, and the empty Catch then skips it, so a check applies only to grids that
+    ''' have the column. When a "Partnernr. Inhaber" column exists, its value decides.
+    ''' </summary>
+    Private Function Fremder_Partner(ByVal c1s As C1TrueDBGrid, ByVal row As Integer) As Boolean
+        Dim fremd As Boolean = False
+        Try
+            fremd = c1s.Columns("PARTNER-NR").CellValue(row) <> Parnternr
+        Catch
+        End Try
+        Try
+            fremd = c1s.Columns("Partnernr. Inhaber").CellValue(row) <> Parnternr
+        Catch
+        End Try
+        Return fremd
+    End Function
     Private Sub C1TrueDBGrid2_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles DokList.DragDrop
         Dim dokdt As New DataTable
         dokdt.Columns.Add("Dokumentid")
@@ -209,16 +210,7 @@ Public Class frmKundendossier
                 ' Every selected row of this partner is taken, because DragEnter only checked the
                 ' partner of the first selected row.
                 For i As Integer = 0 To rowcoll.Count - 1
-                    Dim fremd As Boolean = False
-                    Try
-                        fremd = c1s.Columns("PARTNER-NR").CellValue(rowcoll(i)) <> Parnternr
-                    Catch
-                    End Try
-                    Try
-                        fremd = c1s.Columns("Partnernr. Inhaber").CellValue(rowcoll(i)) <> Parnternr
-                    Catch
-                    End Try
-                    If fremd Then Continue For
+                    If Fremder_Partner(c1s, rowcoll(i)) Then Continue For
                     Dim dr As DataRow = dokdt.NewRow
                     dr(0) = c1s.Columns("dokumentid").CellValue(rowcoll(i)).ToString
                     ' When the source grid has no "bezeichnung" column, the name falls back to
