@@ -13,7 +13,6 @@ Public Class frmMitarbeiterRolle
     Public Sub LoadData()
         Dim dbConnection As New ElneVex.EDOKA.DB_Connection
         Me.SqlConnection1.ConnectionString = Globals.sConnectionString
-        Me.SqlConnection1.Open()
         ' Clearing the parameters drops the designer's return-value parameter and keeps repeated
         ' loads from adding @mandantnr twice.
         Me.SqlDataAdapter1.SelectCommand.Parameters.Clear()
@@ -24,7 +23,6 @@ Public Class frmMitarbeiterRolle
         Me.SqlDataAdapter2.SelectCommand.Parameters.Clear()
         Me.SqlDataAdapter2.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
         Me.SqlDataAdapter2.Fill(Me.DataSet2)
-        Me.SqlConnection1.Close()
         Me.TBRight.DataSource = Me.DataSet2
         Me.TBRight.DataMember = Me.TableNameRight
         Call Me.SpaltenTitel_Aktualisieren(1, Me.TableNameLeft, Me.DataSet1)

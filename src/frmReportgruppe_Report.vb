@@ -19,7 +19,6 @@ Public Class frmReportgruppe_Report
         Dim DBConnect As New ElneVex.EDOKA.DB_Connection
         'Master Table (Richtung links)
         SqlConnection1.ConnectionString = sConnectionString
-        SqlConnection1.Open()
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
         SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
         SqlDataAdapter1.Fill(DataSet1)
@@ -29,7 +28,6 @@ Public Class frmReportgruppe_Report
         SqlDataAdapter2.SelectCommand.Parameters.Clear()
         SqlDataAdapter2.SelectCommand.Parameters.AddWithValue("@mandantnr", MandantNr)
         SqlDataAdapter2.Fill(DataSet2)
-        SqlConnection1.Close()
         TBRight.DataSource = DataSet2
         TBRight.DataMember = DataSet2.Tables(0).TableName
         SpaltenTitel_Aktualisieren(1, TableNameLeft, DataSet1)

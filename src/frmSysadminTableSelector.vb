@@ -4,16 +4,11 @@ Public Class frmSysadminTableSelector
         Dim connection As New EDOKA.DB_Connection()
         Dim i As Integer
         SqlConnection1.ConnectionString = Globals.sConnectionString
-        ' Fill leaves an already open connection open, so the Close below is needed.
-        SqlConnection1.Open()
-        Try
-            SqlDataAdapter1.Fill(DataSet1)
-            For i = 0 To DataSet1.Tables(0).Rows.Count - 1
-                ListBox1.Items.Add(DataSet1.Tables(0).Rows(i)(0))
-            Next
-        Finally
-            SqlConnection1.Close()
-        End Try
+        ' Fill opens the connection and closes it again.
+        SqlDataAdapter1.Fill(DataSet1)
+        For i = 0 To DataSet1.Tables(0).Rows.Count - 1
+            ListBox1.Items.Add(DataSet1.Tables(0).Rows(i)(0))
+        Next
     End Sub
 
     Private Sub listbox1_dblclick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.DoubleClick
