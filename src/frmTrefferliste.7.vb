@@ -474,18 +474,20 @@ Partial Public Class frmTrefferliste
         ' ( NEUE FUNCTION: Geschäftsfall neu Eröffnen mit entsprechenden Parametern)
         MenuItem45.Enabled = True
 
+        ' The rights row of the document, when its read above went through.
+        Dim hatCTM As Boolean = Not dtCTM Is Nothing AndAlso dtCTM.Rows.Count > 0
         ' Copy needs both the display right (MenuItem4) and the create right. Non-Office documents
         ' and dll documents are never copyable.
         If MenuItem4.Enabled = True And maycreate = True Then
             mnuDokKopieren.Enabled = True
             '-- Dokument kopieren soll nur bei Officedokumenten geklickt werden können
-            If Not dtCTM Is Nothing AndAlso dtCTM.Rows.Count > 0 AndAlso dtCTM.Rows(0).Item("officedokument") = 0 Then
+            If hatCTM AndAlso dtCTM.Rows(0).Item("officedokument") = 0 Then
                 MenuItem44.Enabled = False
                 MenuItem3.Enabled = False
                 mnuDokKopieren.Enabled = False
             End If
 
-            If Not dtCTM Is Nothing AndAlso dtCTM.Rows.Count > 0 AndAlso dtCTM.Rows(0).Item("dlldokument") <> 0 Then mnuDokKopieren.Enabled = False
+            If hatCTM AndAlso dtCTM.Rows(0).Item("dlldokument") <> 0 Then mnuDokKopieren.Enabled = False
 
         Else
             mnuDokKopieren.Enabled = False
@@ -493,7 +495,7 @@ Partial Public Class frmTrefferliste
 
         ' This runs after the sysadmin block, so a receipt document keeps edit, delete, forward,
         ' index and copy disabled even for a sysadmin.
-        If Not dtCTM Is Nothing AndAlso dtCTM.Rows.Count > 0 AndAlso dtCTM.Rows(0).Item("blquittung") <> 0 Then
+        If hatCTM AndAlso dtCTM.Rows(0).Item("blquittung") <> 0 Then
             MenuItem3.Enabled = False
             MenuItem16.Enabled = False
 
