@@ -78,9 +78,6 @@ Public Class frmBLDossierzuweisen
 
             da.Fill(ds)
             Return ds
-        Catch ex As Exception
-            Throw
-
         Finally
             cmd.Dispose()
             da.Dispose()
@@ -103,9 +100,6 @@ Public Class frmBLDossierzuweisen
             cmd.Parameters.Add(New SqlClient.SqlParameter("@niederlassungnr", SqlDbType.Int, 4, ParameterDirection.Input, True, 10, 0, "", DataRowVersion.Proposed, mcbniederlassung.SelectedValue))
             da.Fill(ds)
             Return ds
-        Catch ex As Exception
-            Throw
-
         Finally
             cmd.Dispose()
             da.Dispose()
