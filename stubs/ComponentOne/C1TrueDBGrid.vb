@@ -27,7 +27,7 @@ Namespace C1.Win.C1TrueDBGrid
         Private _last As New Point(-1, -1)
         Private _dirty As Boolean
         Private _filterBar, _allowSort As Boolean
-        Private _tip As ToolTip, _ftb As TextBox, _fcol As Integer
+        Private _tip As ToolTip, _filterEditor As TextBox, _filterCol As Integer
         Private _allowAdd, _newEdited As Boolean, _newRv As DataRowView
 
         Public Sub New()
@@ -305,7 +305,7 @@ Namespace C1.Win.C1TrueDBGrid
                 _filterBar = value
                 ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing
                 ColumnHeadersHeight = If(value, 2, 1) * (Font.Height + 9)
-                If Not value AndAlso _ftb IsNot Nothing Then _ftb.Visible = False
+                If Not value AndAlso _filterEditor IsNot Nothing Then _filterEditor.Visible = False
             End Set
         End Property
 #End Region
@@ -340,24 +340,24 @@ Namespace C1.Win.C1TrueDBGrid
         End Sub
 
         Private Sub ShowFilterEditor(col As Integer)
-            If _ftb Is Nothing Then
-                _ftb = New TextBox With {.BorderStyle = BorderStyle.FixedSingle}
-                Controls.Add(_ftb)
-                AddHandler _ftb.TextChanged, Sub()
-                                                 If Not _ftb.Visible Then Return
-                                                 Columns(_fcol).FilterText = _ftb.Text
-                                                 RaiseEvent FilterChange(Me, EventArgs.Empty)
-                                             End Sub
-                AddHandler _ftb.KeyDown, Sub(s, e) If e.KeyCode = Keys.Enter OrElse e.KeyCode = Keys.Escape Then Focus()
-                AddHandler _ftb.Leave, Sub() _ftb.Visible = False
+            If _filterEditor Is Nothing Then
+                _filterEditor = New TextBox With {.BorderStyle = BorderStyle.FixedSingle}
+                Controls.Add(_filterEditor)
+                AddHandler _filterEditor.TextChanged, Sub()
+                                                          If Not _filterEditor.Visible Then Return
+                                                          Columns(_filterCol).FilterText = _filterEditor.Text
+                                                          RaiseEvent FilterChange(Me, EventArgs.Empty)
+                                                      End Sub
+                AddHandler _filterEditor.KeyDown, Sub(s, e) If e.KeyCode = Keys.Enter OrElse e.KeyCode = Keys.Escape Then Focus()
+                AddHandler _filterEditor.Leave, Sub() _filterEditor.Visible = False
             End If
             Dim r = GetCellDisplayRectangle(col, -1, True)
-            _fcol = col
-            _ftb.Visible = False
-            _ftb.Text = Columns(col).FilterText
-            _ftb.SetBounds(r.X, r.Y + r.Height \ 2, r.Width, r.Height - r.Height \ 2)
-            _ftb.Visible = True
-            _ftb.Focus()
+            _filterCol = col
+            _filterEditor.Visible = False
+            _filterEditor.Text = Columns(col).FilterText
+            _filterEditor.SetBounds(r.X, r.Y + r.Height \ 2, r.Width, r.Height - r.Height \ 2)
+            _filterEditor.Visible = True
+            _filterEditor.Focus()
         End Sub
 #End Region
 
@@ -488,7 +488,7 @@ Namespace C1.Win.C1TrueDBGrid
 
         ''' <summary>Leaving the grid stores the current row's edits in the bound table.</summary>
         Protected Overrides Sub OnLeave(e As EventArgs)
-            If AllowUpdateOnBlur AndAlso _view IsNot Nothing AndAlso BindingContext IsNot Nothing AndAlso (_ftb Is Nothing OrElse Not _ftb.Focused) Then
+            If AllowUpdateOnBlur AndAlso _view IsNot Nothing AndAlso BindingContext IsNot Nothing AndAlso (_filterEditor Is Nothing OrElse Not _filterEditor.Focused) Then
                 EndEdit()
                 If _newRv IsNot Nothing Then FinishNewRow() Else BindingContext(_view).EndCurrentEdit()
             End If
