@@ -374,8 +374,8 @@ Namespace C1.Win.C1TrueDBGrid
 
     Public Class ValueItems
         Private ReadOnly c As C1DataColumn
-        Private _pres As PresentationEnum
-        Private _tr As Boolean
+        Private _presentation As PresentationEnum
+        Private _translate As Boolean
         Friend Sub New(col As C1DataColumn)
             c = col
             Values = New ValueItemCollection(Me)
@@ -385,18 +385,18 @@ Namespace C1.Win.C1TrueDBGrid
         Public Property CycleOnClick As Boolean
         Public Property Presentation As PresentationEnum
             Get
-                Return _pres
+                Return _presentation
             End Get
             Set(value As PresentationEnum)
-                _pres = value : Changed()
+                _presentation = value : Changed()
             End Set
         End Property
         Public Property Translate As Boolean
             Get
-                Return _tr
+                Return _translate
             End Get
             Set(value As Boolean)
-                _tr = value : Changed()
+                _translate = value : Changed()
             End Set
         End Property
         Friend Sub Changed()
