@@ -198,8 +198,7 @@ Namespace C1.Win.C1TrueDBGrid
         End Property
 
         Public Function RowContaining(y As Integer) As Integer
-            Dim h = HitTest(RowHeadersWidth \ 2, y)
-            Return h.RowIndex
+            Return HitTest(RowHeadersWidth \ 2, y).RowIndex
         End Function
 
         Public Function CellContaining(x As Integer, y As Integer, ByRef rowAt As Integer, ByRef colAt As Integer) As Boolean
