@@ -50,7 +50,7 @@ Class Session
 
     ' A pooled connection handed to the next user: what the last one left open is undone.
     Private Sub ResetSession()
-        If inTx Then Exec1("ROLLBACK") : inTx = False
+        If inTx Then ExecNonQuery("ROLLBACK") : inTx = False
         fmtOnly = False : browse = False
     End Sub
 
@@ -84,7 +84,7 @@ Class Session
             db = New MySqlConnection(cs.ConnectionString)
             db.Open()
             ' MSSQL mode takes [brackets] and "quoted" names; strict as SQL Server is
-            Exec1("SET SESSION sql_mode = 'MSSQL,STRICT_TRANS_TABLES,NO_ENGINE_SUBSTITUTION'")
+            ExecNonQuery("SET SESSION sql_mode = 'MSSQL,STRICT_TRANS_TABLES,NO_ENGINE_SUBSTITUTION'")
         Catch ex As MySqlException
             Console.WriteLine($"[{id}] login of {user} refused by MariaDB: {ex.Message}")
             ErrorToken(w, 18456, 14, $"Login failed for user '{user}'. ({ex.Message})", "")
@@ -332,24 +332,24 @@ Class Session
             Select Case kind
                 Case 5
                     r.U8()
-                    Exec1("START TRANSACTION")
+                    ExecNonQuery("START TRANSACTION")
                     inTx = True : txId += 1
                     EnvBytes(w, 8, BitConverter.GetBytes(txId), {})
                 Case 7
-                    Exec1("COMMIT")
+                    ExecNonQuery("COMMIT")
                     inTx = False
                     EnvBytes(w, 9, {}, BitConverter.GetBytes(txId))
                 Case 8
                     Dim name = If(r.Remaining > 0, r.BVarChar(), "")
                     If name = "" Then
-                        Exec1("ROLLBACK")
+                        ExecNonQuery("ROLLBACK")
                         inTx = False
                         EnvBytes(w, 10, {}, BitConverter.GetBytes(txId))
                     Else
-                        Exec1("ROLLBACK TO SAVEPOINT `" & name.Replace("`", "``") & "`")
+                        ExecNonQuery("ROLLBACK TO SAVEPOINT `" & name.Replace("`", "``") & "`")
                     End If
                 Case 9
-                    Exec1("SAVEPOINT `" & r.BVarChar().Replace("`", "``") & "`")
+                    ExecNonQuery("SAVEPOINT `" & r.BVarChar().Replace("`", "``") & "`")
                 Case Else
                     Throw New NotSupportedException("Transaction request " & kind & " is not supported here.")
             End Select
@@ -360,7 +360,7 @@ Class Session
         DoneToken(w, DONE, If(ok, 0, ERR), 0, 0)
     End Sub
 
-    Private Sub Exec1(sql As String)
+    Private Sub ExecNonQuery(sql As String)
         Log(sql)
         Using cmd As New MySqlCommand(sql, db)
             cmd.ExecuteNonQuery()
