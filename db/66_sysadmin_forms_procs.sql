@@ -1,4 +1,4 @@
--- The sysadmin menu's own forms (issue 15): the tables they edit that the code names nowhere else, the task
+-- The sysadmin menu's own forms: the tables they edit that the code names nowhere else, the task
 -- procedures they call (and sp_get_dbkey), the update package row and the column titles (spalten) of their tables.
 -- Parameters are named like the client's SqlParameters without "@"; columns are always qualified.
 
