@@ -106,7 +106,7 @@ Public Class EditorTests
         TestDb.Scalar("delete from plugin where pluginnr = 990501; insert into plugin (pluginnr, bezeichnung, beschreibung, aktiv) values (990501, 'Test', 'Test', 1)")
         Dim f As frmAllgDomainEditor = CType(Oeffnen(134), frmAllgDomainEditor)
         Try
-            DirectCast(f.c1Daten, DataGridView).Rows(RowOf(f.c1Daten, "pluginnr", 990501)).Selected = True
+            f.c1Daten.Rows(RowOf(f.c1Daten, "pluginnr", 990501)).Selected = True
             Ui.Key(f.c1Daten, Keys.Delete)
             f.TSBtnSave.PerformClick()
             Assert.Empty(Ui.Boxes)
