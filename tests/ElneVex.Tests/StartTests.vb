@@ -15,7 +15,7 @@ Public Class StartTests
             Ui.Open(f)
             Assert.Empty(Ui.Boxes)
             Assert.Equal(TestDb.Scalar("select mitarbeiternr from mitarbeiter where tgnummer = @p0", Environment.UserName), CInt(Globals.MitarbeiterNr))
-            Assert.Equal(1, CInt(Globals.MandantNr))
+            Assert.Equal(1, Globals.MandantNr)
             Assert.EndsWith(" - EDOKA - EDOKA " & Environment.UserName, f.Text)
             Assert.True(f.MnuSystemadministration_Neu.Visible)
             Assert.True(f.Label1.Visible)
