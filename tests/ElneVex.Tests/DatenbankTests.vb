@@ -261,21 +261,21 @@ Public Class DatenbankTests
         Try
             Assert.Equal(5, ids.Count)
             For Each id As String In ids
-                Dim i As New frmDokumentInfoEdit
-                i.Profilnr = CInt(profile.Rows(0)("profilnr"))
-                i.Profile = profile
-                i.EditDokumentid = id
-                i.Partnernr = CStr(TestDb.Scalar("select nrpar00 from dokument where dokumentid = @p0", id))
-                i.Dokumenttypnr = CLng(TestDb.Scalar("select dokumenttypnr from dokument where dokumentid = @p0", id))
-                i.Dokumentinfobearbeiten = True
-                i.CreateDocument = False
-                Ui.Open(i)
-                i.txtBemerkung.Text = "Geprüft"
-                i.btnWeiter.PerformClick()
+                Dim info As New frmDokumentInfoEdit
+                info.Profilnr = CInt(profile.Rows(0)("profilnr"))
+                info.Profile = profile
+                info.EditDokumentid = id
+                info.Partnernr = CStr(TestDb.Scalar("select nrpar00 from dokument where dokumentid = @p0", id))
+                info.Dokumenttypnr = CLng(TestDb.Scalar("select dokumenttypnr from dokument where dokumentid = @p0", id))
+                info.Dokumentinfobearbeiten = True
+                info.CreateDocument = False
+                Ui.Open(info)
+                info.txtBemerkung.Text = "Geprüft"
+                info.btnWeiter.PerformClick()
                 Ui.Pump()
                 Assert.Empty(Ui.Boxes.Select(Function(b) id & ": " & b))
                 Assert.Equal("Geprüft", TestDb.Scalar("select bemerkung from dokument where dokumentid = @p0", id))
-                i.Dispose()
+                info.Dispose()
                 If id <> "OFFEDK0002020000009402" AndAlso id <> "OFFEDK0002020000009405" Then Continue For
 
                 Globals.DivFnkt.Status_Dokumentbearbeitung(1, id, False, "")
