@@ -289,10 +289,6 @@ Public Class SysadminTests
         End Try
     End Sub
 
-    ''' <summary>
-    ''' From the program's start: every node of the menu is selected and double-clicked; a form must open without an
-    ''' error box (a modal one is closed when it shows), then it is closed.
-    ''' </summary>
     <Fact>
     Public Sub Query_chosen_by_its_record_selector_is_taken_into_the_query_analyzer()
         TestDb.Scalar("delete from sqlqueries where querynr in (990201, 990202); insert into sqlqueries (querynr, query, beschreibung, aktiv, mandantnr) values (990201, 'select 1', 'Erste', 1, 1), (990202, 'select 2', 'Zweite', 1, 1)")
@@ -313,6 +309,10 @@ Public Class SysadminTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' From the program's start: every node of the menu is selected and double-clicked; a form must open without an
+    ''' error box (a modal one is closed when it shows), then it is closed.
+    ''' </summary>
     <Fact>
     Public Sub Every_node_of_the_sysadmin_tree_opens_its_form_without_an_error()
         Dim main As New EDOKAMain
