@@ -153,15 +153,15 @@ Public Class DatenbankTests
         Try
             For Each t As String In {"11 sysadminfunktion sysadminfnktnr", "81 funktionsgruppe funktionsgruppenr"}
                 Dim n As String() = t.Split(" "c)
-                Dim f As _frmDomainEditor = Zeile_Anfuegen(Oeffnen(CInt(n(0))).OfType(Of _frmDomainEditor).Single, "Testzeile 35")
-                Dim sql As String = "select {0} from " & n(1) & " where bezeichnung = 'Testzeile 35'"
+                Dim f As _frmDomainEditor = Zeile_Anfuegen(Oeffnen(CInt(n(0))).OfType(Of _frmDomainEditor).Single, "Testzeile Sysadmin")
+                Dim sql As String = "select {0} from " & n(1) & " where bezeichnung = 'Testzeile Sysadmin'"
                 Assert.True(CInt(TestDb.Scalar(String.Format(sql, n(2)))) > If(n(0) = "11", 148, 0))
-                f.DomainList.Row = RowOf(f.DomainList, "bezeichnung", "Testzeile 35")
+                f.DomainList.Row = RowOf(f.DomainList, "bezeichnung", "Testzeile Sysadmin")
                 Ui.Type(f.DomainList, "beschreibung", "Geändert")
                 Ui.Key(f.DomainList, Keys.Up)
                 Ui.Press(f.ToolBar1, 1)
                 Assert.Equal("Geändert", TestDb.Scalar(String.Format(sql, "beschreibung")))
-                f.DomainList.Row = RowOf(f.DomainList, "bezeichnung", "Testzeile 35")
+                f.DomainList.Row = RowOf(f.DomainList, "bezeichnung", "Testzeile Sysadmin")
                 f.DomainList.SelectedRows.Add(f.DomainList.Row) ' its record selector
                 Ui.Key(f.DomainList, Keys.Delete)
                 Ui.Press(f.ToolBar1, 1)
@@ -170,7 +170,7 @@ Public Class DatenbankTests
                 Assert.Null(TestDb.Scalar(String.Format(sql, n(2))))
             Next
         Finally
-            TestDb.Scalar("delete from sysadminfunktion where bezeichnung = 'Testzeile 35'; delete from funktionsgruppe where bezeichnung = 'Testzeile 35'")
+            TestDb.Scalar("delete from sysadminfunktion where bezeichnung = 'Testzeile Sysadmin'; delete from funktionsgruppe where bezeichnung = 'Testzeile Sysadmin'")
         End Try
     End Sub
 
@@ -183,9 +183,9 @@ Public Class DatenbankTests
     Public Sub Seeded_nodes_run_their_jobs_and_Menu_Speichern_stores_a_new_node()
         Dim etiketten As Integer = CInt(TestDb.Scalar("select coalesce(max(barcodenr), 0) from barcodeetikette"))
         Try
-            Zeile_Anfuegen(Oeffnen(11).OfType(Of frmDomainSysadminfuntkion).Single, "Testfunktion 35", "ParentID", "4").Close()
+            Zeile_Anfuegen(Oeffnen(11).OfType(Of frmDomainSysadminfuntkion).Single, "Testfunktion Dokumente", "ParentID", "4").Close()
             TestDb.Scalar("insert into rolle_sysadminfunktion (rolle_sysadminfnktnr, aktiv, sysadminfnktnr, rollenr, mandant) " &
-                          "select 990351, 1, sysadminfnktnr, 1, 1 from sysadminfunktion where bezeichnung = 'Testfunktion 35'")
+                          "select 990351, 1, sysadminfnktnr, 1, 1 from sysadminfunktion where bezeichnung = 'Testfunktion Dokumente'")
             m_Menu.Close() ' the tree is read anew
             m_Menu = Nothing
             Assert.Empty(Oeffnen(87))
@@ -203,7 +203,7 @@ Public Class DatenbankTests
             TestDb.Scalar("update sysadminfunktion set erstellt_am = '2020-01-01' where sysadminfnktnr = 4")
             Menu().SysMenu.SelectedNode = Knoten(Menu().SysMenu.Nodes, 4)
             Ui.Dialog = Sub(d)
-                            d.Controls.OfType(Of TextBox)().First().Text = "Testknoten 29"
+                            d.Controls.OfType(Of TextBox)().First().Text = "Testknoten"
                             d.AcceptButton.PerformClick()
                         End Sub
             Menu().MnuNeuerKnoten.PerformClick()
@@ -211,28 +211,28 @@ Public Class DatenbankTests
             Menu().MnuSave.PerformClick()
             Ui.Pump()
             Assert.Empty(Ui.Boxes)
-            Assert.Equal(4, CInt(TestDb.Scalar("select ParentID from sysadminfunktion where bezeichnung = 'Testknoten 29'")))
-            Assert.NotNull(TestDb.Scalar("select Sort from sysadminfunktion where bezeichnung = 'Testfunktion 35'"))
+            Assert.Equal(4, CInt(TestDb.Scalar("select ParentID from sysadminfunktion where bezeichnung = 'Testknoten'")))
+            Assert.NotNull(TestDb.Scalar("select Sort from sysadminfunktion where bezeichnung = 'Testfunktion Dokumente'"))
             Assert.Equal(2020, CInt(TestDb.Scalar("select year(erstellt_am) from sysadminfunktion where sysadminfnktnr = 4")))
 
             ' A node deleted with its child takes the child's row with it on the next save.
-            Dim knoten29 As TreeNode = Knoten(Menu().SysMenu.Nodes).Single(Function(n) n.Text = "Testknoten 29")
-            Menu().SysMenu.SelectedNode = knoten29
-            Ui.Dialog = Eingabe("Testknoten 30")
+            Dim testknoten As TreeNode = Knoten(Menu().SysMenu.Nodes).Single(Function(n) n.Text = "Testknoten")
+            Menu().SysMenu.SelectedNode = testknoten
+            Ui.Dialog = Eingabe("Testunterknoten")
             Menu().MnuNeuerKnoten.PerformClick()
             Ui.Pump()
             Menu().MnuSave.PerformClick()
             Ui.Pump()
-            Assert.NotNull(TestDb.Scalar("select ParentID from sysadminfunktion where bezeichnung = 'Testknoten 30'"))
-            Menu().SysMenu.SelectedNode = knoten29
+            Assert.NotNull(TestDb.Scalar("select ParentID from sysadminfunktion where bezeichnung = 'Testunterknoten'"))
+            Menu().SysMenu.SelectedNode = testknoten
             Ui.Answer = DialogResult.Yes
             Menu().MnuKnotenLoeschen.PerformClick()
             Ui.Pump()
             Menu().MnuSave.PerformClick()
             Ui.Pump()
-            Assert.Equal(0, CInt(TestDb.Scalar("select count(*) from sysadminfunktion where bezeichnung in ('Testknoten 29', 'Testknoten 30')")))
+            Assert.Equal(0, CInt(TestDb.Scalar("select count(*) from sysadminfunktion where bezeichnung in ('Testknoten', 'Testunterknoten')")))
         Finally
-            TestDb.Scalar("delete from sysadminfunktion where bezeichnung in ('Testknoten 29', 'Testknoten 30', 'Testfunktion 35'); delete from barcodeetikette where barcodenr > @p0; " &
+            TestDb.Scalar("delete from sysadminfunktion where bezeichnung in ('Testknoten', 'Testunterknoten', 'Testfunktion Dokumente'); delete from barcodeetikette where barcodenr > @p0; " &
                           "delete from rolle_sysadminfunktion where rolle_sysadminfnktnr = 990351", etiketten)
         End Try
     End Sub
@@ -326,7 +326,7 @@ Public Class DatenbankTests
     Public Sub Template_9404_and_a_package_of_9401_and_9402_make_their_documents()
         Dim vorher As List(Of Object) = Ui.Liste("select dokumentid from dokument")
         TestDb.Scalar("insert into edex_dokumentpaket (dokumentpaketnr, bezeichnung, owner, individuelles_dp, dokumentartnr, mandantnr, aktiv, sort) " &
-                      "values (990291, 'Testpaket 29', @p0, 0, 9401, 1, 1, 0); " &
+                      "values (990291, 'Testpaket Vorlagenauswahl', @p0, 0, 9401, 1, 1, 0); " &
                       "insert into edex_dokumentpaketvorlage (dokumentpaketnr, dokumenttypnr, zwingend, aktiv, sort) values (990291, 9401, 1, 1, 1), (990291, 9402, 1, 1, 2)", Globals.MitarbeiterNr)
         Globals.Vorlagendata = New DataTable ' the template tree is read again, as at a new start (the run keeps it)
         Globals.profilnr = CInt(Profil().Rows(0)("profilnr"))
@@ -475,24 +475,24 @@ Public Class DatenbankTests
         Try
             Dim f As _frmDomainEditor = Oeffnen(tag).OfType(Of _frmDomainEditor).Single
             tabelle = f.TableName
-            Zeile_Anfuegen(f, "Testzeile 29").Close()
+            Zeile_Anfuegen(f, "Testzeile").Close()
             f = Oeffnen(tag).OfType(Of _frmDomainEditor).Single
-            f.DomainList.Row = RowOf(f.DomainList, "bezeichnung", "Testzeile 29")
+            f.DomainList.Row = RowOf(f.DomainList, "bezeichnung", "Testzeile")
             Ui.Type(f.DomainList, "beschreibung", "Nur für den Test")
             Ui.Key(f.DomainList, Keys.Up)
             Ui.Press(f.ToolBar1, 1)
             f.Close()
             f = Oeffnen(tag).OfType(Of _frmDomainEditor).Single
-            f.DomainList.Row = RowOf(f.DomainList, "bezeichnung", "Testzeile 29")
+            f.DomainList.Row = RowOf(f.DomainList, "bezeichnung", "Testzeile")
             Assert.Equal("Nur für den Test", f.DomainList.Columns("beschreibung").Text)
             f.DomainList.SelectedRows.Add(f.DomainList.Row) ' its record selector
             Ui.Key(f.DomainList, Keys.Delete)
             Ui.Press(f.ToolBar1, 1)
             f.Close()
             Assert.Empty(Ui.Boxes)
-            Assert.Equal(0, CInt(TestDb.Scalar("select count(*) from " & tabelle & " where bezeichnung = 'Testzeile 29'")))
+            Assert.Equal(0, CInt(TestDb.Scalar("select count(*) from " & tabelle & " where bezeichnung = 'Testzeile'")))
         Finally
-            If tabelle IsNot Nothing Then TestDb.Scalar("delete from " & tabelle & " where bezeichnung = 'Testzeile 29'")
+            If tabelle IsNot Nothing Then TestDb.Scalar("delete from " & tabelle & " where bezeichnung = 'Testzeile'")
         End Try
     End Sub
 End Class

@@ -19,8 +19,8 @@ Public Class DokumentjobsTests
     Private Sub Aufraeumen()
         If m_Dokument <> "" Then Ui.Entfernen(m_Dokument)
         TestDb.Scalar("delete from dokumentindexmutation where indexmutationnr = 990311; " &
-                      "delete from edex_dokumentpaketvorlage where dokumentpaketnr in (select dokumentpaketnr from edex_dokumentpaket where bezeichnung like '%Paket 31%'); " &
-                      "delete from edex_dokumentpaket where bezeichnung like '%Paket 31%'")
+                      "delete from edex_dokumentpaketvorlage where dokumentpaketnr in (select dokumentpaketnr from edex_dokumentpaket where bezeichnung like '%Eigenes Paket%'); " &
+                      "delete from edex_dokumentpaket where bezeichnung like '%Eigenes Paket%'")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -146,7 +146,7 @@ Public Class DokumentjobsTests
         auswahl.Show_Favoriten = True
         Ui.Open(auswahl)
         Dim ordner As Integer = CInt(TestDb.Scalar("select nreintrag from edex_favoriten where mitarbeiternr = @p0 and parentid = 0 and imageindex = 68", Globals.MitarbeiterNr))
-        TestDb.Scalar("insert into edex_dokumentpaket (dokumentpaketnr, bezeichnung, owner, individuelles_dp, dokumentartnr, erstellt_am, mutiert_am, mutierer, wichtigehinweise, mandantnr, aktiv, sort) values (990311, 'Paket 31', @p0, 1, @p1, now(), now(), @p0, '', 1, 1, 0); " &
+        TestDb.Scalar("insert into edex_dokumentpaket (dokumentpaketnr, bezeichnung, owner, individuelles_dp, dokumentartnr, erstellt_am, mutiert_am, mutierer, wichtigehinweise, mandantnr, aktiv, sort) values (990311, 'Eigenes Paket', @p0, 1, @p1, now(), now(), @p0, '', 1, 1, 0); " &
                       "insert into edex_dokumentpaketvorlage (dokumentpaketvorlagenr, dokumentpaketnr, dokumenttypnr, zwingend, erstellt_am, mutiert_am, mandantnr, aktiv, sort) values (990311, 990311, 9701, 1, now(), now(), 1, 1, 0), (990312, 990311, 9401, 0, now(), now(), 1, 1, 1)",
                       Globals.MitarbeiterNr, ordner)
         auswahl.MnuShowFavoriten.PerformClick()
@@ -162,13 +162,13 @@ Public Class DokumentjobsTests
         Ui.Dialog = speichern
         auswahl.MnuIDVBearbeitung.PerformClick()
         Ui.Pump()
-        Assert.Equal("Paket 31 geändert", TestDb.Scalar("select bezeichnung from edex_dokumentpaket where dokumentpaketnr = 990311"))
+        Assert.Equal("Eigenes Paket geändert", TestDb.Scalar("select bezeichnung from edex_dokumentpaket where dokumentpaketnr = 990311"))
         auswahl.FavoritenStruktur.SelectedNode = Knoten(auswahl.FavoritenStruktur.Nodes, "DP_990311")
         Ui.Dialog = speichern
         auswahl.MnuDokumentpaketKopieren.PerformClick()
         Ui.Pump()
         Assert.Empty(Ui.Boxes)
-        Dim kopie As Integer = CInt(TestDb.Scalar("select dokumentpaketnr from edex_dokumentpaket where bezeichnung = 'Kopie von Paket 31 geändert geändert' and owner = @p0 and dokumentartnr = @p1", Globals.MitarbeiterNr, ordner))
+        Dim kopie As Integer = CInt(TestDb.Scalar("select dokumentpaketnr from edex_dokumentpaket where bezeichnung = 'Kopie von Eigenes Paket geändert geändert' and owner = @p0 and dokumentartnr = @p1", Globals.MitarbeiterNr, ordner))
         Assert.Equal({CObj(9701), CObj(9401)}, Ui.Liste("select dokumenttypnr from edex_dokumentpaketvorlage where dokumentpaketnr = @p0 order by sort", kopie))
         Assert.NotNull(Knoten(auswahl.FavoritenStruktur.Nodes, "DP_" & kopie))
         auswahl.Dispose()
@@ -179,7 +179,7 @@ Public Class DokumentjobsTests
     Public Sub Package_description_is_shown_without_the_rest_of_a_longer_one()
         Dim rtf As Byte() = Text.Encoding.ASCII.GetBytes("{\rtf1\ansi Kurz}" & vbLf & Chr(0))
         TestDb.Scalar("insert into edex_dokumentpaket (dokumentpaketnr, bezeichnung, owner, individuelles_dp, dokumentartnr, erstellt_am, mutiert_am, mutierer, wichtigehinweise, mandantnr, aktiv, sort, dpbeschreibung) " &
-                      "values (990313, 'Paket 31 Beschreibung', @p1, 1, 9401, now(), now(), @p1, '', 1, 1, 0, @p0)", rtf, Globals.MitarbeiterNr)
+                      "values (990313, 'Eigenes Paket Beschreibung', @p1, 1, 9401, now(), now(), @p1, '', 1, 1, 0, @p0)", rtf, Globals.MitarbeiterNr)
         IO.File.WriteAllText(CStr(Globals.Applikationsdaten.Rows(0)("pfad_temporaer_dokumente")) & "tmp.rtf", "{\rtf1\ansi Eine viel laengere Beschreibung des vorigen Pakets}" & vbLf)
         Dim f As New frmDokumentpaketdefinition(False, 990313, True)
         Try
