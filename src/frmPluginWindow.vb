@@ -11,7 +11,7 @@ Partial Public Class frmPluginWindow
         Dim p As System.Diagnostics.Process = New System.Diagnostics.Process()
         p.StartInfo.FileName = "E:\Software-Projekte\EDOKA\client\EDOKA_Erweiterungen\bin\Debug\EDOKA_Erweiterungen.exe"
         ' Gives the host the handle of the parent form (or of this form when it has none) as its argument.
-        p.StartInfo.Arguments = If(Me.ParentForm, CType(Me, Form)).Handle.ToString()
+        p.StartInfo.Arguments = If(Me.ParentForm, Me).Handle.ToString()
         p.StartInfo.WindowStyle = ProcessWindowStyle.Minimized
         p.Start()
         Dim HandleOffice1 As IntPtr
