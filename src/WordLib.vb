@@ -440,17 +440,16 @@ Public Class WordLib
 
     ''' <summary>Shows a file: Word and Excel files in their program, others in the program the system has for them.</summary>
     Public Sub ShowDoc(ByVal filename As String)
-        Dim datei As String = filename
-        Select Case IO.Path.GetExtension(datei).ToLower
+        Select Case IO.Path.GetExtension(filename).ToLower
             Case ".xls", ".xlsx", ".xlsm", ".xltx", ".xltm"
                 StartExcel(True)
-                s_Excel.Workbooks.Open(datei)
+                s_Excel.Workbooks.Open(filename)
             Case ".doc", ".docx", ".docm", ".dot", ".dotx", ".dotm", ".rtf"
                 StartWord()
-                s_Word.Documents.Open(datei)
+                s_Word.Documents.Open(filename)
                 s_Word.Visible = True
             Case Else
-                Process.Start(datei)
+                Process.Start(filename)
         End Select
     End Sub
 
