@@ -26,8 +26,7 @@ Partial Public Class frmTrefferliste
 
                 ' A value is read only if ColdListDokumente has a column with that DataField. If
                 ' the column is absent, the matching index row in ColdList is set to Nothing.
-                Dim aa As Int32 = ColdListDokumente.Columns.Count - 1
-                For i = 0 To aa ' hier die cold-dokumentid suchen
+                For i = 0 To ColdListDokumente.Columns.Count - 1 ' hier die cold-dokumentid suchen
                     Select Case UCase(Me.ColdListDokumente.Columns(i).DataField)
                         Case "STAPELNR"
                             Try
@@ -59,8 +58,7 @@ Partial Public Class frmTrefferliste
                 ' version the last mouse-up chose.
                 m_sTempColdDokID = strColdDokID
 
-                Dim bb As Int32 = ColdList.Splits(0).Rows.Count - 1
-                For i = 0 To bb
+                For i = 0 To ColdList.Splits(0).Rows.Count - 1
                     ' Setting Bookmark makes row i the current row, because
                     ' Columns("IndexWert").Text writes only into the current row. Without it,
                     ' every value would land in the same row.
