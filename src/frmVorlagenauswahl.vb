@@ -316,19 +316,19 @@ Public Class frmVorlagenauswahl
                 Case 0  ' Schliessen
                     Me.Close()
                 Case 3 'Favoriten anzeigen
-                    Dim tmp As Boolean
-                    ' Pushed is toggled here by hand. tmp keeps the state before the click, so the
-                    ' tree is reloaded only when its pane is switched on.
+                    Dim warGedrueckt As Boolean
+                    ' Pushed is toggled here by hand. warGedrueckt keeps the state before the click, so
+                    ' the tree is reloaded only when its pane is switched on.
                     If ToolBar1.Buttons(3).Pushed Then
-                        tmp = True
+                        warGedrueckt = True
                     Else
-                        tmp = False
+                        warGedrueckt = False
                     End If
                     ToolBar1.Buttons(3).Pushed = Not (ToolBar1.Buttons(3).Pushed)
                     ShowControls()
 
 
-                    If Not tmp Then
+                    If Not warGedrueckt Then
                         Load_Struktur("", True)
 
                     End If
@@ -337,16 +337,16 @@ Public Class frmVorlagenauswahl
                     End If
                     ResizeForm()
                 Case 2  'Dokumenten anzeigen
-                    Dim tmp As Boolean
+                    Dim warGedrueckt As Boolean
                     If ToolBar1.Buttons(2).Pushed Then
-                        tmp = True
+                        warGedrueckt = True
                     Else
-                        tmp = False
+                        warGedrueckt = False
                     End If
                     ToolBar1.Buttons(2).Pushed = Not (ToolBar1.Buttons(2).Pushed)
                     ShowControls()
                     TxtSearch.Select()
-                    If Not tmp Then
+                    If Not warGedrueckt Then
                         Load_Struktur("", False)
 
                     End If

@@ -238,7 +238,7 @@ Public Class frmVorlagenauswahl_Serienbriefe
     End Sub
 
     Private Sub ToolBar1_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick
-        Dim xyz As Boolean
+        Dim warGedrueckt As Boolean
         Try
 
             ' The indices follow the AddRange order in the designer, not the button names: 0 =
@@ -251,14 +251,14 @@ Public Class frmVorlagenauswahl_Serienbriefe
                 Case 3
                     'Favoriten ein-ausblenden
                     If ToolBar1.Buttons(3).Pushed = True Then
-                        xyz = True
-                    Else : xyz = False
+                        warGedrueckt = True
+                    Else : warGedrueckt = False
                     End If
-                    ' Pushed is toggled by hand here. xyz holds the state from before the toggle,
-                    ' so the favourites are reloaded only when the pane is being switched on.
+                    ' Pushed is toggled by hand here. warGedrueckt holds the state from before the
+                    ' toggle, so the favourites are reloaded only when the pane is being switched on.
                     ToolBar1.Buttons.Item(3).Pushed = Not ToolBar1.Buttons.Item(3).Pushed
                     ShowControls()
-                    If xyz = False Then
+                    If warGedrueckt = False Then
                         Load_Struktur("", True)
                     End If
                     If FavoritenStruktur.Nodes.Count > 0 Then
@@ -269,14 +269,14 @@ Public Class frmVorlagenauswahl_Serienbriefe
                 Case 2
                     'Vorlagenstruktur ein-ausblenden
                     If ToolBar1.Buttons(2).Pushed = True Then
-                        xyz = True
-                    Else : xyz = False
+                        warGedrueckt = True
+                    Else : warGedrueckt = False
                     End If
                     ' As above, the template tree is reloaded only when it is being switched on.
                     ToolBar1.Buttons.Item(2).Pushed = Not ToolBar1.Buttons.Item(2).Pushed
                     ShowControls()
                     TxtSearch.Select()
-                    If xyz = False Then
+                    If warGedrueckt = False Then
                         'Sichten ist die Vorlagenstruktur - Befehl der durch FULL-Text-Suche im Ereignis der Vorlagenstuktur ausgelöst wird!
                         Load_Struktur("", False)
                     End If
