@@ -707,7 +707,7 @@ Partial Public Class frmRolleDokumentTyp
 		Dim max_links As Integer
 		Dim max_rechts As Integer
 		Dim anzahl As Integer
-		Dim rechts As C1.Win.C1TrueDBGrid.SelectedRowCollection
+		Dim selektierteZeilen As C1.Win.C1TrueDBGrid.SelectedRowCollection
 
 		Dim obj_mappingtable As edokadb.clsRolle_dokumenttyp
 		obj_mappingtable = New edokadb.clsRolle_dokumenttyp
@@ -730,10 +730,10 @@ Partial Public Class frmRolleDokumentTyp
 			' linked to the current document type.
 			If FokusLeft.Checked Then	'update durch forschleife alle ausgewählten Rechts-Einträge
 				anzahl = max_rechts
-				rechts = TBRight.SelectedRows
+				selektierteZeilen = TBRight.SelectedRows
 			Else
 				anzahl = max_links
-				rechts = TBLeft.SelectedRows
+				selektierteZeilen = TBLeft.SelectedRows
 			End If
 
 			' If the other grid has no selected rows, one link is still made, using that
@@ -764,13 +764,13 @@ Partial Public Class frmRolleDokumentTyp
 						' CellValue reads column 0 of the selected row's index, not of the
 						' current row. For example, selected rows 2 and 5 give two links using
 						' the keys in rows 2 and 5.
-						obj_mappingtable.iDokumenttypnr = New SqlInt32(CInt(TBRight.Columns(0).CellValue(rechts.Item(i))))
+						obj_mappingtable.iDokumenttypnr = New SqlInt32(CInt(TBRight.Columns(0).CellValue(selektierteZeilen.Item(i))))
 					End If
 				Else
 					If newrecord = True Then
 						obj_mappingtable.iRollenr = New SqlInt32(CInt(TBLeft.Columns(0).Value))
 					Else
-						obj_mappingtable.iRollenr = New SqlInt32(CInt(TBLeft.Columns(0).CellValue(rechts.Item(i))))
+						obj_mappingtable.iRollenr = New SqlInt32(CInt(TBLeft.Columns(0).CellValue(selektierteZeilen.Item(i))))
 					End If
 
 					' On this branch the document type always comes from the current row of

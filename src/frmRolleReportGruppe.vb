@@ -121,7 +121,7 @@ Partial Public Class frmRolleReportGruppe
         Dim i As Integer
         Dim anzKopieren As Integer
         Dim lNewKey As Long
-        Dim hmm As C1.Win.C1TrueDBGrid.SelectedRowCollection
+        Dim selektierteZeilen As C1.Win.C1TrueDBGrid.SelectedRowCollection
         Dim first_insert As Boolean
 
         ' Only the focused grid's entry may be single; several rows may be selected only in the
@@ -135,10 +135,10 @@ Partial Public Class frmRolleReportGruppe
         ' partner key.
         If FokusLeft.Checked = True Then
             anzKopieren = anzRight
-            hmm = TBRight.SelectedRows
+            selektierteZeilen = TBRight.SelectedRows
         Else
             anzKopieren = anzLeft
-            hmm = TBLeft.SelectedRows
+            selektierteZeilen = TBLeft.SelectedRows
         End If
         ' With nothing selected in the other grid, one link is made to that grid's current row
         ' instead.
@@ -160,13 +160,13 @@ Partial Public Class frmRolleReportGruppe
                 If first_insert Then
                     obj_Rolle_Report.iReport_gruppenr = CInt(TBRight.Columns(0).Value)
                 Else
-                    obj_Rolle_Report.iReport_gruppenr = CInt(TBRight.Columns(0).CellValue(hmm.Item(i)))
+                    obj_Rolle_Report.iReport_gruppenr = CInt(TBRight.Columns(0).CellValue(selektierteZeilen.Item(i)))
                 End If
             Else
                 If first_insert Then
                     obj_Rolle_Report.iRollenr = CInt(TBLeft.Columns(0).Value)
                 Else
-                    obj_Rolle_Report.iRollenr = CInt(TBLeft.Columns(0).CellValue(hmm.Item(i)))
+                    obj_Rolle_Report.iRollenr = CInt(TBLeft.Columns(0).CellValue(selektierteZeilen.Item(i)))
                 End If
 
                 obj_Rolle_Report.iReport_gruppenr = CInt(TBRight.Columns(0).Value)
