@@ -482,10 +482,10 @@ Partial Public Class frmTrefferliste
 
     Private Sub ContextMenu7_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextMenu7.Popup
         ' The assignment functions need an assigned document.
-        Dim zeilen As Boolean = Zuordnungslist.Splits(0).Rows.Count > 0
-        MenuItem26.Enabled = zeilen
-        MenuItem47.Enabled = zeilen
-        mnuDruckZuordnung.Enabled = zeilen
+        Dim hatZuordnungen As Boolean = Zuordnungslist.Splits(0).Rows.Count > 0
+        MenuItem26.Enabled = hatZuordnungen
+        MenuItem47.Enabled = hatZuordnungen
+        mnuDruckZuordnung.Enabled = hatZuordnungen
     End Sub
 
     Private Sub MenuItem26_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem26.Click
