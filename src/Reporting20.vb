@@ -8,8 +8,7 @@ Namespace Global.Reporting20
 
         ''' <summary>Opens folder\reportname with the program the system has for its type.</summary>
         Public Sub ShowMetaDataReport(ByVal folder As String, ByVal reportname As String, ByVal params As String, ByVal title As String, ByVal parent As Form)
-            Dim datei As String = IO.Path.Combine(folder, reportname)
-            Dim psi As New ProcessStartInfo(datei)
+            Dim psi As New ProcessStartInfo(IO.Path.Combine(folder, reportname))
             psi.UseShellExecute = True
             psi.Arguments = params
             Process.Start(psi)
