@@ -2,8 +2,7 @@
 Public Class frmPartnerHost
 
     Private Sub btnAnzeigen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAnzeigen.Click
-        Dim nr As Integer = CInt(Val(txtPartnernr.Text.Replace(".", "")))
-        Dim t As DataTable = Statushandling.Prozedur("sp_partner_details", "@nrpar00", nr)
+        Dim t As DataTable = Statushandling.Prozedur("sp_partner_details", "@nrpar00", CInt(Val(txtPartnernr.Text.Replace(".", ""))))
         grdDaten.DataSource = t
         If t.Rows.Count = 0 Then Globals.MyMsg.show_standardmessage(22, MsgBoxStyle.Information)
     End Sub
