@@ -181,8 +181,8 @@ Partial Public Class frmDomainDokumenttypDetail
     ''' </summary>
     Private On_Load As Boolean
     Private dokumentinfomeldungen As DataTable
-    Private t As DataTable
-    Private r As DataTable
+    Private tstatus As DataTable
+    Private trolle As DataTable
     Private savestatustyp As Long
     Private me_onLoad As Boolean
     Private StatusDataChanged As Boolean
