@@ -48,7 +48,7 @@ Public Class frmErrorAVQ_File
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Me.Close()
     End Sub
-    Private Function xx(ByVal infile As String) As String
+    Private Function Xml_Validieren(ByVal infile As String) As String
         Dim r As XmlReader
         Dim Settings As XmlReaderSettings = New XmlReaderSettings
         'Set the validation flags.
