@@ -34,7 +34,7 @@ Public Class frmCalendar_SP
    Private Sub MonthCalendar1_DateChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DateRangeEventArgs) Handles MonthCalendar1.DateChanged
    End Sub
 
-   Private Sub gaga(ByVal sender As Object, ByVal e As System.EventArgs) Handles MonthCalendar1.DoubleClick
+   Private Sub MonthCalendar1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MonthCalendar1.DoubleClick
       MsgBox("Hallo")
    End Sub
 End Class
