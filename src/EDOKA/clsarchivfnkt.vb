@@ -372,13 +372,13 @@ Namespace EDOKA
             INDEXDOKUMENTMAX.Fill(INDEXDOKUMENTDS1, "Maxwert")
 
             Dim i As Integer
-            ' wq is the highest index type stored for the key, but never less than 2, so moved
+            ' maxindextyp is the highest index type stored for the key, but never less than 2, so moved
             ' rows always land above the live types 1 and 2. With a maximum of 4, type 1 rows
             ' become 5 and type 2 rows become 6. With only types 1 and 2 present, they become 3
             ' and 4. At least one index row must exist, since max() over no rows gives NULL and
             ' the conversion to Integer then throws.
-            Dim wq As Integer = INDEXDOKUMENTDS1.Tables(2).Rows(0)(0)
-            If wq < 2 Then wq = 2
+            Dim maxindextyp As Integer = INDEXDOKUMENTDS1.Tables(2).Rows(0)(0)
+            If maxindextyp < 2 Then maxindextyp = 2
 
             ' Tabelle1 enthält Werte und Tabelle2 ein neues Set der selben Werte ( nur falls es mehr Werte hat
             Dim tab1 As Integer = 0
@@ -399,11 +399,11 @@ Namespace EDOKA
             For i = 0 To INDEXDOKUMENTDS1.Tables(0).Rows.Count - 1
                 If INDEXDOKUMENTDS1.Tables(0).Rows(i).Item("BESTA00") Is System.DBNull.Value Then Continue For
                 If tab1 = 1 And INDEXDOKUMENTDS1.Tables(0).Rows(i).Item("indextyp") = 1 Then
-                    INDEXDOKUMENTDS1.Tables(0).Rows(i).Item("indextyp") = wq + 1
+                    INDEXDOKUMENTDS1.Tables(0).Rows(i).Item("indextyp") = maxindextyp + 1
                     INDEXDOKUMENTDS1.Tables(0).Rows(i).Item("BESTA00") = Status
                 End If
                 If tab2 = 1 And INDEXDOKUMENTDS1.Tables(0).Rows(i).Item("indextyp") = 2 Then
-                    INDEXDOKUMENTDS1.Tables(0).Rows(i).Item("indextyp") = wq + 2
+                    INDEXDOKUMENTDS1.Tables(0).Rows(i).Item("indextyp") = maxindextyp + 2
                     INDEXDOKUMENTDS1.Tables(0).Rows(i).Item("BESTA00") = Status
                 End If
             Next
@@ -642,8 +642,8 @@ Namespace EDOKA
             Dim i As Integer
             ' Same floor of 2 as in copy_indexdata: a maximum of 3 moves type 1 to 4 and type 2 to
             ' 5.
-            Dim wq As Integer = INDEXDOKUMENTDS1.Tables(2).Rows(0)(0)
-            If wq < 2 Then wq = 2
+            Dim maxindextyp As Integer = INDEXDOKUMENTDS1.Tables(2).Rows(0)(0)
+            If maxindextyp < 2 Then maxindextyp = 2
 
             ' Tabelle1 enthält Werte und Tabelle2 ein neues Set der selben Werte ( nur falls es mehr Werte hat
             Dim tab1 As Integer = 0
@@ -660,11 +660,11 @@ Namespace EDOKA
             For i = 0 To INDEXDOKUMENTDS1.Tables(0).Rows.Count - 1
                 If INDEXDOKUMENTDS1.Tables(0).Rows(i).Item("BESTA00") Is System.DBNull.Value Then Continue For
                 If tab1 = 1 And INDEXDOKUMENTDS1.Tables(0).Rows(i).Item("indextyp") = 1 Then
-                    INDEXDOKUMENTDS1.Tables(0).Rows(i).Item("indextyp") = wq + 1
+                    INDEXDOKUMENTDS1.Tables(0).Rows(i).Item("indextyp") = maxindextyp + 1
                     INDEXDOKUMENTDS1.Tables(0).Rows(i).Item("BESTA00") = Status
                 End If
                 If tab2 = 1 And INDEXDOKUMENTDS1.Tables(0).Rows(i).Item("indextyp") = 2 Then
-                    INDEXDOKUMENTDS1.Tables(0).Rows(i).Item("indextyp") = wq + 2
+                    INDEXDOKUMENTDS1.Tables(0).Rows(i).Item("indextyp") = maxindextyp + 2
                     INDEXDOKUMENTDS1.Tables(0).Rows(i).Item("BESTA00") = Status
                 End If
             Next
