@@ -55,13 +55,13 @@ Partial Public Class frmDokumentbearbeitung
             ' The parameter is compared as the text "True". The application number from the import
             ' form replaces the template's only when it is not 0.
             If DivFnkt.Get_Office_2010_Param(9) = "True" Then
-                Dim ietap = New frmImportOffice2010(0)
-                Dim applikationnr As Integer = ietap.Get_Applikationnr(autoform.iOffice_vorlagenr.Value)
+                Dim office = New frmImportOffice2010(0)
+                Dim applikationnr As Integer = office.Get_Applikationnr(autoform.iOffice_vorlagenr.Value)
                 If applikationnr <> 0 Then
                     autoform.iAnwendungnr = applikationnr
                 End If
 
-                ietap.Dispose()
+                office.Dispose()
             End If
 
             doc.cpMainConnectionProvider = ElneVex.Globals.conn
