@@ -343,11 +343,11 @@ Partial Public Class frmBLDruck
             Catch
             End Try
 
-            Dim frm22 As New frmBLAuslieferungen
-            frm22.MdiParent = Me.ParentForm
+            Dim frmbla As New frmBLAuslieferungen
+            frmbla.MdiParent = Me.ParentForm
             'Beendet Bearbeitung
             If Me.Editmode = False Then
-                frm22.Create_PrintJob(Me.Aushaendigungnr, Me.BLDossier)
+                frmbla.Create_PrintJob(Me.Aushaendigungnr, Me.BLDossier)
             End If
 
             Call DivFnkt.Status_Dokumentbearbeitung(2, Me.Dokumentid, False, "")
