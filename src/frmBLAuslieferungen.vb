@@ -73,8 +73,7 @@ Public Class frmBLAuslieferungen
         mnuDossier.Enabled = True
         mnuQuittungAnzeigen.Enabled = Quittung <> ""
         mnuQuittungDrucken.Enabled = Quittung <> ""
-        Dim darf As Boolean = Mutationsberechtigung(CInt(AuslList.Columns("Partner-Nr").Value), Quittung)
-        If Not darf Then Exit Sub
+        If Not Mutationsberechtigung(CInt(AuslList.Columns("Partner-Nr").Value), Quittung) Then Exit Sub
         mnuQuittungBearbeiten.Enabled = Quittung <> ""
         mnuDrucken.Enabled = (status = 2 Or status = 3)
         mnuPrintOK.Enabled = (status = 3)

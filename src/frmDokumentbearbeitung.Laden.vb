@@ -868,8 +868,7 @@ Partial Public Class frmDokumentbearbeitung
         End If
         conn.CloseConnection(True)
 
-        Dim t As DataTable = Dataset1BR.Tables(0)
-        For Each r As DataRow In t.Rows
+        For Each r As DataRow In Dataset1BR.Tables(0).Rows
             If r("cold_indexfeld") Is DBNull.Value OrElse r("cold_indexfeld") = 0 Then
                 Statushandling.Prozedur("dbo.SP_Dokument_Information_Wert", "@dokumentid", DokumentIDBR, "@vorlagenfeldnr", r("vorlagenfeldnr"), "@value", r("feldwert"))
             End If
