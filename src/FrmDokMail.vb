@@ -16,10 +16,10 @@ Public Class FrmDokMail
     End Sub
 
     Private Sub cbMailtext_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbMailtext.SelectedIndexChanged
-        Dim text As DataRowView = TryCast(cbMailtext.SelectedItem, DataRowView)
-        If text Is Nothing Then Exit Sub
-        txtBetreff.Text = text("betreff").ToString
-        txtText.Text = text("inhalt").ToString
+        Dim mailtext As DataRowView = TryCast(cbMailtext.SelectedItem, DataRowView)
+        If mailtext Is Nothing Then Exit Sub
+        txtBetreff.Text = mailtext("betreff").ToString
+        txtText.Text = mailtext("inhalt").ToString
     End Sub
 
     Private Sub btnLaden_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLaden.Click
