@@ -22,7 +22,7 @@ Partial Public Class frmTrefferliste
     ''' Each value is the running page number of that section in the report; sDefault leaves every
     ''' checkbox in the selector unchecked.
     ''' </summary>
-    Private Enum EnumMetaDatenDruckTyp
+    Friend Enum EnumMetaDatenDruckTyp
         'Lfd. Nummer der Druckseite im Report
         sDefault = 0
         AllgemeineInformationen = 1
