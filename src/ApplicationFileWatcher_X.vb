@@ -143,7 +143,7 @@ Public Class ApplicationFileWatcher_X
         i = FindWindow(Nothing, WindowName)
         If i <> 0 Then
             ' set the focus 
-            i = SetForegroundWindow(i)
+            SetForegroundWindow(i)
             i = ShowWindow(i, 9)
         End If
 

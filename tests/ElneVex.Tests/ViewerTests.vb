@@ -137,6 +137,23 @@ Public Class ViewerTests
         Assert.Contains("Plugin=Erweiterungen | MA=" & Globals.MitarbeiterNr, zeile)
     End Sub
 
+    ''' <summary>The watcher brings the hidden window of its document back (Xvfb has no window manager to minimize it).</summary>
+    <Fact>
+    Public Sub Watcher_restores_the_hidden_document_window()
+        Dim f As Form = Ui.Open(New Form With {.Text = "Brief.docx - Testfenster"})
+        Try
+            f.Hide()
+            Ui.Pump()
+            Dim w As New ApplicationFileWatcher_X With {.ApplicationType = 4, .WindowName = f.Text}
+            w.BringWindowToTop()
+            Ui.Pump()
+            Assert.True(f.Visible)
+            Assert.Equal(FormWindowState.Normal, f.WindowState)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub About_shows_the_version()
         Dim text As String = ""
