@@ -126,7 +126,6 @@ Public Class ApplicationFileWatcher_X
 
     End Sub
     Public Sub Start()
-        AddHandler MyTimer.Elapsed, AddressOf TimerFired
         ' Titles are computed before the first tick so the window search has names to match.
         SetWindowName()
         MyTimer.Start()

@@ -137,6 +137,18 @@ Public Class ViewerTests
         Assert.Contains("Plugin=Erweiterungen | MA=" & Globals.MitarbeiterNr, zeile)
     End Sub
 
+    ''' <summary>The document's process is gone: the watcher reports the document closed once.</summary>
+    <Fact>
+    Public Sub Watcher_reports_a_document_whose_process_is_gone_closed_once()
+        Dim w As New ApplicationFileWatcher_X With {.ApplicationType = 1, .Filename = "Brief.docx", .ProcessID = Integer.MaxValue}
+        Dim anzahl As Integer = 0
+        AddHandler w.DocumentClosed, Sub() Threading.Interlocked.Increment(anzahl)
+        w.Start()
+        Ui.Pump(2500)
+        w.Stopp()
+        Assert.Equal(1, anzahl)
+    End Sub
+
     ''' <summary>The watcher brings the hidden window of its document back (Xvfb has no window manager to minimize it).</summary>
     <Fact>
     Public Sub Watcher_restores_the_hidden_document_window()
