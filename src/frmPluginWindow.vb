@@ -9,7 +9,7 @@ Partial Public Class frmPluginWindow
     End Sub
     Public Sub Get_Plugins()
         Dim p As System.Diagnostics.Process = New System.Diagnostics.Process()
-        p.StartInfo.FileName = "E:\Software-Projekte\EDOKA\client\EDOKA_Erweiterungen\bin\Debug\EDOKA_Erweiterungen.exe"
+        p.StartInfo.FileName = New clsPlugin().get_path() & "\EDOKA_Erweiterungen.exe"
         ' Gives the host the handle of the parent form (or of this form when it has none) as its argument.
         p.StartInfo.Arguments = If(Me.ParentForm, Me).Handle.ToString()
         p.StartInfo.WindowStyle = ProcessWindowStyle.Minimized

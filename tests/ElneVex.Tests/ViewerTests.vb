@@ -137,6 +137,20 @@ Public Class ViewerTests
         Assert.Contains("Plugin=Erweiterungen | MA=" & Globals.MitarbeiterNr, zeile)
     End Sub
 
+    ''' <summary>The plug-in window starts the host from the plug-ins' folder, with its own handle.</summary>
+    <Fact>
+    Public Sub Plugin_window_starts_the_plugin_host_from_the_plugin_folder()
+        Dim ab As Long = Laenge("EDOKA_Erweiterungen.log")
+        Dim f As frmPluginWindow = Ui.Open(New frmPluginWindow)
+        Dim handle As String = f.Handle.ToString()
+        Try
+            f.Get_Plugins()
+        Finally
+            f.Close()
+        End Try
+        Assert.EndsWith("| " & handle, Protokoll("EDOKA_Erweiterungen.log", ab))
+    End Sub
+
     ''' <summary>The document's process is gone: the watcher reports the document closed once.</summary>
     <Fact>
     Public Sub Watcher_reports_a_document_whose_process_is_gone_closed_once()
