@@ -634,9 +634,6 @@ Public Class _frmSysadminMenu
                     Dim frmExportData As New frmExportDataFremdanwendung
                     frmExportData.ShowDialog()
                 Case 122 'AVQ - Dokumente 
-                    ' This sets the process-wide Globals.MandantNr to 1 before the form opens, and
-                    ' the value stays in effect after the form closes.
-                    Globals.MandantNr = 1
                     Dim frmAVQType As frmDomainAVQDoktype
                     frmAVQType = New frmDomainAVQDoktype()
                     frmAVQType.Eintragnr = CLng(SysMenu.SelectedNode.Tag)
@@ -997,8 +994,7 @@ Public Class _frmSysadminMenu
 
         dbsysadmin.bAktiv = True
         dbsysadmin.iSprache = CInt(Sprache)
-        ' MandantNr is read from Globals at save time. Opening the AVQ entry (tag 122) sets it to
-        ' 1 for the whole process, so a save after that stores 1.
+        ' MandantNr is the session's client, read from Globals at save time.
         dbsysadmin.iMandantnr = CInt(MandantNr)
         dbsysadmin.iFtop = itop
         dbsysadmin.iFleft = ileft

@@ -8,16 +8,14 @@ Partial Public Class frmDomainAVQDoktype
 
     Private Sub cldDomainBerechtigung_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         TableName = "avq_doktype"
-        ' Every load shows client 1 and overwrites the shared client number.
-        Globals.MandantNr = 1
         ' Daten einlesen
         Dim c As New EDOKA.DB_Connection
         SqlConnection1.ConnectionString = Globals.sConnectionString
 
         ' The designer parameters, including the column-bound @mandantnr, are replaced so the
-        ' select gets a fixed client number.
+        ' select always shows client 1, whatever client the session works under.
         SqlDataAdapter1.SelectCommand.Parameters.Clear()
-        SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", Globals.MandantNr)
+        SqlDataAdapter1.SelectCommand.Parameters.AddWithValue("@mandantnr", 1)
         SqlDataAdapter1.Fill(DataSet1)
 
         DomainList.DataSource = DataSet1

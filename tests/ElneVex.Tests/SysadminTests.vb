@@ -352,4 +352,26 @@ Public Class SysadminTests
             Globals.fMehrfachdruck = mehrfachdruck
         End Try
     End Sub
+
+    ''' <summary>The AVQ document types, opened from the menu while another client is set, list client 1's rows and leave the session's client as it was.</summary>
+    <Fact>
+    Public Sub AVQ_document_types_show_client_1_and_leave_the_sessions_client_as_it_is()
+        TestDb.Scalar("delete from avq_doktype where doktype = 'Test990'; insert into avq_doktype (mailingproduct, ordertype, doktype, mandantnr, aktiv) values ('P', 'O', 'Test990', 1, 1)")
+        Dim mandant As Integer = Globals.MandantNr
+        Dim menu As _frmSysadminMenu = Ui.Open(New _frmSysadminMenu)
+        Try
+            Globals.MandantNr = 2
+            menu.SysMenu.SelectedNode = Knoten(menu.SysMenu.Nodes, "122")
+            GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(menu.SysMenu, {EventArgs.Empty})
+            Ui.Pump()
+            Dim f As frmDomainAVQDoktype = Application.OpenForms.OfType(Of frmDomainAVQDoktype).Single
+            Assert.Equal(2, Globals.MandantNr)
+            Assert.True(RowOf(f.DomainList, "doktype", "Test990") >= 0)
+            f.Close()
+        Finally
+            Globals.MandantNr = mandant
+            menu.Close()
+            TestDb.Scalar("delete from avq_doktype where doktype = 'Test990'")
+        End Try
+    End Sub
 End Class
