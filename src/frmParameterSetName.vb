@@ -286,6 +286,7 @@ Public Class frmParameterSetName
             conn.OpenConnection()
             objMyKey.cpMainConnectionProvider = conn
             For Counter = 0 To m_dsParameterDataset.Tables(0).Rows.Count - 1
+                objParameterSetList = New clsParameterSetList
                 With objParameterSetList
                     'ParameterSetListID holen
                     lKey = objMyKey.get_dbkey("ParameterSetList")
@@ -297,7 +298,7 @@ Public Class frmParameterSetName
                     ' being saved.
                     .iParameterSetNameID = CInt(DomainList.Columns("ParameterSetNameID").Value)
                     .iReportReportfeldregelNr = CInt(m_dsParameterDataset.Tables(0).Rows(Counter).Item("Reportreportfeldregelnr"))
-                    ' DBNull values are not assigned to the object.
+                    ' DBNull values are not assigned: they stay Null in the object made fresh for this row.
                     If Not m_dsParameterDataset.Tables(0).Rows(Counter).Item("ParameterDisplayValue") Is System.DBNull.Value Then
                         .sParameterDisplayValue = CStr(m_dsParameterDataset.Tables(0).Rows(Counter).Item("ParameterDisplayValue"))
                     End If

@@ -374,4 +374,33 @@ Public Class SysadminTests
             TestDb.Scalar("delete from avq_doktype where doktype = 'Test990'")
         End Try
     End Sub
+
+    ''' <summary>A parameter set's list rows each keep their own values: an empty value after a filled one is stored empty.</summary>
+    <Fact>
+    Public Sub Parameter_set_stores_an_empty_value_of_a_row_as_empty()
+        Dim loeschen As String = "delete from parametersetlist where ParameterSetNameID in (990701, 990702); delete from parametersetname where ParameterSetNameID in (990701, 990702)"
+        TestDb.Scalar(loeschen & "; insert into parametersetname (ParameterSetNameID, bezeichnung, mitarbeiternr, reportNr, mandantnr, aktiv) values (990701, 'Testset A', @p0, 990701, 1, 1)", Globals.MitarbeiterNr)
+        Dim werte As New DataTable
+        werte.Columns.Add("Reportreportfeldregelnr", GetType(Integer))
+        werte.Columns.Add("ParameterDisplayValue") : werte.Columns.Add("ParameterNavigationValue") : werte.Columns.Add("datenherkunft")
+        werte.Rows.Add(1, "Wert", "W", "Liste")
+        werte.Rows.Add(2, DBNull.Value, DBNull.Value, DBNull.Value)
+        Dim ds As New DataSet
+        ds.Tables.Add(werte)
+        Dim f As New frmParameterSetName With {.ReportNr = 990701, .ParameterDataset = ds, .DatenModus = frmParameterSetName.Enum_DatenModus.Speichern}
+        Try
+            f.DatenSpeichern = True
+            Ui.Open(f)
+            f.DomainList.Row = RowOf(f.DomainList, "ParameterSetNameID", 990701)
+            Ui.Key(f.DomainList, Keys.Down)
+            f.DomainList.Columns("ParameterSetNameID").Value = 990702 ' the key is not typed: the grid locks it
+            Ui.Type(f.DomainList, "bezeichnung", "Testset B")
+            Assert.Empty(Ui.Boxes)
+            Assert.Equal({"0 Wert W Liste", "1 - - -"}, Ui.Liste("select concat_ws(' ', reihenfolge, coalesce(ParameterDisplayValue, '-'), coalesce(ParameterNavigationValue, '-'), coalesce(datenherkunft, '-')) " &
+                                                          "from parametersetlist where ParameterSetNameID = 990702 order by reihenfolge").Cast(Of String))
+        Finally
+            f.Close()
+            TestDb.Scalar(loeschen)
+        End Try
+    End Sub
 End Class
