@@ -311,7 +311,7 @@ Public Class frmParameterSetName
                     ' Rows are numbered from zero in dataset order. With three rows, Reihenfolge
                     ' becomes 0, 1 and 2.
                     .iReihenfolge = Counter
-                    .iMandantnr = MitarbeiterNr
+                    .iMandantnr = MandantNr
                     .bAktiv = 1
                     .daErstellt_am = Now
                     .daMutiert_am = Now

@@ -1,4 +1,4 @@
-Imports ElneVex
+﻿Imports ElneVex
 
 ''' <summary>The editors of the sysadmin menu, opened as _frmSysadminMenu opens them (New, Eintragnr, Eintrag, Show).</summary>
 Public Class SysadminTests
@@ -375,7 +375,7 @@ Public Class SysadminTests
         End Try
     End Sub
 
-    ''' <summary>A parameter set's list rows each keep their own values: an empty value after a filled one is stored empty.</summary>
+    ''' <summary>A parameter set's list rows each keep their own values, an empty value after a filled one is stored empty, and they carry the session's client.</summary>
     <Fact>
     Public Sub Parameter_set_stores_an_empty_value_of_a_row_as_empty()
         Dim loeschen As String = "delete from parametersetlist where ParameterSetNameID in (990701, 990702); delete from parametersetname where ParameterSetNameID in (990701, 990702)"
@@ -388,7 +388,9 @@ Public Class SysadminTests
         Dim ds As New DataSet
         ds.Tables.Add(werte)
         Dim f As New frmParameterSetName With {.ReportNr = 990701, .ParameterDataset = ds, .DatenModus = frmParameterSetName.Enum_DatenModus.Speichern}
+        Dim mandant As Integer = Globals.MandantNr
         Try
+            Globals.MandantNr = 2
             f.DatenSpeichern = True
             Ui.Open(f)
             f.DomainList.Row = RowOf(f.DomainList, "ParameterSetNameID", 990701)
@@ -396,10 +398,11 @@ Public Class SysadminTests
             f.DomainList.Columns("ParameterSetNameID").Value = 990702 ' the key is not typed: the grid locks it
             Ui.Type(f.DomainList, "bezeichnung", "Testset B")
             Assert.Empty(Ui.Boxes)
-            Assert.Equal({"0 Wert W Liste", "1 - - -"}, Ui.Liste("select concat_ws(' ', reihenfolge, coalesce(ParameterDisplayValue, '-'), coalesce(ParameterNavigationValue, '-'), coalesce(datenherkunft, '-')) " &
+            Assert.Equal({"0 2 Wert W Liste", "1 2 - - -"}, Ui.Liste("select concat_ws(' ', reihenfolge, mandantnr, coalesce(ParameterDisplayValue, '-'), coalesce(ParameterNavigationValue, '-'), coalesce(datenherkunft, '-')) " &
                                                           "from parametersetlist where ParameterSetNameID = 990702 order by reihenfolge").Cast(Of String))
         Finally
             f.Close()
+            Globals.MandantNr = mandant
             TestDb.Scalar(loeschen)
         End Try
     End Sub
