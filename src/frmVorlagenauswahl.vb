@@ -1638,24 +1638,24 @@ Public Class frmVorlagenauswahl
 
 
                 tv.SelectedNode = NodeAtLoc
-
-
-                Dim draggedNode As TreeNode = _
-                CType(e.Data.GetData("System.Windows.Forms.TreeNode"), TreeNode)
-
-                ' Do not allow parent folders to be dropped into one of their child folders.
-                Dim parentNode As TreeNode = NodeAtLoc
-                ' The walk from the target up to the root cancels the drop when the dragged node
-                ' is one of the target's ancestors.
-                While Not parentNode Is Nothing
-                    If parentNode Is draggedNode Then
-                        'cancel the drag if the location isn't valid.
-                        e.Effect = DragDropEffects.None
-                        Exit Sub
-                    End If
-                    parentNode = parentNode.Parent
-                End While
             End If
+
+
+            Dim draggedNode As TreeNode = _
+            CType(e.Data.GetData("System.Windows.Forms.TreeNode"), TreeNode)
+
+            ' Do not allow parent folders to be dropped into one of their child folders.
+            Dim parentNode As TreeNode = NodeAtLoc
+            ' The walk from the target up to the root cancels the drop when the dragged node
+            ' is one of the target's ancestors.
+            While Not parentNode Is Nothing
+                If parentNode Is draggedNode Then
+                    'cancel the drag if the location isn't valid.
+                    e.Effect = DragDropEffects.None
+                    Exit Sub
+                End If
+                parentNode = parentNode.Parent
+            End While
             ' Any effect other than None lets DragDrop fire, both for insert and for move.
             e.Effect = DragDropEffects.Copy
 

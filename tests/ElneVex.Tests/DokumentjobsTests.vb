@@ -20,7 +20,8 @@ Public Class DokumentjobsTests
         If m_Dokument <> "" Then Ui.Entfernen(m_Dokument)
         TestDb.Scalar("delete from dokumentindexmutation where indexmutationnr = 990311; " &
                       "delete from edex_dokumentpaketvorlage where dokumentpaketnr in (select dokumentpaketnr from edex_dokumentpaket where bezeichnung like '%Eigenes Paket%'); " &
-                      "delete from edex_dokumentpaket where bezeichnung like '%Eigenes Paket%'")
+                      "delete from edex_dokumentpaket where bezeichnung like '%Eigenes Paket%'; " &
+                      "delete from edex_favoriten where bezeichnung in ('Eigener Ordner', 'Eigener Unterordner')")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -171,6 +172,33 @@ Public Class DokumentjobsTests
         Dim kopie As Integer = CInt(TestDb.Scalar("select dokumentpaketnr from edex_dokumentpaket where bezeichnung = 'Kopie von Eigenes Paket geändert geändert' and owner = @p0 and dokumentartnr = @p1", Globals.MitarbeiterNr, ordner))
         Assert.Equal({CObj(9701), CObj(9401)}, Ui.Liste("select dokumenttypnr from edex_dokumentpaketvorlage where dokumentpaketnr = @p0 order by sort", kopie))
         Assert.NotNull(Knoten(auswahl.FavoritenStruktur.Nodes, "DP_" & kopie))
+        auswahl.Dispose()
+    End Sub
+
+    ''' <summary>The user drags one of his favourites folders over its own subfolder: the drop is refused, also when the pointer stays there.</summary>
+    <Fact>
+    Public Sub Favourites_folder_is_not_dropped_into_its_own_subfolder()
+        Dim auswahl As New frmVorlagenauswahl
+        auswahl.ProfilNr = CInt(Profile().Rows(0)("profilnr"))
+        auswahl.Profile = Profile()
+        auswahl.Show_Favoriten = True
+        Ui.Open(auswahl)
+        Dim ordner As Object = TestDb.Scalar("select nreintrag from edex_favoriten where mitarbeiternr = @p0 and parentid = 0 and imageindex = 1", Globals.MitarbeiterNr)
+        For Each name As String In {"Eigener Ordner", "Eigener Unterordner"}
+            TestDb.Scalar("insert into edex_favoriten (bezeichnung, parentid, sort, imageindex, imageindexopen, dtnr_dpnr, dp, stddp, mitarbeiternr, aktiv, erstellt_am, mutiert_am, mutierer, sprache, mandantnr, strukturelement) " &
+                          "values (@p0, @p1, 0, 1, 1, 0, 0, 0, @p2, 1, now(), now(), @p2, 1, 1, 1)", name, ordner, Globals.MitarbeiterNr)
+            ordner = TestDb.Scalar("select nreintrag from edex_favoriten where bezeichnung = @p0", name)
+        Next
+        auswahl.MnuShowFavoriten.PerformClick()
+        Dim unterordner As TreeNode = Knoten(auswahl.FavoritenStruktur.Nodes, "FS_" & CStr(ordner))
+        unterordner.EnsureVisible()
+        Dim zeiger As Drawing.Point = auswahl.FavoritenStruktur.PointToScreen(New Drawing.Point(unterordner.Bounds.X + 2, unterordner.Bounds.Y + 2))
+        For i As Integer = 1 To 2
+            Dim e As New DragEventArgs(New DataObject(unterordner.Parent), 0, zeiger.X, zeiger.Y, DragDropEffects.Copy, DragDropEffects.Copy)
+            auswahl.Favoritenstruktur_DragOver(auswahl.FavoritenStruktur, e)
+            Assert.Same(unterordner, auswahl.FavoritenStruktur.SelectedNode)
+            Assert.Equal(DragDropEffects.None, e.Effect)
+        Next
         auswahl.Dispose()
     End Sub
 
