@@ -348,16 +348,16 @@ Public Class frmBlPartnerUebersicht
 
     ''' <summary>
     ''' Called for each row because FetchRowStyles is on. A future start gives a green row, a past
-    ''' end gives grey strikeout, and both can apply at once.
+    ''' end gives grey strikeout, and both can apply at once. A missing date (NULL) gives no styling for it.
     ''' </summary>
     Private Sub C1DefPeriode_FetchRowStyle(ByVal sender As Object, ByVal e As C1.Win.C1TrueDBGrid.FetchRowStyleEventArgs) Handles C1DefPeriode.FetchRowStyle
-        Dim ErstmalsAm As DateTime = C1DefPeriode.Columns("erstmals_am").CellValue(e.Row)
-        Dim Ende As DateTime = C1DefPeriode.Columns("ende").CellValue(e.Row)
-        If ErstmalsAm > Now Then
+        Dim ErstmalsAm As Object = C1DefPeriode.Columns("erstmals_am").CellValue(e.Row)
+        Dim Ende As Object = C1DefPeriode.Columns("ende").CellValue(e.Row)
+        If Not IsDBNull(ErstmalsAm) AndAlso ErstmalsAm > Now Then
             Dim f As Font = e.CellStyle.Font
             e.CellStyle.BackColor = Color.Green
         End If
-        If Ende < Now Then
+        If Not IsDBNull(Ende) AndAlso Ende < Now Then
             Dim f As Font = e.CellStyle.Font
             e.CellStyle.Font = New Font(f, FontStyle.Strikeout)
             e.CellStyle.ForeColor = Color.Gray

@@ -199,6 +199,24 @@ Public Class ProzedurTests
     End Sub
 
     <Fact>
+    Public Sub Open_ended_periodic_delivery_is_shown_without_styling_its_missing_dates()
+        Dim partner As Integer = CInt(TestDb.Scalar("select min(nrpar00) from blkunde where aktiv = 1"))
+        Dim f As New frmBlPartnerUebersicht
+        Try
+            TestDb.Scalar("insert into edex_bl_periodische_auslieferung (nrpar00, auftragsdatum, periodizitaet, aktiv) values (@p0, now(), 'Monatlich', 1)", partner)
+            Ui.Open(f)
+            f.lbblpartner.SelectedIndex = f.lbblpartner.Items.Cast(Of DataRowView).ToList().FindIndex(Function(r) CInt(r("nrpar00")) = partner)
+            Ui.Pump()
+            Assert.Equal(1, f.C1DefPeriode.Splits(0).Rows.Count)
+            Dim zelle As DataGridViewCell = f.C1DefPeriode.Rows(0).Cells(0)
+            Assert.NotNull(zelle.FormattedValue) ' formatting raises FetchRowStyle for the row with no start and no end
+        Finally
+            f.Close()
+            TestDb.Scalar("delete from edex_bl_periodische_auslieferung where nrpar00 = @p0", partner)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Electronic_dossier_opens_from_the_hit_list()
         Try
             Liste()
