@@ -29,8 +29,9 @@ Public Class frmBanklagerndverarbeitung
     End Sub
 
     ''' <summary>
-    ''' With einzeldokument True the single-document panel covers the plain options; with False the
-    ''' plain options stay in use.
+    ''' With bck True the Banklagernd panel covers the plain options, as in the two-argument form; with
+    ''' einzeldokument True the single-document panel covers them instead. With both False the plain
+    ''' options stay in use.
     ''' </summary>
     Public Sub New(ByVal nrpar00 As Integer, ByVal bck As Boolean, ByVal einzeldokument As Boolean)
         MyBase.New()
@@ -40,6 +41,10 @@ Public Class frmBanklagerndverarbeitung
 
         'Add any initialization after the InitializeComponent() call
         Me.Text = Me.Text & ": " & Globals.DivFnkt.get_parnter_namevorname(nrpar00)
+        If bck = True Then
+            Me.pnlbck.Visible = True
+            Me.pnleinzeldokument.Visible = False
+        End If
         If einzeldokument = True Then
             Me.pnleinzeldokument.Visible = True
             Me.pnlbck.Visible = False

@@ -47,6 +47,19 @@ Public Class BlTests
     End Sub
 
     <Fact>
+    Public Sub Banklagernd_processing_opened_with_bck_but_not_for_one_document_offers_the_Banklagernd_options()
+        Dim f As New frmBanklagerndverarbeitung(m_Partner, True, False)
+        Try
+            Ui.Open(f)
+            Assert.True(f.pnlbck.Visible)
+            f.rbbckbldossier.Checked = True
+            Assert.Equal(Globals.MyTxt.gettext(603), f.txtWeitereVerarbeitung.Text)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Dossier_opened_for_a_delivery_selects_that_delivery_not_one_whose_number_starts_alike()
         ' The newer delivery is listed first and its number begins with the older one's.
         Dim alt As Integer = m_Vorher + 1, neu As Integer = alt * 10 + 1
