@@ -285,7 +285,7 @@ Public Class frmExportDataFremdanwendung
                         arrVorlagenXML(intEbene) &= "<refId>" & CInt(r("dokumentartnr")) + 900000000 + 10000 & "</refId>" + vbNewLine
                     End If
 
-                    arrVorlagenXML(intEbene) = arrVorlagenXML(intEbene) & "<name>" & r("bezeichnung") & "</name>" & vbNewLine
+                    arrVorlagenXML(intEbene) = arrVorlagenXML(intEbene) & "<name>" & System.Security.SecurityElement.Escape(r("bezeichnung").ToString) & "</name>" & vbNewLine
                     arrVorlagenXML(intEbene) &= "<fullname></fullname>" + vbNewLine
                     arrVorlagenXML(intEbene) &= "<shortname>" & CInt(r("dokumentartnr")) & "</shortname>" + vbNewLine
                     arrVorlagenXML(intEbene) &= "<collectionType>collection</collectionType>" + vbNewLine
@@ -382,10 +382,10 @@ Public Class frmExportDataFremdanwendung
 
                 sDotRefBack &= "<edokaDotRef>" + vbNewLine
                 sDotRefBack &= " <refID>" & CInt(r("dokumenttypnr")) + 900000000 & "</refID>" + vbNewLine
-                sDotRefBack &= " <name>" & r("bezeichnung") & "</name>" & vbNewLine
-                sDotRefBack &= " <description>" & r("beschreibung") & "</description>" & vbNewLine
+                sDotRefBack &= " <name>" & System.Security.SecurityElement.Escape(r("bezeichnung").ToString) & "</name>" & vbNewLine
+                sDotRefBack &= " <description>" & System.Security.SecurityElement.Escape(r("beschreibung").ToString) & "</description>" & vbNewLine
                 sDotRefBack &= " <shortname>" & CInt(r("dokumenttypnr")) & "</shortname>" + vbNewLine
-                sDotRefBack &= " <remark>" & r("bezeichnung") & "</remark>" & vbNewLine
+                sDotRefBack &= " <remark>" & System.Security.SecurityElement.Escape(r("bezeichnung").ToString) & "</remark>" & vbNewLine
                 sDotRefBack &= " <validDate>01.08.2008</validDate>" + vbNewLine
                 sDotRefBack &= " <validDateTo>01.08.2025</validDateTo>" + vbNewLine
                 sDotRefBack &= " <closeDate>01.08.2025</closeDate>" + vbNewLine
@@ -404,10 +404,10 @@ Public Class frmExportDataFremdanwendung
 
                 sDotRefBack &= "<edokaDotRef>" + vbNewLine
                 sDotRefBack &= " <refID>" & CInt(rDokPaket("dokumentpaketnr")) + 900000000 + 100000 & "</refID>" + vbNewLine
-                sDotRefBack &= " <name>" & rDokPaket("bezeichnung") & "</name>" & vbNewLine
-                sDotRefBack &= " <description>" & rDokPaket("beschreibung") & "</description>" & vbNewLine
+                sDotRefBack &= " <name>" & System.Security.SecurityElement.Escape(rDokPaket("bezeichnung").ToString) & "</name>" & vbNewLine
+                sDotRefBack &= " <description>" & System.Security.SecurityElement.Escape(rDokPaket("beschreibung").ToString) & "</description>" & vbNewLine
                 sDotRefBack &= " <shortname>" & CInt(rDokPaket("dokumentpaketnr")) & "</shortname>" + vbNewLine
-                sDotRefBack &= " <remark>" & rDokPaket("bezeichnung") & "</remark>" & vbNewLine
+                sDotRefBack &= " <remark>" & System.Security.SecurityElement.Escape(rDokPaket("bezeichnung").ToString) & "</remark>" & vbNewLine
                 sDotRefBack &= " <validDate>01.08.2008</validDate>" + vbNewLine
                 sDotRefBack &= " <validDateTo>01.08.2025</validDateTo>" + vbNewLine
                 sDotRefBack &= " <closeDate>01.08.2025</closeDate>" + vbNewLine

@@ -23,7 +23,8 @@ Public Class PlattformTests
     End Sub
 
     Private Sub Aufraeumen()
-        TestDb.Scalar("delete from message where titel = 'Testmeldung Plattform'; delete from edex_sb_serienbrief where serienbriefnr = 990801")
+        TestDb.Scalar("delete from message where titel = 'Testmeldung Plattform'; delete from edex_sb_serienbrief where serienbriefnr = 990801; " &
+                      "delete from dokumentart where dokumentartnr = 990802; delete from dokumenttyp where dokumenttypnr = 990802; delete from edex_dokumentpaket where dokumentpaketnr = 990802")
         Ui.Entfernen(Testdokument)
         For Each datei As String In {"EDKB08Struktur.xml", "990801_EDKB08_Import.xml"}
             IO.File.Delete(IO.Path.Combine(m_Temp, datei))
@@ -114,6 +115,9 @@ Public Class PlattformTests
 
     <Fact>
     Public Sub Data_export_for_other_applications_writes_its_files_into_the_chosen_folder()
+        TestDb.Scalar("insert into dokumentart (dokumentartnr, bezeichnung, parentid, aktiv) values (990802, 'Briefe & Notizen', 9400, 1); " &
+                      "insert into dokumenttyp (dokumenttypnr, bezeichnung, beschreibung, dokumentart_neuerstellung, aktiv) values (990802, 'Brief & Notiz', '<Entwurf>', 990802, 1); " &
+                      "insert into edex_dokumentpaket (dokumentpaketnr, bezeichnung, beschreibung, dokumentartnr, aktiv) values (990802, 'Paket <A> & B', '<Entwurf>', 990802, 1)")
         Dim f As frmExportDataFremdanwendung = Ui.Open(New frmExportDataFremdanwendung)
         f.txtPfad.Text = m_Ordner
         Ui.Answer = DialogResult.OK
@@ -122,6 +126,11 @@ Public Class PlattformTests
         Dim datum As String = Now.ToString("ddMMyyyy")
         For Each datei As String In {"Dokumenttyp.xml", "Dokumentstruktur.xml", "welvitix_edoka_dot_00_" & datum & ".xml", "welvitix_edoka_dot_01_" & datum & ".xml"}
             Assert.True(IO.File.Exists(IO.Path.Combine(m_Ordner, datei)), datei)
+        Next
+        ' Every template file is well-formed XML.
+        For Each datei As String In IO.Directory.GetFiles(m_Ordner, "welvitix_*.xml")
+            Dim dok As New Xml.XmlDocument
+            dok.Load(datei)
         Next
         f.Close()
     End Sub
