@@ -331,7 +331,7 @@ Public Class frmExportDataFremdanwendung
             daDokPaket.Fill(dsDokPaket)
 
             For Each rDokPaket In dsDokPaket.Tables(0).Rows
-                sVorlagenXMLchild &= "<itemType>product</itemType>" + vbNewLine
+                sVorlagenXMLchild &= "<item>" + vbNewLine + "<itemType>product</itemType>" + vbNewLine
                 If DP_ID > 0 Then
                     sVorlagenXMLchild &= "<itemRefId>" & CInt(rDokPaket("dokumentpaketnr")) + 900000000 + 100000 & "</itemRefId>" + vbNewLine
                 Else
@@ -339,6 +339,7 @@ Public Class frmExportDataFremdanwendung
                     ' 900000042, the same id written in the references file.
                     sVorlagenXMLchild &= "<itemRefId>" & CInt(rDokPaket("dokumenttypnr")) + 900000000 & "</itemRefId>" + vbNewLine
                 End If
+                sVorlagenXMLchild &= "</item>"
 
             Next
 

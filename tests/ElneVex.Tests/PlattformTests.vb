@@ -127,11 +127,14 @@ Public Class PlattformTests
         For Each datei As String In {"Dokumenttyp.xml", "Dokumentstruktur.xml", "welvitix_edoka_dot_00_" & datum & ".xml", "welvitix_edoka_dot_01_" & datum & ".xml"}
             Assert.True(IO.File.Exists(IO.Path.Combine(m_Ordner, datei)), datei)
         Next
-        ' Every template file is well-formed XML.
+        ' Every template file is well-formed XML, and the document type is an item of its folder's item list.
+        Dim produkt As Xml.XmlNode = Nothing
         For Each datei As String In IO.Directory.GetFiles(m_Ordner, "welvitix_*.xml")
             Dim dok As New Xml.XmlDocument
             dok.Load(datei)
+            produkt = If(produkt, dok.SelectSingleNode("//itemRefId[.='900990802']"))
         Next
+        Assert.Equal("item", produkt.ParentNode.Name)
         f.Close()
     End Sub
 
