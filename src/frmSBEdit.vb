@@ -72,9 +72,9 @@ Public Class frmSBEdit
         Dim status As String = "-99"
 
         status = InputBox("Status der Einträge in der Empängerliste:", "Status Empfängerliste setzen")
-        ' Only an entered "-99" leaves the rows unchanged. Any other answer, including an empty
-        ' one, is written into Status on every row.
-        If status <> "-99" Then
+        ' An entered "-99" or a cancelled (empty) answer leaves the rows unchanged. Any other
+        ' answer is written into Status on every row.
+        If status <> "-99" AndAlso status <> "" Then
             For Each dr As DataRow In EmpfData.Rows
                 dr("Status") = status
             Next

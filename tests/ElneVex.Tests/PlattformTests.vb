@@ -110,6 +110,11 @@ Public Class PlattformTests
         Dim index As New DataSet
         index.ReadXml(IO.Path.Combine(m_Temp, "990801_EDKB08_Import.xml"))
         Assert.Equal({Testdokument, "880002", "9701", "ADD"}, {"Dokumentid", "PARTNERNR", "Dokumenttypnr", "Funktion"}.Select(Function(c) CStr(index.Tables(0).Rows(0)(c))))
+        ' A cancelled status input leaves the recipients' status as it was.
+        Ui.Dialog = Sub(d) d.CancelButton.PerformClick()
+        f.StatusEmpfängerlisteToolStripMenuItem.PerformClick()
+        f.SpeichernToolStripMenuItem.PerformClick()
+        Assert.Equal("2", f.ResultatDaten.Rows(0)("Status"))
         f.Close()
     End Sub
 
