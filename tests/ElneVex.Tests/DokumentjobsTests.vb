@@ -34,6 +34,15 @@ Public Class DokumentjobsTests
         Return Statushandling.Prozedur("dbo.pv_profil_select", "@mitarbeiternr", CInt(Globals.MitarbeiterNr), "@mandantnr", Globals.MandantNr)
     End Function
 
+    ''' <summary>The template selection with the user's first profile and his favourites shown.</summary>
+    Private Shared Function Auswahl_mit_Favoriten() As frmVorlagenauswahl
+        Dim auswahl As New frmVorlagenauswahl
+        auswahl.ProfilNr = CInt(Profile().Rows(0)("profilnr"))
+        auswahl.Profile = Profile()
+        auswahl.Show_Favoriten = True
+        Return Ui.Open(auswahl)
+    End Function
+
     ''' <summary>A Kundenbrief for partner 880002 made with frmDokumentbearbeitung as the hit list opens it, stored once Word is closed.</summary>
     Private Function Erstellen() As String
         Dim f As New frmDokumentbearbeitung
@@ -141,11 +150,7 @@ Public Class DokumentjobsTests
     ''' </summary>
     <Fact>
     Public Sub Package_is_edited_and_copied_in_the_template_selection()
-        Dim auswahl As New frmVorlagenauswahl
-        auswahl.ProfilNr = CInt(Profile().Rows(0)("profilnr"))
-        auswahl.Profile = Profile()
-        auswahl.Show_Favoriten = True
-        Ui.Open(auswahl)
+        Dim auswahl As frmVorlagenauswahl = Auswahl_mit_Favoriten()
         Dim ordner As Integer = CInt(TestDb.Scalar("select nreintrag from edex_favoriten where mitarbeiternr = @p0 and parentid = 0 and imageindex = 68", Globals.MitarbeiterNr))
         TestDb.Scalar("insert into edex_dokumentpaket (dokumentpaketnr, bezeichnung, owner, individuelles_dp, dokumentartnr, erstellt_am, mutiert_am, mutierer, wichtigehinweise, mandantnr, aktiv, sort) values (990311, 'Eigenes Paket', @p0, 1, @p1, now(), now(), @p0, '', 1, 1, 0); " &
                       "insert into edex_dokumentpaketvorlage (dokumentpaketvorlagenr, dokumentpaketnr, dokumenttypnr, zwingend, erstellt_am, mutiert_am, mandantnr, aktiv, sort) values (990311, 990311, 9701, 1, now(), now(), 1, 1, 0), (990312, 990311, 9401, 0, now(), now(), 1, 1, 1)",
@@ -178,11 +183,7 @@ Public Class DokumentjobsTests
     ''' <summary>The user drags one of his favourites folders over its own subfolder: the drop is refused, also when the pointer stays there.</summary>
     <Fact>
     Public Sub Favourites_folder_is_not_dropped_into_its_own_subfolder()
-        Dim auswahl As New frmVorlagenauswahl
-        auswahl.ProfilNr = CInt(Profile().Rows(0)("profilnr"))
-        auswahl.Profile = Profile()
-        auswahl.Show_Favoriten = True
-        Ui.Open(auswahl)
+        Dim auswahl As frmVorlagenauswahl = Auswahl_mit_Favoriten()
         Dim ordner As Object = TestDb.Scalar("select nreintrag from edex_favoriten where mitarbeiternr = @p0 and parentid = 0 and imageindex = 1", Globals.MitarbeiterNr)
         For Each name As String In {"Eigener Ordner", "Eigener Unterordner"}
             TestDb.Scalar("insert into edex_favoriten (bezeichnung, parentid, sort, imageindex, imageindexopen, dtnr_dpnr, dp, stddp, mitarbeiternr, aktiv, erstellt_am, mutiert_am, mutierer, sprache, mandantnr, strukturelement) " &
