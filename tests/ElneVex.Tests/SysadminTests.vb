@@ -1,4 +1,4 @@
-﻿Imports ElneVex
+Imports ElneVex
 
 ''' <summary>The editors of the sysadmin menu, opened as _frmSysadminMenu opens them (New, Eintragnr, Eintrag, Show).</summary>
 Public Class SysadminTests
